@@ -1,6 +1,5 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Math
-Imports OpenGL
 
 Module BCCurrent
 

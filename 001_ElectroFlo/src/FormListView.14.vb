@@ -4,9 +4,7 @@ Imports XPTable.Models
 Imports XPTable.Renderers
 Imports XPTable.Editors
 Imports XPTable.Sorting
-Imports XPTable.Resize
 Imports XPTable.Events
-Imports XPTable.MessageBoxes
 Imports Kitware.VTK
 
 Partial Public Class FormListView

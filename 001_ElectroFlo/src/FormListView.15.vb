@@ -1,17 +1,17 @@
 Option Strict Off
 Option Explicit On
 
-Imports GlbGeom
-Imports GlbNumerics3
-Imports GlbNumerics2
-Imports GlbNumerics
-Imports GlbDefinition
-Imports GlbFuncE
-Imports GlbDrawE
-Imports GlbFormDeclaration
-Imports GlbModelE
-Imports GlbUnitE
-Imports GlbUtilityE
+Imports ElectroFlo.GlbGeom
+Imports ElectroFlo.GlbNumerics3
+Imports ElectroFlo.GlbNumerics2
+Imports ElectroFlo.GlbNumerics
+Imports ElectroFlo.GlbDefinition
+Imports ElectroFlo.GlbFuncE
+Imports ElectroFlo.GlbDrawE
+Imports ElectroFlo.GlbFormDeclaration
+Imports ElectroFlo.GlbModelE
+Imports ElectroFlo.GlbUnitE
+Imports ElectroFlo.GlbUtilityE
 Imports OGLshell
 Imports Kitware.VTK
 

@@ -96,11 +96,11 @@ Partial Module GlbFile
         ' with "<?xml" takes the plain XML path.
         If firstLine.StartsWith("<?xml") Then
             Dim dbLocation As Boolean = False
-            Dim modelE As ModelE = GlbXML.DeserializeModelE(fileName)
+            Dim modelE As GlbXML.DBModel = GlbXML.DeserializeModelE(fileName)
             GlbXML.LoadFromDBModel(modelE, fileName, dbLocation, True)
         ElseIf fileName.EndsWith(".epak") Then
             Dim dbLocation As Boolean = False
-            Dim modelE As ModelE = GlbXML.DeserializeModelzip(fileName, EMod.ZipPart)
+            Dim modelE As GlbXML.DBModel = GlbXML.DeserializeModelzip(fileName, EMod.ZipPart)
             GlbXML.LoadFromDBModel(modelE, fileName, dbLocation, True)
         ElseIf firstLine.StartsWith("Electroflo Input File") Then
             Dim importdb As Boolean = True
@@ -111,7 +111,7 @@ Partial Module GlbFile
             ' on the next lines.
             Shell(GlbDefinition.PthGUI & "ElectroFloAccessXMLConvert.exe" & " " & """" & fileName & """", AppWinStyle.NormalFocus, True)
             Dim dbLocation As Boolean = False
-            Dim modelE As ModelE = GlbXML.DeserializeModelE(fileName)
+            Dim modelE As GlbXML.DBModel = GlbXML.DeserializeModelE(fileName)
             GlbXML.LoadFromDBModel(modelE, fileName, dbLocation, True)
         End If
     End Sub
@@ -125,7 +125,7 @@ Partial Module GlbFile
         streamReader.Close()
         FileStream.Close()
         If firstLine.StartsWith("<?xml") Then
-            Dim modelE As ModelE = GlbXML.DeserializeModelE(fileName)
+            Dim modelE As GlbXML.DBModel = GlbXML.DeserializeModelE(fileName)
             GlbXML.ImportFromXML(modelE, fileName, True, CDbl(offSetX), CDbl(offSetY), CDbl(offSetZ), glbXDir, glbYDir, CType(impType, GlbXML.ImportType), objName, solConcat, varsString)
         Else
             User.PrintWarn("Unable to import file < " & fileName & " >. Please open the file to make sure it is not corrupt and re-save it.")

@@ -316,7 +316,7 @@ Partial Module GlbModelE
         ''' </summary>
         Public Class EltGroup
 
-            Public elts As List(Of Solid2D.Solid2dElt)
+            Public elts As List(Of GlbSolid2D.Solid2dElt)
             Public Enum EltGroupType
                 Misc
                 ThermalLink
@@ -325,7 +325,7 @@ Partial Module GlbModelE
             End Enum
             Public type As EltGroupType
 
-            Sub New(ByVal elts_ As List(Of Solid2D.Solid2dElt), ByVal type_ As EltGroupType)
+            Sub New(ByVal elts_ As List(Of GlbSolid2D.Solid2dElt), ByVal type_ As EltGroupType)
                 Me.elts = elts_
                 Me.type = type_
             End Sub

@@ -454,16 +454,16 @@ Partial Module GlbBC
                 Dim X2_ As GlbKey.Key = New GlbKey.Key() : X2_.XK = X2Key.XK
                 remove_keypt(X2Key, EMod.MeshProperties.KeyPntsX) : X2Key = X2_
 
-                Dim Y1_ As GlbKey.Key = New GlbKey.Key() : Y1_.YK = Y1Key.YK
+                Dim Y1_ As GlbKey.Key = New GlbKey.Key() : Y1_.XK = Y1Key.XK
                 remove_keypt(Y1Key, EMod.MeshProperties.KeyPntsY) : Y1Key = Y1_
 
-                Dim Y2_ As GlbKey.Key = New GlbKey.Key() : Y2_.YK = Y2Key.YK
+                Dim Y2_ As GlbKey.Key = New GlbKey.Key() : Y2_.XK = Y2Key.XK
                 remove_keypt(Y2Key, EMod.MeshProperties.KeyPntsY) : Y2Key = Y2_
 
-                Dim Z1_ As GlbKey.Key = New GlbKey.Key() : Z1_.ZK = Z1Key.ZK
+                Dim Z1_ As GlbKey.Key = New GlbKey.Key() : Z1_.XK = Z1Key.XK
                 remove_keypt(Z1Key, EMod.MeshProperties.KeyPntsZ) : Z1Key = Z1_
 
-                Dim Z2_ As GlbKey.Key = New GlbKey.Key() : Z2_.ZK = Z2Key.ZK
+                Dim Z2_ As GlbKey.Key = New GlbKey.Key() : Z2_.XK = Z2Key.XK
                 remove_keypt(Z2Key, EMod.MeshProperties.KeyPntsZ) : Z2Key = Z2_
             ElseIf TypeOf Me Is BCFan.Fan Then
                 ' A fan drops its keys entirely, because includeBC rebuilds them from the user

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports GlbUtilityE.Utility
+Imports ElectroFlo.GlbUtilityE.Utility
 
 Module GlbBas
 

@@ -1358,7 +1358,7 @@ Module GlbDefinition
         End Function
 
         ''' <summary>
-        ''' The matching rule depends on the sensor type. UserPnt, CADPnt and Global sensors
+        ''' The matching rule depends on the sensor type. Point, Plane and Region sensors
         ''' match by their own name; a Model sensor matches whatever name is given; all other
         ''' types match by Obj.ToString. Comparisons ignore case. getSensor uses the same rules.
         ''' </summary>
@@ -1368,7 +1368,7 @@ Module GlbDefinition
             For Each sensor As GlbBlk.SensorE In EMod.Sensors
                 If sensor.Type = stype Then
                     Select Case stype
-                        Case GlbBlk.SensorE.STypeEnum.UserPnt, GlbBlk.SensorE.STypeEnum.CADPnt, GlbBlk.SensorE.STypeEnum.Global
+                        Case GlbBlk.SensorE.STypeEnum.Point, GlbBlk.SensorE.STypeEnum.Plane, GlbBlk.SensorE.STypeEnum.Region
                             If name.ToLower = sensor.Name.ToLower Then
                                 Return True
                             End If
@@ -1389,7 +1389,7 @@ Module GlbDefinition
             For Each sensor As GlbBlk.SensorE In EMod.Sensors
                 If sensor.Type = stype Then
                     Select Case stype
-                        Case GlbBlk.SensorE.STypeEnum.UserPnt, GlbBlk.SensorE.STypeEnum.CADPnt, GlbBlk.SensorE.STypeEnum.Global
+                        Case GlbBlk.SensorE.STypeEnum.Point, GlbBlk.SensorE.STypeEnum.Plane, GlbBlk.SensorE.STypeEnum.Region
                             If name.ToLower = sensor.Name.ToLower Then
                                 Return sensor
                             End If
@@ -2659,7 +2659,7 @@ Module GlbDefinition
             Dim ang180 As Integer = rotangle Mod 180
 
             'If there is no rotation or no 2D direction, the input 2D direction is the output 2D direction.
-            If rotangle = 0 OrElse dir2d = Direction2DEnum.None Then
+            If rotangle = 0 OrElse dir2d = Direction2DEnum.ThreeD Then
                 Return dir2d
             End If
 

@@ -2,9 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Imports GlobalDXFLayers
-Imports GlobalConstants8
-Imports GlobalPortDeclarations8
 Imports System.Drawing.Color
 Partial Module GlbDrawE
 

@@ -286,7 +286,7 @@ Partial Module GlbDrawE
         Dim ZCent, ZCentEnd As Single
 
         Brsh = New Drawing.SolidBrush(EMod.HighlightColor)
-        ' Nothing assigned to a Single is 0. A Pt1 sensor uses only the start coordinates, so the
+        ' Nothing assigned to a Single is 0. A Point sensor uses only the start coordinates, so the
         ' end values stay 0.
         XCent = Nothing
         YCent = Nothing
@@ -296,10 +296,10 @@ Partial Module GlbDrawE
         ZCentEnd = Nothing
 
         With SP
-            ' Sensor types other than Pt1, Surf1 and Surf2 draw nothing, but the graphics are
+            ' Sensor types other than Point, Plane and Region draw nothing, but the graphics are
             ' still refreshed below.
             Select Case .Type
-                Case SensorE.STypeEnum.Pt1
+                Case SensorE.STypeEnum.Point
 
                     XCent = CSng(.X1)
                     YCent = CSng(.Y1)
@@ -315,9 +315,9 @@ Partial Module GlbDrawE
                     DrawStrXZ(.Name, frmDraw3d_xz.Font, XCent, ZCent, Brsh, temp, False)
                     DrawStrYZ(.Name, frmDraw3d_yz.Font, YCent, ZCent, Brsh, temp, False)
 
-                ' Both surface sensor types are drawn the same way, as a box in each of the three
+                ' Plane and Region sensors are drawn the same way, as a box in each of the three
                 ' views.
-                Case SensorE.STypeEnum.Surf1, SensorE.STypeEnum.Surf2
+                Case SensorE.STypeEnum.Plane, SensorE.STypeEnum.Region
 
                     Dim Pen As New Drawing.Pen(EMod.HighlightColor)
 

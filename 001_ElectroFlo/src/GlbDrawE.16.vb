@@ -69,9 +69,9 @@ Partial Module GlbDrawE
                         End If
                     End If
                     If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.YZ Then
-                        ' The YZ oval is drawn only when Direction is none or Xpos.
+                        ' The YZ oval is drawn only when Direction is Xneg or Xpos.
                         If Fan.blnCircular = True Then
-                            If Fan.Direction = GlbGeom.PlnDirEnum.none OrElse Fan.Direction = GlbGeom.PlnDirEnum.Xpos Then
+                            If Fan.Direction = GlbGeom.PlnDirEnum.Xneg OrElse Fan.Direction = GlbGeom.PlnDirEnum.Xpos Then
                                 DrawOvalYZ(CSng(Fan.Y1Bounds), CSng(Fan.Z1Bounds), CSng(Fan.Y2Bounds), CSng(Fan.Z2Bounds), Fan_Pen, False)
                                 ' In a single-view call only the oval belongs to this window.
                                 ' Continue For stops the crossed-outline code below from also
@@ -280,11 +280,11 @@ Partial Module GlbDrawE
                             Next Blk
                         End If
                     End If
-                    ' Single-view redraw of the YZ window. Ovals are drawn only for Direction none
+                    ' Single-view redraw of the YZ window. Ovals are drawn only for Direction Xneg
                     ' or Xpos, matching the planar case.
                     If draw2d = Draw2DWindow.YZ Then
                         If Fan.blnCircular = True Then
-                            If Fan.Direction = GlbGeom.PlnDirEnum.none OrElse Fan.Direction = GlbGeom.PlnDirEnum.Xpos Then
+                            If Fan.Direction = GlbGeom.PlnDirEnum.Xneg OrElse Fan.Direction = GlbGeom.PlnDirEnum.Xpos Then
                                 For Each Blk As Block In Fan.blocks
                                     If Blk.Solid.Include Then
                                         Dim Cntr1, Cntr2, Cntr1b, Cntr2b As Double

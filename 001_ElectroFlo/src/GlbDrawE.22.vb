@@ -458,10 +458,10 @@ Partial Module GlbDrawE
                         End With
                     Case TabFrmGrpAsmPrt.Text
                         With frmGrpAsmPrt
-                            ' Only Modify mode takes the lengths. In other modes the pick is
+                            ' Only Translate mode takes the lengths. In other modes the pick is
                             ' dropped and nothing is logged.
                             Select Case .curMode
-                                Case formGrpAsmPrt.grpAsmPrtCMode.Modify
+                                Case formGrpAsmPrt.grpAsmPrtCMode.Translate
                                     Fill_BoxesWithLengths(xLength, yLength, zLength, .XMTextBox, .YMTextBox, .ZMTextBox, coords, True)
                             End Select
                         End With

@@ -79,17 +79,17 @@ Partial Module GlbDrawE
         ' A specifically selected box takes just its own axis. Neither the pending pick nor
         ' FirstPointDone changes, so an unfinished two-view pair is unaffected.
         Select Case User.TextBoxSelected
-            Case RegionTBEnum.TopMin
+            Case User.RegionTBEnum.TopMin
                 x1Box.Text = CStr(x)
-            Case RegionTBEnum.TopMax
+            Case User.RegionTBEnum.TopMax
                 x2Box.Text = CStr(x)
-            Case RegionTBEnum.MidMin
+            Case User.RegionTBEnum.MidMin
                 y1Box.Text = CStr(y)
-            Case RegionTBEnum.MidMax
+            Case User.RegionTBEnum.MidMax
                 y2Box.Text = CStr(y)
-            Case RegionTBEnum.BotMin
+            Case User.RegionTBEnum.BotMin
                 z1Box.Text = CStr(z)
-            Case RegionTBEnum.BotMax
+            Case User.RegionTBEnum.BotMax
                 z2Box.Text = CStr(z)
             Case Else
                 Dim boolSecondPoint As Boolean = False
@@ -265,9 +265,9 @@ Partial Module GlbDrawE
                 Select Case coords
                     Case "XY"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.MidMin
+                            Case User.RegionTBEnum.MidMin
                                 midMinbox.Text = CStr(y)
-                            Case RegionTBEnum.MidMax
+                            Case User.RegionTBEnum.MidMax
                                 midMaxbox.Text = CStr(y)
                             ' In a view that contains the normal axis, an unselected pick sets the
                             ' plane position.
@@ -276,22 +276,22 @@ Partial Module GlbDrawE
                         End Select
                     Case "XZ"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.BotMin
+                            Case User.RegionTBEnum.BotMin
                                 botMinbox.Text = CStr(z)
-                            Case RegionTBEnum.BotMax
+                            Case User.RegionTBEnum.BotMax
                                 botMaxbox.Text = CStr(z)
                             Case Else
                                 topbox.Text = CStr(x)
                         End Select
                     Case "YZ"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.MidMin
+                            Case User.RegionTBEnum.MidMin
                                 midMinbox.Text = CStr(y)
-                            Case RegionTBEnum.MidMax
+                            Case User.RegionTBEnum.MidMax
                                 midMaxbox.Text = CStr(y)
-                            Case RegionTBEnum.BotMin
+                            Case User.RegionTBEnum.BotMin
                                 botMinbox.Text = CStr(z)
-                            Case RegionTBEnum.BotMax
+                            Case User.RegionTBEnum.BotMax
                                 botMaxbox.Text = CStr(z)
                             Case Else
                                 ' In the view lying in the plane, an unselected pick fills one
@@ -314,31 +314,31 @@ Partial Module GlbDrawE
                 Select Case coords
                     Case "XY"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.MidMin
+                            Case User.RegionTBEnum.MidMin
                                 midMinbox.Text = CStr(x)
-                            Case RegionTBEnum.MidMax
+                            Case User.RegionTBEnum.MidMax
                                 midMaxbox.Text = CStr(x)
                             Case Else
                                 topbox.Text = CStr(y)
                         End Select
                     Case "YZ"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.BotMin
+                            Case User.RegionTBEnum.BotMin
                                 botMinbox.Text = CStr(z)
-                            Case RegionTBEnum.BotMax
+                            Case User.RegionTBEnum.BotMax
                                 botMaxbox.Text = CStr(z)
                             Case Else
                                 topbox.Text = CStr(y)
                         End Select
                     Case "XZ"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.MidMin
+                            Case User.RegionTBEnum.MidMin
                                 midMinbox.Text = CStr(x)
-                            Case RegionTBEnum.MidMax
+                            Case User.RegionTBEnum.MidMax
                                 midMaxbox.Text = CStr(x)
-                            Case RegionTBEnum.BotMin
+                            Case User.RegionTBEnum.BotMin
                                 botMinbox.Text = CStr(z)
-                            Case RegionTBEnum.BotMax
+                            Case User.RegionTBEnum.BotMax
                                 botMaxbox.Text = CStr(z)
                             Case Else
                                 If FirstPointDone = True Then
@@ -357,31 +357,31 @@ Partial Module GlbDrawE
                 Select Case coords
                     Case "XZ"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.MidMin
+                            Case User.RegionTBEnum.MidMin
                                 midMinbox.Text = CStr(x)
-                            Case RegionTBEnum.MidMax
+                            Case User.RegionTBEnum.MidMax
                                 midMaxbox.Text = CStr(x)
                             Case Else
                                 topbox.Text = CStr(z)
                         End Select
                     Case "YZ"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.BotMin
+                            Case User.RegionTBEnum.BotMin
                                 botMinbox.Text = CStr(y)
-                            Case RegionTBEnum.BotMax
+                            Case User.RegionTBEnum.BotMax
                                 botMaxbox.Text = CStr(y)
                             Case Else
                                 topbox.Text = CStr(z)
                         End Select
                     Case "XY"
                         Select Case User.TextBoxSelected
-                            Case RegionTBEnum.MidMin
+                            Case User.RegionTBEnum.MidMin
                                 midMinbox.Text = CStr(x)
-                            Case RegionTBEnum.MidMax
+                            Case User.RegionTBEnum.MidMax
                                 midMaxbox.Text = CStr(x)
-                            Case RegionTBEnum.BotMin
+                            Case User.RegionTBEnum.BotMin
                                 botMinbox.Text = CStr(y)
-                            Case RegionTBEnum.BotMax
+                            Case User.RegionTBEnum.BotMax
                                 botMaxbox.Text = CStr(y)
                             Case Else
                                 If FirstPointDone = True Then

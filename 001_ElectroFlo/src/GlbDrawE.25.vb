@@ -514,6 +514,7 @@ Partial Module GlbDrawE
         Selection_Change
         View_Change
         Refresh
+        Change_Result
     End Enum
     Public Class Draw
 

@@ -56,10 +56,10 @@ Partial Module GlbDrawE
         ' prism. A prism whose CrossType is not listed draws nothing.
         If TypeOf (sol) Is GlbGeom.Prism Then
             Select Case DirectCast(sol, GlbGeom.Prism).CrossType
-                Case GlbGeom.Prism.CrossTypeEnum.Rectangular : Draw_Rectangular(DirectCast(sol, GlbGeom.Prism), pen)
-                Case GlbGeom.Prism.CrossTypeEnum.Circular : Draw_Circular(DirectCast(sol, GlbGeom.Prism), pen)
-                Case GlbGeom.Prism.CrossTypeEnum.Ovular : Draw_Ovular(DirectCast(sol, GlbGeom.Prism), pen)
-                Case GlbGeom.Prism.CrossTypeEnum.Triangular : Draw_Triangular(DirectCast(sol, GlbGeom.Prism), pen)
+                Case GlbGeom.Solid_Complex.CTEnum.Rectangular : Draw_Rectangular(DirectCast(sol, GlbGeom.Prism), pen)
+                Case GlbGeom.Solid_Complex.CTEnum.Circular : Draw_Circular(DirectCast(sol, GlbGeom.Prism), pen)
+                Case GlbGeom.Solid_Complex.CTEnum.Ovular : Draw_Ovular(DirectCast(sol, GlbGeom.Prism), pen)
+                Case GlbGeom.Solid_Complex.CTEnum.Triangular : Draw_Triangular(DirectCast(sol, GlbGeom.Prism), pen)
             End Select
         ElseIf TypeOf (sol) Is GlbGeom.Solid_UserDefined Then
             Draw_UserDefined(DirectCast(sol, GlbGeom.Solid_UserDefined), pen)

@@ -23,7 +23,7 @@ Partial Module GlbFile
                     End If
                 End If
             Catch ex As Exception
-                PrintErr(ex, False, "")
+                User.PrintErr(ex, False, "")
             End Try
 
             Dim lblTxt As System.Windows.Forms.Label = Nothing
@@ -37,11 +37,11 @@ Partial Module GlbFile
             frm.Text = "Loading File..." + FileName
             frm.TopMost = True
             frm.Show()
-            DoEvents()
+            User.DoEvents()
 
             If frm IsNot Nothing Then
                 frm.Controls(0).Text = "Loading Model Parameters..."
-                DoEvents()
+                User.DoEvents()
             End If
 
             ' Stays True for the whole load. It is reset in the Finally block, so an aborted load
@@ -163,7 +163,7 @@ Partial Module GlbFile
                         EMod.ModelVars.SwFrozen = True
                 End Select
             Catch ex As Exception
-                PrintWarn("Switches not loaded")
+                User.PrintWarn("Switches not loaded")
             End Try
 
             'Section 33
@@ -197,12 +197,12 @@ Partial Module GlbFile
                     Next
                 End If
             Catch ex As Exception
-                PrintWarn("Transient Parameters not loaded correctly")
+                User.PrintWarn("Transient Parameters not loaded correctly")
             End Try
 
             If frm IsNot Nothing Then
                 frm.Controls(0).Text = "Loading Material Properties..."
-                DoEvents()
+                User.DoEvents()
             End If
 
 #Region "Materials"
@@ -277,7 +277,7 @@ Partial Module GlbFile
 
                 Next
             Catch ex As Exception
-                PrintWarn("Materials not loaded correctly. " & ex.Message)
+                User.PrintWarn("Materials not loaded correctly. " & ex.Message)
             End Try
 #End Region
 
@@ -313,7 +313,7 @@ Partial Module GlbFile
 
             If frm IsNot Nothing Then
                 frm.Controls(0).Text = "Loading Tables/Functions..."
-                DoEvents()
+                User.DoEvents()
             End If
 
 #Region "table & function"
@@ -401,7 +401,7 @@ Partial Module GlbFile
                     EMod.Tables.Add(tempTbl)
                 Next
             Catch ex As Exception
-                PrintWarn("Tables not loaded correctly. " & ex.Message)
+                User.PrintWarn("Tables not loaded correctly. " & ex.Message)
             End Try
 
             ' Older files label this section R25 instead of 025. This section has no Try, so an
@@ -518,7 +518,7 @@ Partial Module GlbFile
             'Section R02
             If frm IsNot Nothing Then
                 frm.Controls(0).Text = "Loading Walls..."
-                DoEvents()
+                User.DoEvents()
             End If
             Dim lstPCBValues As New List(Of String)
 #Region "Wall Parameters"
@@ -546,7 +546,7 @@ Partial Module GlbFile
                             If i Mod 100 = 0 Then
                                 If frm IsNot Nothing Then
                                     frm.Controls(0).Text = "Loading Walls...Read first " & i & " walls of " & lupWdNm & "..."
-                                    DoEvents()
+                                    User.DoEvents()
                                 End If
                             End If
 
@@ -713,7 +713,7 @@ Partial Module GlbFile
                                     End If
                                     If frm IsNot Nothing Then
                                         frm.Controls(0).Text = ldng & "...Read first " & i & " walls of " & lupWdNm & "..."
-                                        DoEvents()
+                                        User.DoEvents()
                                     End If
                                 End If
 
@@ -854,14 +854,14 @@ Partial Module GlbFile
                                     If nextpcb Then
                                         If frm IsNot Nothing Then
                                             frm.Controls(0).Text = "Rearranging PCB" & CStr(lupPCBCount) & " solids..."
-                                            DoEvents()
+                                            User.DoEvents()
                                         End If
 
                                         Dim pcbsFound As String = ""
                                         For Each sld As GlbGeom.Solid In EMod.Solids
                                             pcbsFound += sld.Name & ", "
                                         Next
-                                        PrintWarn("PCB" & CStr(lupPCBCount) & "s Found: " & pcbsFound)
+                                        User.PrintWarn("PCB" & CStr(lupPCBCount) & "s Found: " & pcbsFound)
 
                                         'rearrange all solids for the previous pcb#
                                         InitializeTabForm(FormEnum.CndPost, TabFrmCndPost)
@@ -881,7 +881,7 @@ Partial Module GlbFile
 
                                             For Each nme As String In lstCndBlkNames
                                                 Dim nw As Boolean = False
-                                                Dim blk As GlbBlk.Block = GetBlockFromName(nme)
+                                                Dim blk As GlbBlk.Block = User.GetBlockFromName(nme)
                                                 ' Cell indices run from a block's lower key index to
                                                 ' its upper key index minus 1, because cell i lies
                                                 ' between key points i and i + 1.
@@ -1015,7 +1015,7 @@ Partial Module GlbFile
                                             ' MtrStrName keeps the material of the last wall
                                             ' loaded in this pass, and the part stays "Default".
                                             If lstCndBlkNames.Count > 0 Then
-                                                Dim blk As GlbBlk.Block = GetBlockFromName(lstCndBlkNames(0))
+                                                Dim blk As GlbBlk.Block = User.GetBlockFromName(lstCndBlkNames(0))
                                                 MtrStrName = blk.Solid.mat.Name
                                                 def = blk.Solid.PartPtr.Name
                                             End If
@@ -1035,7 +1035,7 @@ Partial Module GlbFile
                                             Next
 
                                             For i As Integer = 0 To lstCndBlkNames.Count - 1
-                                                Dim blk As GlbBlk.Block = GetBlockFromName(lstCndBlkNames(i))
+                                                Dim blk As GlbBlk.Block = User.GetBlockFromName(lstCndBlkNames(i))
                                                 Dim nm As String = blk.Solid.Name
                                                 Dim solidnew As GlbGeom.Solid = EMod.Solids_Dict(currentPCBSolids & lstCndBlkGroupNums(i))
                                                 ' The new component key starts at the solid's
@@ -1111,7 +1111,7 @@ Continue1:
                     End If
                 End If
             Catch ex As Exception
-                PrintWarn("Solids not loaded correctly. check format of Wall Parameters Section (R02).")
+                User.PrintWarn("Solids not loaded correctly. check format of Wall Parameters Section (R02).")
                 ' Unlike most sections, a wall failure is rethrown, which ends the load through
                 ' the outer catch with the section name in Temp.
                 Throw ex
@@ -1132,13 +1132,13 @@ Continue1:
                     End If
                 End If
             Catch ex As Exception
-                PrintWarn("PCBs not loaded correctly.")
+                User.PrintWarn("PCBs not loaded correctly.")
             End Try
 #End Region
 
             If frm IsNot Nothing Then
                 frm.Controls(0).Text = "Loading Parameters..."
-                DoEvents()
+                User.DoEvents()
             End If
 
 #Region "Fluid"
@@ -1326,7 +1326,7 @@ Continue1:
                         Next
                     End If
                 Catch ex As Exception
-                    PrintWarn("Error reading section: " & Temp)
+                    User.PrintWarn("Error reading section: " & Temp)
                 End Try
             End If
             ' MatGrid is rebuilt once all solids exist. It is rebuilt again at 1659 and 2478.
@@ -1337,7 +1337,7 @@ Continue1:
 
             If frm IsNot Nothing Then
                 frm.Controls(0).Text = "Loading Boundary Conditions..."
-                DoEvents()
+                User.DoEvents()
             End If
 
 #Region "old BCs"
@@ -1421,7 +1421,7 @@ Continue1:
 
                                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                                 POSI = POSI + 1
-                                cmb = CStr(CInt(getPosPlnDir(CDbl(xmn), CDbl(xmx), CDbl(ymn), CDbl(zmn), CDbl(zmx), CDbl(ymx))))
+                                cmb = CStr(CInt(User.getPosPlnDir(CDbl(xmn), CDbl(xmx), CDbl(ymn), CDbl(zmn), CDbl(zmx), CDbl(ymx))))
                                 tempVar1 = tabVar(2)
                                 ' The include flag is present only on five-token lines. Otherwise
                                 ' convIncl keeps the previous record's value, which starts at 0
@@ -1469,7 +1469,7 @@ Continue1:
 
 
                             Catch ex As Exception
-                                PrintWarn("Convection error: " & ex.Message & vbCrLf & ex.StackTrace)
+                                User.PrintWarn("Convection error: " & ex.Message & vbCrLf & ex.StackTrace)
                             End Try
                         Next
                         ' Ambient-temperature function names follow two lines after the last
@@ -1484,7 +1484,7 @@ Continue1:
                     End If
                 End If
             Catch ex As Exception
-                PrintWarn("Convection error: " & ex.Message & vbCrLf & ex.StackTrace)
+                User.PrintWarn("Convection error: " & ex.Message & vbCrLf & ex.StackTrace)
             End Try
 #End Region
 
@@ -1519,7 +1519,7 @@ Continue1:
                             tmpBCZ2 = CStr(Plane(3))
                             tmpBCY1 = CStr(Plane(4))
                             tmpBCY2 = CStr(Plane(5))
-                            ect = CStr(CInt(getPosPlnDir(CDbl(tmpBCX1), CDbl(tmpBCX2), CDbl(tmpBCY1), CDbl(tmpBCZ1), CDbl(tmpBCZ2), CDbl(tmpBCY2))))
+                            ect = CStr(CInt(User.getPosPlnDir(CDbl(tmpBCX1), CDbl(tmpBCX2), CDbl(tmpBCY1), CDbl(tmpBCZ1), CDbl(tmpBCZ2), CDbl(tmpBCY2))))
                             ' Source type is 1-based in the file and stored 0-based. A stored
                             ' value of 1 means a list of function names follows.
                             stam = CStr(CInt(tabVar(2)) - 1)
@@ -1572,7 +1572,7 @@ l1:
                     End If
                 End If
             Catch ex As Exception
-                PrintWarn("Temperature error: " & ex.Message & vbCrLf & ex.StackTrace)
+                User.PrintWarn("Temperature error: " & ex.Message & vbCrLf & ex.StackTrace)
             End Try
 #End Region
 
@@ -1620,7 +1620,7 @@ l1:
 
                             ' Arguments go in plane storage order (xmin, zmin, xmax, zmax, ymin,
                             ' ymax). getPosPlnDir takes xmn, xmx, ymn, zmn, zmx, ymx instead.
-                            pln2 = getPlnDirFromXYZ_Curr_HFlux(XMin, ZMin, XMax, ZMax, YMin, YMax, pln2)
+                            pln2 = User.getPlnDirFromXYZ_Curr_HFlux(XMin, ZMin, XMax, ZMax, YMin, YMax, pln2)
 
                             HFplNum = CStr(CInt(pln2))
                             POSI += 2
@@ -1654,7 +1654,7 @@ l2:
                     End If
                 End If
             Catch ex As Exception
-                PrintWarn("Heat Flux error: " & ex.Message & vbCrLf & ex.StackTrace)
+                User.PrintWarn("Heat Flux error: " & ex.Message & vbCrLf & ex.StackTrace)
             End Try
 #End Region
 
@@ -1742,7 +1742,7 @@ l3:
                             Case BCPointSource.PSrcTypeEnum.Heat
                                 ' The warning is shown, but the heat point source is still
                                 ' created.
-                                PrintWarn("Heat Point Source is no longer available.", MsgBoxStyle.Information)
+                                User.PrintWarn("Heat Point Source is no longer available.", MsgBoxStyle.Information)
                                 Dim POI As New BCPointSource.PointSource
                                 POI.create_PointSource(BCGNamestr, astrBCX1, astrBCY1, astrBCZ1, bcDef, "", BCmulti, funamore, swAd, pipeDiam, CStr(wksHurray), "")
                             Case BCPointSource.PSrcTypeEnum.Temperature
@@ -1876,7 +1876,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Heated Volume Error: " & ex.Message & vbCrLf & ex.StackTrace)
+                User.PrintWarn("Heated Volume Error: " & ex.Message & vbCrLf & ex.StackTrace)
             End Try
 
             Try
@@ -1930,7 +1930,7 @@ l3:
                                 zmx = CDbl(tabVar(7))
                             End If
 
-                            FixLeftRight(xmn, xmx, ymn, ymx, zmn, zmx)
+                            User.FixLeftRight(xmn, xmx, ymn, ymx, zmn, zmx)
 
                             Dim thermPln As Integer = CInt(tabVar(20))
                             Dim pDi As GlbGeom.PlnDirEnum
@@ -1969,10 +1969,10 @@ l3:
                                         ' The plane's own axis uses the key point nearest the
                                         ' plane. The other two axes use the cell that holds the
                                         ' midpoint of the plane's extent.
-                                        Dim tmpKey As GlbKey.Key = getClosestKeyPtOfLocation(xmn, EMod.MeshProperties.KeyPntsX)
+                                        Dim tmpKey As GlbKey.Key = User.getClosestKeyPtOfLocation(xmn, EMod.MeshProperties.KeyPntsX)
                                         ix = EMod.MeshProperties.KeyPntsX.IndexOf(tmpKey)
-                                        iy = getLowerKeyPtIndexOfLocation((ymn + ymx) / 2, EMod.MeshProperties.KeyPntsY)
-                                        iz = getLowerKeyPtIndexOfLocation((zmn + zmx) / 2, EMod.MeshProperties.KeyPntsZ)
+                                        iy = User.getLowerKeyPtIndexOfLocation((ymn + ymx) / 2, EMod.MeshProperties.KeyPntsY)
+                                        iz = User.getLowerKeyPtIndexOfLocation((zmn + zmx) / 2, EMod.MeshProperties.KeyPntsZ)
 
                                         Try
                                             If pDi = 0 Then
@@ -2001,10 +2001,10 @@ l3:
                                         radNtwkPln.Pln = yn
 
                                         Dim ix, iy, iz As Integer
-                                        Dim tmpKey As GlbKey.Key = getClosestKeyPtOfLocation(ymn, EMod.MeshProperties.KeyPntsY)
+                                        Dim tmpKey As GlbKey.Key = User.getClosestKeyPtOfLocation(ymn, EMod.MeshProperties.KeyPntsY)
                                         iy = EMod.MeshProperties.KeyPntsY.IndexOf(tmpKey)
-                                        ix = getLowerKeyPtIndexOfLocation((xmn + xmx) / 2, EMod.MeshProperties.KeyPntsX)
-                                        iz = getLowerKeyPtIndexOfLocation((zmn + zmx) / 2, EMod.MeshProperties.KeyPntsZ)
+                                        ix = User.getLowerKeyPtIndexOfLocation((xmn + xmx) / 2, EMod.MeshProperties.KeyPntsX)
+                                        iz = User.getLowerKeyPtIndexOfLocation((zmn + zmx) / 2, EMod.MeshProperties.KeyPntsZ)
 
                                         Try
                                             If pDi = GlbGeom.PlnDirEnum.Yneg Then
@@ -2029,10 +2029,10 @@ l3:
                                         radNtwkPln.Pln = zn
 
                                         Dim ix, iy, iz As Integer
-                                        Dim tmpKey As GlbKey.Key = getClosestKeyPtOfLocation(zmn, EMod.MeshProperties.KeyPntsZ)
+                                        Dim tmpKey As GlbKey.Key = User.getClosestKeyPtOfLocation(zmn, EMod.MeshProperties.KeyPntsZ)
                                         iz = EMod.MeshProperties.KeyPntsZ.IndexOf(tmpKey)
-                                        ix = getLowerKeyPtIndexOfLocation((xmn + xmx) / 2, EMod.MeshProperties.KeyPntsX)
-                                        iy = getLowerKeyPtIndexOfLocation((ymn + ymx) / 2, EMod.MeshProperties.KeyPntsY)
+                                        ix = User.getLowerKeyPtIndexOfLocation((xmn + xmx) / 2, EMod.MeshProperties.KeyPntsX)
+                                        iy = User.getLowerKeyPtIndexOfLocation((ymn + ymx) / 2, EMod.MeshProperties.KeyPntsY)
 
                                         Try
                                             If pDi = GlbGeom.PlnDirEnum.Zneg Then
@@ -2050,7 +2050,7 @@ l3:
 
                                 EMod.BCRadiationNetworkPlanes.Add(radNtwkPln)
                             Catch ex As Exception
-                                PrintWarn("Problem with Radiation Network Plane: " & i & " " & ex.Message)
+                                User.PrintWarn("Problem with Radiation Network Plane: " & i & " " & ex.Message)
                             End Try
                         Next
                     End If
@@ -2058,7 +2058,7 @@ l3:
 
 #End Region
             Catch ex As Exception
-                PrintErr(ex, False, "")
+                User.PrintErr(ex, False, "")
             End Try
 
 #End Region
@@ -2103,7 +2103,7 @@ l3:
                             Dim zmx As Double = Plane(3)
                             Dim ymn As Double = Plane(4)
                             Dim ymx As Double = Plane(5)
-                            Dim pDir As Short = getPosPlnDir(xmn, xmx, ymn, zmn, zmx, ymx)
+                            Dim pDir As Short = User.getPosPlnDir(xmn, xmx, ymn, zmn, zmx, ymx)
                             Dim vnams As String = ""
                             ' A record with functions takes 3 lines, plus one per name, plus 3
                             ' more. Without functions it takes 5 lines.
@@ -2128,7 +2128,7 @@ l3:
 
                                 ' Any error from create_Voltage is treated as a duplicate name and
                                 ' retried with the next free suffix.
-                                PrintWarn("Voltage " + vn + " appears in the model twice")
+                                User.PrintWarn("Voltage " + vn + " appears in the model twice")
                                 volt.create_Voltage(vn & "_" & CStr(User.getNextNameIndexDict(vn & "_", EMod.BCVoltages)), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                                            vnams, tp, covn, CStr(pDir), CStr(1), "0", "0", "")
                             End Try
@@ -2137,7 +2137,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Voltages not loaded correctly. " & ex.Message)
+                User.PrintWarn("Voltages not loaded correctly. " & ex.Message)
             End Try
 
             Try
@@ -2183,7 +2183,7 @@ l3:
                             Dim ymn As Double = Plane(4)
                             Dim ymx As Double = Plane(5)
 
-                            pdir = getPlnDirFromXYZ_Curr_HFlux(xmn, zmn, xmx, zmx, ymn, ymx, pdir)
+                            pdir = User.getPlnDirFromXYZ_Curr_HFlux(xmn, zmn, xmx, zmx, ymn, ymx, pdir)
 
                             Dim vnams As String = ""
                             If fx = 1 Then
@@ -2206,7 +2206,7 @@ l3:
                                                                            vnams, tp, covn, CStr(pdir), CStr(1))
                             Catch ex As Exception
                                 Dim PCBnamInd As Integer = User.getNextNameIndexDict(pcbnam & "_", EMod.BCCurrents)
-                                PrintWarn("Current " & pcbnam & " name already exists in model. changed name to " & pcbnam & "_" & CStr(PCBnamInd))
+                                User.PrintWarn("Current " & pcbnam & " name already exists in model. changed name to " & pcbnam & "_" & CStr(PCBnamInd))
                                 volt.create_Current(pcbnam & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                            vnams, tp, covn, CStr(pdir), CStr(1))
                             End Try
@@ -2216,7 +2216,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Currents not loaded correctly. " & ex.Message)
+                User.PrintWarn("Currents not loaded correctly. " & ex.Message)
             End Try
 
             Try
@@ -2249,7 +2249,7 @@ l3:
                             zmx = planeVals(3)
                             ymn = planeVals(4)
                             ymx = planeVals(5)
-                            pln = getPosPlnDir(xmn, xmx, ymn, zmn, zmx, ymx)
+                            pln = User.getPosPlnDir(xmn, xmx, ymn, zmn, zmx, ymx)
 
                             ambr.create_radiation(ambRadNm, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", "0", "", "True", CStr(tempTemp), CStr(pln), emisVar, SlctTemp, "0", "")
                         Next
@@ -2257,7 +2257,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Ambient Radiations not loaded correctly. " & ex.Message)
+                User.PrintWarn("Ambient Radiations not loaded correctly. " & ex.Message)
             End Try
 
             'Section 29A
@@ -2328,15 +2328,15 @@ l3:
                                 POSI = POSI + wP
                             End If
                             If uYp = 1 OrElse vYp = 1 OrElse wYp = 1 Then
-                                PrintWarn("Velocity " & velName & " lost the variable magnitudes during the conversion. Please check this.")
+                                User.PrintWarn("Velocity " & velName & " lost the variable magnitudes during the conversion. Please check this.")
                             End If
 
                             Dim ypl As GlbGeom.PlnDirEnum
                             ' The direction comes from the first axis, checked in x, y, z order,
                             ' for which isAtLeastAsBigAsTolerance is False. It is Zneg otherwise.
-                            If Not isAtLeastAsBigAsTolerance(xminN, xmaxN, 0.0#) Then
+                            If Not User.isAtLeastAsBigAsTolerance(xminN, xmaxN, 0.0#) Then
                                 ypl = GlbGeom.PlnDirEnum.Xneg
-                            ElseIf Not isAtLeastAsBigAsTolerance(yminN, ymaxN, 0.0#) Then
+                            ElseIf Not User.isAtLeastAsBigAsTolerance(yminN, ymaxN, 0.0#) Then
                                 ypl = GlbGeom.PlnDirEnum.Yneg
                             Else
                                 ypl = GlbGeom.PlnDirEnum.Zneg
@@ -2348,7 +2348,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Velocities not loaded correctly. " & ex.Message)
+                User.PrintWarn("Velocities not loaded correctly. " & ex.Message)
             End Try
 
 #End Region
@@ -2448,7 +2448,7 @@ l3:
                                 Try
                                     LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
                                 Catch ex As ArgumentException
-                                    PrintWarn("Link " + lnkval + " appears twice in the model")
+                                    User.PrintWarn("Link " + lnkval + " appears twice in the model")
                                     lnkval = lnkval & "_" & CStr(User.getNextNameIndexDict(lnkval & "_", EMod.Links))
                                     LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
                                 End Try
@@ -2460,7 +2460,7 @@ l3:
                                 Try
                                     LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
                                 Catch ex As ArgumentException
-                                    PrintWarn("Link " + lnkval + " appears twice in the model")
+                                    User.PrintWarn("Link " + lnkval + " appears twice in the model")
                                     lnkval = lnkval & "_" & CStr(User.getNextNameIndexDict(lnkval & "_", EMod.Links))
                                     LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
                                 End Try
@@ -2472,7 +2472,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Links not loaded correctly. " & ex.Message)
+                User.PrintWarn("Links not loaded correctly. " & ex.Message)
             End Try
 
             Try
@@ -2503,7 +2503,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Additional Key-Planes not loaded correctly. " & ex.Message)
+                User.PrintWarn("Additional Key-Planes not loaded correctly. " & ex.Message)
             End Try
 
             'Meshing Parameters
@@ -2602,7 +2602,7 @@ l3:
 
 #End Region
             Catch ex As Exception
-                PrintWarn("Mesh not loaded correctly. " & ex.Message)
+                User.PrintWarn("Mesh not loaded correctly. " & ex.Message)
             End Try
 
             'Section 036
@@ -2625,7 +2625,7 @@ l3:
                 EMod.IStpVolt = CShort(voltCalc)
 #End Region
             Catch ex As Exception
-                PrintWarn("Network not loaded correctly. " & ex.Message)
+                User.PrintWarn("Network not loaded correctly. " & ex.Message)
             End Try
 
             Try
@@ -2721,7 +2721,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Output Parameters not loaded correctly. " & ex.Message)
+                User.PrintWarn("Output Parameters not loaded correctly. " & ex.Message)
             End Try
 
             Try
@@ -2734,7 +2734,7 @@ l3:
                     EMod.SolverVars.Max_Flow_Iteration = CInt(tabVar(2))
                     EMod.SolverVars.Max_Field_Solver = CInt(tabVar(3))
                 Catch ex As Exception
-                    PrintWarn("Solver Parameters - Iteration Controls read incorrectly")
+                    User.PrintWarn("Solver Parameters - Iteration Controls read incorrectly")
                 End Try
                 POSI = POSI + 4
                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
@@ -2762,7 +2762,7 @@ l3:
                 EMod.SolverVars.Flow_Time_Step = term9
 #End Region
             Catch ex As Exception
-                PrintWarn("Solver Parameters not loaded correctly. " & ex.Message)
+                User.PrintWarn("Solver Parameters not loaded correctly. " & ex.Message)
             End Try
 
             Try
@@ -2780,29 +2780,29 @@ l3:
                             If TypeOf (bc) Is BCVoltage.Voltage Then
                                 vlotaTyp = True
                             End If
-                            bcs.Direction = getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, vlotaTyp)
+                            bcs.Direction = User.getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, vlotaTyp)
                         End If
                     ElseIf TypeOf (bc) Is GlbBC.BCwPtSurfBlk Then
                         If TypeOf (bc) Is BCCurrent.Current Then
 
                         Else
                             Dim bcs As GlbBC.BCwPtSurfBlk = bc
-                            bcs.Direction = getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, False)
+                            bcs.Direction = User.getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, False)
                         End If
 
                     ElseIf TypeOf (bc) Is GlbBC.BCwRegion Then
                         Dim bcs As GlbBC.BCwRegion = bc
                         ' A region gets a direction only when at least one axis fails the
                         ' tolerance check.
-                        If isAtLeastAsBigAsTolerance(bcs.X1, bcs.X2, 0.0#) = False OrElse
-                            isAtLeastAsBigAsTolerance(bcs.Y1, bcs.Y2, 0.0#) = False OrElse
-                            isAtLeastAsBigAsTolerance(bcs.Z1, bcs.Z2, 0.0#) = False Then
-                            bcs.Direction = getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, False)
+                        If User.isAtLeastAsBigAsTolerance(bcs.X1, bcs.X2, 0.0#) = False OrElse
+                            User.isAtLeastAsBigAsTolerance(bcs.Y1, bcs.Y2, 0.0#) = False OrElse
+                            User.isAtLeastAsBigAsTolerance(bcs.Z1, bcs.Z2, 0.0#) = False Then
+                            bcs.Direction = User.getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, False)
                         End If
                     End If
                 Next
             Catch ex As Exception
-                PrintWarn("Some BC directions may be off, but shouldn't effect anything. " & ex.Message)
+                User.PrintWarn("Some BC directions may be off, but shouldn't effect anything. " & ex.Message)
             End Try
 
 #Region "Groups"
@@ -2851,7 +2851,7 @@ l3:
                                                 objstrs += "[Link " & lnkNm & "]"
                                             Next
                                         Case Else
-                                            PrintWarn(tabVar(0) + " objects cannot be read into groups.")
+                                            User.PrintWarn(tabVar(0) + " objects cannot be read into groups.")
                                     End Select
                                     POSI += 1
                                 End If
@@ -2861,16 +2861,16 @@ l3:
                                 GrpBk.create_group(grpNme, objstrs)
                             Catch ex As Exception
                                 If grpNme.StartsWith("PCB") AndAlso blnAutoMod Then
-                                    PrintWarn("Group " & grpNme & " not loaded correctly. This is most likely because of the PCB rearrangements. Each layer can instead be viewed by filtering by a PCB 'part' rather than a 'group'.")
+                                    User.PrintWarn("Group " & grpNme & " not loaded correctly. This is most likely because of the PCB rearrangements. Each layer can instead be viewed by filtering by a PCB 'part' rather than a 'group'.")
                                 Else
-                                    PrintWarn("Group " & grpNme & " not loaded correctly. " & ex.Message)
+                                    User.PrintWarn("Group " & grpNme & " not loaded correctly. " & ex.Message)
                                 End If
                             End Try
                         Next
                     End If
                 End If
             Catch ex As Exception
-                PrintWarn("Groups not loaded correctly. " & ex.Message)
+                User.PrintWarn("Groups not loaded correctly. " & ex.Message)
             End Try
 #End Region
 
@@ -2883,7 +2883,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("EFlo Parameters Section 044 not loaded correctly.")
+                User.PrintWarn("EFlo Parameters Section 044 not loaded correctly.")
             End Try
             Try
 #Region "Sensor Points"
@@ -2916,7 +2916,7 @@ l3:
                 End If
 #End Region
             Catch ex As Exception
-                PrintWarn("Sensor Points Section 29B not loaded correctly.")
+                User.PrintWarn("Sensor Points Section 29B not loaded correctly.")
             End Try
 
             'Set Paraview Defaults

@@ -44,10 +44,10 @@ Partial Module GlbGeom
                 ' taken from getNextNameIndexDict and the call is retried once. A second failure
                 ' propagates. Later copies then count up from that index.
                 Try
-                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + xTrans * i, Me.Y1 + yTrans * i, Me.Z1 + zTrans * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), , is2D)
+                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + xTrans * i, Me.Y1 + yTrans * i, Me.Z1 + zTrans * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), "", is2D)
                 Catch ex As ArgumentException
                     newNum = User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict)
-                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + xTrans * i, Me.Y1 + yTrans * i, Me.Z1 + zTrans * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), , is2D)
+                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + xTrans * i, Me.Y1 + yTrans * i, Me.Z1 + zTrans * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), "", is2D)
                 End Try
                 If CopyBCs_ Then CopySolidBCs(Me, sld)
 
@@ -106,7 +106,7 @@ Partial Module GlbGeom
                 End If
                 Dim newsolid As New Solid_UserDefined
                 Block.getSolidValuesFromBlockValuesAndCoordFrame(xori, yori, zori, User.getObjectFromList(Coord, EMod.CoordFrames), xori, yori, zori)
-                newsolid.create_parameters(Me.Name & "_" & User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict), Coord, Me.mat.Name, xori, yori, zori, Me.Hidden, Overwrite_, asmnme, prtnme, Me.Include, User.getColorName(Me.Color), Me.BestApprox, Me.Tolerance, Me.ExtDir, newExtDist, Me.getUserXYstrFromList(Me.UserXY), , is2D)
+                newsolid.create_parameters(Me.Name & "_" & User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict), Coord, Me.mat.Name, xori, yori, zori, Me.Hidden, Overwrite_, asmnme, prtnme, Me.Include, User.getColorName(Me.Color), Me.BestApprox, Me.Tolerance, Me.ExtDir, newExtDist, Me.getUserXYstrFromList(Me.UserXY), "", is2D)
                 For Each xy As Point_XY In newsolid.UserXY
                     xy.X *= xScale
                     xy.Y *= xScale
@@ -251,7 +251,7 @@ Partial Module GlbGeom
                     Dim newsolid As New Solid_UserDefined
                     ' The name index is looked up for each copy, so every new solid gets the next
                     ' free suffix.
-                    newsolid.create_parameters(Me.Name & "_" & User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict), Me.Coord, Me.mat.Name, a, b, c, Me.Hidden, Overwrite_, asmnme, prtnme, Me.Include, User.getColorName(Me.Color), Me.BestApprox, Me.Tolerance, tmpExtdir, Me.ExtDist, getUserXYstrFromList(poi), , is2D)
+                    newsolid.create_parameters(Me.Name & "_" & User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict), Me.Coord, Me.mat.Name, a, b, c, Me.Hidden, Overwrite_, asmnme, prtnme, Me.Include, User.getColorName(Me.Color), Me.BestApprox, Me.Tolerance, tmpExtdir, Me.ExtDist, getUserXYstrFromList(poi), "", is2D)
                     If CopyBCs_ Then CopySolidBCs(Me, newsolid)
 
                     For Each blk As Block In Me.Components.Values

@@ -169,7 +169,7 @@ Partial Module GlbGeom
                 ' Components is being enumerated.
                 Dim lstBocks As New List(Of Block)
                 For Each CurrentB In Components.Values
-                    If CurrentB.direction2D() = Plane.NONE Then lstBocks.Add(CurrentB)
+                    If CurrentB.direction2D = Direction2DEnum.ThreeD Then lstBocks.Add(CurrentB)
                 Next
                 For I = lstBocks.Count - 1 To 0 Step -1
                     lstBocks(I).Delete()
@@ -224,7 +224,7 @@ Partial Module GlbGeom
 				Dim blnBlkFound As Boolean = False
 				blkIn = GlbDefinition.User.getBlockFromName(BlkStrIn)
 				' Planar blocks are skipped and keep their original form.
-				If blkIn.direction2D = Plane.NONE Then  'only solid blocks
+				If blkIn.direction2D = Direction2DEnum.ThreeD Then  'only solid blocks
 					Dim TS, BS, LS As Integer
 					TS = blkIn.getZ1KeyIndex
 					BS = blkIn.getX1KeyIndex

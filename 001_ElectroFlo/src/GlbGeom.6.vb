@@ -34,7 +34,7 @@ Partial Module GlbGeom
             End If
             ' A direction of None means a full 3D solid. Any other direction marks the solid as
             ' 2D.
-            If thicknessDir = Direction2DEnum.None Then
+            If thicknessDir = Direction2DEnum.ThreeD Then
                 is2D = False
             Else
                 is2D = True

@@ -250,7 +250,7 @@ Partial Module GlbGeom
 
             ' Only a solid without a 2D thickness direction is changed. Otherwise the call does
             ' nothing.
-            If thicknessDir = Direction2DEnum.NULL Then
+            If thicknessDir = Direction2DEnum.ThreeD Then
 
                 If localDir = 3 Then
                     If SmallestDir = PlnDirEnum.Xneg OrElse SmallestDir = PlnDirEnum.Xpos Then

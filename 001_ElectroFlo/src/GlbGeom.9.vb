@@ -102,7 +102,7 @@ Partial Module GlbGeom
                 With NewEncl
                     ' The copy keeps Coord and gets the next free suffix after Name & "_" in
                     ' Solids_Dict. Its bounds are the mirrored values in the solid's frame.
-                    .create_parameters(Name & "_" & User.getNextNameIndexDict(Name & "_", Solids_Dict), Coord, mat().Name, dimType, X1_Old, X2_Old, Y1_Old, Y2_Old, Z1_Old, Z2_Old, Hidden, Overwrite_, EncThick, AsmName_, PrtName_, User.getColorName(Color), Include, "", is2D)
+                    .create_parameters(Name & "_" & User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict), Coord, mat().Name, dimType, X1_Old, X2_Old, Y1_Old, Y2_Old, Z1_Old, Z2_Old, Hidden, Overwrite_, EncThick, AsmName_, PrtName_, User.getColorName(Color), Include, "", is2D)
                     If CopyBCs_ Then
                         CopySolidBCs(Me, NewEncl)
                     End If

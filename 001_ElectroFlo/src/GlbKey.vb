@@ -85,7 +85,7 @@ Module GlbKey
                 If Not blnXmin OrElse Xmin <= curKey.XK Then
                     Dim nextKey As Key = EMod.MeshProperties.KeyPntsX(i + 1)
                     If Not blnXmax OrElse Xmax >= nextKey.XK Then
-                        If isAtLeastAsBigAsTolerance(curKey.XK, nextKey.XK, tol) = False Then
+                        If User.isAtLeastAsBigAsTolerance(curKey.XK, nextKey.XK, tol) = False Then
                             ' If both keys hold user keys, neither may move. The pair is reported
                             ' instead of queued, naming only the first user key of each.
                             If nextKey.UserKeys.Count > 0 AndAlso curKey.UserKeys.Count > 0 Then
@@ -112,7 +112,7 @@ Module GlbKey
                 If Not blnYmin OrElse Ymin <= curKey.XK Then
                     Dim nextKey As Key = EMod.MeshProperties.KeyPntsY(i + 1)
                     If Not blnYmax OrElse Ymax >= nextKey.XK Then
-                        If isAtLeastAsBigAsTolerance(curKey.XK, nextKey.XK, tol) = False Then
+                        If User.isAtLeastAsBigAsTolerance(curKey.XK, nextKey.XK, tol) = False Then
                             If nextKey.UserKeys.Count > 0 AndAlso curKey.UserKeys.Count > 0 Then
                                 SkipSets &= "(" & (EMod.UserKeys.IndexOf(curKey.UserKeys(0)) + 1).ToString() & ", " & (EMod.UserKeys.IndexOf(nextKey.UserKeys(0)) + 1).ToString() & ")"
                             Else
@@ -132,7 +132,7 @@ Module GlbKey
                 If Not blnZmin OrElse Zmin <= curKey.XK Then
                     Dim nextKey As Key = EMod.MeshProperties.KeyPntsZ(i + 1)
                     If Not blnZmax OrElse Zmax >= nextKey.XK Then
-                        If isAtLeastAsBigAsTolerance(curKey.XK, nextKey.XK, tol) = False Then
+                        If User.isAtLeastAsBigAsTolerance(curKey.XK, nextKey.XK, tol) = False Then
                             If nextKey.UserKeys.Count > 0 AndAlso curKey.UserKeys.Count > 0 Then
                                 SkipSets &= "(" & (EMod.UserKeys.IndexOf(curKey.UserKeys(0)) + 1).ToString() & ", " & (EMod.UserKeys.IndexOf(nextKey.UserKeys(0)) + 1).ToString() & ")"
                             Else
@@ -147,7 +147,7 @@ Module GlbKey
         End If
 
         If SkipSets <> "" Then
-            PrintWarn("The following sets of user keyplanes are within the tolerance, but will not be shown for merging: " & SkipSets)
+            User.PrintWarn("The following sets of user keyplanes are within the tolerance, but will not be shown for merging: " & SkipSets)
         End If
 
         ' The total is counted after filtering, so skipped user-key pairs and collapsing pairs are
@@ -231,7 +231,7 @@ Module GlbKey
             ' Both keys move to their midpoint, then pass through getKeyValueWithTolerance. For
             ' example, 1.00 and 1.02 give 1.01 before that call.
             Dim valN As Double = (key1.XK + key2.XK) / 2.0
-            key2.XK = getKeyValueWithTolerance(valN)
+            key2.XK = User.getKeyValueWithTolerance(valN)
             MergeKeys(key1, key2, KeyMergeDir)
             keysToRemain = key2
         ElseIf shiftDir = 0 Then '2nd key shifted to 1st key (2nd key is removed)
@@ -673,8 +673,8 @@ Module GlbKey
             ' The mesh is rebuilt after every change to the key settings.
             EMod.MeshProperties.mesh()
 
-            PrintCmd("key.modify_key_mesh(" & dir_ & ", " & index_ & ", " & methodNumber_ & ", " & thickL_ & ", " & thickR_ & ", " & gradeL_ & ", " & gradeR_ & ", " & dxMax_ & ", " & ratio_ & ", " & cv_ & ")", True)
-            PrintComment("Mesh parameters of key < " & index_ & " > in " & dir_.ToUpper() & " direction modified", False)
+            User.PrintCmd("key.modify_key_mesh(" & dir_ & ", " & index_ & ", " & methodNumber_ & ", " & thickL_ & ", " & thickR_ & ", " & gradeL_ & ", " & gradeR_ & ", " & dxMax_ & ", " & ratio_ & ", " & cv_ & ")", True)
+            User.PrintComment("Mesh parameters of key < " & index_ & " > in " & dir_.ToUpper() & " direction modified", False)
         End Sub
 
         Function locate_keys(tolerance_ As String, xDir_ As String, yDir_ As String, zDir_ As String, Optional allowCmpColpse_ As Boolean = False) As Integer
@@ -688,11 +688,11 @@ Module GlbKey
             LastMergeTolerance = tolerance
             Dim cnt As Integer = LocateKeyPlanes(tolerance, xDir, yDir, zDir, , , , , , , , , , , , , allowCmpColpse_)
 
-            PrintCmd("key.locate_keys(" & tolerance_ & ", " & xDir_ & ", " & yDir_ & ", " & zDir_ & ", " & allowCmpColpse_ & ")", True)
+            User.PrintCmd("key.locate_keys(" & tolerance_ & ", " & xDir_ & ", " & yDir_ & ", " & zDir_ & ", " & allowCmpColpse_ & ")", True)
             If cnt > 0 Then
-                PrintComment(xKeyPairs.Count + yKeyPairs.Count + zKeyPairs.Count & " Key Plane pairs found to merge withing tolerance < " & tolerance_ & " >.", False)
+                User.PrintComment(xKeyPairs.Count + yKeyPairs.Count + zKeyPairs.Count & " Key Plane pairs found to merge withing tolerance < " & tolerance_ & " >.", False)
             Else
-                PrintComment("No Key Planes within specified tolerance < " & tolerance_ & " >", True)
+                User.PrintComment("No Key Planes within specified tolerance < " & tolerance_ & " >", True)
             End If
             Return cnt
         End Function
@@ -741,8 +741,8 @@ Module GlbKey
 
             ' AlreadyLocatedKeys is always logged as False, so a replay runs its own search
             ' instead of relying on queues left by an earlier locate_keys.
-            PrintCmd("key.merge_all_keys(" & tolerance_ & ", " & shiftDir_ & ", " & xDir_ & ", " & yDir_ & ", " & zDir_ & ", " & blnXmin & ", " & Xmin & ", " & blnXmax & ", " & Xmax & ", " & blnYmin & ", " & Ymin & ", " & blnYmax & ", " & Ymax & ", " & blnZmin & ", " & Zmin & ", " & blnZmax & ", " & Zmax & ", False, " & allowCmpColpse & ")", True)
-            PrintComment("All remaining keys merged.", False)
+            User.PrintCmd("key.merge_all_keys(" & tolerance_ & ", " & shiftDir_ & ", " & xDir_ & ", " & yDir_ & ", " & zDir_ & ", " & blnXmin & ", " & Xmin & ", " & blnXmax & ", " & Xmax & ", " & blnYmin & ", " & Ymin & ", " & blnYmax & ", " & Ymax & ", " & blnZmin & ", " & Zmin & ", " & blnZmax & ", " & Zmax & ", False, " & allowCmpColpse & ")", True)
+            User.PrintComment("All remaining keys merged.", False)
             Return cnt
         End Function
 
@@ -782,7 +782,7 @@ Module GlbKey
                 MergeKeys(key1, key2, KeyMergeDir)
             ElseIf shiftDir_ = 1 Then 'keys meet in the middle
                 Dim valN As Double = (key1.XK + key2.XK) / 2.0
-                key2.XK = getKeyValueWithTolerance(valN)
+                key2.XK = User.getKeyValueWithTolerance(valN)
                 MergeKeys(key1, key2, KeyMergeDir)
             ElseIf shiftDir_ = 0 Then '2nd key merged to 1st key
                 MergeKeys(key2, key1, KeyMergeDir)
@@ -790,8 +790,8 @@ Module GlbKey
 
             ' shiftDir_ is logged after the override, so the log records the direction actually
             ' applied.
-            PrintCmd("key.merge_keys(" & XYZdir_ & ", " & ind1_ & ", " & ind2_ & ", " & shiftDir_ & ")", True)
-            PrintComment(XYZdir_ & " Keys " & ind1_ & " and " & ind2_ & " merged.", False)
+            User.PrintCmd("key.merge_keys(" & XYZdir_ & ", " & ind1_ & ", " & ind2_ & ", " & shiftDir_ & ")", True)
+            User.PrintComment(XYZdir_ & " Keys " & ind1_ & " and " & ind2_ & " merged.", False)
         End Sub
 
         Function merge_keys_of_solids(solNames_ As String, tolerance_ As String, shiftDir_ As String, xDir_ As String, yDir_ As String, zDir_ As String, Optional blnXmin As String = "False", Optional Xmin As String = "0.0", _
@@ -835,12 +835,12 @@ Module GlbKey
                 Ukeys(i).Delete()
             Next
 
-            PrintCmd("key.merge_keys_of_solids(" & solNames_ & ", " & tolerance_ & ", " & shiftDir_ & ", " & xDir_ & ", " & yDir_ & ", " & zDir_ & ", " & blnXmin & ", " & Xmin & ", " & blnXmax & ", " & Xmax & ", " & blnYmin & ", " & Ymin & ", " & blnYmax & ", " & _
+            User.PrintCmd("key.merge_keys_of_solids(" & solNames_ & ", " & tolerance_ & ", " & shiftDir_ & ", " & xDir_ & ", " & yDir_ & ", " & zDir_ & ", " & blnXmin & ", " & Xmin & ", " & blnXmax & ", " & Xmax & ", " & blnYmin & ", " & Ymin & ", " & blnYmax & ", " & _
                      Ymax & ", " & blnZmin & ", " & Zmin & ", " & blnZmax & ", " & Zmax & ", False, " & allowCmpColpse & ")", True)
             If cnt > 0 Then
-                PrintComment(cnt & " keys of the following solids were merged: " & solNames_, False)
+                User.PrintComment(cnt & " keys of the following solids were merged: " & solNames_, False)
             Else
-                PrintComment("No keys of the following solids were merged: " & solNames_, False)
+                User.PrintComment("No keys of the following solids were merged: " & solNames_, False)
             End If
 
             Return cnt
@@ -892,7 +892,7 @@ Module GlbKey
         Sub create_userkey(coord_ As String, value_ As String, Optional prtName_ As String = "", Optional asmName_ As String = "")
             ' The value is rounded first, so ValNK, the key lookup and the logged command all use
             ' the same number.
-            value_ = getKeyValueWithTolerance(value_)
+            value_ = User.getKeyValueWithTolerance(value_)
             'get Key value
             Coord = coord_.ToLower
             ValNK = CDbl(value_)
@@ -949,7 +949,7 @@ Module GlbKey
                 Try
                     Prt = User.getPartFromName(prtName_, asmName_)
                 Catch ex As Exception
-                    PrintWarn("Part < " & asmName_ & " - " & prtName_ & " > . user key added to current part < " & Prt.AssemblyPtr.Name & " - " & Prt.Name)
+                    User.PrintWarn("Part < " & asmName_ & " - " & prtName_ & " > . user key added to current part < " & Prt.AssemblyPtr.Name & " - " & Prt.Name)
                 End Try
             End If
 
@@ -958,8 +958,8 @@ Module GlbKey
             EMod.UserKeys.Add(Me)
 
             ' Only coord and value are logged, so a replay adds the user key to the current part.
-            PrintCmd("uky.create_userkey(" & coord_ & ", " & value_ & ")", True)
-            PrintComment("User Key " & Name & " created successfully", False)
+            User.PrintCmd("uky.create_userkey(" & coord_ & ", " & value_ & ")", True)
+            User.PrintComment("User Key " & Name & " created successfully", False)
         End Sub
 
         Sub delete_userkey(index As String)
@@ -968,8 +968,8 @@ Module GlbKey
 
             EMod.meshProperties.mesh()
 
-            PrintCmd("uky.delete_userkey(" & index & ")", True)
-            PrintComment("User Key " & index & " deleted successfully", False)
+            User.PrintCmd("uky.delete_userkey(" & index & ")", True)
+            User.PrintComment("User Key " & index & " deleted successfully", False)
         End Sub
 
         Sub delete_userkeys(indexStr As String)
@@ -987,8 +987,8 @@ Module GlbKey
 
             EMod.meshProperties.mesh()
 
-            PrintCmd("uky.delete_userkeys(" & indexStr & ")", True)
-            PrintComment("User Keys <" & indexStr & "> deleted successfully", False)
+            User.PrintCmd("uky.delete_userkeys(" & indexStr & ")", True)
+            User.PrintComment("User Keys <" & indexStr & "> deleted successfully", False)
 
         End Sub
 
@@ -1011,7 +1011,7 @@ Module GlbKey
         End Sub
 
         Sub delete_all_userkeys()
-            incMultiFuncLevel() 'this is so that the model isn't rebuilt each time
+            User.incMultiFuncLevel() 'this is so that the model isn't rebuilt each time
             ' Deleting from the end keeps the positions, and therefore the names, of the remaining
             ' keys unchanged while the loop runs.
             For cnt As Integer = EMod.UserKeys.Count To 1 Step -1
@@ -1019,15 +1019,15 @@ Module GlbKey
                 uk.Delete()
             Next
 
-            decMultiFuncLevel() 'this rebuilds the 3Dmodel
+            User.decMultiFuncLevel() 'this rebuilds the 3Dmodel
             EMod.meshProperties.mesh()
 
-            PrintCmd("uky.delete_all_userkeys()", True)
-            PrintComment("All User Keys deleted successfully", False)
+            User.PrintCmd("uky.delete_all_userkeys()", True)
+            User.PrintComment("All User Keys deleted successfully", False)
         End Sub
 
         Sub modify_userkey(index As String, coord_ As String, value_ As String)
-            value_ = getKeyValueWithTolerance(value_)
+            value_ = User.getKeyValueWithTolerance(value_)
             'get key associated with given index
             Dim uk As UserKey = User.getObjectFromList(index, EMod.UserKeys)
 
@@ -1084,8 +1084,8 @@ Module GlbKey
                     End If
             End Select
 
-            PrintCmd("uky.modify_userkey(" & index & ", " & coord_ & ", " & value_ & ")", True)
-            PrintComment("User Key " & index & " modified successfully", False)
+            User.PrintCmd("uky.modify_userkey(" & index & ", " & coord_ & ", " & value_ & ")", True)
+            User.PrintComment("User Key " & index & " modified successfully", False)
         End Sub
 
 #End Region
@@ -1157,8 +1157,8 @@ Module GlbKey
 
             CreateUserKeysForSolids(Sols)
 
-            PrintCmd("uky.create_userkeys_for_solids(" & SlistStr_ & ")", True)
-            PrintComment("User Keys added successfully", False)
+            User.PrintCmd("uky.create_userkeys_for_solids(" & SlistStr_ & ")", True)
+            User.PrintComment("User Keys added successfully", False)
         End Sub
 
         ''' <summary>
@@ -1211,7 +1211,7 @@ Module GlbKey
 
             ' All user keys are created at one multi-function level so that the model is not
             ' rebuilt after each key.
-            incMultiFuncLevel()   ' don't redraw the model
+            User.incMultiFuncLevel()   ' don't redraw the model
 
             For Each xkey As Double In Xvals
                 Dim uk As New UserKey
@@ -1229,7 +1229,7 @@ Module GlbKey
                 Ukeys.Add(uk)
             Next
 
-            decMultiFuncLevel() ' redraw the model now
+            User.decMultiFuncLevel() ' redraw the model now
 
             Return Ukeys
 

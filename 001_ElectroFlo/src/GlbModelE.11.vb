@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports OGLshell.modColorConTable
 Imports System.Windows.Forms
 Imports System.Drawing.Color
 

@@ -388,7 +388,7 @@ Partial Module GlbModelE
                         f.ptEnd.GetXYZGlb(xmax, ymax, zmax, "")
                         'Radius
                         Select Case f.Shape
-                            Case BCFlowBarE.EFlowBarE.FBTypeEnum.Circ
+                            Case BCFlowBarE.EFlowBarE.FBTypeEnum.Rectangular
                                 width = Math.Sqrt((f.Width * f.Height) / Math.PI)
                             Case BCFlowBarE.EFlowBarE.FBTypeEnum.Oval
                                 width = Math.Sqrt(f.Width * f.Height * 0.25)

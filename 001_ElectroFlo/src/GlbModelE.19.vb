@@ -227,7 +227,7 @@ Partial Module GlbModelE
                                 Dir = Surf.Block.direction2D
                                 ' Planar blocks are described by a bounding box. Other blocks are
                                 ' described by their mesh elements, collected in an element group.
-                                If Dir = Direction2DEnum.dirPlane Then
+                                If Dir = Direction2DEnum.ThreeD Then
                                     Surf.getSurfaceLocation(Surf, X1, Y1, Z1, X2, Y2, Z2)
                                     GlbModelE.EMod.RoundAndChangeUnit(X1, Y1, Z1, X2, Y2, Z2, GlbModelE.EMod.UnitChange)
                                     ' The characteristic length is scaled by UnitChange, the same
@@ -319,7 +319,7 @@ Partial Module GlbModelE
                             For Each Surf In rad.TSurfaces
                                 If Surf.Block.Solid.Include Then   ' next check if solid include is true
                                     Dir = Surf.Block.direction2D
-                                    If Dir = Direction2DEnum.dirPlane Then
+                                    If Dir = Direction2DEnum.ThreeD Then
                                         Surf.getSurfaceLocation(Surf, X1, Y1, Z1, X2, Y2, Z2)
                                         GlbModelE.EMod.RoundAndChangeUnit(X1, Y1, Z1, X2, Y2, Z2, GlbModelE.EMod.UnitChange)
                                         PlnDir = GlbModelE.EMod.getInpSurfDir(Surf.GetGlobalDirection())

@@ -1,17 +1,16 @@
 Option Strict Off
 Option Explicit On
 
-Imports GlbLink
-Imports GlbMat
-Imports GlbBlk
-Imports ProgressBar
+Imports ElectroFlo.GlbLink
+Imports ElectroFlo.GlbMat
+Imports ElectroFlo.GlbBlk
 Imports XPTable.Models
-Imports GlbSolid2D
-Imports GlbSurface
+Imports ElectroFlo.GlbSolid2D
+Imports ElectroFlo.GlbSurface
 Imports System.Math
-Imports GlbCapLayer
-Imports GlbMatSolid2D
-Imports GlbDefinition.GlobalConstants
+Imports ElectroFlo.GlbCapLayer
+Imports ElectroFlo.GlbMatSolid2D
+Imports ElectroFlo.GlbDefinition.GlobalConstants
 
 Partial Module GlbModelE
 

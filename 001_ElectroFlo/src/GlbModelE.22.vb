@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Imports VTK
 Imports System.Xml.Serialization
 
 Partial Module GlbModelE

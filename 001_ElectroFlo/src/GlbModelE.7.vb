@@ -7,8 +7,6 @@ Partial Module GlbModelE
 
     Partial Class EModel
 
-        <System.NonSerialized()> Public inpInfo As clsInputE
-
 
         ''' <summary>
         ''' Solids left in dict at the end own no block in the 3D grid and no 2D element, so other

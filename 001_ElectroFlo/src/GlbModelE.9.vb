@@ -74,7 +74,7 @@ Partial Module GlbModelE
 
                 ' Only blocks without a 2D direction are counted as 3D solids here. 2D blocks are
                 ' written by Input_Solid2D.
-                If CurBlk.direction2D = Direction2DEnum.None Then
+                If CurBlk.direction2D = Direction2DEnum.ThreeD Then
                     solids2Include.Add(CurBlk)
                 End If
             Next

@@ -659,7 +659,7 @@ Module GlbResultsE
                         'Create result Class in the block
                         If blk.bResult Is Nothing Then blk.bResult = New BlockResult
 
-                        If blk.direction2D = Direction2DEnum.None Then
+                        If blk.direction2D = Direction2DEnum.ThreeD Then
                             Buffer = sr.ReadLine()
                             If Buffer Is Nothing Then Exit Sub
                             splitBuffer = Buffer.Split(c, StringSplitOptions.RemoveEmptyEntries)
@@ -885,7 +885,7 @@ Module GlbResultsE
                 ReDim s2dInfo.Pln2DMeshY(eresult.ymsh.Length)
                 ReDim s2dInfo.Pln2DMeshZ(eresult.zmsh.Length)
                 For Each b As GlbBlk.Block In GlbModelE.EMod.Blk_Ordered
-                    If b.direction2D <> Direction2DEnum.None Then
+                    If b.direction2D <> Direction2DEnum.ThreeD Then
                         Dim eltLst As List(Of GlbSolid2D.Solid2dElt) = s2dInfo.GetEltsOfBlock(b)
                         ' Thin-block summaries are built from their elements. Temperature is
                         ' volume-weighted: 10 at volume 1 and 20 at volume 3 give (10 + 60) / 4 =
@@ -3047,7 +3047,7 @@ Module GlbResultsE
                 Dim blkIDIndex As Integer = 1
                 For ii As Integer = 0 To GlbModelE.EMod.Blk_Ordered.Count - 1
                     Dim blk As GlbBlk.Block = GlbModelE.EMod.Blk_Ordered.Item(ii)
-                    If blk.direction2D <> Direction2DEnum.None Then Continue For
+                    If blk.direction2D <> Direction2DEnum.ThreeD Then Continue For
                     If myBlkID = blkIDIndex Then
                         Return blk
                     End If

@@ -719,13 +719,11 @@ Module GlbSolid2D
 
 
                 Select Case elt.dir
-                    ' Not_2D directions are linked with the same neighbour rules as their TwoD
-                    ' counterparts.
-                    Case Direction2DEnum.TwoDX, Direction2DEnum.Not_2D_X
+                    Case Direction2DEnum.TwoDX
                         Me.SetEltConnectionsX(elt)
-                    Case Direction2DEnum.TwoDY, Direction2DEnum.Not_2D_Y
+                    Case Direction2DEnum.TwoDY
                         Me.SetEltConnectionsY(elt)
-                    Case Direction2DEnum.TwoDZ, Direction2DEnum.Not_2D_Z
+                    Case Direction2DEnum.TwoDZ
 
                         Me.SetEltConnectionsZ(elt)
                 End Select

@@ -89,18 +89,18 @@ Partial Module GlbUtilityE
                         ' A match needs all twelve coordinate checks to pass. One surface from
                         ' file 2 can match several from file 1; a second Remove of the same item
                         ' just returns False.
-                        If Not isAtLeastAsBigAsTolerance(.X1, surf2.X1, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Y1, surf2.Y1, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Z1, surf2.Z1, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.X2, surf2.X2, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Y2, surf2.Y2, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Z2, surf2.Z2, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.X3, surf2.X3, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Y3, surf2.Y3, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Z3, surf2.Z3, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.X4, surf2.X4, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Y4, surf2.Y4, 0) AndAlso _
-                            Not isAtLeastAsBigAsTolerance(.Z4, surf2.Z4, 0) Then
+                        If Not User.isAtLeastAsBigAsTolerance(.X1, surf2.X1, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Y1, surf2.Y1, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Z1, surf2.Z1, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.X2, surf2.X2, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Y2, surf2.Y2, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Z2, surf2.Z2, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.X3, surf2.X3, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Y3, surf2.Y3, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Z3, surf2.Z3, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.X4, surf2.X4, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Y4, surf2.Y4, 0) AndAlso _
+                            Not User.isAtLeastAsBigAsTolerance(.Z4, surf2.Z4, 0) Then
                             tempList2.Remove(surf2)
                             ' Jumps past the Add, so only surfaces with no match in file 2 are
                             ' recorded.
@@ -142,8 +142,8 @@ Nextsurf1:
             Dim Surface As New Surface
             CalcMatGrid(False)
             Surface.checkRadSurfsAssociatedToGeometry()
-            PrintCmd("checkview()", True)
-            PrintComment("Checked Radiation Surfaces", False)
+            User.PrintCmd("checkview()", True)
+            User.PrintComment("Checked Radiation Surfaces", False)
         End Sub
 #End Region
 
@@ -171,15 +171,15 @@ Nextsurf1:
                 IO.File.WriteAllLines(filename, fileContent)
                 fileFound = True
             End If
-            PrintCmd("nonegviews()", True)
+            User.PrintCmd("nonegviews()", True)
             If fileFound = True Then
                 If negativecount = 0 Then
-                    PrintComment("No negative viewfactors found.", False)
+                    User.PrintComment("No negative viewfactors found.", False)
                 Else
-                    PrintComment(negativecount & " VIEW.DAT lines changed from negative to zero.", False)
+                    User.PrintComment(negativecount & " VIEW.DAT lines changed from negative to zero.", False)
                 End If
             Else
-                PrintComment("VIEW.DAT doesn't exist", False)
+                User.PrintComment("VIEW.DAT doesn't exist", False)
             End If
         End Sub
 
@@ -208,7 +208,7 @@ Nextsurf1:
             End If
             ' A missing RAD01.DAT gives the same message as a file with no IDs.
             If badsurfs.Count = 0 Then
-                PrintComment("No bad radiation surfaces found", False)
+                User.PrintComment("No bad radiation surfaces found", False)
             Else
                 Dim strArg As String = ""
                 For Each ID In badsurfs
@@ -252,7 +252,7 @@ Nextsurf1:
             ' The True argument makes this wait for a collection. DoEvents then drains pending
             ' window messages before the pause and the reopen.
             GC.GetTotalMemory(True)
-            DoEvents()
+            User.DoEvents()
             System.Threading.Thread.Sleep(1000)
 
             My.Forms.MDI3D.OpenGraphicWindows()
@@ -291,30 +291,30 @@ Nextsurf1:
                 Try
                     Dim oneByte(,,) As Byte = New Byte(count, count, count) {}
                 Catch ex As Exception
-                    PrintWarn("1 - byte crash")
+                    User.PrintWarn("1 - byte crash")
                 End Try
                 Dim mem1 As Long = GC.GetTotalMemory(True)
                 Try
                     Dim twoBoolean(,,) As Boolean = New Boolean(count, count, count) {}
                 Catch ex As Exception
-                    PrintWarn("2 - bool crash")
+                    User.PrintWarn("2 - bool crash")
                 End Try
                 Dim mem2 As Long = GC.GetTotalMemory(True)
                 ' Byte growth minus Boolean growth. Example: mem0=10,000, mem1=1,040,000,
                 ' mem2=2,070,000 gives 1,030,000 - 1,030,000 = 0.
                 Dim used As Long = mem1 - mem0 - (mem2 - mem1)
-                PrintWarn(elts.ToString("n0") & " elements" & " - " & mem0.ToString("n0") & " - " & mem1.ToString("n0") & " - " & mem2.ToString("n0") & vbNewLine & used.ToString("n0"))
+                User.PrintWarn(elts.ToString("n0") & " elements" & " - " & mem0.ToString("n0") & " - " & mem1.ToString("n0") & " - " & mem2.ToString("n0") & vbNewLine & used.ToString("n0"))
             Else
                 ' Non-zero order only tests that the allocations succeed; nothing is measured.
                 Try
                     Dim mat1(,,) As MaterialE = New MaterialE(count, count, count) {}
                 Catch ex As Exception
-                    PrintWarn("1 - Mat crash")
+                    User.PrintWarn("1 - Mat crash")
                 End Try
                 Try
                     Dim int1(,,) As Int32 = New Int32(count, count, count) {}
                 Catch ex As Exception
-                    PrintWarn("2 - Int32 crash")
+                    User.PrintWarn("2 - Int32 crash")
                 End Try
 
             End If
@@ -324,18 +324,18 @@ Nextsurf1:
         Public Sub testprintmem()
             GC.Collect()
             Dim mem0 As Long = GC.GetTotalMemory(True)
-            PrintCmd("test-cmd", True)
+            User.PrintCmd("test-cmd", True)
             ' False means no collection between prints, so each delta may include garbage not yet
             ' collected.
             Dim mem1 As Long = GC.GetTotalMemory(False)
-            PrintWarn("test-warn")
+            User.PrintWarn("test-warn")
             Dim mem2 As Long = GC.GetTotalMemory(False)
-            PrintComment("test-cmt", False)
+            User.PrintComment("test-cmt", False)
             Dim mem3 As Long = GC.GetTotalMemory(False)
             ' Undo suppression covers only this one PrintCmd and is reset straight after.
-            DontAddUndo = True
-            PrintCmd("test-cmd-noUndo", True)
-            DontAddUndo = False
+            User.DontAddUndo = True
+            User.PrintCmd("test-cmd-noUndo", True)
+            User.DontAddUndo = False
             Dim mem4 As Long = GC.GetTotalMemory(False)
             GC.Collect()
             Dim mem5 As Long = GC.GetTotalMemory(True)
@@ -350,7 +350,7 @@ Nextsurf1:
             temp &= "// Before = " & mem0.ToString("n0") & vbNewLine
             temp &= "// After = " & mem4.ToString("n0") & vbNewLine
             temp &= "// After GC = " & mem5.ToString("n0") & vbNewLine
-            PrintComment(temp, False)
+            User.PrintComment(temp, False)
         End Sub
 
         ''' <summary>
@@ -470,8 +470,8 @@ Nextsurf1:
             User.decMultiFuncLevel()
 
             'Print info on which items were deleted
-            PrintCmd("cleanup()", True)
-            PrintComment("Deleted unused objects: " & nBl & " blocks, " & nSd & " solids, " & nFn & " functions, " & nT & " tables, " & nP & " parts, " & nA & " assemblies, " & nBC & " bcs, " & nMat & " materials, " & nNd & " nodes.", False)
+            User.PrintCmd("cleanup()", True)
+            User.PrintComment("Deleted unused objects: " & nBl & " blocks, " & nSd & " solids, " & nFn & " functions, " & nT & " tables, " & nP & " parts, " & nA & " assemblies, " & nBC & " bcs, " & nMat & " materials, " & nNd & " nodes.", False)
         End Sub
 
         ''' <summary>
@@ -505,7 +505,7 @@ Nextsurf1:
                         If xdelta < xval Then xval = xdelta
                     End If
                 Next rpln
-                PrintComment("X Minimum: " & xval & vbNewLine & "//Y Minimum: " & yval & vbNewLine & "//Z Minimum: " & zval, False)
+                User.PrintComment("X Minimum: " & xval & vbNewLine & "//Y Minimum: " & yval & vbNewLine & "//Z Minimum: " & zval, False)
             End If
         End Sub
 
@@ -529,11 +529,11 @@ Nextsurf1:
                 os = "64 bit process running on x64 OS"
             End If
 
-            PrintComment(os, False)
+            User.PrintComment(os, False)
             If RunAs64bit = True Then
-                PrintComment("Run 64-bit solver", False)
+                User.PrintComment("Run 64-bit solver", False)
             Else
-                PrintComment("Run 32-bit solver", False)
+                User.PrintComment("Run 32-bit solver", False)
             End If
         End Sub
 
@@ -610,7 +610,7 @@ Nextsurf1:
             msh = Nothing
             wr.Flush()
             s.Close()
-            PrintComment("Mesh Material grid written to file < " & filename & " > successfully.", False)
+            User.PrintComment("Mesh Material grid written to file < " & filename & " > successfully.", False)
         End Sub
 
         Public Sub readsupermesh(ByVal fileName As String)
@@ -618,8 +618,8 @@ Nextsurf1:
             ' elements are drawn.
             ReadSElt_File(fileName)
             AddTab(TabFrmPlaneCheck, frmPlaneCheck, "Plane Check", FormEnum.PlaneCheck)
-            PrintComment("Super Mesh Read", False)
-            PrintCmd("readsupermesh(" & fileName & ")", True)
+            User.PrintComment("Super Mesh Read", False)
+            User.PrintCmd("readsupermesh(" & fileName & ")", True)
             DrawSElts()
         End Sub
     End Class

@@ -3,7 +3,6 @@ Imports System.Data
 Imports System.Math
 Imports System.Drawing.Color
 Imports System.Windows.Forms
-Imports OpenGL
 Imports Kitware.VTK
 Imports System.Reflection
 Imports System.IO

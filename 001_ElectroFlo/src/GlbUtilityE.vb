@@ -156,7 +156,7 @@ Partial Module GlbUtilityE
             For Each SOLID As GlbGeom.Solid In EMod.Solids
                 If SOLID.Include Then
                     For Each BLK As GlbBlk.Block In SOLID.Components.Values
-                        If BLK.direction2D <> GlbUnitE.Directions2DEnum.NoDir2D Then
+                        If BLK.direction2D <> GlbGeom.Direction2DEnum.ThreeD Then
                             is2DSolids = True
                             Exit Function
                         End If

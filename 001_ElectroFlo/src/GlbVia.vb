@@ -169,16 +169,16 @@ Module GlbVia
 
             If EMod.Vias.ContainsKey(Name_) = True Then Throw New Exception("Via < " & Name_ & " > already exists")
             ' The duplicate-name and part checks run before any field or list is changed.
-            If ErrorCheckName = True Then checkValidName(Name_)
+            If User.ErrorCheckName = True Then User.checkValidName(Name_)
 
-            If getPartFromName(PartName_, AsmName_) Is Nothing Then Throw New Exception("Invalid Parameter Value PartName, AsmName")
+            If User.getPartFromName(PartName_, AsmName_) Is Nothing Then Throw New Exception("Invalid Parameter Value PartName, AsmName")
             Name = Name_
 
             dir = CType(Dir_, XYZDirEnum)
             AppReg1 = CType(ar1Type_, ViaAREnum)
 
             If AppReg1 = ViaAREnum.Surface Then
-                Surface1 = getSurfFromName(surf1Name_)
+                Surface1 = User.getSurfFromName(surf1Name_)
                 Surface1.Vias.Add(Me)
 
                 ' A surface start stores a zero offset, so getXYZ returns the surface centre.
@@ -196,13 +196,13 @@ Module GlbVia
 
             AppReg2 = CType(ar2Type_, ViaAREnum)
             If AppReg2 = ViaAREnum.Surface Then
-                Surface2 = getSurfFromName(surf2Name_)
+                Surface2 = User.getSurfFromName(surf2Name_)
                 Surface2.Vias.Add(Me)
             ElseIf AppReg2 = ViaAREnum.XYZ Then
                 Cpt2 = CDbl(pt2_)
             End If
 
-            mat = getMatFromNameOrCreateNew(matName_)
+            mat = User.getMatFromNameOrCreateNew(matName_)
             Acs = CDbl(Acs_)
             Isolated = CBool(Isolated_)
             Hidden = CBool(Hidden_)
@@ -230,7 +230,7 @@ Module GlbVia
             Dim newPart As GlbAssembly.PaRtE
             Try
                 ' If the lookup throws, the via is attached to the current part instead.
-                newPart = getPartFromName(PartName_, AsmName_)
+                newPart = User.getPartFromName(PartName_, AsmName_)
             Catch ex As Exception
                 newPart = EMod.CurrentPart
             End Try
@@ -242,50 +242,50 @@ Module GlbVia
 
             EMod.Vias.Add(Name, Me)
 
-            PrintCmd("via.create_via(" & Name_ & ", " & ar1Type_ & ", " & ar2Type_ & ", " & Dir_ & ", " & surf1Name_ & ", " & pt1Str_ & ", " & surf2Name_ & ", " & pt2_ & ", " & Include_ & ", " & Hidden_ & ", " & matName_ & ", " & Acs_ & ", " & Isolated_ & ", " & ThermRes_ & ", " & ElecRes_ & ", " & ExceptionStr_ & ", " & PartName_ & ", " & AsmName_ & ")", True)
-            PrintComment("Via < " & Name_ & " > created successfully", False)
+            User.PrintCmd("via.create_via(" & Name_ & ", " & ar1Type_ & ", " & ar2Type_ & ", " & Dir_ & ", " & surf1Name_ & ", " & pt1Str_ & ", " & surf2Name_ & ", " & pt2_ & ", " & Include_ & ", " & Hidden_ & ", " & matName_ & ", " & Acs_ & ", " & Isolated_ & ", " & ThermRes_ & ", " & ElecRes_ & ", " & ExceptionStr_ & ", " & PartName_ & ", " & AsmName_ & ")", True)
+            User.PrintComment("Via < " & Name_ & " > created successfully", False)
         End Sub
         Public Sub delete_via(ByVal Name_ As String)
             If Not EMod.Vias.ContainsKey(Name_) Then Throw New Exception("Via < " & Name_ & " > not found.")
             ' Delete unlinks the via from its groups, surfaces, part and the global table.
             EMod.Vias(Name_).Delete()
 
-            PrintCmd("via.delete_via(" & Name_ & ")", True)
-            PrintComment("Via < " & Name_ & " > deleted successfully.", False)
+            User.PrintCmd("via.delete_via(" & Name_ & ")", True)
+            User.PrintComment("Via < " & Name_ & " > deleted successfully.", False)
             Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, GlbDrawE.Draw2DWindow.All, False)
         End Sub
         Public Sub delete_vias(ByVal NameStr_ As String)
-            incMultiFuncLevel()
+            User.incMultiFuncLevel()
             ' Names are split on single spaces, so a double space yields an empty name that
             ' fails the not-found check.
             Dim tmpArray3() As String = NameStr_.Split(" "c)
             For i As Integer = 0 To tmpArray3.Length - 1
                 delete_via(tmpArray3(i))
             Next
-            decMultiFuncLevel()
+            User.decMultiFuncLevel()
 
-            PrintCmd("via.delete_vias(" & NameStr_ & ")", True)
-            PrintComment("Vias < " & NameStr_ & " > deleted successfully.", False)
+            User.PrintCmd("via.delete_vias(" & NameStr_ & ")", True)
+            User.PrintComment("Vias < " & NameStr_ & " > deleted successfully.", False)
             Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, GlbDrawE.Draw2DWindow.All, False)
         End Sub
         Public Sub modify_vias_data(ByVal NameStr_ As String, ByVal matName_ As String, ByVal Acs_ As String, ByVal Isolated_ As String, ByVal ThermRes_ As String, ByVal ElecRes_ As String)
-            incMultiFuncLevel()
+            User.incMultiFuncLevel()
             ' Every listed via gets the same values. Exception ranges and surfaces are left
             ' unchanged.
             Dim tmpArray3() As String = NameStr_.Split(" "c)
             For i As Integer = 0 To tmpArray3.Length - 1
                 Dim Via_ As Via = EMod.Vias.Item(tmpArray3(i))
 
-                Via_.mat = getMatFromNameOrCreateNew(matName_)
+                Via_.mat = User.getMatFromNameOrCreateNew(matName_)
                 Via_.Acs = CDbl(Acs_)
                 Via_.Isolated = CBool(Isolated_)
                 Via_.ThermRes = CSng(ThermRes_)
                 Via_.ElecRes = CSng(ElecRes_)
             Next
-            decMultiFuncLevel()
+            User.decMultiFuncLevel()
 
-            PrintCmd("via.modify_vias_data(" & NameStr_ & ", " & matName_ & ", " & Acs_ & ", " & Isolated_ & ", " & ThermRes_ & ", " & ElecRes_ & ")", True)
-            PrintComment("Vias < " & NameStr_ & " > modified successfully.", False)
+            User.PrintCmd("via.modify_vias_data(" & NameStr_ & ", " & matName_ & ", " & Acs_ & ", " & Isolated_ & ", " & ThermRes_ & ", " & ElecRes_ & ")", True)
+            User.PrintComment("Vias < " & NameStr_ & " > modified successfully.", False)
         End Sub
         Public Sub modify_vias_hidden(ByVal NameStr_ As String, ByVal Hidden_ As String)
             ' Empty entries are dropped, so extra spaces between names are ignored.
@@ -293,8 +293,8 @@ Module GlbVia
             For i As Integer = 0 To tmpArray2.Length - 1
                 EMod.Vias.Item(tmpArray2(i)).Hidden = CBool(Hidden_)
             Next
-            PrintCmd("via.modify_vias_hidden(" & NameStr_ & ", " & Hidden_ & ")", True)
-            PrintComment("Vias < " & NameStr_ & " > modified successfully", False)
+            User.PrintCmd("via.modify_vias_hidden(" & NameStr_ & ", " & Hidden_ & ")", True)
+            User.PrintComment("Vias < " & NameStr_ & " > modified successfully", False)
         End Sub
         Public Sub modify_vias_include(ByVal NameStr_ As String, ByVal Include_ As String)
             ' Empty entries are dropped, so extra spaces between names are ignored.
@@ -303,16 +303,16 @@ Module GlbVia
                 EMod.Vias.Item(tmpArray2(i)).Include = CBool(Include_)
             Next
 
-            PrintCmd("via.modify_vias_include(" & NameStr_ & ", " & Include_ & ")", True)
-            PrintComment("Vias < " & NameStr_ & " > modified successfully", False)
+            User.PrintCmd("via.modify_vias_include(" & NameStr_ & ", " & Include_ & ")", True)
+            User.PrintComment("Vias < " & NameStr_ & " > modified successfully", False)
         End Sub
 
         Public Sub modify_via_location(ByVal Name_ As String)
             If Not EMod.Vias.ContainsKey(Name_) Then Throw New Exception("Via < " & Name_ & " > not found.")
             Dim via_ As Via = EMod.Vias.Item(Name_)
 
-            PrintCmd("via.modify_via_location(" & Name_ & ")", True)
-            PrintComment("Via < " & Name_ & " > modified successfully.", False)
+            User.PrintCmd("via.modify_via_location(" & Name_ & ")", True)
+            User.PrintComment("Via < " & Name_ & " > modified successfully.", False)
         End Sub
 
         Private Sub Delete()

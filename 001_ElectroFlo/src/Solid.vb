@@ -34,7 +34,7 @@ Partial Module GlbGeom
                     For Each blk In Components.Values
                         ' 3D blocks and 2D blocks are shown and hidden through different drawing
                         ' calls.
-                        If blk.direction2D = GlbBlk.Sol2DType.None Then
+                        If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                             frmDraw3D.OGLControl.Hide3DObject(blk.ToString)
                         Else
                             frmDraw3D.OGLControl.Hide2DObject(blk.ToString)
@@ -42,7 +42,7 @@ Partial Module GlbGeom
                     Next
                 Else
                     For Each blk In Components.Values
-                        If blk.direction2D = GlbBlk.Sol2DType.None Then
+                        If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                             frmDraw3D.OGLControl.Draw3DObject(blk.ToString)
                         Else
                             frmDraw3D.OGLControl.Draw2DObject(blk.ToString)
@@ -572,7 +572,7 @@ BelowForLoop:
                     Dim BlocksList As New Generic.List(Of GlbBlk.Block)
                     ' Only 3D blocks are replaced. Blocks with a 2D direction stay in the solid.
                     For Each blk As GlbBlk.Block In sol.Components.Values
-                        If blk.direction2D = GlbBlk.Sol2DType.None Then
+                        If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                             BlocksList.Add(blk)
                         End If
                     Next

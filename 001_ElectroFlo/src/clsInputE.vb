@@ -99,7 +99,7 @@ Partial Module GlbModelE
                                         ' the block.
                                         Select Case currBlk.direction2D
 
-                                            Case GlbGeom.Direction2DEnum.direction_NONE
+                                            Case GlbGeom.Direction2DEnum.ThreeD
 
                                                 x1 = currBlk.X1
                                                 x2 = currBlk.X2
@@ -156,7 +156,7 @@ Partial Module GlbModelE
 
                                             Select Case currBlk.direction2D
 
-                                                Case GlbGeom.Direction2DEnum.direction_NONE
+                                                Case GlbGeom.Direction2DEnum.ThreeD
 
                                                     x1 = currBlk.X1
                                                     x2 = currBlk.X2
@@ -221,7 +221,7 @@ Partial Module GlbModelE
 
                                             Select Case currBlk.direction2D
 
-                                                Case GlbGeom.Direction2DEnum.direction_NONE
+                                                Case GlbGeom.Direction2DEnum.ThreeD
 
 
                                                     Dim blkVol As Double = currBlk.getVolume
@@ -256,7 +256,7 @@ Partial Module GlbModelE
                                         If currBlk.Solid.Include Then
                                             Select Case currBlk.direction2D
 
-                                                Case GlbGeom.Direction2DEnum.direction_NONE
+                                                Case GlbGeom.Direction2DEnum.ThreeD
 
                                                     x1 = currBlk.X1
                                                     x2 = currBlk.X2
@@ -315,7 +315,7 @@ Partial Module GlbModelE
 
                                             Select Case currBlock.direction2D
 
-                                                Case GlbGeom.Direction2DEnum.direction_NONE
+                                                Case GlbGeom.Direction2DEnum.ThreeD
 
                                                     x1 = currBlock.X1
                                                     x2 = currBlock.X2
@@ -367,7 +367,7 @@ Partial Module GlbModelE
 
                                                 Select Case currBlock.direction2D
 
-                                                    Case GlbGeom.Direction2DEnum.direction_NONE
+                                                    Case GlbGeom.Direction2DEnum.ThreeD
 
                                                         Dim currBlockVol As Double = currBlock.getVolume
                                                         blkVol = blkVol + currBlockVol
@@ -392,7 +392,7 @@ Partial Module GlbModelE
                                             For Each currBlock As GlbBlk.Block In currSolid.Components.Values
                                                 Select Case currBlock.direction2D
 
-                                                    Case GlbGeom.Direction2DEnum.direction_NONE
+                                                    Case GlbGeom.Direction2DEnum.ThreeD
 
                                                         x1 = currBlock.X1
                                                         x2 = currBlock.X2
@@ -441,7 +441,7 @@ Partial Module GlbModelE
 
                                                 Select Case currBlock.direction2D
 
-                                                    Case GlbGeom.Direction2DEnum.direction_NONE
+                                                    Case GlbGeom.Direction2DEnum.ThreeD
 
                                                         Dim currBlockVol As Double = currBlock.getVolume
                                                         totVol = totVol + currBlockVol
@@ -473,7 +473,7 @@ Partial Module GlbModelE
 
                                                 Select Case currBlock.direction2D
 
-                                                    Case GlbGeom.Direction2DEnum.direction_NONE
+                                                    Case GlbGeom.Direction2DEnum.ThreeD
 
                                                         x1 = currBlock.X1
                                                         x2 = currBlock.X2
@@ -583,7 +583,7 @@ Partial Module GlbModelE
                                 If currSurf.Block.Solid.Include Then
                                     Select Case currSurf.Block.direction2D
 
-                                        Case GlbGeom.Direction2DEnum.direction_NONE
+                                        Case GlbGeom.Direction2DEnum.ThreeD
 
                                             currSurf.getSurfaceLocation(currSurf, xa, ya, za, xb, yb, zb)
 
@@ -663,7 +663,7 @@ Partial Module GlbModelE
                         If currVent.Blk.Solid.Include Then
                             Select Case currVent.Blk.direction2D
 
-                                Case GlbGeom.Direction2DEnum.direction_NONE
+                                Case GlbGeom.Direction2DEnum.ThreeD
 
                                     Dim x1 As Double = currVent.Blk.X1
                                     Dim x2 As Double = currVent.Blk.X2

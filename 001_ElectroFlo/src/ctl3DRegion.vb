@@ -1,4 +1,4 @@
-Imports GlbDefinition
+Imports ElectroFlo.GlbDefinition
 
 ''' <summary>
 ''' Each handler passes any exception to User.PrintErr, so a failure does not escape the click

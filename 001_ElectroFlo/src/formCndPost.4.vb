@@ -171,7 +171,7 @@ Partial Public Class formCndPost
                                 ' Blocks with a 2D direction keep their groups on Solid2D elements
                                 ' rather than in CondGrid, and only the first element is read. An
                                 ' empty element list leaves currentCnd unchanged.
-                                If firstSurface.Block.direction2D = SolidDirection.none Then
+                                If firstSurface.Block.direction2D = Direction2DEnum.ThreeD Then
 
                                     getSurfaceGridLocation(firstSurface, Xind, Yind, Zind)
                                     currentCnd = CondGrid(Xind, Yind, Zind)
@@ -204,7 +204,7 @@ Partial Public Class formCndPost
                                         ' surface's group in tempCnd.
                                         Dim tempCnd As Integer
 
-                                        If (s.Block.direction2D = SolidDirection.none) Then
+                                        If (s.Block.direction2D = Direction2DEnum.ThreeD) Then
 
                                             Dim Xind_s As Integer = 0
                                             Dim Yind_s As Integer = 0
@@ -261,7 +261,7 @@ Partial Public Class formCndPost
 
                             If foundActiveBlock Then
 
-                                If firstSurface.Block.direction2D = SolidDirection.none Then
+                                If firstSurface.Block.direction2D = Direction2DEnum.ThreeD Then
                                     getSurfaceGridLocation(firstSurface, Xind, Yind, Zind)
                                     currentCnd = CondGrid(Xind, Yind, Zind)
                                 Else
@@ -293,7 +293,7 @@ Partial Public Class formCndPost
                                             Dim s As Surface
                                             s = b.BSurfaces_array(k)
                                             Dim tempCnd As Integer
-                                            If (b.direction2D = SolidDirection.none) Then
+                                            If (b.direction2D = Direction2DEnum.ThreeD) Then
 
                                                 Dim Xind_s As Integer = 0
                                                 Dim Yind_s As Integer = 0
@@ -346,7 +346,7 @@ Partial Public Class formCndPost
 
                             If foundActiveBlock Then
 
-                                If firstBlock.direction2D = SolidDirection.none Then
+                                If firstBlock.direction2D = Direction2DEnum.ThreeD Then
                                     ' Blocks are located by their centre point, so a block
                                     ' spanning several cells takes the group of the cell holding
                                     ' its centre. Example: X1 = 2, X2 = 6 gives 4.
@@ -382,7 +382,7 @@ Partial Public Class formCndPost
                                         Dim Xind_s As Integer = 0
                                         Dim Yind_s As Integer = 0
                                         Dim Zind_s As Integer = 0
-                                        If b.direction2D = SolidDirection.none Then
+                                        If b.direction2D = Direction2DEnum.ThreeD Then
                                             Dim blXc As Double = (b.X2 + b.X1) / 2.0
                                             Dim blYc As Double = (b.Y2 + b.Y1) / 2.0
                                             Dim blZc As Double = (b.Z2 + b.Z1) / 2.0
@@ -495,7 +495,7 @@ Partial Public Class formCndPost
 
                             If foundActiveBlock Then
 
-                                If firstSurface.Block.direction2D = SolidDirection.none Then
+                                If firstSurface.Block.direction2D = Direction2DEnum.ThreeD Then
                                     getSurfaceGridLocation(firstSurface, Xind, Yind, Zind)
                                     currentCnd = CondGrid(Xind, Yind, Zind)
                                 Else
@@ -516,7 +516,7 @@ Partial Public Class formCndPost
                                 For Each s As Surface In lnk.Surfaces2
                                     If s.Block.Solid.Include Then
                                         Dim tempCnd As Integer
-                                        If s.Block.direction2D = SolidDirection.none Then
+                                        If s.Block.direction2D = Direction2DEnum.ThreeD Then
                                             Dim Xind_s As Integer = 0
                                             Dim Yind_s As Integer = 0
                                             Dim Zind_s As Integer = 0
@@ -549,7 +549,7 @@ Partial Public Class formCndPost
                         ' this side adds no group and hasCon2 stays False.
                         If lnk.Block2.Solid.Include Then
 
-                            If lnk.Block2.direction2D = SolidDirection.none Then
+                            If lnk.Block2.direction2D = Direction2DEnum.ThreeD Then
                                 Dim Xind As Integer = 0
                                 Dim Yind As Integer = 0
                                 Dim Zind As Integer = 0

@@ -43,7 +43,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                             Dim blnBlocksAssignedToCnd As Boolean = False
                             For Each blk As GlbBlk.Block In lnk.Blocks1
                                 If blk.Solid.Include Then
-                                    If blk.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                    If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         ' Only one point of the block is looked up in the grid,
                                         ' not every cell it covers as CheckBlocksCond does.
                                         blk.getBlockPointLocation(blk, ptx, pty, ptz)
@@ -96,7 +96,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                             Dim blnBlocksAssignedToCnd As Boolean = False
                             For Each blk As GlbBlk.Block In lnk.Blocks1
                                 If blk.Solid.Include Then
-                                    If blk.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                    If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         blk.getBlockCenterLocation(blk, ptx, pty, ptz)
                                         getXYZGridLocation(ptx, pty, ptz, xindex, yindex, zindex, xflip, yflip, zflip)
                                         FoundIt = CondGrid(xindex, yindex, zindex)
@@ -139,7 +139,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                         Dim zindex As Integer = 0
 
                                         Dim FoundIt As Integer
-                                        If blk.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                        If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                             getSurfaceGridLocation(surf, xindex, yindex, zindex)
                                             FoundIt = CondGrid(xindex, yindex, zindex)
                                         Else
@@ -207,7 +207,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                             Dim FoundIt As Integer
 
                                             Dim blnBlocksAssignedToCnd As Boolean = False
-                                            If .direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                            If .direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                                 .getBlockPointLocation(lnk.Block2, ptx, pty, ptz)
                                                 getXYZGridLocation(ptx, pty, ptz, xindex, yindex, zindex, xflip, yflip, zflip)
                                                 FoundIt = CondGrid(xindex, yindex, zindex)
@@ -248,7 +248,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                             Dim zindex As Integer = 0
 
                                             Dim FoundIt As Integer
-                                            If surf.Block.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                            If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                                 getSurfaceGridLocation(surf, xindex, yindex, zindex)
                                                 FoundIt = CondGrid(xindex, yindex, zindex)
                                             Else
@@ -307,7 +307,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                     Dim zindex As Integer = 0
 
                                     Dim FoundIt As Integer
-                                    If surf.Block.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                    If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         getSurfaceGridLocation(surf, xindex, yindex, zindex)
                                         FoundIt = CondGrid(xindex, yindex, zindex)
                                     Else
@@ -345,7 +345,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                     ' For 3D blocks a surface center uses the same grid lookup as
                                     ' a whole surface. Only 2D blocks use the center-specific
                                     ' element query.
-                                    If surf.Block.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                                    If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         getSurfaceGridLocation(surf, xindex, yindex, zindex)
                                         FoundIt = CondGrid(xindex, yindex, zindex)
                                     Else
@@ -457,7 +457,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
         CheckSurfsCond = False
         For Each surf As GlbSurface.Surface In surfs
             If surf.Block.Solid.Include Then
-                If surf.Block.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                     Dim dir As GlbGeom.SurfDirEnum = surf.GetGlobalDirection
 
                     Select Case dir
@@ -518,7 +518,7 @@ NextSurface:
         CheckBlocksCond = False
         For Each blk As GlbBlk.Block In blks
             If blk.Solid.Include Then
-                If blk.direction2D = GlbBlk.Block.Direction2DEnum.None Then
+                If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                     For i As Integer = blk.getX1KeyIndex To blk.getX2KeyIndex - 1
                         For j As Integer = blk.getY1KeyIndex To blk.getY2KeyIndex - 1
                             For k As Integer = blk.getZ1KeyIndex To blk.getZ2KeyIndex - 1

@@ -374,7 +374,7 @@ Partial Public Class formCndPost
             Next
         Next
         Dim y1Sol2d = EMod.MeshProperties.KeyPntsY(y1).FirstMeshEltIndex
-        DrawYPlane2D(y1Sol2d)
+        GlbResultsE.eresult.DrawYPlane2D(y1Sol2d)
     End Sub
     Public Sub DrawColoredMembersZreg(ByVal z1 As Integer, ByVal z2 As Integer)
         Dim clr As Color = Color.Red
@@ -388,7 +388,7 @@ Partial Public Class formCndPost
             Next
         Next
         Dim z1Sol2d = EMod.MeshProperties.KeyPntsZ(z1).FirstMeshEltIndex
-        DrawZPlane2D(z1Sol2d)
+        GlbResultsE.eresult.DrawZPlane2D(z1Sol2d)
     End Sub
 
     Private Sub DrawXPlanein2D(ByVal i As Integer)

@@ -47,7 +47,7 @@ Partial Public Class formCndPost
             If blk.Solid.mat.IsElecConductor Then
                 ' ThreeDim blocks are walked cell by cell. Any other direction2D value marks a 2D
                 ' block, whose region comes from its mesh elements.
-                If blk.direction2D = Dir2D.ThreeDim Then
+                If blk.direction2D = Direction2DEnum.ThreeD Then
                     For I = blk.getX1KeyIndex To blk.getX2KeyIndex - 1
                         For J = blk.getY1KeyIndex To blk.getY2KeyIndex - 1
                             For K = blk.getZ1KeyIndex To blk.getZ2KeyIndex - 1
@@ -185,7 +185,7 @@ Partial Public Class formCndPost
                                 'now see if it is defined on a 2D surface
                                 For Each sfrc In bcCurr.Surfaces
                                     If sfrc.Block.Solid.Include Then
-                                        If sfrc.Block.direction2D <> Dir2D.ThreeDim Then
+                                        If sfrc.Block.direction2D <> Direction2DEnum.ThreeD Then
                                             sldEls = s2dInfo.GetEltsOfSurface(sfrc)
                                             If sldEls.Count > 0 Then
                                                 reg = GrpAssocs(sldEls(0).cndGrp)
@@ -208,7 +208,7 @@ Partial Public Class formCndPost
                                 'now see if it is defined on a 2D block
                                 For Each blkC In bcCurr.Blocks
                                     If blkC.Solid.Include Then
-                                        If blkC.direction2D <> Dir2D.ThreeDim Then
+                                        If blkC.direction2D <> Direction2DEnum.ThreeD Then
                                             sldEls = s2dInfo.GetEltsOfBlock(blkC)
                                             If sldEls.Count > 0 Then
                                                 reg = GrpAssocs(sldEls(0).cndGrp)
@@ -233,7 +233,7 @@ Partial Public Class formCndPost
                                     If sld.Include AndAlso sld.is2D Then
                                         'look for 2D block
                                         For Each blkC In sld.Components.Values
-                                            If blkC.direction2D <> Dir2D.ThreeDim Then
+                                            If blkC.direction2D <> Direction2DEnum.ThreeD Then
                                                 sldEls = s2dInfo.GetEltsOfBlock(blkC)
                                                 If sldEls.Count > 0 Then
                                                     reg = GrpAssocs(sldEls(0).cndGrp)
@@ -261,7 +261,7 @@ Partial Public Class formCndPost
                                     ' A 3D surface goes through the helper with a cell range. A 2D
                                     ' surface is resolved from its own elements and added
                                     ' directly.
-                                    If sfrc.Block.direction2D = Dir2D.ThreeDim Then
+                                    If sfrc.Block.direction2D = Direction2DEnum.ThreeD Then
                                         'this is a regular solid
                                         'get x,y, and z cond grid index points on the surface
                                         x1 = sfrc.Block.getX1KeyIndex
@@ -405,7 +405,7 @@ Partial Public Class formCndPost
                                 'now see if it is defined on a 2D surface
                                 For Each sfrc In bcWire.Surfaces
                                     If sfrc.Block.Solid.Include Then
-                                        If sfrc.Block.direction2D <> Dir2D.ThreeDim Then
+                                        If sfrc.Block.direction2D <> Direction2DEnum.ThreeD Then
                                             sldEls = s2dInfo.GetEltsOfSurface(sfrc)
                                             If sldEls.Count > 0 Then
                                                 reg = GrpAssocs(sldEls(0).cndGrp)
@@ -425,7 +425,7 @@ Partial Public Class formCndPost
                                 'now see if it is defined on a 2D block
                                 For Each blkC In bcWire.Blocks
                                     If blkC.Solid.Include Then
-                                        If blkC.direction2D <> Dir2D.ThreeDim Then
+                                        If blkC.direction2D <> Direction2DEnum.ThreeD Then
                                             sldEls = s2dInfo.GetEltsOfBlock(blkC)
                                             If sldEls.Count > 0 Then
                                                 reg = GrpAssocs(sldEls(0).cndGrp)
@@ -447,7 +447,7 @@ Partial Public Class formCndPost
                                     If sld.Include AndAlso sld.is2D Then
                                         'look for 2D block
                                         For Each blkC In sld.Components.Values
-                                            If blkC.direction2D <> Dir2D.ThreeDim Then
+                                            If blkC.direction2D <> Direction2DEnum.ThreeD Then
                                                 sldEls = s2dInfo.GetEltsOfBlock(blkC)
                                                 If sldEls.Count > 0 Then
                                                     reg = GrpAssocs(sldEls(0).cndGrp)
@@ -471,7 +471,7 @@ Partial Public Class formCndPost
                             For Each sfrc In slist
                                 'skip if solid has been deleted
                                 If sfrc.Block.Solid.Include Then
-                                    If sfrc.Block.direction2D = Dir2D.ThreeDim Then
+                                    If sfrc.Block.direction2D = Direction2DEnum.ThreeD Then
                                         'this is a regular solid
                                         'get x,y, and z cond grid index points on the surface
                                         x1 = sfrc.Block.getX1KeyIndex
@@ -611,7 +611,7 @@ Partial Public Class formCndPost
                                 'now see if it is defined on a 2D surface
                                 For Each sfrc In bcVolt.Surfaces
                                     If sfrc.Block.Solid.Include Then
-                                        If sfrc.Block.direction2D <> Dir2D.ThreeDim Then
+                                        If sfrc.Block.direction2D <> Direction2DEnum.ThreeD Then
                                             sldEls = s2dInfo.GetEltsOfSurface(sfrc)
                                             If sldEls.Count > 0 Then
                                                 reg = GrpAssocs(sldEls(0).cndGrp)
@@ -636,7 +636,7 @@ Partial Public Class formCndPost
                                 'now see if it is defined on a 2D block
                                 For Each blkC In bcVolt.Blocks
                                     If blkC.Solid.Include Then
-                                        If blkC.direction2D <> Dir2D.ThreeDim Then
+                                        If blkC.direction2D <> Direction2DEnum.ThreeD Then
                                             sldEls = s2dInfo.GetEltsOfBlock(blkC)
                                             If sldEls.Count > 0 Then
                                                 reg = GrpAssocs(sldEls(0).cndGrp)
@@ -663,7 +663,7 @@ Partial Public Class formCndPost
                                     If sld.Include AndAlso sld.is2D Then
                                         'look for 2D block
                                         For Each blkC In sld.Components.Values
-                                            If blkC.direction2D <> Dir2D.ThreeDim Then
+                                            If blkC.direction2D <> Direction2DEnum.ThreeD Then
                                                 sldEls = s2dInfo.GetEltsOfBlock(blkC)
                                                 If sldEls.Count > 0 Then
                                                     reg = GrpAssocs(sldEls(0).cndGrp)
@@ -692,7 +692,7 @@ Partial Public Class formCndPost
                             For Each sfrc In slist
                                 'skip if solid has been deleted
                                 If sfrc.Block.Solid.Include Then
-                                    If sfrc.Block.direction2D = Dir2D.ThreeDim Then
+                                    If sfrc.Block.direction2D = Direction2DEnum.ThreeD Then
                                         'this is a regular solid
                                         'get x,y, and z cond grid index points on the surface
                                         x1 = sfrc.Block.getX1KeyIndex

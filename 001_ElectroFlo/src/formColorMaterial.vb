@@ -5,7 +5,7 @@ Public Class formColorMaterial
     Try
       RemoveTab(TabFrmColorMaterial)
     Catch ex As Exception
-      PrintErr(ex, False, "")
+      User.PrintErr(ex, False, "")
     End Try
   End Sub
 
@@ -15,7 +15,7 @@ Public Class formColorMaterial
       SetColorType(formColor.ColorByEnum.Material, True)
       Draw_Model(DrawEnum.Geometry_Change, True, Draw2DWindow.All, False)
     Catch ex As Exception
-      PrintErr(ex, False, "")
+      User.PrintErr(ex, False, "")
     End Try
   End Sub
 
@@ -42,7 +42,7 @@ Public Class formColorMaterial
       BottomPanel.Top = ListBox1.Bottom + 3
 
     Catch ex As Exception
-      PrintErr(ex, False, "")
+      User.PrintErr(ex, False, "")
     End Try
   End Sub
 
@@ -51,7 +51,7 @@ Public Class formColorMaterial
       ' When the selection is cleared, SelectedItem is Nothing and the error goes to PrintErr.
       color.BackColor = CType(ListBox1.SelectedItem, MaterialE).Color
     Catch ex As Exception
-      PrintErr(ex, False, "")
+      User.PrintErr(ex, False, "")
     End Try
   End Sub
 
@@ -64,7 +64,7 @@ Public Class formColorMaterial
       Next
       Draw_Model(DrawEnum.Geometry_Change, True, Draw2DWindow.All, False)
     Catch ex As Exception
-      PrintErr(ex, False, "")
+      User.PrintErr(ex, False, "")
     End Try
   End Sub
 
@@ -74,7 +74,7 @@ Public Class formColorMaterial
         color.BackColor = ColorDialog.Color
       End If
     Catch ex As Exception
-      PrintErr(ex, False, "")
+      User.PrintErr(ex, False, "")
     End Try
   End Sub
 

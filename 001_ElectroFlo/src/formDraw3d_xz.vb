@@ -57,7 +57,7 @@ Public Class formDraw3d_xz
             PicBox.Image = BMP
             PicBox.BackgroundImage = BMP2
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
     '==============================================
@@ -68,7 +68,7 @@ Public Class formDraw3d_xz
                                  Handles PicBox.MouseDown
         Try
             ' Do nothing in this procedue if no models are loaded
-            If Not ModelsToBeDrawn() Then Exit Sub
+            If Not User.ModelsToBeDrawn() Then Exit Sub
             ' User pressed the right mouse button
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 ' Both corners start at the click point, so a click with no drag gives a zero-size
@@ -143,7 +143,7 @@ Public Class formDraw3d_xz
                 End If
             End If
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
     '==============================================
@@ -154,7 +154,7 @@ Public Class formDraw3d_xz
                                  Handles PicBox.MouseMove
         Try
             ' Do nothing in this procedue if no models are loaded
-            If Not ModelsToBeDrawn() Then Exit Sub
+            If Not User.ModelsToBeDrawn() Then Exit Sub
             ' User pressed the right mouse button
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 Dim xmin2 As Integer
@@ -197,7 +197,7 @@ Public Class formDraw3d_xz
                 MouseY = e.Y
             End If
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
     '==============================================
@@ -208,7 +208,7 @@ Public Class formDraw3d_xz
                                Handles PicBox.MouseUp
         Try
             ' Do nothing in this procedue if no models are loaded
-            If Not ModelsToBeDrawn() Then Exit Sub
+            If Not User.ModelsToBeDrawn() Then Exit Sub
             ' User pressed the right mouse button
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 Dim minWidth As Integer = 10
@@ -269,7 +269,7 @@ Public Class formDraw3d_xz
                 Draw_Model(DrawEnum.View_Change, True, Draw2DWindow.XZ, False)
             End If
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
     '==============================================
@@ -284,7 +284,7 @@ Public Class formDraw3d_xz
             PicBox.Image = New Bitmap(Me.Width, Me.Height)
             PicBox.BackgroundImage = New Bitmap(Me.Width, Me.Height)
             ' Do nothing in this procedue if no models are loaded
-            If (Not ModelsToBeDrawn()) OrElse frmDraw3d_xz Is Nothing Then Exit Sub
+            If (Not User.ModelsToBeDrawn()) OrElse frmDraw3d_xz Is Nothing Then Exit Sub
             ' Without a zoom the view is fitted to the model. With a zoom, the saved model bounds
             ' are recentred at a scale taken from the whole model extent.
             If XZZoomFlg = False Then
@@ -335,7 +335,7 @@ Public Class formDraw3d_xz
                 Draw_Model(DrawEnum.Clear_Highlights, True, Draw2DWindow.All, False)
             End If
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
     '==============================================
@@ -346,7 +346,7 @@ Public Class formDraw3d_xz
                             Handles Timer1.Tick
         Try
             ' Do nothing in this procedue if no models are loaded
-            If Not ModelsToBeDrawn() Then Exit Sub
+            If Not User.ModelsToBeDrawn() Then Exit Sub
             ' The timer serves both panning and hover, and panning takes priority while the middle
             ' button is held.
             If Translating Then
@@ -364,7 +364,7 @@ Public Class formDraw3d_xz
             ElseIf MouseOver Then
                 ' Every hover mode snaps both coordinates to key values before highlighting,
                 ' unlike most click modes.
-                If MouseOverHighlight() Then
+                If User.MouseOverHighlight() Then
                     Dim MouseX As Double
                     Dim MouseY As Double
                     If MDI3D.ObjectRadioButton.Checked Then
@@ -431,12 +431,12 @@ Public Class formDraw3d_xz
                                   Handles Picbox.MouseEnter
         Try
             ' Do nothing in this procedue if no models are loaded
-            If Not ModelsToBeDrawn() Then Exit Sub
+            If Not User.ModelsToBeDrawn() Then Exit Sub
             ' The timer started here drives hover highlighting, and MouseLeave stops it.
             MouseOver = True
             Timer1.Start()
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
     '==============================================
@@ -447,11 +447,11 @@ Public Class formDraw3d_xz
                                   Handles Picbox.MouseLeave
         Try
             ' Do nothing in this procedue if no models are loaded
-            If Not ModelsToBeDrawn() Then Exit Sub
+            If Not User.ModelsToBeDrawn() Then Exit Sub
             Timer1.Stop()
             MouseOver = False
         Catch ex As Exception
-            PrintErr(ex, False, "")
+            User.PrintErr(ex, False, "")
         End Try
     End Sub
 

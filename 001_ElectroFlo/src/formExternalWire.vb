@@ -1,5 +1,5 @@
-Imports GlbUtilityE
-Imports GlbDefinition
+Imports ElectroFlo.GlbUtilityE
+Imports ElectroFlo.GlbDefinition
 Public Class formExternalWire
     ''' <summary>
     ''' The name is always "ExW_" followed by the index from the external-wires dictionary.

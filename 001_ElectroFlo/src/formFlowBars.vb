@@ -1,8 +1,8 @@
 Option Explicit On
 
 
-Imports BCFlowBarE.EFlowBarE
-Imports GlbModelE.EMod
+Imports ElectroFlo.BCFlowBarE.EFlowBarE
+Imports ElectroFlo.GlbModelE.EMod
 ''' <summary>
 ''' Panel that collects flow bar points and single-axis segments in lboxPts and dgvSegments. It
 ''' sends them to EFlowBarE as text to create a flow bar, or to modify the one selected in
@@ -230,7 +230,7 @@ Public Class formFlowBars
         If CreateRadioButton.Checked Then
             ' The duplicate name check covers only the current part. The thrown message reaches
             ' the user through the caller's catch.
-            If User.ObjectExistsInList(NameTextBox.Text, CurrentPart.Flowbars) Then
+            If User.ObjectExistsInList(NameTextBox.Text, EMod.CurrentPart.Flowbars) Then
                 Throw New Exception("Flowbar with that name already exists in this part. Please rename.")
             End If
 
@@ -239,7 +239,7 @@ Public Class formFlowBars
             'pass in everything
             'clear out speadsheet
             dgvSegments.Rows.Clear()
-            oFlowBars.create_flowbar(NameTextBox.Text, strFlows, strSegs, CurrentPart.Name, CurrentPart.AssemblyPtr.Name, Me.Coord_CB.Text)
+            oFlowBars.create_flowbar(NameTextBox.Text, strFlows, strSegs, EMod.CurrentPart.Name, EMod.CurrentPart.AssemblyPtr.Name, Me.Coord_CB.Text)
 
         Else 'modified version of flow bar
             ' Modify needs a flow bar selected in NameListBox. With none selected, oFlowBar is

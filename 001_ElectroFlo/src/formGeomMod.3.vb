@@ -223,7 +223,7 @@ Partial Public Class formGeomMod
                     ' This cast and the Solid_UserDefined cast below assume every Irregular
                     ' cross-section item is a Solid_UserDefined. Any other type would throw here
                     ' and end up in the handler's catch.
-                    If CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.Irregular Then 'Irregular Cross-Section
+                    If CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.User_Defined Then 'Irregular Cross-Section
                         'Show irregular cross-section panel
 
                         Dim CrossItem As GlbGeom.Solid_UserDefined = CType(NameListBox.SelectedItem, GlbGeom.Solid_UserDefined)
@@ -255,13 +255,13 @@ Partial Public Class formGeomMod
                         Me.Refresh()
                         TabFrmGeomMod.Refresh()
 
-                    ElseIf CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.CustomCylinder Then 'Cylinder
+                    ElseIf CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.Cylinder Then 'Cylinder
                         txtCylinderRadius.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L1
                     ElseIf CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.Circular Then 'Circular
                         CircL1ScaleTextBox.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L1Scale
                         CircL1TextBox.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L1
                         CircL2TextBox.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L2
-                    ElseIf CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.Elliptical Then 'Elliptical
+                    ElseIf CType(NameListBox.SelectedItem, GlbGeom.Solid_Complex).CrossType = Solid_Complex.CTEnum.Ovular Then 'Elliptical
                         OvalL1ScaleTextBox.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L1Scale
                         OvalL1TextBox.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L1
                         OvalL2TextBox.Text = CType(NameListBox.SelectedItem, GlbGeom.Prism).L2

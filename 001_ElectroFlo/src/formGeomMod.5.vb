@@ -1,8 +1,8 @@
-Imports GlbGeom = ElectroFlo.GlobalVariables.Geometry
-Imports GlbDrawE = ElectroFlo.GlobalVariables.DrawEnumerations
-Imports GlbDefinition = ElectroFlo.GlobalVariables.Definitions
-Imports GlbBlk = ElectroFlo.GlobalVariables.Blocks
-Imports GlbFormDeclaration = ElectroFlo.GlobalVariables.FormDeclations
+Imports GlbGeom = ElectroFlo.GlbGeom
+Imports GlbDrawE = ElectroFlo.GlbDrawE
+Imports GlbDefinition = ElectroFlo.GlbDefinition
+Imports GlbBlk = ElectroFlo.GlbBlk
+Imports GlbFormDeclaration = ElectroFlo.GlbFormDeclaration
 
 Partial Public Class formGeomMod
     Inherits ElectroFloControlTemplateLibrary.ControlTemplate
@@ -180,7 +180,7 @@ Partial Public Class formGeomMod
             Dim rot_angle, rot_axis As Integer
             Dim solidnames As String
             ' If no frame is selected, coord is Nothing, and the first coord.Name below throws.
-            Dim coord = DirectCast(cboCoordAction2.SelectedItem, ElectroFlo.GlobalVariables.Blocks.CoordFrame)
+            Dim coord = DirectCast(cboCoordAction2.SelectedItem, GlbBlk.CoordFrame)
 
             'Move / Copy - Irregular
             If ActionComplexComboBox.Text = "Translate" Then

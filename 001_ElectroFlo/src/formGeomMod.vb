@@ -1,7 +1,7 @@
 Option Explicit On
 
 Imports ElectroFloControlTemplateLibrary
-Imports GlbUtilityE
+Imports ElectroFlo.GlbUtilityE
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class formGeomMod

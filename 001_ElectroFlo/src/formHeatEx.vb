@@ -1,4 +1,4 @@
-Imports GlbUtilityE
+Imports ElectroFlo.GlbUtilityE
 
 ''' <summary>
 ''' Panel for creating and editing heat-exchanger boundary conditions. In Create mode it builds one

@@ -474,12 +474,10 @@ Public Class formHst
                 ' Only the four object types appear here; regions and the model are added through
                 ' their own panels, so they never reach this list.
                 Select Case cbo3DType.Text.ToLower
-                    ' 3-D block sensors use STypeEnum.Blocks, a different type from the
-                    ' STypeEnum.Block used for 1-D block centres.
-                    Case "block" : S.create_sensor(SensorE.STypeEnum.Blocks, Obj.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
+                    Case "block" : S.create_sensor(SensorE.STypeEnum.Block, Obj.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
                     Case "solid" : S.create_sensor(SensorE.STypeEnum.Solid, Obj.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
                     Case "part" : S.create_sensor(SensorE.STypeEnum.Part, Obj.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
-                    Case "assembly" : S.create_sensor(SensorE.STypeEnum.Asm, Obj.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
+                    Case "assembly" : S.create_sensor(SensorE.STypeEnum.Assembly, Obj.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
                 End Select
                 UnSel3DListBox.Items.Remove(Obj)
                 Sel3DListBox.Items.Add(Obj)
@@ -498,10 +496,10 @@ Public Class formHst
             Dim S As New SensorE
             For Each Obj As Object In RemObjs
                 Select Case cbo3DType.Text.ToLower
-                    Case "block" : S.delete_sensor(SensorE.STypeEnum.Blocks, Obj.ToString)
+                    Case "block" : S.delete_sensor(SensorE.STypeEnum.Block, Obj.ToString)
                     Case "solid" : S.delete_sensor(SensorE.STypeEnum.Solid, Obj.ToString)
                     Case "part" : S.delete_sensor(SensorE.STypeEnum.Part, Obj.ToString)
-                    Case "assembly" : S.delete_sensor(SensorE.STypeEnum.Asm, Obj.ToString)
+                    Case "assembly" : S.delete_sensor(SensorE.STypeEnum.Assembly, Obj.ToString)
                 End Select
                 Sel3DListBox.Items.Remove(Obj)
                 UnSel3DListBox.Items.Add(Obj)
@@ -712,7 +710,7 @@ Public Class formHst
                     ' remaining names.
                     If Not SelSurfCtrListBox.Items.Contains(S) Then
                         Dim SenEnt As New SensorE
-                        SenEnt.create_sensor(SensorE.STypeEnum.SurfCenter, S.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
+                        SenEnt.create_sensor(SensorE.STypeEnum.SurfaceCenter, S.ToString, "0", "0", "0", "0", "0", "0", "False", "0", "0")
                         SelSurfCtrListBox.Items.Add(S)
                     End If
                 End If
@@ -729,7 +727,7 @@ Public Class formHst
             Next
             Dim S As New SensorE
             For Each Obj As Object In RemObjs
-                S.delete_sensor(SensorE.STypeEnum.SurfCenter, Obj.ToString)
+                S.delete_sensor(SensorE.STypeEnum.SurfaceCenter, Obj.ToString)
                 SelSurfCtrListBox.Items.Remove(Obj)
             Next
         Catch ex As Exception

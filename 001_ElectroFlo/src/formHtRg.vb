@@ -1,5 +1,5 @@
 Imports ElectroFlo.BCHeatedVolume
-Imports GlbUtilityE
+Imports ElectroFlo.GlbUtilityE
 Imports ElectroFlo.GlbFormDeclaration
 
 Public Class formHtRg

@@ -1,14 +1,14 @@
-Imports GlbDefinition
-Imports GlbInputE
-Imports GlbGeom
-Imports GlbUtilityE
-Imports GlbMsh
-Imports GlbSurface
-Imports GlbResultsE
-Imports GlbResultsE.Results
-Imports GlbSolid2D
-Imports GlbModelE
-Imports GlbUnitE
+Imports ElectroFlo.GlbDefinition
+Imports ElectroFlo.GlbInputE
+Imports ElectroFlo.GlbGeom
+Imports ElectroFlo.GlbUtilityE
+Imports ElectroFlo.GlbMsh
+Imports ElectroFlo.GlbSurface
+Imports ElectroFlo.GlbResultsE
+Imports ElectroFlo.GlbResultsE.Results
+Imports ElectroFlo.GlbSolid2D
+Imports ElectroFlo.GlbModelE
+Imports ElectroFlo.GlbUnitE
 
 Public Class formPlanarResults
 

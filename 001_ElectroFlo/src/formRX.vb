@@ -1,15 +1,15 @@
-Imports GlbModelE
-Imports GlbDrawE
-Imports GlbDefinition
-Imports GlbGeom
-Imports GlbBC
-Imports BCCurrent
-Imports BCConvection
-Imports BCRadiation
-Imports GlbUtilityE
-Imports GlbLoadE
-Imports GlbSurface
-Imports GlbFormDeclaration
+Imports ElectroFlo.GlbModelE
+Imports ElectroFlo.GlbDrawE
+Imports ElectroFlo.GlbDefinition
+Imports ElectroFlo.GlbGeom
+Imports ElectroFlo.GlbBC
+Imports ElectroFlo.BCCurrent
+Imports ElectroFlo.BCConvection
+Imports ElectroFlo.BCRadiation
+Imports ElectroFlo.GlbUtilityE
+Imports ElectroFlo.GlbLoadE
+Imports ElectroFlo.GlbSurface
+Imports ElectroFlo.GlbFormDeclaration
 
 Public Class formRX
 

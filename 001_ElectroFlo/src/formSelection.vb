@@ -1,8 +1,8 @@
 Imports System.Collections.Generic
-Imports GlbGeom
-Imports GlbDefinition
-Imports GlbModelE
-Imports GlbBlk
+Imports ElectroFlo.GlbGeom
+Imports ElectroFlo.GlbDefinition
+Imports ElectroFlo.GlbModelE
+Imports ElectroFlo.GlbBlk
 
 
 ''' <summary>

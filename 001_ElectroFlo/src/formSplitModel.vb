@@ -4,6 +4,7 @@ Public Class formSplitModel
         AllAir
         InternalAir
         NoAir
+        InnerRegion
     End Enum
 
     Private Sub SplitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SplitButton.Click

@@ -1,7 +1,7 @@
 Option Explicit On
 
-Imports GlbModelE
-Imports GlbUtilityE
+Imports ElectroFlo.GlbModelE
+Imports ElectroFlo.GlbUtilityE
 
 ''' <summary>
 ''' Side panel that creates, modifies and deletes the VarTable entries in EMod.Tables. The caption

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
-Imports GlbDefinition
-Imports GlbModelE
+Imports ElectroFlo.GlbDefinition
+Imports ElectroFlo.GlbModelE
 
 Public Class frmListViewBCHeatEx
     ''' <summary>

@@ -1,14 +1,14 @@
 Imports OGLshell
 Imports System.Math
 Imports System.IO
-Imports GlbDefinition
-Imports GlbModelE
-Imports GlbDrawE
-Imports GlbGeom
-Imports GlbBlk
-Imports GlbSurface
-Imports GlbResultsE
-Imports GlbFormDeclaration
+Imports ElectroFlo.GlbDefinition
+Imports ElectroFlo.GlbModelE
+Imports ElectroFlo.GlbDrawE
+Imports ElectroFlo.GlbGeom
+Imports ElectroFlo.GlbBlk
+Imports ElectroFlo.GlbSurface
+Imports ElectroFlo.GlbResultsE
+Imports ElectroFlo.GlbFormDeclaration
 
 Namespace IE
 ''' <summary>

@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports ElectroFlo
 Imports VB = Microsoft.VisualBasic
-Namespace Global.TelbeVia
 Partial Module GlbDrawE
 	
     ''' <summary>
@@ -263,4 +262,3 @@ Partial Module GlbDrawE
     End Sub
 
 End Module
-End Namespace
