@@ -10,6 +10,13 @@ Module BCFan
     ''' </summary>
     <Serializable()> Public Class Fan
         Inherits GlbBC.BCwBlocks
+        ''' <summary>
+        ''' Values of PlaneSW: Block = tied to listed blocks, Region = own coordinates.
+        ''' </summary>
+        Public Enum PlaneSelection As Byte
+            Block = 0
+            Region = 1
+        End Enum
         Public blnCircular As Boolean
         Public Radius As Double 'radius of the fan
         Public Direction As GlbGeom.PlnDirEnum  'indicates the normal direction of the plane

@@ -3,6 +3,13 @@ Module BCHeatExchanger
     <Serializable()> _
     Public Class HeatExchanger
         Inherits BCwRegion
+        ''' <summary>
+        ''' Values of PlaneSW: Block = tied to listed blocks, Region = own coordinates.
+        ''' </summary>
+        Public Enum PlaneSelection As Byte
+            Block = 0
+            Region = 1
+        End Enum
         '-------------------------------------------------------------------------------------------------------
         Public Enum EffectSide
             Negative

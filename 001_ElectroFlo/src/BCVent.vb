@@ -5,6 +5,13 @@ Module BCVent
     ''' </summary>
     <Serializable()> Public Class Vent
         Inherits GlbBC.BCwBlocks
+        ''' <summary>
+        ''' Values of PlaneSW: Block = tied to listed blocks, Region = own coordinates.
+        ''' </summary>
+        Public Enum PlaneSelection As Byte
+            Block = 0
+            Region = 1
+        End Enum
 
         Public Direction As GlbGeom.PlnDirEnum
         Public OpenRatio As Single  'Open Ratio vs closed ratio

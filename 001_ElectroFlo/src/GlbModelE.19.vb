@@ -32,7 +32,7 @@ Partial Module GlbModelE
                             Throw New Exception("Node < " & nd.Name & " > is associated to Temperature function < " & fun.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                         End If
                     Next fun
-                    For Each tab In nd.Temperature.Tables
+                    For Each tab As GlbBC.VarTable In nd.Temperature.Tables
                         If tab.IsXYZ() Then
                             Throw New Exception("Node < " & nd.Name & " > is associated to Temperature table < " & tab.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                         End If
@@ -45,7 +45,7 @@ Partial Module GlbModelE
                             Throw New Exception("Node < " & nd.Name & " > is associated to Heat function < " & fun.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                         End If
                     Next fun
-                    For Each tab In nd.Heat.Tables
+                    For Each tab As GlbBC.VarTable In nd.Heat.Tables
                         If tab.IsXYZ() Then
                             Throw New Exception("Node < " & nd.Name & " > is associated to Heat table < " & tab.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                         End If
@@ -60,7 +60,7 @@ Partial Module GlbModelE
                                 Throw New Exception("Node < " & nd.Name & " > is associated to Voltage function < " & fun.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                             End If
                         Next fun
-                        For Each tab In nd.Voltage.Tables
+                        For Each tab As GlbBC.VarTable In nd.Voltage.Tables
                             If tab.IsXYZ() Then
                                 Throw New Exception("Node < " & nd.Name & " > is associated to Voltage table < " & tab.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                             End If
@@ -73,7 +73,7 @@ Partial Module GlbModelE
                                 Throw New Exception("Node < " & nd.Name & " > is associated to Current function < " & fun.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                             End If
                         Next fun
-                        For Each tab In nd.Current.Tables
+                        For Each tab As GlbBC.VarTable In nd.Current.Tables
                             If tab.IsXYZ() Then
                                 Throw New Exception("Node < " & nd.Name & " > is associated to Current table < " & tab.Name & " > which is XYZ dependent. This is not allowed for nodes.")
                             End If

@@ -509,6 +509,14 @@ Nextsurf1:
             End If
         End Sub
 
+        ''' <summary>
+        ''' IsWow64Process is True for this process when it is a 32-bit process on a 64-bit OS.
+        ''' </summary>
+        Private Class Win32
+            Public Shared Function IsWow64Process() As Boolean
+                Return Environment.Is64BitOperatingSystem AndAlso Not Environment.Is64BitProcess
+            End Function
+        End Class
 
         Public Sub check_os()
             Dim os As String = ""

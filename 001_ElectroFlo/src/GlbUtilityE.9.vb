@@ -304,7 +304,7 @@ Partial Module GlbUtilityE
                     Next
                 End If
 
-                For g = 0 To GlbModelE.EMod.ParaviewVars.GroupList.Count - 1
+                For g As Integer = 0 To GlbModelE.EMod.ParaviewVars.GroupList.Count - 1
                     IsGrpElem(GlbModelE.EMod.ParaviewVars.GroupList.Item(g).ToString)
                     sw.WriteLine("Group_" & GlbModelE.EMod.ParaviewVars.GroupList.Item(g).Name() & " 1 " & M & " bit")
                     sw.Flush()
@@ -569,5 +569,31 @@ Partial Module GlbUtilityE
             End Using
 
         End Sub
+
+        ''' <summary>
+        ''' Returns the bytes of one value in big-endian order, the order of legacy binary VTK
+        ''' files. BitConverter gives them in the machine's order.
+        ''' </summary>
+        Public Shared Function ByteSwap(ByVal bytes As Byte()) As Byte()
+            Dim swapped As Byte() = CType(bytes.Clone(), Byte())
+            If BitConverter.IsLittleEndian Then Array.Reverse(swapped)
+            Return swapped
+        End Function
+
+        ''' <summary>
+        ''' Packs one 0/1 value per cell into bytes for a VTK "bit" array: eight cells per byte,
+        ''' the first cell in the highest bit, the last byte padded with zeros.
+        ''' </summary>
+        Public Shared Function GetByteOfBits(ByVal bits As List(Of Byte)) As List(Of Byte)
+            Dim bytes As New List(Of Byte)
+            For i As Integer = 0 To bits.Count - 1 Step 8
+                Dim b As Byte = 0
+                For j As Integer = 0 To 7
+                    If i + j < bits.Count AndAlso bits(i + j) <> 0 Then b = b Or CByte(&H80 >> j)
+                Next
+                bytes.Add(b)
+            Next
+            Return bytes
+        End Function
     End Class
 End Module

@@ -3,6 +3,14 @@ Option Explicit On
 Module BCPointSource
 
     ''' <summary>
+    ''' Values of PointSource.PlaneSW: OFF = tied to blocks, ON = one coordinate.
+    ''' </summary>
+    Public Enum PlaneSwitchEnum As Byte
+        OFF = 0
+        [ON] = 1
+    End Enum
+
+    ''' <summary>
     ''' A point source is located by PlaneSW: 0 ties it to solid blocks, 1 to one coordinate, 2 to
     ''' nodes. When DataSW is 0 its value is the constant am; otherwise it uses the functions and
     ''' tables in PSrcVar_.

@@ -36,7 +36,7 @@ Partial Class wizGravity
         '
         Me.GravityComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.GravityComboBox.FormattingEnabled = True
-        Me.GravityComboBox.Items.AddRange = (New Object() {"-Z", "+Z", "-Y", "+Y", "-X", "+X"})
+        Me.GravityComboBox.Items.AddRange(New Object() {"-Z", "+Z", "-Y", "+Y", "-X", "+X"})
         Me.GravityComboBox.Location = New System.Drawing.Point(55, 0)
         Me.GravityComboBox.Name = "GravityComboBox"
         Me.GravityComboBox.Size = New System.Drawing.Size(80, 21)

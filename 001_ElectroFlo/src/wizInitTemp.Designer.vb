@@ -26,7 +26,7 @@ Partial Class wizInitTemp
         '
         'TempTextBox
         '
-        Me.TempTextBox.Location = New System.Drawing.Point(0, 0)
+        Me.TempTextBox.Location = New System.Drawing.Point(0, 3)
         Me.TempTextBox.Name = "TempTextBox"
         Me.TempTextBox.Size = New System.Drawing.Size(84, 20)
         Me.TempTextBox.TabIndex = 0
@@ -34,7 +34,7 @@ Partial Class wizInitTemp
         'UnitLabel
         '
         Me.UnitLabel.AutoSize = True
-        Me.UnitLabel.Location = New System.Drawing.Point(90, 3)
+        Me.UnitLabel.Location = New System.Drawing.Point(90, 6)
         Me.UnitLabel.Name = "UnitLabel"
         Me.UnitLabel.Size = New System.Drawing.Size(31, 13)
         Me.UnitLabel.TabIndex = 1
@@ -43,7 +43,7 @@ Partial Class wizInitTemp
         'ApplyButton
         '
         Me.ApplyButton.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.ApplyButton.Location = New System.Drawing.Point(160, -3)
+        Me.ApplyButton.Location = New System.Drawing.Point(160, 0)
         Me.ApplyButton.Name = "ApplyButton"
         Me.ApplyButton.Size = New System.Drawing.Size(93, 27)
         Me.ApplyButton.TabIndex = 2
@@ -60,7 +60,7 @@ Partial Class wizInitTemp
         Me.Controls.Add(Me.UnitLabel)
         Me.Controls.Add(Me.TempTextBox)
         Me.Name = "wizInitTemp"
-        Me.Size = New System.Drawing.Size(253, 24)
+        Me.Size = New System.Drawing.Size(253, 27)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
