@@ -84,6 +84,13 @@ Partial Module GlbUtilityE
 
         End Sub
 
+        Public Enum CritDrawType
+            Block
+            Solid
+            Part
+            Assembly
+        End Enum
+
         Public Sub drawcritical(Optional ByVal drawType As Utility.CritDrawType = Utility.CritDrawType.Block, _
                                 Optional ByVal critColorName As String = "Red", _
                                 Optional ByVal warnColorName As String = "Yellow", _

@@ -329,6 +329,21 @@ Partial Public Class formCndPost
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Fits HScrollBar1 to the key cells along the normal picked in GroupBox4. Value v (1 to the
+    ''' cell count) is cell v - 1, whose lower face, key point v - 1, is shown in HScrollTextBox.
+    ''' </summary>
+    Private Sub setHScrollValues()
+        Dim keys As List(Of GlbKey.Key) = EMod.MeshProperties.KeyPntsZ
+        If XRadioButton.Checked Then keys = EMod.MeshProperties.KeyPntsX
+        If YRadioButton.Checked Then keys = EMod.MeshProperties.KeyPntsY
+        If keys.Count < 2 Then Exit Sub
+        HScrollBar1.LargeChange = 1
+        HScrollBar1.Maximum = keys.Count - 1
+        If HScrollBar1.Value > HScrollBar1.Maximum Then HScrollBar1.Value = HScrollBar1.Maximum
+        HScrollTextBox.Text = CStr(keys(HScrollBar1.Value - 1).XK)
+    End Sub
+
     Private Sub ResetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         Try
             lstSelRegs.Clear()
