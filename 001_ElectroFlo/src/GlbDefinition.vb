@@ -876,7 +876,7 @@ Module GlbDefinition
 
             'reload list
             ListBox.Items.Clear()
-            For Each val In Dict.Values
+            For Each val As Object In Dict.Values
                 ListBox.Items.Add(val)
             Next
 

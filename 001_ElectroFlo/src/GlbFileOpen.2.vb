@@ -249,7 +249,7 @@ L1:
         FileOpen(01, File_Out, OpenMode.Input)
 L0:
         FileClose(01)
-        Savefile(File_Out)
+        GlbFile.Savefile(File_Out)
 
         'Set the analysis and output names equal to nothing for setting up a new model.  The user will reset them in Analysis and Output options.
         anal_dir = ""

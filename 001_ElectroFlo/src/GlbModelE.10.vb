@@ -150,7 +150,7 @@ Partial Public Class EModel
                          "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), _
                          "----", SPC(2), "-------", SPC(2), "-----", SPC(2), "-----")
             For Each rad As clsInputE.inpRadiation In inpInfo.lstRadiations
-                Dim Temp_SI_string As String = Utility.CSciStrInvariant(rad.tambSI(), "#.00000000e+00")
+                Dim Temp_SI_string As String = Utility.CSciStrInvariant(rad.tambSI, "#.00000000e+00")
                 PrintLine(2, Temp_SI_string, SPC(2), Utility.CSciStrInvariant(rad.rad.Emissivity, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(rad.rad.ViewFactor, "#.00000000"), SPC(2), _
                              Utility.CSciStrInvariant(rad.x1, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(rad.x2, "#.00000000e+00"), SPC(2), _
                              Utility.CSciStrInvariant(rad.y1, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(rad.y2, "#.00000000e+00"), SPC(2), _

@@ -224,7 +224,7 @@ Partial Module GlbModelE
                 EMod.MeshProperties.Create_Mesh(0, 0, 0, 0, 0)
             End If
 
-            UnitChange = LengthUnit.ConversionMult()
+            UnitChange = LengthUnit.ConversionMult
             User.incMultiFuncLevel()
             EUtil.delete0thickblks()
             User.decMultiFuncLevel()

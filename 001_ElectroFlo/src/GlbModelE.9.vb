@@ -95,7 +95,7 @@ Partial Module GlbModelE
             'get the temperatures.
             Dim BlocksAssignedConditions As New Dictionary(Of String, String)
             For Each tempBC As BCTemp.Temperature In GlbModelE.EMod.BCTemperatures.Values()
-                If Not tempBC.Include() Then Continue For
+                If Not tempBC.Include Then Continue For
                 ' Only included temperatures with PlaneSW 0 on a 3D region fix block temperatures.
                 ' Other geometry types are not mapped to blocks here.
                 If tempBC.PlaneSW <> 0 Then Continue For

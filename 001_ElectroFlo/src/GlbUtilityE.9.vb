@@ -306,7 +306,7 @@ Partial Module GlbUtilityE
 
                 For g As Integer = 0 To GlbModelE.EMod.ParaviewVars.GroupList.Count - 1
                     IsGrpElem(GlbModelE.EMod.ParaviewVars.GroupList.Item(g).ToString)
-                    sw.WriteLine("Group_" & GlbModelE.EMod.ParaviewVars.GroupList.Item(g).Name() & " 1 " & M & " bit")
+                    sw.WriteLine("Group_" & GlbModelE.EMod.ParaviewVars.GroupList.Item(g).Name & " 1 " & M & " bit")
                     sw.Flush()
                     Dim Bits As New List(Of Byte)
                     For k = 1 To +MeshProp.kmax

@@ -188,7 +188,7 @@ Partial Module GlbUtilityE
             ' The timer starts after the surface elements are fetched, so only the point lookup is
             ' timed. The count printed is the number of surface elements.
             Dim dt = Now
-            Results3D.GetSolidPointResultElements(EMod.Solids(0), Points)
+            ElectroFlo.Results3D.GetSolidPointResultElements(EMod.Solids(0), Points)
             User.printTimeEllapsed("Time to get " & res.Count & " elements for " & num & " points.", Now, dt)
         End Sub
 
@@ -210,7 +210,7 @@ Partial Module GlbUtilityE
                 Next
                 Dim SOLID As GlbGeom.Solid = EMod.Solids(0)
                 GlbResultsE.eresult.getSurfaceElements(SOLID)
-                Results3D.GetSolidPointResultElements(EMod.Solids(0), Points)
+                ElectroFlo.Results3D.GetSolidPointResultElements(EMod.Solids(0), Points)
             Catch ex As Exception
                 User.PrintErr(ex, False, "")
             End Try

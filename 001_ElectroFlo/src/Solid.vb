@@ -234,9 +234,9 @@ Partial Module GlbGeom
                         ElseIf TypeOf (bc) Is BCHeatExchanger.HeatExchanger Then
                             remove_heatex_region_assoc(bc, blk)
                         ElseIf TypeOf (bc) Is GlbBC.BCwSurfs Then
-                            remove_bc_surf_assoc(bc, surf)
+                            remove_bc_surf_assoc(DirectCast(bc, GlbBC.BCwSurfs), surf)
                         ElseIf TypeOf (bc) Is GlbBC.BCwPtSurfBlk Then
-                            remove_bc_surf_assoc(bc, surf)
+                            remove_bc_surf_assoc(DirectCast(bc, GlbBC.BCwPtSurfBlk), surf)
                         Else
                             User.PrintWarn("Solid Delete - case for " & GetType(GlbBC.BC).Name & " pointer removal not implemented.")
                         End If

@@ -30,8 +30,8 @@ Partial Public Class formCndPost
                 If tmpCurr.Include Then
                     ' Point currents are checked here on the mesh cells themselves. Without a
                     ' plane every point is tested; with a plane only X1, Y1, Z1 is tested.
-                    If tmpCurr.GeomType = GlbGeom.Geom.Point Then
-                        If tmpCurr.PlaneSW = GlbGeom.Plane.none Then
+                    If tmpCurr.GeomType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point Then
+                        If tmpCurr.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                             Dim allPnts As List(Of GlbGeom.Point_XYZ) = tmpCurr.getAllPoints(False)
 
                             For Each aPnt As GlbGeom.Point_XYZ In allPnts
@@ -60,8 +60,8 @@ Partial Public Class formCndPost
             Next
             For Each tmpVoltage As BCVoltage.Voltage In EMod.BCVoltages.Values
                 If tmpVoltage.Include Then
-                    If tmpVoltage.GeomType = GlbGeom.Geom.Point Then
-                        If tmpVoltage.PlaneSW = GlbGeom.Plane.none Then
+                    If tmpVoltage.GeomType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point Then
+                        If tmpVoltage.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                             Dim allPnts As List(Of GlbGeom.Point_XYZ) = tmpVoltage.getAllPoints(False)
 
                             For Each aPnt As GlbGeom.Point_XYZ In allPnts

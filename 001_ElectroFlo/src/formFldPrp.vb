@@ -4,6 +4,13 @@
 ''' </summary>
 Public Class formFldPrp
     Inherits ControlTemplate
+    ''' <summary>
+    ''' Values of FluidE.UserSw: 1 marks the fluid set as the model's own.
+    ''' </summary>
+    Private Enum LibrarySwitch As Byte
+        Library = 0
+        Model = 1
+    End Enum
     'This form will be used for two things; selecting a fluid for the model, and creating a new fluid for the library
 
     Public Sub setNumRows(ByVal numRows As Integer)

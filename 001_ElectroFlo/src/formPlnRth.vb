@@ -1,6 +1,17 @@
 Public Class formPlnRth
     Inherits ElectroFlo.ControlTemplate
     ''' <summary>
+    ''' Values of Resistance.DataSW and ThermElecSW as this panel writes them.
+    ''' </summary>
+    Private Enum EnumDataSW As Byte
+        Constant = 0
+        ParamList = 1
+    End Enum
+    Private Enum EnumThermElecSW As Byte
+        Thermal = 0
+        Electrical = 1
+    End Enum
+    ''' <summary>
     ''' Set while VisibleChanged reloads the list. SelectedIndexChanged then only enables the panels
     ''' and does not copy an item into the editors.
     ''' </summary>
@@ -410,7 +421,7 @@ Public Class formPlnRth
             Dim BCr As BCResist.Resistance = NameListBox.SelectedItem
             NameTextBox.Text = BCr.Name
 
-            If BCr.PlaneSW = EnumPlaneSW.Region Then
+            If BCr.PlaneSW = GlbBC.EFType.Point Then
 
                 CtlCollapse3.Visible = True
                 ' Checking this raises RegionRadioButton_CheckedChanged, which switches MDI3D to
@@ -646,7 +657,7 @@ Public Class formPlnRth
     End Sub
 
     Public Sub RefreshListBox()
-        User.RefreshListboxDict(NameListBox, EMod.BCResistances, EnumEntityName.Resistance)
+        User.RefreshListboxDict(NameListBox, EMod.BCResistances)
         ' With nothing selected the editing sections stay disabled, so there is no target to apply
         ' changes to.
         If NameListBox.SelectedItems.Count = 0 Then

@@ -1,4 +1,23 @@
 Public Class formTransParam
+    ''' <summary>
+    ''' Column numbers of the grid as setCell and getCellVal count them, from 1.
+    ''' </summary>
+    Private Enum tClmTransPrms
+        t1 = 1
+        t2 = 2
+        steps = 3
+    End Enum
+
+    ''' <summary>
+    ''' What GlbGrid.CheckRow returns for a row: 0 all filled, 1 partly filled (its message is
+    ''' shown), 2 all blank.
+    ''' </summary>
+    Private Enum tCheckData As Byte
+        Ok = 0
+        Break_ = 1
+        No = 2
+    End Enum
+
     Public Sub setNumRows(ByVal numRows As Int32)
         ' The extra row is the grid's blank new-row line, leaving numRows rows for data.
         dgvProps.RowCount = numRows + 1

@@ -78,9 +78,9 @@ Public Class formTrbPar
                     ComboBox1.SelectedIndex = .Type
                 End With
                 Dim mode_outside As Boolean = False
-                ' The model and parameter groups can be edited only in Degas mode; in every other
+                ' The model and parameter groups can be edited only in Expert mode; in every other
                 ' mode they are read-only.
-                If (GlbPreferences.prefs.GUImode() = EnumGUIMode.Degas) Then
+                If (GlbPreferences.prefs.GUImode = GlbPreferences.Preferences.guiModeEnum.Expert) Then
                     mode_outside = True
                 End If
                 TurbModelGroupBox.Enabled = mode_outside

@@ -144,7 +144,7 @@ Public Class formVia
                 Dim bndry_surfs() As String
                 ' RemoveEmptyEntries keeps repeated or leading spaces from producing empty surface
                 ' names.
-                bndry_surfs = Surf1TextBox.Text.Split(" ", StringSplitOptions.RemoveEmptyEntries) 'Removes blank space entries in the array
+                bndry_surfs = Surf1TextBox.Text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries) 'Removes blank space entries in the array
                 ' The model is redrawn once before the loop, not once per via, and each new via is
                 ' highlighted after it.
                 Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All)
@@ -172,7 +172,7 @@ Public Class formVia
         End Try
     End Sub
     Public Sub RefreshListBox()
-        User.RefreshListboxDict(Me.NameListBox, EMod.Vias, ObjType.VIA)
+        User.RefreshListboxDict(Me.NameListBox, EMod.Vias)
         ' Without a selection, the panel edits would have no via to apply to.
         If NameListBox.SelectedItems.Count = 0 Then
             DisablePanels()

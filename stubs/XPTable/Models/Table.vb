@@ -283,13 +283,16 @@ Namespace Models
 
         ' ---- clicks, check boxes and editing ----
 
-        Protected Overrides Sub OnCellClick(ByVal e As DataGridViewCellEventArgs)
-            MyBase.OnCellClick(e)
-            Dim cell As Cell = CellAt(e.RowIndex, e.ColumnIndex)
-            If cell Is Nothing Then Return
-            Dim col As Column = _columnModel.Columns(e.ColumnIndex)
-            If TypeOf col Is CheckBoxColumn AndAlso col.Editable Then cell.Checked = Not cell.Checked
-            RaiseEvent CellClick(Me, New CellMouseEventArgs(cell, e.ColumnIndex, e.RowIndex))
+        ' Clicks are taken on mouse up, when the grid has already selected the row (Mono's grid raises its own
+        ' CellClick before that).
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            Dim hit As HitTestInfo = HitTest(e.X, e.Y)
+            Dim cell As Cell = CellAt(hit.RowIndex, hit.ColumnIndex)
+            If hit.Type <> DataGridViewHitTestType.Cell OrElse cell Is Nothing Then Return
+            Dim col As Column = _columnModel.Columns(hit.ColumnIndex)
+            If e.Button = MouseButtons.Left AndAlso TypeOf col Is CheckBoxColumn AndAlso col.Editable Then cell.Checked = Not cell.Checked
+            RaiseEvent CellClick(Me, New CellMouseEventArgs(cell, hit.ColumnIndex, hit.RowIndex))
         End Sub
 
         Protected Overrides Sub OnColumnHeaderMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
@@ -371,15 +374,22 @@ Namespace Models
             End If
         End Sub
 
+        ' Leaving the editor or picking from its list ends the edit once the control's own event is over, and only if
+        ' that edit is still the current one.
         Private Sub EditorLeave(ByVal sender As Object, ByVal e As EventArgs)
-            StopEditing(True)
+            Dim ed As CellEditor = activeEditor
+            BeginInvoke(New MethodInvoker(Sub() If activeEditor Is ed Then StopEditing(True)))
         End Sub
 
         Private Sub EditorPicked(ByVal sender As Object, ByVal e As EventArgs)
             Dim cb As ComboBox = CType(sender, ComboBox)
             If cb.SelectedItem IsNot Nothing Then cb.Text = cb.SelectedItem.ToString()
-            StopEditing(True)
-            Focus()
+            Dim ed As CellEditor = activeEditor
+            BeginInvoke(New MethodInvoker(Sub()
+                                              If activeEditor IsNot ed Then Return
+                                              StopEditing(True)
+                                              Focus()
+                                          End Sub))
         End Sub
     End Class
 
