@@ -338,7 +338,7 @@ Partial Public Module GlbXML
                     surfNames1 = surfNames1.Remove(surfNames1.Length - 1, 1)
                     Dim splitArray() As String = surfNames1.Split(New Char() {" "c})
                     Dim surfaceName As String = splitArray(0)
-                    Dim sSurface As GlbGeom.Surface = GlbDefinition.User.getSurfFromName(surfaceName)
+                    Dim sSurface As GlbSurface.Surface = GlbDefinition.User.getSurfFromName(surfaceName)
                     'We don't need the surface ID since it is not required when using
                     'the XYZ parameter
                     sSurface.getSurfaceMidPt("XYZ", xnode, ynode, znode)

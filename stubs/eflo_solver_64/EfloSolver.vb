@@ -257,9 +257,9 @@ Module EfloSolver
                         For side As Integer = -1 To 1 Step 2
                             Dim g As Double = half(a)(c), tn As Double = tRef
                             If Not ((side < 0 AndAlso i = 0) OrElse (side > 0 AndAlso i = nn(a) - 1)) Then
-                                Dim nb As Integer = c + side * stride(a)
-                                g = 1 / (1 / half(a)(c) + 1 / half(a)(nb))
-                                tn = temp(nb)
+                                Dim other As Integer = c + side * stride(a)
+                                g = 1 / (1 / half(a)(c) + 1 / half(a)(other))
+                                tn = temp(other)
                             End If
                             sumG += g : sumGT += g * tn
                         Next
