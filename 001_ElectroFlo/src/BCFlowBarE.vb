@@ -212,7 +212,7 @@ Module BCFlowBarE
                 bc.delete_flowbar(tmp(2), tmp(1), tmp(0))
             Next
             User.decMultiFuncLevel()
-            User.PrintCmd("solid.delete_flowbars(" & NamesStr_ & ")", True)
+            User.PrintCmd("flowbar.delete_flowbars(" & NamesStr_ & ")", True)
             User.PrintComment("Flowbars " & NamesStr_ & " deleted successfully", False)
         End Sub
         ''' <summary>

@@ -139,7 +139,7 @@ Module BCVoltage
                 V.ResistVar.Value = Resistance_
             End If
             'updates console
-            User.PrintCmd("modify_Voltage_data(" & Name_ & ", " & DataSW_ & ", " & FunctsTablesstr & ", " & Voltage_ & ", " & Resistance_ & ", " & ResDataSW_ & ", " & ResFunctsTablesstr & ")", True)
+            User.PrintCmd("voltage.modify_Voltage_data(" & Name_ & ", " & DataSW_ & ", " & FunctsTablesstr & ", " & Voltage_ & ", " & Resistance_ & ", " & ResDataSW_ & ", " & ResFunctsTablesstr & ")", True)
             User.PrintComment("Voltage < " & Name_ & " > modified successfully", False)
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
             Draw_Volt(V, True)

@@ -2830,7 +2830,7 @@ Module GlbBlk
 
             GlbDefinition.User.decMultiFuncLevel()
 
-            GlbDefinition.User.PrintCmd("sensor.delete_all_sensorpoints()", True)
+            GlbDefinition.User.PrintCmd("sensor.delete_all_sensors()", True)
             GlbDefinition.User.PrintComment("All Sensor Points deleted", False)
         End Sub
 

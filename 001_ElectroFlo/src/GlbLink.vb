@@ -1465,7 +1465,7 @@ Module GlbLink
             nod.Y = CType(Y_, Single)
             nod.Z = CType(Z_, Single)
             nod.blnExternal = CType(blnExternal_, Boolean)
-            User.PrintCmd("modify_node_location(" & Name_ & ", " & X_ & ", " & Y_ & ", " & Z_ & ", " & blnExternal_ & ")", True)
+            User.PrintCmd("node.modify_node_location(" & Name_ & ", " & X_ & ", " & Y_ & ", " & Z_ & ", " & blnExternal_ & ")", True)
             User.PrintComment("Node < " & Name_ & " > modified successfully", False)
         End Sub
         Public Sub modify_node_capacitance(ByVal Name_ As String, ByVal CapacitanceSW_ As String, ByVal VolumeMaterialSW_ As String, ByVal Mass_ As String, ByVal SpecificHeat_ As String, ByVal Volume_ As String, ByVal MatName_ As String,

@@ -24,7 +24,7 @@ Partial Public Module GlbXML
         End If
         If dbFld.userSW = 1 Then
             currentFluid.UserSw = 1
-            EMod.current_model_fluid = currentFluid.Name
+            EMod.set_current_model_fluid(currentFluid.Name)
         End If
     End Sub
 

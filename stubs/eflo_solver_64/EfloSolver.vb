@@ -172,7 +172,7 @@ Module EfloSolver
                 Next
             Next
         Catch ex As Exception
-            Throw New Exception("cannot read the deck " & inp & " (" & section & "): " & ex.Message)
+            Throw New Exception("cannot read the deck " & inp & " (" & section & "): " & If(TypeOf ex Is IndexOutOfRangeException, "the section is cut short", ex.Message))
         End Try
 
         ' Cells, numbered x fastest, then y, then z.
