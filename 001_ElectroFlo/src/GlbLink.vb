@@ -1540,6 +1540,12 @@ Module GlbLink
             User.PrintCmd("node.modify_nodes_hidden(" & NameStr_ & ", " & Hidden_ & ")", True)
             User.PrintComment("Nodes < " & NameStr_ & " > hidden modified successfully", False)
         End Sub
+        ''' <summary>
+        ''' Nodes carry no include state: every node is written to the input file.
+        ''' </summary>
+        Public Sub modify_nodes_include(ByVal NameStr_ As String, ByVal Include_ As String)
+            If Not CType(Include_, Boolean) Then User.PrintWarn("Nodes < " & NameStr_ & " > are always included.")
+        End Sub
         Public Sub modify_node_name(ByVal Name_ As String, ByVal NewName_ As String)
             ' Links hold the node object, so they follow the rename. create_networks matches nodes
             ' by Name and so sees the new one.

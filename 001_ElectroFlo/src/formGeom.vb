@@ -256,7 +256,7 @@ Partial Public Class formGeom
     ''' SetDimensionPanels does nothing while the dimension index is still -1. The next line then
     ''' lays it out. An index that is already at the target value raises no event.
     ''' </summary>
-    Private Sub formGeom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub formGeom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             cboExtrAxis.SelectedIndex = 2
             cboSolidType.SelectedIndex = 0
