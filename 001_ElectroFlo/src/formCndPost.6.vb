@@ -91,7 +91,7 @@ Partial Public Class formCndPost
                     ' Only links that are included, that carry electrical data and whose
                     ' Electrical flag is set are checked. A link missing from lnkCondReg is
                     ' reported as a whole, with no check of its regions.
-                    If L.DataConnTypeSW = Link.LnkDataConnType.Electrical AndAlso L.Electrical Then
+                    If L.DataConnTypeSW = 1 AndAlso L.Electrical Then
                         If lnkCondReg.ContainsKey(L.Name) Then
                             Select Case L.AppReg1
                                 Case LnkAR1Enum.SurfaceCenters, LnkAR1Enum.Surface
