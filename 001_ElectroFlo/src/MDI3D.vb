@@ -164,6 +164,7 @@ Public Class MDI3D
         frmDraw2d.Hide()
         frmDraw3D.Hide()
         AsmPrtButton.Text = ""
+        ElectricalOff()
         Set_MDI_Caption()
         StartPage.Show()
         StartPage.BringToFront()
@@ -215,14 +216,10 @@ Public Class MDI3D
 
     Public Sub ElectricalOn()
         GlbFormDeclaration.EnableElectrical()
-        VoltageCheckBox.Enabled = True
-        CurrentCheckBox.Enabled = True
     End Sub
 
     Public Sub ElectricalOff()
         ElectricConnectionToolStripMenuItem.Enabled = False
-        VoltageCheckBox.Enabled = False
-        CurrentCheckBox.Enabled = False
     End Sub
 
     ''' <summary>

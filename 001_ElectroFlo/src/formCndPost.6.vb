@@ -357,6 +357,76 @@ Partial Public Class formCndPost
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The reverse of ExistingListBox_SelectedIndexChanged: clicking a selected region drops it
+    ''' from the selection and from lstSelRegs.
+    ''' </summary>
+    Private Sub SelectedListBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectedListBox.SelectedIndexChanged
+        Try
+            ' Removing the item raises this event again with nothing selected, and this exit ends
+            ' that second call.
+            If SelectedListBox.SelectedItems.Count = 0 Then Exit Sub
+
+            Dim chng As String = CStr(SelectedListBox.SelectedItem)
+            SelectedListBox.Items.Remove(SelectedListBox.SelectedItem)
+
+            ' "Cnd. 3" is lstGrpNums(2), as in ExistingListBox_SelectedIndexChanged.
+            Dim ind As Integer = CInt(chng.Split(CChar(" "))(1))
+            lstSelRegs.Remove(lstGrpNums(ind - 1))
+
+            If DisplayCheckBox.Checked Then DisplaySpectrum()
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the selected regions. With Display by Plane on, the plane at the scroll position
+    ''' along the chosen normal is painted in the key colours; otherwise the blocks of the selected
+    ''' regions are highlighted.
+    ''' </summary>
+    Private Sub ShowButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowButton.Click
+        Try
+            Draw_Model(DrawEnum.Clear_Highlights, True, Draw2DWindow.All, False)
+            If DisplayCheckBox.Checked Then
+                ' Scroll value v is key cell v - 1, as set in setHScrollValues.
+                Dim i As Integer = HScrollBar1.Value - 1
+                If XRadioButton.Checked Then
+                    DrawColoredMembersXreg(i, i + 1)
+                ElseIf YRadioButton.Checked Then
+                    DrawColoredMembersYreg(i, i + 1)
+                Else
+                    DrawColoredMembersZreg(i, i + 1)
+                End If
+            Else
+                Dim blkNames As New List(Of String)
+                Dim blkRegs As New List(Of Integer)
+                getCndBlks(blkNames, blkRegs, lstSelRegs)
+                Dim blks As New List(Of GlbBlk.Block)
+                For Each nm As String In blkNames
+                    blks.Add(User.getBlockFromName(nm))
+                Next
+                Draw_Blocks_SingleColor(blks, EMod.HighlightColor)
+            End If
+            RefreshGraphics()
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The scroll bar follows the key cells along the chosen normal, and HScrollTextBox the key
+    ''' point of the scroll position. The designer's checked Z and scroll value raise this while
+    ''' the form is built, before the display is on, so nothing is read then.
+    ''' </summary>
+    Private Sub XYZRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XRadioButton.CheckedChanged, YRadioButton.CheckedChanged, ZRadioButton.CheckedChanged, HScrollBar1.ValueChanged
+        Try
+            If DisplayCheckBox.Checked Then setHScrollValues()
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
     Public Sub DrawColoredMembersXreg(ByVal x1 As Integer, ByVal x2 As Integer)
         Dim clr As Color = Color.Red
         ' Each cell lies between key points j and j + 1, so the loops stop one key point short of

@@ -854,6 +854,23 @@ Public Class formFan
     End Sub
 
     ''' <summary>
+    ''' Reset of the specified-region boxes. They are left empty, not at the designer's "0".
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            X1Textbox.Text = ""
+            Y1Textbox.Text = ""
+            Z1Textbox.Text = ""
+            txtXWid.Text = ""
+            txtYHgt.Text = ""
+            txtZDpt.Text = ""
+            User.resetTextBoxSelection()
+        Catch ex As Exception
+            Call User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Also handles unchecking when rdbFanCurve is picked, since the two share a container.
     ''' </summary>
     Private Sub rdbFixedFlow_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbFixedFlow.CheckedChanged

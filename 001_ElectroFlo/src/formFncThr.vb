@@ -25,4 +25,15 @@ Public Class formFncThr
             User.PrintErr(MyErr, False, "")
         End Try
     End Sub
+
+    Private Sub ResetButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ResetButton.Click
+        Try
+            ' Reset leaves the sensor coordinate boxes empty, not at the designer's "0".
+            XTextBox.Text = ""
+            YTextBox.Text = ""
+            ZTextBox.Text = ""
+        Catch MyErr As Exception
+            User.PrintErr(MyErr, False, "")
+        End Try
+    End Sub
 End Class

@@ -334,6 +334,25 @@ Partial Public Class formGeomMod
 
     End Sub
 
+    ''' <summary>
+    ''' Apply of the "Retranslate / Create Constant Solid" section: the selected solids are
+    ''' retranslated, which merges their blocks and redraws (solid.retranslate_solids).
+    ''' </summary>
+    Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
+        Try
+            Dim solidnames As String = ""
+            For Each selitem As GlbGeom.Solid In NameListBox.SelectedItems
+                solidnames = solidnames & selitem.Name & " "
+            Next
+            solidnames = solidnames.TrimEnd
+
+            Dim sol As New GlbGeom.Solid
+            sol.retranslate_solids(solidnames)
+        Catch ex As Exception
+            GlbDefinition.User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
 #End Region
 
 #Region " Coordinate Selection "

@@ -66,4 +66,16 @@ Public Class formSolverParam
             User.PrintErr(ex, False)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Drops edits not yet applied: the boxes are refilled from the model as when the tab is
+    ''' shown.
+    ''' </summary>
+    Private Sub ResetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
+        Try
+            formSolverParam_VisibleChanged(sender, e)
+        Catch ex As Exception
+            User.PrintErr(ex, False)
+        End Try
+    End Sub
 End Class

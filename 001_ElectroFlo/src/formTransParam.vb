@@ -206,7 +206,7 @@ Public Class formTransParam
         End Try
     End Sub
 
-    Private Sub btnPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPaste.Click
+    Private Sub btnPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPaste.Click, PasteToolStripMenuItem.Click
         Try
             EUtil.pastefromclipboardtodatagridview(dgvProps)
         Catch ex As Exception

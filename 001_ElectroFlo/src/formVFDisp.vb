@@ -14,6 +14,21 @@ Public Class formVFDisp
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Puts the selectors back at surface 1, clears the value and redraws the views, which
+    ''' removes the arrows and labels GoButton_Click drew.
+    ''' </summary>
+    Private Sub ResetButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
+        Try
+            FromNumericUpDown.Value = FromNumericUpDown.Minimum
+            ToNumericUpDown.Value = ToNumericUpDown.Minimum
+            ValueTextBox.Text = ""
+            Draw_Model(DrawEnum.Refresh, True, Draw2DWindow.All, False)
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
     Private Sub ReloadButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReloadButton.Click
         Try
             Load_ViewFactors_new()

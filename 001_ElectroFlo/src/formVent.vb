@@ -315,6 +315,23 @@ Public Class formVent
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reset of the specified-region boxes that a pick fills. They are left empty, not at zero.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            X1Textbox.Text = ""
+            X2TextBox.Text = ""
+            Y1Textbox.Text = ""
+            Y2Textbox.Text = ""
+            Z1Textbox.Text = ""
+            Z2Textbox.Text = ""
+            GlbDefinition.User.resetTextBoxSelection()
+        Catch ex As Exception
+            GlbDefinition.User.PrintErr(ex)
+        End Try
+    End Sub
+
     Private Sub IncludeCheckBox_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles IncludeCheckBox.CheckedChanged
         Try
             If Me.NameListBox.SelectedItems.Count = 0 Then Exit Sub

@@ -303,6 +303,80 @@ Public Class formVia
             User.PrintErr(ex)
         End Try
     End Sub
+    ''' <summary>
+    ''' No via word changes a location or copies a via, so both go through the logged words: the
+    ''' via is deleted and created again under its name (new location, move), or new vias are
+    ''' created from it (copy). Its data, exception ranges and part are carried over; they are read
+    ''' before the delete, which clears the part and surfaces.
+    ''' </summary>
+    Private Sub recreateVia(ByVal v As Via, ByVal name_ As String, ByVal blnDeleteOld As Boolean, ByVal ar1 As ViaAREnum, ByVal ar2 As ViaAREnum, ByVal dir_ As Integer, ByVal surf1 As String, ByVal pt1 As String, ByVal surf2 As String, ByVal pt2 As String)
+        Dim excStr As String = ""
+        For Each exc As Via.ViaExc In v.lstExcs
+            excStr &= "[" & exc.Cmin & " " & exc.Cmax & " " & exc.ThermRes & " " & exc.ElecRes & "]"
+        Next
+        Dim prtName As String = v.PartPtr.Name
+        Dim asmName As String = v.PartPtr.AssemblyPtr.Name
+        If blnDeleteOld Then v.delete_via(v.Name)
+        Dim newVia As New Via
+        newVia.create_via(name_, CInt(ar1), CInt(ar2), dir_, surf1, pt1, surf2, pt2, v.Include, v.Hidden, v.mat.Name, v.Acs, v.Isolated, v.ThermRes, v.ElecRes, excStr, prtName, asmName)
+    End Sub
+    ''' <summary>
+    ''' Gives the selected via the location in the panel, read as ApplyButton_Click reads it.
+    ''' </summary>
+    Private Sub ApplyPlaneButton_Click(sender As Object, e As EventArgs) Handles ApplyPlaneButton.Click
+        Try
+            Dim Atype1 As ViaAREnum = ViaAREnum.XYZ
+            Dim Spt1 As String = "[" & XTextBox.Text & " " & YTextBox.Text & " " & ZTextBox.Text & "]"
+            If AssocRadioButton.Checked Then
+                Atype1 = ViaAREnum.Surface
+                Spt1 = "[0 0 0]"
+            End If
+            Dim Atype2 As ViaAREnum = ViaAREnum.XYZ
+            If Assoc2RadioButton.Checked Then Atype2 = ViaAREnum.Surface
+
+            Dim selVia As Via = CType(NameListBox.SelectedItem, Via)
+            Dim viaName As String = selVia.Name
+            recreateVia(selVia, viaName, True, Atype1, Atype2, cbodir.SelectedIndex, Surf1TextBox.Text, Spt1, Surf2TextBox.Text, Pt2TextBox.Text)
+            RefreshListBox()
+            ' The via is a new object now, so it is selected again to keep it in the panel.
+            NameListBox.SelectedItem = EMod.Vias(viaName)
+        Catch ex As Exception
+            User.PrintErr(ex)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Copies the selected vias by dX, dY, dZ (copy i by i times the offsets), or moves them when
+    ''' Copy is unchecked. Specified points and the region 2 coordinate are shifted; an end on a
+    ''' surface stays on that surface.
+    ''' </summary>
+    Private Sub CopyButton_Click(sender As Object, e As EventArgs) Handles CopyButton.Click
+        Try
+            Dim d() As Double = {CDbl(dXTextBox.Text), CDbl(dYTextBox.Text), CDbl(dZTextBox.Text)}
+            Dim copies As Integer = 1
+            If CopyCheckBox.Checked Then copies = CInt(CopiesNumericUpDown.Value)
+            For Each v As Via In NameListBox.SelectedItems.Cast(Of Via).ToList()
+                Dim x, y, z As Double
+                v.getXYZ(x, y, z)
+                Dim surf1 As String = ""
+                Dim surf2 As String = ""
+                If v.AppReg1 = ViaAREnum.Surface Then surf1 = v.Surface1.Name
+                If v.AppReg2 = ViaAREnum.Surface Then surf2 = v.Surface2.Name
+                For i As Integer = 1 To copies
+                    Dim pt1 As String = "[" & x + d(0) * i & " " & y + d(1) * i & " " & z + d(2) * i & "]"
+                    Dim pt2 As String = CStr(v.Cpt2 + d(v.dir) * i)
+                    If CopyCheckBox.Checked Then
+                        recreateVia(v, v.Name & "_" & User.getNextNameIndexDict(v.Name & "_", EMod.Vias), False, v.AppReg1, v.AppReg2, v.dir, surf1, pt1, surf2, pt2)
+                    Else
+                        recreateVia(v, v.Name, True, v.AppReg1, v.AppReg2, v.dir, surf1, pt1, surf2, pt2)
+                    End If
+                Next
+            Next
+            RefreshListBox()
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All)
+        Catch ex As Exception
+            User.PrintErr(ex)
+        End Try
+    End Sub
     Private Sub ResetButton_Click(sender As Object, e As EventArgs) Handles ResetButton.Click
         Try
             XTextBox.Clear()
