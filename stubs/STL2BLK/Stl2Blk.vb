@@ -70,8 +70,9 @@ Module Stl2Blk
     Sub WriteBlocks(ByVal blkFile As String, ByVal tris As List(Of Double()), ByVal skin As Double, ByVal percent As Boolean, ByVal scale As Double, ByVal source As String)
         Dim lo(2), hi(2), h(2) As Double, n(2) As Integer
         For a As Integer = 0 To 2
-            lo(a) = tris.Min(Function(t) Math.Min(t(a), Math.Min(t(a + 3), t(a + 6))))
-            hi(a) = tris.Max(Function(t) Math.Max(t(a), Math.Max(t(a + 3), t(a + 6))))
+            Dim ax As Integer = a
+            lo(a) = tris.Min(Function(t) Math.Min(t(ax), Math.Min(t(ax + 3), t(ax + 6))))
+            hi(a) = tris.Max(Function(t) Math.Max(t(ax), Math.Max(t(ax + 3), t(ax + 6))))
         Next
         Dim longest As Double = Math.Max(hi(0) - lo(0), Math.Max(hi(1) - lo(1), hi(2) - lo(2)))
         Dim cell As Double = If(percent, skin * longest, skin)
@@ -100,7 +101,7 @@ Module Stl2Blk
                 Dim start As Integer = -1
                 For i As Integer = 0 To n(0)
                     Dim x As Double = lo(0) + (i + 0.5) * h(0)
-                    Dim inside As Boolean = i < n(0) AndAlso xs.Count(Function(s) s > x) Mod 2 = 1
+                    Dim inside As Boolean = i < n(0) AndAlso xs.Where(Function(s) s > x).Count() Mod 2 = 1
                     If inside AndAlso start < 0 Then start = i
                     If Not inside AndAlso start >= 0 Then
                         lines.Add(Box({lo(0) + start * h(0), lo(0) + i * h(0), lo(1) + j * h(1), lo(1) + (j + 1) * h(1), lo(2) + k * h(2), lo(2) + (k + 1) * h(2)}, scale))

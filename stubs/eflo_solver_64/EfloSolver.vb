@@ -10,7 +10,8 @@
 '     gives the first block of Blk_Ordered priority.
 '   - conductivity: the block material's Kx, Ky, Kz (its first temperature row; Kx on every axis unless SWorth = 1);
 '     the fluid's K in fluid cells and for materials the deck lists no properties for (0.026 if it lists none).
-'   - heat: each heated volume's W/m3 times the volume it shares with the cell, plus heat point sources (W).
+'   - heat: each heated volume's W/m3 times the volume it shares with the cell, each thermal heat flux's W/m2 times
+'     the area it shares with the cells it covers (picked as for Temperature planes), and heat point sources (W).
 '   - fixed temperatures: blocks with SWT = 1, thermal Temperature boxes/planes (the cells whose centres they hold,
 '     or the cell holding a plane) and temperature point sources. Every other cell starts at its block's TdatSR,
 '     fluid cells at Tref.
@@ -18,7 +19,7 @@
 '   - Gauss-Seidel sweeps T = (q + sum G*Tn) / sum G over the free cells, G = face area / (d1/2k1 + d2/2k2), up to
 '     MNTr sweeps (ModelVars row) or until the largest change is below TolT. quit.dat in the job folder stops it
 '     early, with results written.
-' Convection, radiation, heat fluxes, flow, electrics, links and transients in the deck are not solved; velocities
+' Convection, radiation, flow, electrics, links and transients in the deck are not solved; velocities
 ' and pressures are reported as 0. Outputs, in the units the deck's Output Variables lines give: <Model>.3d.log
 ' (a row per sweep), <Model>.3detail.log, <Model>.log (the block table ReadBlockResults reads) and last <Model>.vtr
 ' (ASCII VTK XML RectilinearGrid: face coordinates, cell arrays Temperature and blockid), written under another
@@ -87,6 +88,7 @@ Module EfloSolver
         Dim mats As New Dictionary(Of Integer, Double())
         Dim fixBoxes As New List(Of Double())   ' x1 x2 y1 y2 z1 z2 T
         Dim heatBoxes As New List(Of Double())  ' x1 x2 y1 y2 z1 z2 W/m3
+        Dim fluxBoxes As New List(Of Double())  ' x1 x2 y1 y2 z1 z2 W/m2
         Dim points As New List(Of Double())     ' i j k (0-based) value type (1 heat, 2 temperature)
         Try
             maxSweeps = Math.Max(1, CInt(Words(Find("Ver  FlgSD") + 2)(6)))
@@ -133,6 +135,15 @@ Module EfloSolver
             For r As Integer = 1 To CInt(Lines(t + 3).Trim())
                 w = Words(row)      ' Temp Type NFT SWE CurVolt XMin XMax YMin YMax ZMin ZMax Dir Fixed EltGrpID Name
                 If w(3) = "0" AndAlso w(13) = "0" Then fixBoxes.Add(New Double() {Num(w(5)), Num(w(6)), Num(w(7)), Num(w(8)), Num(w(9)), Num(w(10)), Num(w(0))})
+                row += 1 + If(w(1) = "2", 2 + CInt(w(2)), 0)
+            Next
+
+            section = "Heat Flux/Current"
+            Dim hf As Integer = Find("<< Heat Flux/Current")
+            row = hf + 6
+            For r As Integer = 1 To CInt(Lines(hf + 3).Trim())
+                w = Words(row)      ' Heat Type NFT SWE XMin XMax YMin YMax ZMin ZMax Dir EltGrpID Area Name
+                If w(3) = "0" AndAlso w(11) = "0" Then fluxBoxes.Add(New Double() {Num(w(4)), Num(w(5)), Num(w(6)), Num(w(7)), Num(w(8)), Num(w(9)), Num(w(0))})
                 row += 1 + If(w(1) = "2", 2 + CInt(w(2)), 0)
             Next
 
@@ -220,6 +231,16 @@ Module EfloSolver
                 For a As Integer = 0 To 2
                     Dim i As Integer = (c \ stride(a)) Mod nn(a)
                     share *= Math.Max(0, Math.Min(bx(2 * a + 1), f(a)(i + 1)) - Math.Max(bx(2 * a), f(a)(i)))
+                Next
+                q(c) += share
+            Next
+        Next
+        For Each bx As Double() In fluxBoxes
+            For Each c As Integer In Covered(bx, f, nn)
+                Dim share As Double = bx(6)
+                For a As Integer = 0 To 2
+                    Dim i As Integer = (c \ stride(a)) Mod nn(a)
+                    If bx(2 * a + 1) > bx(2 * a) Then share *= Math.Max(0, Math.Min(bx(2 * a + 1), f(a)(i + 1)) - Math.Max(bx(2 * a), f(a)(i)))
                 Next
                 q(c) += share
             Next
