@@ -1,6 +1,6 @@
 Partial Module GlbBC
 #Region " BC"
-    Partial Public MustInherit Class BC
+    <Serializable()> Partial Public MustInherit Class BC
         Inherits EFlo_Object
 
         ''' <summary>

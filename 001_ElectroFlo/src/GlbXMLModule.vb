@@ -64,6 +64,12 @@ Partial Public Module GlbXML
         Public flowbars As List(Of DBFlowbar)
         Public sensors As List(Of DBSensor)
         Public units As List(Of DBUnit)
+
+        ''' <summary>
+        ''' XmlSerializer needs a parameterless constructor to read a model back.
+        ''' </summary>
+        Public Sub New()
+        End Sub
     End Class
 
 End Module

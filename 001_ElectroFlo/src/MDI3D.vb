@@ -57,10 +57,18 @@ Public Class MDI3D
     Private Sub MDI3D_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Try
             ' The views exist only once Load has run, and are laid out only while a model is open.
-            If GlbModels.Count > 0 Then size_forms()
+            If GlbModels.Count > 0 Then LayoutViews()
         Catch ex As Exception
             User.PrintErr(ex, True, "")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Kept apart from the Resize handler, which also runs while the designer code builds the
+    ''' form: the view windows are created on first use of GlbFormDeclaration.
+    ''' </summary>
+    Private Sub LayoutViews()
+        size_forms()
     End Sub
 
     ''' <summary>
@@ -112,6 +120,8 @@ Public Class MDI3D
             SetAsmPrtButtonText()
             Set_MDI_Caption()
             GlbDrawE.FitView()
+            ' The opened state becomes the first snapshot (.cmod), so the first command can be undone.
+            If Not BackgroundWorkerUndo.IsBusy Then BackgroundWorkerUndo.RunWorkerAsync()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
@@ -176,6 +186,8 @@ Public Class MDI3D
     ''' </summary>
     Public Sub OpenGraphicWindows()
         StartPage.Hide()
+        ObjectPanel.Visible = ObjectRadioButton.Checked
+        PointPanel.Visible = PointRadioButton.Checked
         frmDraw3d_xy.Show()
         frmDraw3d_xz.Show()
         frmDraw3d_yz.Show()
@@ -1016,9 +1028,10 @@ Public Class MDI3D
     ''' </summary>
     Private Sub MeshCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MeshCheckBox.CheckedChanged
         Try
+            If GlbModels.Count = 0 Then Exit Sub
             MeshModelsDrawn.Clear()
             If MeshCheckBox.Checked Then MeshModelsDrawn.AddRange(GlbModels)
-            If GlbModels.Count > 0 Then Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
@@ -1026,9 +1039,10 @@ Public Class MDI3D
 
     Private Sub KeyCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles KeyCheckBox.CheckedChanged
         Try
+            If GlbModels.Count = 0 Then Exit Sub
             KeyModelsDrawn.Clear()
             If KeyCheckBox.Checked Then KeyModelsDrawn.AddRange(GlbModels)
-            If GlbModels.Count > 0 Then Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
@@ -1043,18 +1057,24 @@ Public Class MDI3D
         Try
             ObjectPanel.Visible = ObjectRadioButton.Checked
             PointPanel.Visible = PointRadioButton.Checked
-            ResetPointClick()
-            ' The 3D view picks faces in surface mode and solids otherwise, as formDraw3D.Draw sets.
-            If GlbModels.Count > 0 AndAlso sender Is SurfaceRadioButton Then
-                If SurfaceRadioButton.Checked Then
-                    frmDraw3D.OGLControl.SelectionMode("FACE")
-                Else
-                    frmDraw3D.OGLControl.SelectionMode("SOLID")
-                End If
-            End If
+            ' The views are left alone until a model is open (this also runs while the designer
+            ' code builds the form, before the view windows exist).
+            If GlbModels.Count > 0 Then PickModeChanged(sender Is SurfaceRadioButton)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
+    End Sub
+
+    Private Sub PickModeChanged(ByVal surfaceChanged As Boolean)
+        ResetPointClick()
+        ' The 3D view picks faces in surface mode and solids otherwise, as formDraw3D.Draw sets.
+        If surfaceChanged Then
+            If SurfaceRadioButton.Checked Then
+                frmDraw3D.OGLControl.SelectionMode("FACE")
+            Else
+                frmDraw3D.OGLControl.SelectionMode("SOLID")
+            End If
+        End If
     End Sub
 
     ''' <summary>
