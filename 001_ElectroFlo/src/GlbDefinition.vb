@@ -2731,10 +2731,10 @@ Module GlbDefinition
 
         Public Function getFilePathFromFileName(ByVal fileName_ As String) As String
             Dim result As String = fileName_ 'Note this could be done in 3 lines but I want to reduce ram and clocks
-            ' Everything before the last backslash: "C:\a\b.eflo" gives "C:\a". A name without
-            ' a backslash makes Substring receive length -1, which throws
-            ' ArgumentOutOfRangeException.
-            Dim i As Integer = result.LastIndexOfAny(CType("\", Char()))
+            ' Everything before the last backslash or slash: "C:\a\b.eflo" gives "C:\a" and
+            ' "/a/b.eflo" gives "/a". A name without either makes Substring receive length -1,
+            ' which throws ArgumentOutOfRangeException.
+            Dim i As Integer = result.LastIndexOfAny(CType("\/", Char()))
             Return result.Substring(0, i)
         End Function
 

@@ -125,12 +125,16 @@ Partial Module GlbUtilityE
             rich.Text += "# Elements: " & c.ToString("n0") & " ( Key Elts: " & GlbModelE.EMod.NumKeyElts.ToString("n0") & ")" & vbCrLf
             nm = Nothing
 
-            rich.Text += "Length (X): " & GlbModelE.EMod.LastXkeyVal - GlbModelE.EMod.FirstXkeyVal & _
-                " " & GlbModelE.EMod.LengthUnit.Name & vbCrLf
-            rich.Text += "Width (Y): " & GlbModelE.EMod.LastYkeyVal - GlbModelE.EMod.FirstYkeyVal & _
-                " " & GlbModelE.EMod.LengthUnit.Name & vbCrLf
-            rich.Text += "Height (Z): " & GlbModelE.EMod.LastZkeyVal - GlbModelE.EMod.FirstZkeyVal & _
-                " " & GlbModelE.EMod.LengthUnit.Name & vbCrLf
+            ' The key values throw on a model without key points (no solids yet), so the extent is
+            ' shown only when there are some.
+            If GlbModelE.EMod.MeshProperties.KeyPntsX.Count > 0 Then
+                rich.Text += "Length (X): " & GlbModelE.EMod.LastXkeyVal - GlbModelE.EMod.FirstXkeyVal & _
+                    " " & GlbModelE.EMod.LengthUnit.Name & vbCrLf
+                rich.Text += "Width (Y): " & GlbModelE.EMod.LastYkeyVal - GlbModelE.EMod.FirstYkeyVal & _
+                    " " & GlbModelE.EMod.LengthUnit.Name & vbCrLf
+                rich.Text += "Height (Z): " & GlbModelE.EMod.LastZkeyVal - GlbModelE.EMod.FirstZkeyVal & _
+                    " " & GlbModelE.EMod.LengthUnit.Name & vbCrLf
+            End If
             If GlbModelE.EMod.Links.Count > 0 Then _
                 rich.Text += "# Links: " & GlbModelE.EMod.Links.Count & vbCrLf
             If GlbModelE.EMod.Vias.Count > 0 Then _
