@@ -1617,7 +1617,7 @@ Module GlbBlk
             blk.setGlobalBlockDimensions(CDbl(X1_), CDbl(X2_), CDbl(Y1_), CDbl(Y2_), CDbl(Z1_), CDbl(Z2_))
 
             GlbDefinition.User.PrintCmd("block.modify_block(" & SolidName_ & ", " & ID_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & CutOut_ & ", " & direction2D_ & ", " & thickness_ & ")", True)
-            GlbDefinition.User.PrintComment("Block < " & Me.ToString & " > modified successfully", False)
+            GlbDefinition.User.PrintComment("Block < " & blk.ToString & " > modified successfully", False)
         End Sub
 
         ''' <summary>
