@@ -724,6 +724,9 @@ Public Class MDI3D
 
     Private Sub ListviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListviewToolStripMenuItem.Click
         Try
+            ' Closing the list view disposes it; the new one restores the tree checks the closed one
+            ' saved in FormClosed.
+            If frmListview.IsDisposed Then frmListview = New FormListView
             frmListview.Show()
             frmListview.BringToFront()
         Catch ex As Exception
