@@ -8,6 +8,7 @@ Public Class StartTests
                    Assert.Contains("ElectroFlo", main.Text)
                    Assert.True(GlbDefinition.PthGUI.EndsWith("\"))
                    Assert.Same(main, ElectroFlo.My.MyProject.Forms.frmCmd.MdiParent)
+                   main.CheckOpenedModel()
                    Assert.False(main.SaveToolStripMenuItem.Enabled)
                    Dim file = Program.NewModel("start")
                    Assert.NotNull(EMod)
