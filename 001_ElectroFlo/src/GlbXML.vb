@@ -440,10 +440,12 @@ Partial Public Module GlbXML
                 GlbDefinition.User.DoEvents()
             End If
         Finally
-            ' The progress form is closed whether the load completes or throws.
+            ' The progress form is closed whether the load completes or throws, and error
+            ' checking is turned back on for the commands that follow, as after an import.
             If frmLoad IsNot Nothing Then
                 frmLoad.Close()
             End If
+            GlbDefinition.User.errorCheckAll = True
         End Try
     End Sub
 
