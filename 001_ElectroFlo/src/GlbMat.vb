@@ -1174,7 +1174,7 @@ labelend:
         Public Sub delete_fluid(ByVal Name As String)
             Dim i As Integer = 0
             For i = 0 To Fluids.Count - 1
-                If Me.Name.ToLower = Fluids(i).Name.ToLower Then
+                If Name.ToLower = Fluids(i).Name.ToLower Then
                     Fluids.RemoveAt(i)
                     Exit For
                 ElseIf i = Fluids.Count - 1 Then
