@@ -116,7 +116,7 @@ Module BCExternalWire
 
             '*** Print the output
             User.PrintUndoRedo("externalwire.delete_ExternalWire(" & Name_ & ")")
-            User.PrintCmd("externalwire.create_ExternalWire(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & SListstr & ", " & Include_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & TType_ & ", " & TSize_ & ", " & Direction_ & ", " & MakeCurrentBC_ & ")", True)
+            User.PrintCmd("externalwire.create_ExternalWire(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & SListstr & ", " & Include_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & TType_ & ", " & TSize_ & ", " & Direction_ & ", " & GType_ & ", " & MakeCurrentBC_ & ")", True)
             User.PrintComment("ExternalWire < " & Name_ & " > created successfully", False)
 
             GlbDrawE.Draw_ExternalWire(Me, True)

@@ -50,8 +50,9 @@ Public Class formExternalWire
                 PthGUI & "Libraries\Wires\", _
                 Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.dat")
             For Each files In sFileNames
-                ' The last part of the split path is the file name.
-                Dim idparts() As String = files.Split("\".ToCharArray)
+                ' The last part of the split path is the file name (either separator, as Mono
+                ' returns "/").
+                Dim idparts() As String = files.Split("\/".ToCharArray)
                 If idparts.Length > 1 Then
                     Me.WiresComboBox.Items.Add(idparts(idparts.Length - 1).TrimEnd(".dat".ToCharArray))
                 End If
