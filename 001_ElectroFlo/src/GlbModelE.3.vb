@@ -64,6 +64,12 @@ Partial Module GlbModelE
                 iMod.ModelVars.swElect = prevElec
                 Throw New Exception("Invalid electrical flag < " & incElec_ & " >")
             End Try
+            ' The Electric Connection menu follows the flag, as in modify_model.
+            If iMod.ModelVars.swElect Then
+                MDI3D.ElectricalOn()
+            Else
+                MDI3D.ElectricalOff()
+            End If
             User.PrintCmd("model.modify_electrical_flag(" & incElec_ & ")", True)
             User.PrintComment("Model electrical flag modified successfully.", False)
         End Sub
