@@ -2821,6 +2821,7 @@ Module GlbBlk
             EMod.SensorsBlkCenters.Clear()
             EMod.SensorsNodes.Clear()
             EMod.SensorsSurfs.Clear()
+            EMod.SensorsSurfCenters.Clear()
             EMod.SensorsBlocks.Clear()
             EMod.SensorsSolids.Clear()
             EMod.SensorsParts.Clear()
