@@ -826,8 +826,8 @@ Public Class MDI3D
     Private Sub UndoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoButton.Click
         Try
             Dim filePath As String = EMod.FilePathAndName
-            If Not File.Exists(filePath & ".undo1") Then Throw New Exception("Nothing to undo")
             WaitForUndoFiles()
+            If Not File.Exists(filePath & ".undo1") Then Throw New Exception("Nothing to undo")
             ShiftFiles(filePath, ".redo")
             File.Copy(filePath & ".cmod", filePath & ".redo1", True)
             File.Copy(filePath & ".undo1", filePath & ".cmod", True)
@@ -854,8 +854,8 @@ Public Class MDI3D
     Private Sub RedoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RedoButton.Click
         Try
             Dim filePath As String = EMod.FilePathAndName
-            If Not File.Exists(filePath & ".redo1") Then Throw New Exception("Nothing to redo")
             WaitForUndoFiles()
+            If Not File.Exists(filePath & ".redo1") Then Throw New Exception("Nothing to redo")
             ShiftFiles(filePath, ".undo")
             File.Copy(filePath & ".cmod", filePath & ".undo1", True)
             File.Copy(filePath & ".redo1", filePath & ".cmod", True)
