@@ -78,7 +78,7 @@ Partial Module GlbFile
         End If
 
 
-        MDI3D.Text = "Pelrolia ElectroFlo™ " & 2018 & "." & 0 & "     " & model_name & "   -   " & part_name
+        MDI3D.Text = "Pelrolia ElectroFlo™ " & 2018 & "." & 0 & demotag & "     " & model_name & "   -   " & part_name
     End Sub
 
     Public Sub Savefile_d310(ByRef File, ByRef demo)

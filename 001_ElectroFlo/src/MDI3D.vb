@@ -380,6 +380,10 @@ Public Class MDI3D
     ''' </summary>
     Private Sub PlaySessionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySessionToolStripMenuItem.Click
         Try
+            ' A session file is console commands, which Demo mode refuses (frmCmd.CommandTextBox_KeyPress).
+            If User.isNotLicensed Then
+                Throw New Exception("Unable to make session calls in Demo mode. Please contact Pelrolia for a license.")
+            End If
             OpenFileDialog1.Title = "Play Session"
             OpenFileDialog1.Filter = "Session Files (*.ses;*.hist)|*.ses;*.hist|All Files (*.*)|*.*"
             OpenFileDialog1.FileName = ""
