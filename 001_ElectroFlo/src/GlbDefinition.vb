@@ -2722,7 +2722,8 @@ Module GlbDefinition
         ''' gives "my".
         ''' </summary>
         Public Function getNameFromFileName(ByVal fileName_ As String) As String
-            Dim tmps() As String = fileName_.Split(CType("\", Char))
+            ' Split on both separators: paths under Mono use "/".
+            Dim tmps() As String = fileName_.Split("\"c, "/"c)
             'this assumes that the file name is the last thing on the file path
             Dim tmp As String = tmps(tmps.Length - 1)
             Dim tmp2() As String = tmp.Split(CType(".", Char))
@@ -2731,10 +2732,10 @@ Module GlbDefinition
 
         Public Function getFilePathFromFileName(ByVal fileName_ As String) As String
             Dim result As String = fileName_ 'Note this could be done in 3 lines but I want to reduce ram and clocks
-            ' Everything before the last backslash: "C:\a\b.eflo" gives "C:\a". A name without
-            ' a backslash makes Substring receive length -1, which throws
+            ' Everything before the last backslash (or slash, as in paths under Mono): "C:\a\b.eflo"
+            ' gives "C:\a". A name without either makes Substring receive length -1, which throws
             ' ArgumentOutOfRangeException.
-            Dim i As Integer = result.LastIndexOfAny(CType("\", Char()))
+            Dim i As Integer = result.LastIndexOfAny("\/".ToCharArray())
             Return result.Substring(0, i)
         End Function
 
