@@ -250,9 +250,8 @@ Module GlbUnitE
             Me.ConversionConst = CDbl(conversionConst_)
             Me.Comment = comment_
 
-            ' The echoed command carries only the name, type and multiplier. The constant and the
-            ' comment are not part of it.
-            User.PrintCmd("unit.create_unit(" & name_ & ", " & typeName_ & ", " & conversionMult_ & ")", True)
+            ' The echoed command carries every argument, so a session file replays it.
+            User.PrintCmd("unit.create_unit(" & name_ & ", " & typeName_ & ", " & conversionMult_ & ", " & conversionConst_ & ", " & comment_ & ", " & used_ & ")", True)
             User.PrintComment("Unit < " & name_ & " > created successfully", False)
 
         End Sub
@@ -387,9 +386,8 @@ Module GlbUnitE
             unit.ConversionConst = CDbl(conversionConst_)
             unit.Comment = comment_
 
-            ' The echo shows the old name, the new name, the type and the multiplier. The constant
-            ' and the comment are left out.
-            User.PrintCmd("unit.modify_unit(" & name & ", " & newName & ", " & typeName & ", " & conversionMult_ & ")", True)
+            ' The echo carries every argument, so a session file replays it.
+            User.PrintCmd("unit.modify_unit(" & name & ", " & newName & ", " & typeName & ", " & conversionMult_ & ", " & conversionConst_ & ", " & comment_ & ")", True)
             User.PrintComment("Unit < " & newName & " > modified successfully", False)
 
         End Sub
