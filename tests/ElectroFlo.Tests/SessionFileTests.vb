@@ -1,0 +1,446 @@
+Imports ElectroFlo.GlbModelE
+
+''' <summary>
+''' The session jobs (start page, console, session files, undo, licence) and the file jobs (new,
+''' open, save, close, import), driven through the main window's menus, tool buttons and start page.
+''' </summary>
+Public Class SessionFileTests
+    Implements IDisposable
+
+    Private Const Box1 As String = "cuboid.create_cuboid(box1, Global, Air, 0, 0, 1, 0, 2, 0, 3, False, False, 0, , , , True, False, 0, 0)"
+
+    <Fact>
+    Public Sub J01_StartLandsOnTheStartPageListingRecentModels()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("j01")
+                   main.CheckOpenedModel()
+                   Assert.Equal("Pelrolia ElectroFlo™ 2018.0", main.Text)
+                   Assert.True(main.StartPage.Visible)
+                   Assert.True(ElectroFlo.My.MyProject.Forms.frmCmd.Visible)
+                   Assert.Contains(file, main.StartPage.lstRecentFiles.Items(0).Text)
+                   Assert.Equal(file, CStr(main.RecentModelsToolStripMenuItem.DropDownItems(0).Tag))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J02_StartPageOpensAnExampleAndThenTheRecentModel()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   main.CheckOpenedModel()
+                   Dim source = GlbDefinition.PthGUI & "Examples\t1\ex.eflo"
+                   Directory.CreateDirectory(Path.GetDirectoryName(source))
+                   System.IO.File.Copy(GlbDefinition.User.getTemplateFileName(), source, True)
+                   Dim example As New ListViewItem("Example") With {.Tag = New GlbTraining.TrainingExample With {.modelPath = "t1\ex.eflo", .helpPath = ""}}
+                   main.StartPage.lstExampleModels.Items.Add(example)
+                   Dim mark = Program.ConsoleLines().Count
+                   Activate(main.StartPage.lstExampleModels, example)
+                   main.StartPage.lstExampleModels.Items.Remove(example)
+                   Dim copy = Path.GetFullPath(GlbDefinition.User.GetEFloDocsDir() & "\Examples\t1\ex.eflo")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
+                   main.CheckOpenedModel()
+                   Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
+                   Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J03_TypedCommandChangesTheModelAndIsLoggedToTheSessionFile()
+        Ui.Run(Sub()
+                   Dim file = Program.NewModel("j03")
+                   Dim mark = Program.ConsoleLines().Count
+                   TypeCommand(Box1)
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.True(EMod.Solids_Dict.ContainsKey("box1"))
+                   Assert.Equal("", ElectroFlo.My.MyProject.Forms.frmCmd.CommandTextBox.Text)
+                   Assert.Contains(Box1, Program.ConsoleLines().Skip(mark))
+                   Assert.Contains(Box1, SessionText(file))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J04_PlaySessionMenuReplaysTheFile()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("j04")
+                   Dim ses = Path.ChangeExtension(file, "play.ses")
+                   System.IO.File.WriteAllText(ses, "// a session" & vbLf & Box1 & vbLf & "solid.move_solids(box1, 1, 0, 0, Global)" & vbLf)
+                   Dim mark = Program.ConsoleLines().Count
+                   Answering(main.OpenFileDialog1, ses, Sub() main.PlaySessionToolStripMenuItem.PerformClick())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.False(GlbDefinition.User.PlayingSessionFile)
+                   Assert.Equal(1.0, EMod.Solids_Dict("box1").Xmin, 6)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J05_UndoAndRedoButtonsStepThroughTheSnapshots()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Program.NewModel("j05")
+                   Program.Cmd(Box1)
+                   Dim mark = Program.ConsoleLines().Count
+                   main.UndoButton.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.False(EMod.Solids_Dict.ContainsKey("box1"))
+                   main.RedoButton.PerformClick()
+                   Assert.True(EMod.Solids_Dict.ContainsKey("box1"))
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J06_FileNewCreatesAnEmptyModelWithItsSessionFile()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   main.CheckOpenedModel()
+                   Dim file = Path.Combine(Path.GetTempPath(), "eflo-tests", "j06-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".eflo")
+                   Dim mark = Program.ConsoleLines().Count
+                   Answering(main.SaveFileDialog1, file, Sub() main.NewToolStripMenuItem.PerformClick())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(Path.GetFullPath(file), Path.GetFullPath(EMod.FileName))
+                   Assert.Equal(0, EMod.Solids.Count)
+                   Assert.True(System.IO.File.Exists(Path.ChangeExtension(file, ".ses")))
+                   Assert.True(main.SaveToolStripMenuItem.Enabled)
+                   Assert.False(main.StartPage.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J07_FileOpenReadsTheSavedModelAndItsHistory()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("j07")
+                   Program.Cmd(Box1)
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   main.CheckOpenedModel()
+                   Answering(main.OpenFileDialog1, file, Sub() main.OpenToolStripMenuItem.PerformClick())
+                   Assert.Equal("", Program.ErrorsAfter(0))
+                   Assert.Equal(3.0, EMod.Solids_Dict("box1").Zmax, 6)
+                   Assert.Contains(Box1, Program.ConsoleLines())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J07_OpenReadsALegacyTextDeckIntoANewModel()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim deck = Path.Combine(Path.GetDirectoryName(Program.NewModel("j07efl")), "old.efl")
+                   System.IO.File.WriteAllLines(deck, {"Electroflo Input File, Version 3.10", "Section: 001         << Global Parameters >>", "", "",
+                       "25 9.81 0 0 -1 0", "", "", "", "0 0 0 0 0", "", "", "0", "", "2", "", "1", "", "0", "", "0",
+                       " Section: 012     << Planes & BC's >>", "", "", "0", " Section: 025     << Functions >>", "", "", "0", "", "",
+                       " Section: 042     << Assemblies >>", "", "", "0", "", "", " Section: 008     << Turbulence Parameters >>", "", "0",
+                       "Zero Equation Model", "", "", "0"})
+                   main.CheckOpenedModel()
+                   Dim mark = Program.ConsoleLines().Count, shown = Ui.Messages.Count
+                   Answering(main.OpenFileDialog1, deck, Sub() main.OpenToolStripMenuItem.PerformClick())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(shown, Ui.Messages.Count)
+                   Assert.Equal(Path.GetFullPath(Path.ChangeExtension(deck, ".eflo")), Path.GetFullPath(EMod.FileName))
+                   Assert.Equal(25.0F, EMod.ModelVars.Temp)
+                   Assert.Equal("Millimeter", EMod.LengthUnit.Name)
+                   Assert.False(EMod.ModelVars.swTransient)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J07_OpenReportsALegacyAccessModelTheConverterCannotReadInsteadOfHanging()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim access = Path.Combine(Path.GetDirectoryName(Program.NewModel("j07mdb")), "old.eflo")
+                   System.IO.File.WriteAllBytes(access, {0, 1, 0, 0, 83, 116, 97, 110, 100, 97, 114, 100, 32, 74, 101, 116, 32, 68, 66})
+                   main.CheckOpenedModel()
+                   Dim mark = Program.ConsoleLines().Count
+                   Answering(main.OpenFileDialog1, access, Sub() main.OpenToolStripMenuItem.PerformClick())
+                   Assert.NotEqual("", Program.ErrorsAfter(mark))
+                   Assert.Equal(0, GlbModels.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J08_FileSaveWritesTheModelAndTheHistory()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("j08")
+                   Program.Cmd(Box1)
+                   Assert.EndsWith("*", main.Text.Split({"   -   "}, StringSplitOptions.None)(0))
+                   Dim mark = Program.ConsoleLines().Count
+                   main.SaveToolStripMenuItem.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.False(EMod.Changed)
+                   Assert.DoesNotContain("*", main.Text)
+                   Assert.Contains("box1", System.IO.File.ReadAllText(file))
+                   Assert.Contains(Box1, System.IO.File.ReadAllText(Path.ChangeExtension(file, ".hist")))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J09_SaveAsMovesTheModelAndSaveBackupCopiesIt()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("j09")
+                   Program.Cmd(Box1)
+                   Dim renamed = Path.Combine(Path.GetDirectoryName(file), "j09b.eflo")
+                   Dim backup = Path.Combine(Path.GetDirectoryName(file), "j09copy.eflo")
+                   Dim mark = Program.ConsoleLines().Count
+                   Answering(main.SaveFileDialog1, renamed, Sub() main.SaveAsToolStripMenuItem.PerformClick())
+                   Answering(main.SaveFileDialog1, backup, Sub() main.SaveBackupToolStripMenuItem.PerformClick())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(Path.GetFullPath(renamed), Path.GetFullPath(EMod.FileName))
+                   Assert.Contains("box1", System.IO.File.ReadAllText(renamed))
+                   Assert.Contains("box1", System.IO.File.ReadAllText(backup))
+                   Program.Cmd(Box1.Replace("box1", "box2"))
+                   Assert.Contains("box2", SessionText(renamed))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J10_FileCloseReturnsToTheNoModelState()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Program.NewModel("j10")
+                   Dim mark = Program.ConsoleLines().Count
+                   main.CloseToolStripMenuItem.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(0, GlbModels.Count)
+                   Assert.Null(EMod)
+                   Assert.False(main.SaveToolStripMenuItem.Enabled)
+                   Assert.True(main.StartPage.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J11_ImportCommandMergesAnotherModelWithAnOffset()
+        Ui.Run(Sub()
+                   Dim other = Program.NewModel("j11src")
+                   Program.Cmd(Box1)
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("j11")
+                   Program.Cmd(Box1)
+                   Dim mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & other & ", 5, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(2, EMod.Solids.Count)
+                   Dim imported = EMod.Solids.Single(Function(s) s.Name <> "box1")
+                   Assert.Equal(5.0, imported.Xmin, 6)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Issue7_ASessionFileOfTheLoggedCommandsReplaysToTheSameModel()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim first = Program.NewModel("i7a")
+                   Program.Cmd(String.Join(vbCrLf, {
+                        "asm.create_assembly_and_part(Board, )",
+                        "coordframe.create_coord_frame(cf1, 1, 0, 0, X+, Y+, True)",
+                        "cuboid.create_cuboid(box1, cf1, Air, 0, 0, 1, 0, 2, 0, 3, False, False, 0, Board, Default, , True, False, 0, 0)",
+                        "solid.copy_solids(box1, 2, 0, 0, 1, Global, False, False)",
+                        "solid.modify_solid_name(box1, boxA)",
+                        "solid.move_solids(boxA, 0, 1, 0, Global, False)",
+                        "heatedvolume.create_HeatedVolume(hv1, 0, 0, 0, 1, 1, 1, 0, boxA, 0, , True, 5, 1, False, False)",
+                        "grp.create_group(g1, boxA)",
+                        "unit.create_unit(mil, Length, 0.0000254, 0, thou, False)",
+                        "unit.modify_unit(mil, thou, Length, 0.0000254, 0, a thousandth)"}))
+                   Dim mark = Program.ConsoleLines().Count
+                   GlbFile.SaveDatabase(first)
+                   Dim second = Program.NewModel("i7b")
+                   Answering(main.OpenFileDialog1, Path.ChangeExtension(first, ".ses"), Sub() main.PlaySessionToolStripMenuItem.PerformClick())
+                   GlbFile.SaveDatabase(second)
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Dim model = Function(f As String) System.IO.File.ReadAllLines(f).Where(Function(l) Not l.Contains("<colorName>")).ToList()
+                   Assert.Contains("      <name>thou</name>", model(first))
+                   Assert.Equal(model(first), model(second))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J59_UnitsPanelCreatesAUnitAndMakesItTheDefault()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Program.NewModel("j59")
+                   Dim mark = Program.ConsoleLines().Count
+                   main.UnitsToolStripMenuItem.PerformClick()
+                   GlbFormDeclaration.frmUnits.NewUnitButton.PerformClick()
+                   Dim unit = GlbFormDeclaration.frmUnit
+                   unit.cboUnitType.SelectedIndex = GlbUnitE.EnumUnitE.Length
+                   unit.UnitNameTextBox.Text = "mil"
+                   unit.ConvMultTextBox.Text = "0.0000254"
+                   unit.ApplyButton.PerformClick()
+                   Assert.Equal(0.0000254, EMod.LengthUnits.Single(Function(u) u.Name = "mil").ConversionMult, 10)
+                   main.UnitsToolStripMenuItem.PerformClick()
+                   GlbFormDeclaration.frmUnits.LengthComboBox.SelectedItem = EMod.LengthUnits.Single(Function(u) u.Name = "mil")
+                   Replying("Yes", Sub() GlbFormDeclaration.frmUnits.SetUnitsButton.PerformClick())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal("mil", EMod.LengthUnit.Name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J60_PreferencesAreSavedAndWizardModeStepsThroughTheWizard()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Program.NewModel("j60")
+                   Dim mark = Program.ConsoleLines().Count
+                   main.PreferencesToolStripMenuItem.PerformClick()
+                   Dim prefsPanel = GlbFormDeclaration.frmPrefs
+                   prefsPanel.ExpertRadioButton.Checked = True
+                   prefsPanel.MouseHighlightCheckBox.Checked = False
+                   prefsPanel.SaveButton.PerformClick()
+                   Dim saved = System.IO.File.ReadAllLines(prefs.GetPrefsLocation())
+                   Assert.Equal({"0", "False"}, {saved(1), saved(3)})
+                   prefsPanel.WizardRadioButton.Checked = True
+                   prefsPanel.ApplyButton.PerformClick()
+                   Dim wizard = GlbFormDeclaration.frmWizard
+                   Dim titles As New List(Of String) From {wizard.StepNameLabel.Text}
+                   While wizard.NextButton.Enabled AndAlso titles.Count < 30
+                       wizard.NextButton.PerformClick()
+                       titles.Add(wizard.StepNameLabel.Text)
+                   End While
+                   wizard.BackButton.PerformClick()
+                   Dim back = wizard.StepNameLabel.Text
+                   wizard.CancelButton.PerformClick()
+                   prefsPanel.ExpertRadioButton.Checked = True
+                   prefsPanel.ApplyButton.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal({"Open / New File", "Length Units", "Time Dependent Or Time Independent", "Initial/Reference Temperature"}, titles.Take(4))
+                   Assert.Equal(titles(titles.Count - 2), back)
+                   Assert.False(wizard.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J61_ToolbarZoomsAndResetsTheViewsAndDisplayAndPickControlsApply()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Program.NewModel("j61")
+                   Program.Cmd(Box1)
+                   Dim mark = Program.ConsoleLines().Count
+                   main.ResetButton.PerformClick()
+                   Dim fitted = GlbDrawE.ZoomXY
+                   main.ZoomInButton.PerformClick()
+                   Dim zoomedIn = GlbDrawE.ZoomXY
+                   Assert.True(GlbDrawE.XYZoomFlg AndAlso zoomedIn > fitted)
+                   main.ZoomOutButton.PerformClick()
+                   Assert.True(GlbDrawE.ZoomXY < zoomedIn)
+                   main.ResetButton.PerformClick()
+                   Assert.False(GlbDrawE.XYZoomFlg)
+                   Assert.Equal(fitted, GlbDrawE.ZoomXY, 6)
+                   main.RefreshButton.PerformClick()
+                   main.MeshCheckBox.Checked = True
+                   Assert.Contains(EMod, GlbDrawE.MeshModelsDrawn)
+                   main.KeyCheckBox.Checked = True
+                   Assert.Contains(EMod, GlbDrawE.KeyModelsDrawn)
+                   main.TempCheckBox.Checked = Not main.TempCheckBox.Checked
+                   main.PointRadioButton.Checked = True
+                   Assert.True(main.PointPanel.Visible AndAlso Not main.ObjectPanel.Visible)
+                   main.SurfaceRadioButton.Checked = True
+                   main.ObjectRadioButton.Checked = True
+                   Assert.True(main.ObjectPanel.Visible AndAlso Not main.PointPanel.Visible)
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J62_DemoModeTagsTheCaptionAndBlocksCommandsSessionsUndoAndRuns()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("j62")
+                   Dim ses = Path.ChangeExtension(file, "play.ses")
+                   System.IO.File.WriteAllText(ses, Box1 & vbCrLf)
+                   GlbLicenseE.licenseE_Permission = 0
+                   Try
+                       GlbFile.Set_MDI_Caption()
+                       Assert.Contains("(Demo)", main.Text)
+                       Dim mark = Program.ConsoleLines().Count
+                       TypeCommand(Box1)
+                       Answering(main.OpenFileDialog1, ses, Sub() main.PlaySessionToolStripMenuItem.PerformClick())
+                       Assert.Equal(2, Program.ErrorsAfter(mark).Split({"Demo mode"}, StringSplitOptions.None).Length - 1)
+                       Assert.Equal(0, EMod.Solids.Count)
+                       Program.Cmd(Box1)
+                       main.UndoButton.PerformClick()
+                       Assert.False(System.IO.File.Exists(Path.ChangeExtension(file, ".undo1")))
+                       Assert.True(EMod.Solids_Dict.ContainsKey("box1"))
+                       mark = Program.ConsoleLines().Count
+                       main.RunAnalysisToolStripMenuItem.PerformClick()
+                       GlbFormDeclaration.frmAnalysis.RunButton.PerformClick()
+                       Assert.Contains("Unable to run analysis in Demo mode", Program.ErrorsAfter(mark))
+                   Finally
+                       GlbLicenseE.licenseE_Permission = 1
+                       GlbFile.Set_MDI_Caption()
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>Closes the model a test leaves open, so every test starts from the start page.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub() Program.Main().CheckOpenedModel())
+    End Sub
+
+    ''' <summary>Runs work and presses the named button of each message box it shows, before any is closed unanswered.</summary>
+    Private Sub Replying(ByVal button As String, ByVal work As Action)
+        Dim filter As New MessageBoxAnswer With {.Button = button}
+        Application.AddMessageFilter(filter)
+        Try
+            work()
+        Finally
+            Application.RemoveMessageFilter(filter)
+        End Try
+    End Sub
+
+    Private Class MessageBoxAnswer
+        Implements IMessageFilter
+        Public Button As String
+
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
+                    f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = Button).PerformClick()
+                End If
+            Next
+            Return False
+        End Function
+    End Class
+
+    ''' <summary>Selects the item and activates it, as a double click on the start page does.</summary>
+    Private Sub Activate(ByVal list As ListView, ByVal item As ListViewItem)
+        item.Selected = True
+        GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Types text into the console's command line and presses Enter.</summary>
+    Private Sub TypeCommand(ByVal text As String)
+        Dim box = ElectroFlo.My.MyProject.Forms.frmCmd.CommandTextBox
+        box.Text = text
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The model's session file, closed (as the program does on close) so that it can be read.</summary>
+    Private Function SessionText(ByVal modelFile As String) As String
+        GlbFile.CloseSession()
+        Return System.IO.File.ReadAllText(Path.ChangeExtension(modelFile, ".ses"))
+    End Function
+
+    ''' <summary>
+    ''' Runs work and answers the file dialog it opens with fileName, as a user typing the name and
+    ''' pressing Open/Save in Mono's file dialog.
+    ''' </summary>
+    Private Sub Answering(ByVal dialog As FileDialog, ByVal fileName As String, ByVal work As Action)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim form = CType(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form)
+        Dim answer As EventHandler = Sub()
+                                         If Not form.Visible Then Exit Sub
+                                         CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = fileName
+                                         CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                                     End Sub
+        AddHandler form.VisibleChanged, answer
+        Try
+            work()
+        Finally
+            RemoveHandler form.VisibleChanged, answer
+        End Try
+    End Sub
+End Class
