@@ -116,7 +116,7 @@ Module BCExternalWire
 
             '*** Print the output
             User.PrintUndoRedo("externalwire.delete_ExternalWire(" & Name_ & ")")
-            User.PrintCmd("externalwire.create_ExternalWire(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & SListstr & ", " & Include_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & TType_ & ", " & TSize_ & ", " & Direction_ & ", " & MakeCurrentBC_ & ")", True)
+            User.PrintCmd("externalwire.create_ExternalWire(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & SListstr & ", " & Include_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & TType_ & ", " & TSize_ & ", " & Direction_ & ", " & GType_ & ", " & MakeCurrentBC_ & ")", True)
             User.PrintComment("ExternalWire < " & Name_ & " > created successfully", False)
 
             GlbDrawE.Draw_ExternalWire(Me, True)
@@ -207,7 +207,7 @@ Module BCExternalWire
 
 
             'print output
-            User.PrintCmd("externalwire.modify_ExternalWire_data(" & Name_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & Cable_ & ", " & TType_ & ", " & TSize_ & ", " & MakeCurrentBC_ & ")", True)
+            User.PrintCmd("externalwire.modify_ExternalWire_data(" & Name_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & TType_ & ", " & TSize_ & ", " & MakeCurrentBC_ & ")", True)
             User.PrintComment("ExternalWire < " & Name_ & " > modified successfully", False)
 
 

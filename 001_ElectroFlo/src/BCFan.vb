@@ -285,7 +285,7 @@ Module BCFan
                                         Include_ & ", " & Width1_ & ", " & Width2_ & ", " & isHub_ & ", " & hubDiameter_ & ", " & _
                                         hubSizePctg_ & ", " & power_ & ", " & isSwirl_ & ", " & isRPM_ & ", " & rpm_ & ", " & slipFactor_ & ", " & _
                                         magnitude_ & ", " & flowType_ & ", " & isVolFlowRate_ & ", " & volFlowRate_ & ", " & massFlowRate_ & _
-                                        ", " & isClockWise_ & ")", True)
+                                        ", " & isClockWise_ & ", " & extrudeNeg_ & ")", True)
             GlbDefinition.User.PrintComment("Fan < " & Name_ & " > created successfully.", False)
 
             ' The model redraw runs first and Draw_Fan second, so the new fan is drawn after the
@@ -355,7 +355,7 @@ Module BCFan
             GlbDefinition.User.PrintCmd("fan.modify_fan_plane(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & _
                                         X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & Bliststr_ & ", " & Direction_ & ", " & _
                                         Circular_ & ", " & Radius_ & ", " & Coff1_ & ", " & Coff2_ & ", " & Width1_ & ", " & _
-                                        Width2_ & ")", True)
+                                        Width2_ & ", " & extrudeNegative_ & ")", True)
             GlbDefinition.User.PrintComment("Fan < " & Name_ & " > modified successfully", False)
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.BC_Change, True, GlbDrawE.Draw2DWindow.All, False)

@@ -125,7 +125,7 @@ Module BCHeatExchanger
                 End Select
             End If
 
-            User.PrintCmd("heatex.modify_heatexchanger_plane(" + Name_ + ", " + X1_ + ", " + Y1_ + ", " + Z1_ + ", " + X2_ + ", " + Y2_ + ", " + Z2_ + ", " + PlaneSW_ + ", " + SListstr + ", " + Direction_ + ")", True)
+            User.PrintCmd("heatex.modify_heatexchanger_plane(" + Name_ + ", " + X1_ + ", " + Y1_ + ", " + Z1_ + ", " + X2_ + ", " + Y2_ + ", " + Z2_ + ", " + PlaneSW_ + ", " + SListstr + ", " + Direction_ + ", " + EffectSide_ + ")", True)
             User.PrintComment("Heat Exchanger < " + Name_ + " > modified successfully", False)
         End Sub
         '-------------------------------------------------------------------------------------------------------------

@@ -55,7 +55,7 @@ Module BCInletOutlet
                 unincludeBC()
             End If
             EMod.BCInletOutlets.Add(Name, Me)
-            User.PrintCmd("inout.create_inletoutlet(" & name_ & ", " & ioType_ & ", " & direction_ & ", " & x1_ & ", " & x2_ & ", " & y1_ & ", " & y2_ & ", " & z1_ & ", " & z2_ & ", " & Include_ & ")", True)
+            User.PrintCmd("inout.create_inletoutlet(" & name_ & ", " & ioType_ & ", " & direction_ & ", " & x1_ & ", " & y1_ & ", " & z1_ & ", " & x2_ & ", " & y2_ & ", " & z2_ & ", " & Include_ & ", " & Hidden_ & ")", True)
             User.PrintComment("Inlet/Outlet < " & name_ & " > created successfully", False)
         End Sub
         ''' <summary>
@@ -77,7 +77,7 @@ Module BCInletOutlet
             ElseIf bc.Include AndAlso Not CBool(Include_) Then
                 bc.unincludeBC()
             End If
-            User.PrintCmd("inout.modify_inletoutlet(" & name_ & ", " & ioType_ & ", " & direction_ & ", " & x1_ & ", " & x2_ & ", " & y1_ & ", " & y2_ & ", " & z1_ & ", " & z2_ & ", " & Include_ & ")", True)
+            User.PrintCmd("inout.modify_inletoutlet(" & name_ & ", " & ioType_ & ", " & direction_ & ", " & x1_ & ", " & y1_ & ", " & z1_ & ", " & x2_ & ", " & y2_ & ", " & z2_ & ", " & Include_ & ", " & Hidden_ & ")", True)
             User.PrintComment("Inlet/Outlet < " & name_ & " > modified successfully", False)
         End Sub
 

@@ -112,7 +112,7 @@ Module BCVoltage
             V.setPlaneInfo(GListstr, X1_, Y1_, Z1_, X2_, Y2_, Z2_, Direction_)
 
             'updates console
-            User.PrintCmd("voltage.modify_voltage_plane(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & GListstr & ", " & Direction_ & ")", True)
+            User.PrintCmd("voltage.modify_voltage_plane(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & GListstr & ", " & Direction_ & ", " & GType_ & ")", True)
             User.PrintComment("Voltage < " & Name_ & " > modified successfully", False)
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
             Draw_Volt(V, True)

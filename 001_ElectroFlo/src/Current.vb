@@ -99,7 +99,7 @@ Module BCCurrent
             ' current by name.
             User.PrintCmd("current.create_Current(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & PlaneSW_ & ", " & SListstr & ", " & _
                 DataSW_ & ", " & FunctsTablesstr & ", " & _
-                Include_ & ", " & Current_ & ", " & Direction_ & ")", True)
+                Include_ & ", " & Current_ & ", " & Direction_ & ", " & GType_ & ")", True)
             User.PrintComment("Current < " & Name_ & " > created successfully", False)
             ' Drawing comes after registration and logging, so a failed check never reaches the
             ' GUI list.

@@ -1329,7 +1329,7 @@ Module GlbAssembly
                 End If
             Next
             User.decMultiFuncLevel()
-            User.PrintCmd("asm.rotate_assemblies(" & NamesStr & ", " & xori & ", " & yori & ", " & zori & ", " & Rotangle & ", " & idirect & ", " & Copies & ", " & Coord_ & ")", True)
+            User.PrintCmd("asm.rotate_assemblies(" & NamesStr & ", " & xori & ", " & yori & ", " & zori & ", " & Rotangle & ", " & idirect & ", " & Copies & ", " & Coord_ & ", " & CopyBCs_ & ")", True)
             User.PrintComment("Assemblies < " & NamesStr & " > rotated successfully", False)
         End Sub
 
@@ -1379,7 +1379,7 @@ Module GlbAssembly
             Next
 
             User.decMultiFuncLevel()
-            User.PrintCmd("asm.mirror_assemblies(" & NamesStr & ", " & mirV & ", " & iDirect & ", " & Copies & ", " & Coord_ & ")", True)
+            User.PrintCmd("asm.mirror_assemblies(" & NamesStr & ", " & mirV & ", " & iDirect & ", " & Copies & ", " & Coord_ & ", " & CopyBCs_ & ")", True)
             User.PrintComment("Assemblies < " & NamesStr & " > mirrored successfully", False)
         End Sub
 
@@ -1432,7 +1432,7 @@ Module GlbAssembly
             Next
 
             User.decMultiFuncLevel()
-            User.PrintCmd("asm.scale_assemblies(" & NamesStr & ", " & xScale & ", " & yScale & ", " & zScale & ", " & Copies & ", " & Coord_ & ")", True)
+            User.PrintCmd("asm.scale_assemblies(" & NamesStr & ", " & xScale & ", " & yScale & ", " & zScale & ", " & Copies & ", " & Coord_ & ", " & CopyBCs_ & ")", True)
             User.PrintComment("Assemblies < " & NamesStr & " > scaled successfully", False)
         End Sub
 

@@ -316,7 +316,7 @@ Partial Module GlbBC
                 End Try
             Next
             User.decMultiFuncLevel()
-            User.PrintCmd("current.modify_BC_hidden(" + typeNameStr_ + ", " + hidden_ + ")", True)
+            User.PrintCmd("current.modify_BCs_hidden(" + typeNameStr_ + ", " + hidden_ + ")", True)
             User.PrintComment("BCs < " + typeNameStr_ + " > modified successfully", False)
         End Sub
 

@@ -177,7 +177,7 @@ Nextj2:
             s.set_userdef_blocks()
             User.decMultiFuncLevel()
 
-            User.PrintCmd("sol_userdef.modify_userdef_data(" & Name_ & ", " & UserXYStr_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrossType_ & ")", True)
+            User.PrintCmd("sol_userdef.modify_userdef_data(" & Name_ & ", " & UserXYStr_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrossType_ & ", " & Tolerance_ & ")", True)
             User.PrintComment("User Defined Solid < " & Name & " > modified successfully.", False)
         End Sub
 
@@ -320,7 +320,7 @@ Nextj2:
             Draw_Model(GlbDrawE.DrawEnum.Geometry_Change, True, GlbDrawE.Draw2DWindow.All, False)
             User.PrintUndoRedo(undoStr)
             User.decMultiFuncLevel()
-            User.PrintCmd("prism.create_prism(" & Name_ & ", " & Coord_ & ", " & mat_ & ", " & Xorigin_ & ", " & Yorigin_ & ", " & Zorigin_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrType_ & ", " & L1_ & ", " & L1Scale_ & ", " & L2_ & ", " & L2Scale_ & ", " & Hidden_ & ", " & Include_ & ", " & Overwrite_ & ", " & Best_ & ", " & Tolerance_ & ", " & AsmName_ & ", " & PartName_ & ", " & ColorName_ & ", " & Priority_ & ")", True)
+            User.PrintCmd("prism.create_prism(" & Name_ & ", " & Coord_ & ", " & mat_ & ", " & Xorigin_ & ", " & Yorigin_ & ", " & Zorigin_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrType_ & ", " & L1_ & ", " & L1Scale_ & ", " & L2_ & ", " & L2Scale_ & ", " & Hidden_ & ", " & Include_ & ", " & Overwrite_ & ", " & Best_ & ", " & Tolerance_ & ", " & AsmName_ & ", " & PartName_ & ", " & ColorName_ & ", " & Priority_ & ", " & is2d_ & ")", True)
             User.PrintComment("Prism < " & Name & " > created successfully.", False)
         End Sub
 

@@ -227,7 +227,7 @@ Partial Module GlbGeom
 
             User.decMultiFuncLevel()
             'Finished.  The Command structure was already taken care of.
-            User.PrintCmd("prism.modify_prism_data(" & Name_ & ", " & L1_ & ", " & L1Scale_ & ", " & L2_ & ", " & L2Scale_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrossType_ & ")", True)
+            User.PrintCmd("prism.modify_prism_data(" & Name_ & ", " & L1_ & ", " & L1Scale_ & ", " & L2_ & ", " & L2Scale_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrossType_ & ", " & Tolerance_ & ")", True)
             User.PrintComment("Prism < " & Name & " > modified successfully.", False)
         End Sub
 

@@ -92,7 +92,7 @@ Partial Friend Module GlbGeom
             End If
 
             User.decMultiFuncLevel()
-            User.PrintCmd("solid.modify_multiple_solids(" & NameStr & ", " & Coord_ & ", " & xOri_ & ", " & yOri_ & ", " & zOri_ & ", " & xWid_ & ", " & yHgt_ & ", " & zDpt_ & ", " & matName_ & ", " & prtName_ & ", " & asmName_ & ", " & newName_ & ")", True)
+            User.PrintCmd("solid.modify_multiple_solids(" & NameStr & ", " & Coord_ & ", " & xOri_ & ", " & yOri_ & ", " & zOri_ & ", " & xWid_ & ", " & yHgt_ & ", " & zDpt_ & ", " & matName_ & ", " & prtName_ & ", " & asmName_ & ", " & newName_ & ", " & colorName_ & ", " & Include_ & ", " & Hidden_ & ", " & Overwrite_ & ")", True)
             User.PrintComment("Solids < " & NameStr & " > changed part successfully.", False)
         End Sub
 

@@ -680,7 +680,7 @@ Partial Module GlbGeom
             ' This is logged only after the blocks are resized and redrawn without error.
             User.PrintCmd("enclosure.modify_enclosure_coords(" + Name_ _
                           + ", " + X1_ + ", " + X2_ + ", " + Y1_ + ", " + Y2_ + ", " + Z1_ + ", " + Z2_ _
-                          + ", " + EncThick_ + ")", True)
+                          + ", " + EncThick_ + ", " + is2d_ + ")", True)
             User.PrintComment("Enclosure < " + Name_ + " > modified successfully.", False)
 
         End Sub

@@ -413,7 +413,7 @@ Module GlbGroup
                 Next
             Next
             GlbDefinition.User.decMultiFuncLevel()
-            GlbDefinition.User.PrintCmd("grp.move_groups(" & NamesStr & ", " & dX_ & ", " & dY_ & ", " & dZ_ & ", " & Coord_ & ", " & Copies & ")", True)
+            GlbDefinition.User.PrintCmd("grp.move_groups(" & NamesStr & ", " & dX_ & ", " & dY_ & ", " & dZ_ & ", " & Coord_ & ", " & Copies & ", " & CopyBCs_ & ")", True)
             GlbDefinition.User.PrintComment("Groups < " & NamesStr & " > moved successfully", False)
         End Sub
         Public Sub rotate_groups(ByVal NamesStr As String, ByVal xori As Single, ByVal yori As Single, ByVal zori As Single, _
