@@ -232,6 +232,7 @@ Public Class SessionFileTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim first = Program.NewModel("i7a")
+                   Dim mark = Program.ConsoleLines().Count
                    Program.Cmd(String.Join(vbCrLf, {
                         "asm.create_assembly_and_part(Board, )",
                         "coordframe.create_coord_frame(cf1, 1, 0, 0, X+, Y+, True)",
@@ -241,14 +242,17 @@ Public Class SessionFileTests
                         "solid.move_solids(boxA, 0, 1, 0, Global, False)",
                         "heatedvolume.create_HeatedVolume(hv1, 0, 0, 0, 1, 1, 1, 0, boxA, 0, , True, 5, 1, False, False)",
                         "grp.create_group(g1, boxA)",
+                        "grp.move_groups(g1, 0, 0, 1, Global, 0, False)",
+                        "current.modify_BCs_hidden([HeatedVolume hv1], True)",
                         "unit.create_unit(mil, Length, 0.0000254, 0, thou, False)",
                         "unit.modify_unit(mil, thou, Length, 0.0000254, 0, a thousandth)"}))
-                   Dim mark = Program.ConsoleLines().Count
+                   Assert.Equal("", Program.ErrorsAfter(mark))
                    GlbFile.SaveDatabase(first)
                    Dim second = Program.NewModel("i7b")
+                   mark = Program.ConsoleLines().Count
                    Answering(main.OpenFileDialog1, Path.ChangeExtension(first, ".ses"), Sub() main.PlaySessionToolStripMenuItem.PerformClick())
-                   GlbFile.SaveDatabase(second)
                    Assert.Equal("", Program.ErrorsAfter(mark))
+                   GlbFile.SaveDatabase(second)
                    Dim model = Function(f As String) System.IO.File.ReadAllLines(f).Where(Function(l) Not l.Contains("<colorName>")).ToList()
                    Assert.Contains("      <name>thou</name>", model(first))
                    Assert.Equal(model(first), model(second))
@@ -370,6 +374,43 @@ Public Class SessionFileTests
                        GlbLicenseE.licenseE_Permission = 1
                        GlbFile.Set_MDI_Caption()
                    End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConsoleParserSkipsCommentsReportsBadLinesAndStopsAtAnUnknownClass()
+        Ui.Run(Sub()
+                   Program.NewModel("parser")
+                   Dim mark = Program.ConsoleLines().Count
+                   Program.Cmd(String.Join(vbCrLf, {"// comment", "$Yes", " indented", "no parentheses", "solid.no_such_word(box1)", Box1,
+                                                    "nosuchclass.create(x)", Box1.Replace("box1", "box2")}))
+                   Dim errors = Program.ErrorsAfter(mark).Split({"// Error: "}, StringSplitOptions.RemoveEmptyEntries)
+                   Assert.Equal(3, errors.Length)
+                   Assert.StartsWith("Invalid Command -> no parentheses - Missing parantheses", errors(0))
+                   Assert.StartsWith("Invalid Command -> solid.no_such_word(box1)", errors(1))
+                   Assert.StartsWith("Invalid class -> nosuchclass", errors(2))
+                   Assert.Equal({"box1"}, EMod.Solids.Select(Function(s) s.Name))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UndoStepsBackSeveralCommandsAndANewCommandDropsTheRedoSteps()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim file = Program.NewModel("undo")
+                   Program.Cmd(Box1)
+                   Program.Cmd(Box1.Replace("box1", "box2"))
+                   main.UndoButton.PerformClick()
+                   main.UndoButton.PerformClick()
+                   Assert.Equal(0, EMod.Solids.Count)
+                   main.RedoButton.PerformClick()
+                   Assert.Equal({"box1"}, EMod.Solids.Select(Function(s) s.Name))
+                   Program.Cmd(Box1.Replace("box1", "box3"))
+                   Assert.False(System.IO.File.Exists(Path.ChangeExtension(file, ".redo1")))
+                   Dim mark = Program.ConsoleLines().Count
+                   main.RedoButton.PerformClick()
+                   Assert.Contains("Nothing to redo", Program.ErrorsAfter(mark))
+                   Assert.Equal({"box1", "box3"}, EMod.Solids.Select(Function(s) s.Name).OrderBy(Function(n) n))
                End Sub)
     End Sub
 
