@@ -133,8 +133,8 @@ Partial Module GlbModelE
             ' The setup tab is removed only after all defaults are in place.
             RemoveTab(TabFrmIni)
 
-            ' The command echoed here records RadMin and RadMax as stored on the model. Tolerance
-            ' is not included.
+            ' The command echoed here records RadMin and RadMax as stored on the model, then the
+            ' tolerance.
             User.PrintCmd("model.create_model(" & FileName_ & ", " & CStr(Dim3DSW_) & ", " & CStr(ModelVars.swTransient) & ", " & CStr(ModelVars.swTurb) & ", " & CStr(Temp_) & ", " & CStr(GravSW_) & ", " & CStr(Gravity_) & ", " & _
                               CStr(VectorX_) & ", " & CStr(VectorY_) & ", " & CStr(VectorZ_) & ", " & CStr(ElecSW_) & ", " & CStr(Voltage_) & ", " & CStr(ThermRadSW_) & ", " & CStr(RadMin) & ", " & CStr(RadMax) & ", " & CStr(Tolerance_) & ")", True)
             User.PrintComment("Model created successfully.", False)
