@@ -207,7 +207,7 @@ Module BCExternalWire
 
 
             'print output
-            User.PrintCmd("externalwire.modify_ExternalWire_data(" & Name_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & Cable_ & ", " & TType_ & ", " & TSize_ & ", " & MakeCurrentBC_ & ")", True)
+            User.PrintCmd("externalwire.modify_ExternalWire_data(" & Name_ & ", " & Current_ & ", " & Temperature_ & ", " & Cable_ & ", " & Crimp_ & ", " & TType_ & ", " & TSize_ & ", " & MakeCurrentBC_ & ")", True)
             User.PrintComment("ExternalWire < " & Name_ & " > modified successfully", False)
 
 

@@ -2722,7 +2722,8 @@ Module GlbDefinition
         ''' gives "my".
         ''' </summary>
         Public Function getNameFromFileName(ByVal fileName_ As String) As String
-            Dim tmps() As String = fileName_.Split(CType("\", Char))
+            ' Split on both separators: paths under Mono use "/".
+            Dim tmps() As String = fileName_.Split("\"c, "/"c)
             'this assumes that the file name is the last thing on the file path
             Dim tmp As String = tmps(tmps.Length - 1)
             Dim tmp2() As String = tmp.Split(CType(".", Char))

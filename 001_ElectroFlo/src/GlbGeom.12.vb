@@ -177,7 +177,7 @@ Nextj2:
             s.set_userdef_blocks()
             User.decMultiFuncLevel()
 
-            User.PrintCmd("sol_userdef.modify_userdef_data(" & Name_ & ", " & UserXYStr_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrossType_ & ")", True)
+            User.PrintCmd("sol_userdef.modify_userdef_data(" & Name_ & ", " & UserXYStr_ & ", " & ExtDir_ & ", " & ExtDist_ & ", " & CrossType_ & ", " & Tolerance_ & ")", True)
             User.PrintComment("User Defined Solid < " & Name & " > modified successfully.", False)
         End Sub
 

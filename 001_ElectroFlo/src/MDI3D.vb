@@ -380,6 +380,10 @@ Public Class MDI3D
     ''' </summary>
     Private Sub PlaySessionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySessionToolStripMenuItem.Click
         Try
+            ' A session file is console commands, which Demo mode refuses (frmCmd.CommandTextBox_KeyPress).
+            If User.isNotLicensed Then
+                Throw New Exception("Unable to make session calls in Demo mode. Please contact Pelrolia for a license.")
+            End If
             OpenFileDialog1.Title = "Play Session"
             OpenFileDialog1.Filter = "Session Files (*.ses;*.hist)|*.ses;*.hist|All Files (*.*)|*.*"
             OpenFileDialog1.FileName = ""
@@ -829,8 +833,8 @@ Public Class MDI3D
     Private Sub UndoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoButton.Click
         Try
             Dim filePath As String = EMod.FilePathAndName
-            If Not File.Exists(filePath & ".undo1") Then Throw New Exception("Nothing to undo")
             WaitForUndoFiles()
+            If Not File.Exists(filePath & ".undo1") Then Throw New Exception("Nothing to undo")
             ShiftFiles(filePath, ".redo")
             File.Copy(filePath & ".cmod", filePath & ".redo1", True)
             File.Copy(filePath & ".undo1", filePath & ".cmod", True)
@@ -857,8 +861,8 @@ Public Class MDI3D
     Private Sub RedoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RedoButton.Click
         Try
             Dim filePath As String = EMod.FilePathAndName
-            If Not File.Exists(filePath & ".redo1") Then Throw New Exception("Nothing to redo")
             WaitForUndoFiles()
+            If Not File.Exists(filePath & ".redo1") Then Throw New Exception("Nothing to redo")
             ShiftFiles(filePath, ".undo")
             File.Copy(filePath & ".cmod", filePath & ".undo1", True)
             File.Copy(filePath & ".redo1", filePath & ".cmod", True)
