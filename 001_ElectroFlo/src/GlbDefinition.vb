@@ -2718,11 +2718,11 @@ Module GlbDefinition
         End Function
 
         ''' <summary>
-        ''' Keeps the text after the last backslash, up to its first dot: "C:\a\my.model.eflo"
-        ''' gives "my".
+        ''' Keeps the text after the last backslash (or slash, as Mono's file dialogs give), up to
+        ''' its first dot: "C:\a\my.model.eflo" gives "my".
         ''' </summary>
         Public Function getNameFromFileName(ByVal fileName_ As String) As String
-            Dim tmps() As String = fileName_.Split(CType("\", Char))
+            Dim tmps() As String = fileName_.Split("\/".ToCharArray())
             'this assumes that the file name is the last thing on the file path
             Dim tmp As String = tmps(tmps.Length - 1)
             Dim tmp2() As String = tmp.Split(CType(".", Char))
@@ -2731,10 +2731,10 @@ Module GlbDefinition
 
         Public Function getFilePathFromFileName(ByVal fileName_ As String) As String
             Dim result As String = fileName_ 'Note this could be done in 3 lines but I want to reduce ram and clocks
-            ' Everything before the last backslash: "C:\a\b.eflo" gives "C:\a". A name without
-            ' a backslash makes Substring receive length -1, which throws
-            ' ArgumentOutOfRangeException.
-            Dim i As Integer = result.LastIndexOfAny(CType("\", Char()))
+            ' Everything before the last backslash (or slash, as Mono's file dialogs give):
+            ' "C:\a\b.eflo" gives "C:\a". A name without either makes Substring receive length -1,
+            ' which throws ArgumentOutOfRangeException.
+            Dim i As Integer = result.LastIndexOfAny("\/".ToCharArray())
             Return result.Substring(0, i)
         End Function
 
