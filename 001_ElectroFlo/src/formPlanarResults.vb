@@ -760,8 +760,6 @@ Public Class formPlanarResults
                                     Dim magnitudeSI As Double = magnitude
                                     User.Convert_Value_To_SI(magnitudeSI, EnumUnitE.Velocity)
 
-                                    sumArea += eltSIArea
-                                    sumAreaCur += eltArea
 
                                     sumAreaFluid += eltSIArea
 
@@ -1123,10 +1121,8 @@ Public Class formPlanarResults
                                 End If
 
 
-                                ' Along y these areas are counted whether or not velocity results
+                                ' Along y the fluid area is counted whether or not velocity results
                                 ' exist.
-                                sumArea += eltSIArea
-                                sumAreaCur += eltArea
                                 sumAreaFluid += eltSIArea
                                 If eresult.blnVel Then
 
@@ -1478,8 +1474,6 @@ Public Class formPlanarResults
                                     sumVFR += VFR
 
 
-                                    sumArea += eltSIArea
-                                    sumAreaCur += eltArea
 
                                     sumAreaFluid += eltSIArea
 
