@@ -115,8 +115,8 @@ Module IDFReader
         Dim filestr_EMP As String
         filestr_EMN = My.Computer.FileSystem.ReadAllText(Filename & ".EMN")
         filestr_EMP = My.Computer.FileSystem.ReadAllText(Filename & ".EMP")
-        Dim fieldargs_EMP_single() As String = filestr_EMP.Split(vbCrLf)
-        Dim n_EMN As Integer = filestr_EMN.Split(vbCrLf).Length
+        Dim fieldargs_EMP_single() As String = filestr_EMP.Split(vbLf)
+        Dim n_EMN As Integer = filestr_EMN.Split(vbLf).Length
         n_placement_EMP_outlines = fieldargs_EMP_single.Length
 
         ' The whole-text reads above only size these arrays. ReDim takes an upper bound, so each
