@@ -476,6 +476,7 @@ Partial Module GlbUtilityE
 
         'to output solid elements at the surface of m3materials, which could be dielectric
         Public Sub vtk_surfelts(ByVal fileName As String)
+            ReDim GlbResultsE.eresult.blnOnSurf(GlbResultsE.eresult.numXelts, GlbResultsE.eresult.numYelts, GlbResultsE.eresult.numZelts)
             Dim CountSurfElts = 0
             ' A cell can be returned by several blocks. It is counted only the first time
             ' blnOnSurf is set, so CountSurfElts holds the number of distinct cells.
