@@ -2718,8 +2718,8 @@ Module GlbDefinition
         End Function
 
         ''' <summary>
-        ''' Keeps the text after the last backslash, up to its first dot: "C:\a\my.model.eflo"
-        ''' gives "my".
+        ''' Keeps the text after the last backslash (or slash, as Mono's file dialogs give), up to
+        ''' its first dot: "C:\a\my.model.eflo" gives "my".
         ''' </summary>
         Public Function getNameFromFileName(ByVal fileName_ As String) As String
             ' Split on both separators: paths under Mono use "/".
