@@ -78,6 +78,14 @@ Partial Class MDI3D
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.PlaySessionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportModelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportSTLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportSTEPToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportIGESToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportBREPToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportIDFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportGerberToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportLayerStackToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SplitModToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.PreferencesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -93,6 +101,7 @@ Partial Class MDI3D
         Me.GrpAsmPrtToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MaterialsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ModelMaterialsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EmissivitiesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MaterialLibraryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FluidsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FunctionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -102,8 +111,12 @@ Partial Class MDI3D
         Me.HeatFluxToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HeatedVolumeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConvectionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConvectionRegionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RadiationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RadiationNetworkToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RadiationSurfacePickToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RadiationPlotOptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewFactorsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ResistanceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SolidResistanceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
@@ -275,7 +288,48 @@ Partial Class MDI3D
         'ImportToolStripMenuItem
         '
         Me.ImportToolStripMenuItem.Name = "ImportToolStripMenuItem"
-        Me.ImportToolStripMenuItem.Text = "Import..."
+        Me.ImportToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ImportModelToolStripMenuItem, Me.ImportSTLToolStripMenuItem, Me.ImportSTEPToolStripMenuItem, Me.ImportIGESToolStripMenuItem, Me.ImportBREPToolStripMenuItem, Me.ImportIDFToolStripMenuItem, Me.ImportGerberToolStripMenuItem, Me.ImportLayerStackToolStripMenuItem})
+        Me.ImportToolStripMenuItem.Text = "Import"
+        '
+        'ImportModelToolStripMenuItem
+        '
+        Me.ImportModelToolStripMenuItem.Name = "ImportModelToolStripMenuItem"
+        Me.ImportModelToolStripMenuItem.Text = "Model..."
+        '
+        'ImportSTLToolStripMenuItem
+        '
+        Me.ImportSTLToolStripMenuItem.Name = "ImportSTLToolStripMenuItem"
+        Me.ImportSTLToolStripMenuItem.Text = "STL..."
+        '
+        'ImportSTEPToolStripMenuItem
+        '
+        Me.ImportSTEPToolStripMenuItem.Name = "ImportSTEPToolStripMenuItem"
+        Me.ImportSTEPToolStripMenuItem.Text = "STEP..."
+        '
+        'ImportIGESToolStripMenuItem
+        '
+        Me.ImportIGESToolStripMenuItem.Name = "ImportIGESToolStripMenuItem"
+        Me.ImportIGESToolStripMenuItem.Text = "IGES..."
+        '
+        'ImportBREPToolStripMenuItem
+        '
+        Me.ImportBREPToolStripMenuItem.Name = "ImportBREPToolStripMenuItem"
+        Me.ImportBREPToolStripMenuItem.Text = "BREP..."
+        '
+        'ImportIDFToolStripMenuItem
+        '
+        Me.ImportIDFToolStripMenuItem.Name = "ImportIDFToolStripMenuItem"
+        Me.ImportIDFToolStripMenuItem.Text = "IDF Board..."
+        '
+        'ImportGerberToolStripMenuItem
+        '
+        Me.ImportGerberToolStripMenuItem.Name = "ImportGerberToolStripMenuItem"
+        Me.ImportGerberToolStripMenuItem.Text = "Gerber..."
+        '
+        'ImportLayerStackToolStripMenuItem
+        '
+        Me.ImportLayerStackToolStripMenuItem.Name = "ImportLayerStackToolStripMenuItem"
+        Me.ImportLayerStackToolStripMenuItem.Text = "Layer Stack..."
         '
         'SplitModToolStripMenuItem
         '
@@ -343,7 +397,7 @@ Partial Class MDI3D
         '
         'MaterialsToolStripMenuItem
         '
-        Me.MaterialsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ModelMaterialsToolStripMenuItem, Me.MaterialLibraryToolStripMenuItem, Me.FluidsToolStripMenuItem, Me.FunctionsToolStripMenuItem, Me.TablesToolStripMenuItem})
+        Me.MaterialsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ModelMaterialsToolStripMenuItem, Me.EmissivitiesToolStripMenuItem, Me.MaterialLibraryToolStripMenuItem, Me.FluidsToolStripMenuItem, Me.FunctionsToolStripMenuItem, Me.TablesToolStripMenuItem})
         Me.MaterialsToolStripMenuItem.Name = "MaterialsToolStripMenuItem"
         Me.MaterialsToolStripMenuItem.Text = "&Materials"
         '
@@ -351,6 +405,11 @@ Partial Class MDI3D
         '
         Me.ModelMaterialsToolStripMenuItem.Name = "ModelMaterialsToolStripMenuItem"
         Me.ModelMaterialsToolStripMenuItem.Text = "Model Materials"
+        '
+        'EmissivitiesToolStripMenuItem
+        '
+        Me.EmissivitiesToolStripMenuItem.Name = "EmissivitiesToolStripMenuItem"
+        Me.EmissivitiesToolStripMenuItem.Text = "Emissivities"
         '
         'MaterialLibraryToolStripMenuItem
         '
@@ -374,7 +433,7 @@ Partial Class MDI3D
         '
         'BCsToolStripMenuItem
         '
-        Me.BCsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TemperatureToolStripMenuItem, Me.HeatFluxToolStripMenuItem, Me.HeatedVolumeToolStripMenuItem, Me.ConvectionToolStripMenuItem, Me.RadiationToolStripMenuItem, Me.RadiationNetworkToolStripMenuItem, Me.ResistanceToolStripMenuItem, Me.SolidResistanceToolStripMenuItem, Me.ToolStripSeparator5, Me.VelocityToolStripMenuItem, Me.FanToolStripMenuItem, Me.VentToolStripMenuItem, Me.InletOutletToolStripMenuItem, Me.FlowBarsToolStripMenuItem, Me.HeatExchangerToolStripMenuItem, Me.ToolStripSeparator6, Me.VoltageToolStripMenuItem, Me.CurrentToolStripMenuItem, Me.ExternalWireToolStripMenuItem, Me.ElectricConnectionToolStripMenuItem, Me.ToolStripSeparator7, Me.LinksToolStripMenuItem, Me.NodesToolStripMenuItem})
+        Me.BCsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TemperatureToolStripMenuItem, Me.HeatFluxToolStripMenuItem, Me.HeatedVolumeToolStripMenuItem, Me.ConvectionToolStripMenuItem, Me.ConvectionRegionToolStripMenuItem, Me.RadiationToolStripMenuItem, Me.RadiationNetworkToolStripMenuItem, Me.RadiationSurfacePickToolStripMenuItem, Me.RadiationPlotOptionsToolStripMenuItem, Me.ViewFactorsToolStripMenuItem, Me.ResistanceToolStripMenuItem, Me.SolidResistanceToolStripMenuItem, Me.ToolStripSeparator5, Me.VelocityToolStripMenuItem, Me.FanToolStripMenuItem, Me.VentToolStripMenuItem, Me.InletOutletToolStripMenuItem, Me.FlowBarsToolStripMenuItem, Me.HeatExchangerToolStripMenuItem, Me.ToolStripSeparator6, Me.VoltageToolStripMenuItem, Me.CurrentToolStripMenuItem, Me.ExternalWireToolStripMenuItem, Me.ElectricConnectionToolStripMenuItem, Me.ToolStripSeparator7, Me.LinksToolStripMenuItem, Me.NodesToolStripMenuItem})
         Me.BCsToolStripMenuItem.Name = "BCsToolStripMenuItem"
         Me.BCsToolStripMenuItem.Text = "&BCs"
         '
@@ -398,6 +457,11 @@ Partial Class MDI3D
         Me.ConvectionToolStripMenuItem.Name = "ConvectionToolStripMenuItem"
         Me.ConvectionToolStripMenuItem.Text = "Convection"
         '
+        'ConvectionRegionToolStripMenuItem
+        '
+        Me.ConvectionRegionToolStripMenuItem.Name = "ConvectionRegionToolStripMenuItem"
+        Me.ConvectionRegionToolStripMenuItem.Text = "Convection Region"
+        '
         'RadiationToolStripMenuItem
         '
         Me.RadiationToolStripMenuItem.Name = "RadiationToolStripMenuItem"
@@ -407,6 +471,21 @@ Partial Class MDI3D
         '
         Me.RadiationNetworkToolStripMenuItem.Name = "RadiationNetworkToolStripMenuItem"
         Me.RadiationNetworkToolStripMenuItem.Text = "Radiation Network"
+        '
+        'RadiationSurfacePickToolStripMenuItem
+        '
+        Me.RadiationSurfacePickToolStripMenuItem.Name = "RadiationSurfacePickToolStripMenuItem"
+        Me.RadiationSurfacePickToolStripMenuItem.Text = "Radiation Surface Pick"
+        '
+        'RadiationPlotOptionsToolStripMenuItem
+        '
+        Me.RadiationPlotOptionsToolStripMenuItem.Name = "RadiationPlotOptionsToolStripMenuItem"
+        Me.RadiationPlotOptionsToolStripMenuItem.Text = "Radiation Plot Options"
+        '
+        'ViewFactorsToolStripMenuItem
+        '
+        Me.ViewFactorsToolStripMenuItem.Name = "ViewFactorsToolStripMenuItem"
+        Me.ViewFactorsToolStripMenuItem.Text = "View Factors"
         '
         'ResistanceToolStripMenuItem
         '
@@ -1390,6 +1469,14 @@ Partial Class MDI3D
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PlaySessionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportModelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportSTLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportSTEPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportIGESToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportBREPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportIDFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportGerberToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportLayerStackToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SplitModToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PreferencesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -1405,6 +1492,7 @@ Partial Class MDI3D
     Friend WithEvents GrpAsmPrtToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MaterialsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ModelMaterialsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmissivitiesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MaterialLibraryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FluidsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FunctionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -1414,8 +1502,12 @@ Partial Class MDI3D
     Friend WithEvents HeatFluxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HeatedVolumeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ConvectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvectionRegionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RadiationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RadiationNetworkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RadiationSurfacePickToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RadiationPlotOptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewFactorsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ResistanceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SolidResistanceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator

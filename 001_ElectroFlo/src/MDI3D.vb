@@ -403,8 +403,94 @@ Public Class MDI3D
         End Try
     End Sub
 
-    Private Sub ImportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportToolStripMenuItem.Click
+    ''' <summary>
+    ''' Asks for the file that an Import item reads; an empty name means the user cancelled.
+    ''' </summary>
+    Private Function AskImportFile(ByVal filter As String) As String
+        OpenFileDialog1.Title = "Import"
+        OpenFileDialog1.Filter = filter & "|All Files (*.*)|*.*"
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Return ""
+        Return OpenFileDialog1.FileName
+    End Function
+
+    Private Sub ImportModelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportModelToolStripMenuItem.Click
+        Try
+            Dim file As String = AskImportFile("ElectroFlo Files (*.eflo;*.epak)|*.eflo;*.epak")
+            If file <> "" Then GlbUtilityE.EUtil.import(file)
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The Import Geometry panel converts the STL named here into blocks.
+    ''' </summary>
+    Private Sub ImportSTLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportSTLToolStripMenuItem.Click
+        Dim file As String = AskImportFile("STL Files (*.stl)|*.stl")
+        If file = "" Then Exit Sub
         AddTab(TabFrmImportGeom, frmImportGeom, "Import Geometry", FormEnum.ImportGeom)
+        frmImportGeom.mdlFormat = IE.ModelFormat.STL
+        frmImportGeom.impFileName = file
+    End Sub
+
+    ''' <summary>
+    ''' A CAD file is read into the 3D window, where the solids to convert are picked; the Import
+    ''' Geometry panel then converts them.
+    ''' </summary>
+    Private Sub ImportCAD(ByVal format As IE.ModelFormat)
+        Try
+            frmDraw3D.Show()
+            frmDraw3D.OGLControl.ImportModel(format)
+            AddTab(TabFrmImportGeom, frmImportGeom, "Import Geometry", FormEnum.ImportGeom)
+            frmImportGeom.mdlFormat = format
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    Private Sub ImportSTEPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportSTEPToolStripMenuItem.Click
+        ImportCAD(IE.ModelFormat.STEP)
+    End Sub
+
+    Private Sub ImportIGESToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportIGESToolStripMenuItem.Click
+        ImportCAD(IE.ModelFormat.IGES)
+    End Sub
+
+    Private Sub ImportBREPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportBREPToolStripMenuItem.Click
+        ImportCAD(IE.ModelFormat.BREP)
+    End Sub
+
+    ''' <summary>
+    ''' IDFImport reads the board's .EMN and .EMP files, so it is given the name without extension.
+    ''' </summary>
+    Private Sub ImportIDFToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportIDFToolStripMenuItem.Click
+        Try
+            Dim file As String = AskImportFile("IDF Board (*.emn)|*.emn")
+            If file <> "" Then IDFReader.IDFImport(file.Substring(0, file.Length - Path.GetExtension(file).Length))
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    Private Sub ImportGerberToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportGerberToolStripMenuItem.Click
+        Try
+            Dim file As String = AskImportFile("Gerber Files (*.gbr;*.ger)|*.gbr;*.ger")
+            If file <> "" Then GlbGerber.ImportGerber(file)
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' ODBImport asks for its layer-stack file itself.
+    ''' </summary>
+    Private Sub ImportLayerStackToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportLayerStackToolStripMenuItem.Click
+        Try
+            GlbGerber.ODBImport()
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
     End Sub
 
     Private Sub SplitModToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SplitModToolStripMenuItem.Click
@@ -455,6 +541,10 @@ Public Class MDI3D
         AddTab(TabFrmUmat, frmUmat, "Materials", FormEnum.Umat)
     End Sub
 
+    Private Sub EmissivitiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmissivitiesToolStripMenuItem.Click
+        AddTab(TabFrmEps, frmEps, "Emissivities", FormEnum.Eps)
+    End Sub
+
     Private Sub MaterialLibraryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaterialLibraryToolStripMenuItem.Click
         AddTab(TabFrmMat, frmMat, "Material Library", FormEnum.Mat)
     End Sub
@@ -491,12 +581,28 @@ Public Class MDI3D
         AddTab(TabFrmCnv, frmCnv, "Convection", FormEnum.Cnv)
     End Sub
 
+    Private Sub ConvectionRegionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvectionRegionToolStripMenuItem.Click
+        AddTab(TabFrmCnvRst, frmCnvRst, "Convection Region", FormEnum.CnvRst)
+    End Sub
+
     Private Sub RadiationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadiationToolStripMenuItem.Click
         AddTab(TabFrmRx, frmRx, "Radiation", FormEnum.Rx)
     End Sub
 
     Private Sub RadiationNetworkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadiationNetworkToolStripMenuItem.Click
         AddTab(TabFrmRad, frmRad, "Radiation Network", FormEnum.Rad)
+    End Sub
+
+    Private Sub RadiationSurfacePickToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadiationSurfacePickToolStripMenuItem.Click
+        AddTab(TabFrmRdBk, frmRdBk, "Radiation Surface Pick", FormEnum.RdBk)
+    End Sub
+
+    Private Sub RadiationPlotOptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadiationPlotOptionsToolStripMenuItem.Click
+        AddTab(TabFrmRadPltOpt, frmRadPltOpt, "Radiation Plot Options", FormEnum.RadPltOpt)
+    End Sub
+
+    Private Sub ViewFactorsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewFactorsToolStripMenuItem.Click
+        AddTab(TabFrmVFDisp, frmVFDisp, "View Factors", FormEnum.VFDisp)
     End Sub
 
     Private Sub ResistanceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResistanceToolStripMenuItem.Click

@@ -32,9 +32,8 @@ Public Class ImportExportTests
                    Dim stl = Path.Combine(Path.GetDirectoryName(file), "box.stl")
                    IO.File.WriteAllText(stl, BoxStl("box", 0, 0, 0, 20, 10, 5))
                    Dim mark = Program.ConsoleLines().Count
-                   main.ImportToolStripMenuItem.PerformClick()
-                   frmImportGeom.mdlFormat = IE.ModelFormat.STL
-                   frmImportGeom.impFileName = stl
+                   Dialogs.AnswerFileDialog(stl)
+                   main.ImportSTLToolStripMenuItem.PerformClick()
                    frmImportGeom.NameTextBox.Text = "Housing"
                    frmImportGeom.PercentNumericUpDown.Value = 25
                    frmImportGeom.ConvertButton.PerformClick()
@@ -59,9 +58,8 @@ Public Class ImportExportTests
                    Dim stl = Path.Combine(Path.GetDirectoryName(Program.NewModel("stlretry")), "part.stl")
                    IO.File.WriteAllText(stl, "solid empty" & vbLf & "endsolid empty" & vbLf)
                    Dim mark = Program.ConsoleLines().Count
-                   main.ImportToolStripMenuItem.PerformClick()
-                   frmImportGeom.mdlFormat = IE.ModelFormat.STL
-                   frmImportGeom.impFileName = stl
+                   Dialogs.AnswerFileDialog(stl)
+                   main.ImportSTLToolStripMenuItem.PerformClick()
                    frmImportGeom.NameTextBox.Text = "Housing"
                    frmImportGeom.PercentNumericUpDown.Value = 25
                    frmImportGeom.ConvertButton.PerformClick()
@@ -93,9 +91,7 @@ Public Class ImportExportTests
                    Dim mark = Program.ConsoleLines().Count
                    Dim seen = Ui.Messages.Count
                    Dialogs.AnswerFileDialog(stp)
-                   frmDraw3D.OGLControl.ImportModel(IE.ModelFormat.STEP)
-                   main.ImportToolStripMenuItem.PerformClick()
-                   frmImportGeom.mdlFormat = IE.ModelFormat.STEP
+                   main.ImportSTEPToolStripMenuItem.PerformClick()
                    frmImportGeom.ConvertButton.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Contains(Ui.Messages.Skip(seen), Function(m) m.Contains("Cann't read this file"))
@@ -110,12 +106,13 @@ Public Class ImportExportTests
     <Fact>
     Public Sub PcbDataImportsAsSolids()
         Ui.Run(Sub()
-                   Program.Main()
+                   Dim main = Program.Main()
                    Dim dir = Path.GetDirectoryName(Program.NewModel("pcb"))
                    Dim mark = Program.ConsoleLines().Count
                    Dim gerber = Path.Combine(dir, "traces.gbr")
                    IO.File.WriteAllText(gerber, String.Join(vbCrLf, "%MOMM*%", "%FSLAX24Y24*%", "%ADD10C,0.500*%", "G54D10*", "X0Y0D02*", "X100000Y0D01*", "X100000Y50000D01*", "M02*") & vbCrLf)
-                   GlbGerber.ImportGerber(gerber)
+                   Dialogs.AnswerFileDialog(gerber)
+                   main.ImportGerberToolStripMenuItem.PerformClick()
 
                    Dim stack = Path.Combine(dir, "stack.txt")
                    IO.File.WriteAllLines(stack, {"UNITS MM", "GRID 1000", "E_UNITS", "B_LAYERS", "1 TOP COND 0.035 Copper", "2 BOTTOM COND 0.035 Copper", "E_LAYERS",
@@ -123,7 +120,7 @@ Public Class ImportExportTests
                                                  "NET GND", "BOUNDARY 1", "0 0", "10000 0", "10000 5000", "0 5000", "ENDEL", "ENDSTR",
                                                  "NET SIG", "VIA 1 2 0 1", "60000 40000", "ENDEL", "ENDSTR"})
                    Dialogs.AnswerFileDialog(stack)
-                   GlbGerber.ODBImport()
+                   main.ImportLayerStackToolStripMenuItem.PerformClick()
 
                    Dim idf = Path.Combine(dir, "board")
                    IO.File.WriteAllLines(idf & ".EMN", {".HEADER", "BOARD_FILE 3.0 ""test"" 2024/01/01.00:00:00 1", "board MM", ".END_HEADER",
@@ -131,7 +128,8 @@ Public Class ImportExportTests
                                                         ".PLACEMENT", "U1_PKG ""PN1"" U1", "20 10 0 0 TOP PLACED", ".END_PLACEMENT"})
                    IO.File.WriteAllLines(idf & ".EMP", {".HEADER", "LIBRARY_FILE 3.0 ""test"" 2024/01/01.00:00:00 1", ".END_HEADER",
                                                         ".ELECTRICAL", "U1_PKG ""PN1"" MM 2.0", "0 0 0 0", "0 10 0 0", "0 10 5 0", "0 0 5 0", "0 0 0 0", ".END_ELECTRICAL"})
-                   IDFReader.IDFImport(idf)
+                   Dialogs.AnswerFileDialog(idf & ".EMN")
+                   main.ImportIDFToolStripMenuItem.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Dim box = Function(name As String) EMod.Solid_GetByName(name).Components.Values.Select(Function(b) {b.X1, b.X2, b.Y1, b.Y2}.Select(Function(v) Math.Round(v, 6))).ToList()
                    Assert.Equal({({0, 0.01, -0.00025, 0.00025}), ({0.00975, 0.01025, 0, 0.005})}, box("traces").Select(Function(b) b.ToArray()))

@@ -247,9 +247,10 @@ Friend Module Dialogs
     Private Class Answerer(Of T As Form)
         Implements IMessageFilter
         Public Action As Action(Of T)
+        Public Accept As Func(Of T, Boolean)
 
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
-            Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+            Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso (Accept Is Nothing OrElse Accept(f)))
             If dlg IsNot Nothing Then
                 Application.RemoveMessageFilter(Me)
                 Action(dlg)
@@ -258,15 +259,15 @@ Friend Module Dialogs
         End Function
     End Class
 
-    Public Sub Answer(Of T As Form)(ByVal action As Action(Of T))
-        Application.AddMessageFilter(New Answerer(Of T) With {.Action = action})
+    Public Sub Answer(Of T As Form)(ByVal action As Action(Of T), Optional ByVal accept As Func(Of T, Boolean) = Nothing)
+        Application.AddMessageFilter(New Answerer(Of T) With {.Action = action, .Accept = accept})
     End Sub
 
     ''' <summary>Types the file name into the file dialog and presses Open (or Save).</summary>
     Public Sub AnswerFileDialog(ByVal fileName As String)
         Answer(Of Form)(Sub(dlg)
-                            dlg.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "").Text = fileName
+                            dlg.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
                             dlg.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
-                        End Sub)
+                        End Sub, Function(dlg) dlg.Controls.OfType(Of ComboBox).Any())
     End Sub
 End Module
