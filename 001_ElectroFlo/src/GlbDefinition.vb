@@ -2718,11 +2718,11 @@ Module GlbDefinition
         End Function
 
         ''' <summary>
-        ''' Keeps the text after the last backslash, up to its first dot: "C:\a\my.model.eflo"
-        ''' gives "my".
+        ''' Keeps the text after the last backslash (or slash, as Mono's file dialogs give), up to
+        ''' its first dot: "C:\a\my.model.eflo" gives "my".
         ''' </summary>
         Public Function getNameFromFileName(ByVal fileName_ As String) As String
-            Dim tmps() As String = fileName_.Split(CType("\", Char))
+            Dim tmps() As String = fileName_.Split("\/".ToCharArray())
             'this assumes that the file name is the last thing on the file path
             Dim tmp As String = tmps(tmps.Length - 1)
             Dim tmp2() As String = tmp.Split(CType(".", Char))
@@ -2731,10 +2731,10 @@ Module GlbDefinition
 
         Public Function getFilePathFromFileName(ByVal fileName_ As String) As String
             Dim result As String = fileName_ 'Note this could be done in 3 lines but I want to reduce ram and clocks
-            ' Everything before the last backslash: "C:\a\b.eflo" gives "C:\a". A name without
-            ' a backslash makes Substring receive length -1, which throws
-            ' ArgumentOutOfRangeException.
-            Dim i As Integer = result.LastIndexOfAny(CType("\", Char()))
+            ' Everything before the last backslash (or slash, as Mono's file dialogs give):
+            ' "C:\a\b.eflo" gives "C:\a". A name without either makes Substring receive length -1,
+            ' which throws ArgumentOutOfRangeException.
+            Dim i As Integer = result.LastIndexOfAny("\/".ToCharArray())
             Return result.Substring(0, i)
         End Function
 
@@ -3288,18 +3288,18 @@ OutOfLoop:
         ' the amount of memory used by the results files, 
         Public Function numBytesOnDrive(ByVal location As String) As Long
 
-            ' Parse the drive
-            Dim drive As String = location.Split(CType(":", Char))(0)
+            ' Parse the drive: "C:\" on Windows, "/" under Mono
+            Dim drive As String = Path.GetPathRoot(location)
 
             ' Get the drive properties
             Dim drives As DriveInfo() = DriveInfo.GetDrives()
 
-            ' The drive is the text before the first colon, matched case-sensitively by
-            ' StartsWith against names such as "C:\". When no drive matches, the function ends
-            ' without a Return and yields 0.
+            ' The drive is the root of the location, matched case-sensitively against names
+            ' such as "C:\". When no drive matches, the function ends without a Return and
+            ' yields 0.
             For Each drvInfo As DriveInfo In drives
 
-                If drvInfo.Name.StartsWith(drive) Then
+                If drvInfo.Name = drive Then
                     Return drvInfo.AvailableFreeSpace
                 End If
 
