@@ -99,7 +99,7 @@ Public Class FoRMNKEY
             If NameListBox.SelectedItems.Count > 1 Then
                 Dim delString As String = ""
                 For Each u As GlbKey.UserKey In NameListBox.SelectedItems
-                    delString += UMod.Name & " "
+                    delString += u.Name & " "
                 Next u
                 UMod.delete_userkeys(delString)
             Else

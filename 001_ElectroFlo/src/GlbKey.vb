@@ -976,14 +976,18 @@ Module GlbKey
             ' get delete_userkey() to accept multiple index values
             Dim listStr() As String = indexStr.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
+            ' The names are positions in EMod.UserKeys, so every key is found before any is deleted.
+            Dim uks As New List(Of UserKey)
             For i As Integer = 0 To listStr.Length - 1
 
                 If IsNumeric(listStr(i)) Then
-                    Dim uk As UserKey = User.getObjectFromList(listStr(i), EMod.UserKeys)
-                    uk.Delete()
+                    uks.Add(User.getObjectFromList(listStr(i), EMod.UserKeys))
                 End If
 
             Next i
+            For Each uk As UserKey In uks
+                uk.Delete()
+            Next
 
             EMod.meshProperties.mesh()
 
