@@ -440,7 +440,7 @@ Partial Module GlbModelE
                         pt1X1 = X1
                         pt1Y1 = Y1
                         pt1Z1 = Z1
-                    Case BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_1D, BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D
+                    Case BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_1D, BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D, BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_3D
                         Me.Type1 = InpLinkTypeEnum.Region
                         pt1X1 = X1
                         pt1Y1 = Y1
