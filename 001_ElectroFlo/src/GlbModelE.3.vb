@@ -543,7 +543,7 @@ Partial Module GlbModelE
             User.ModelSwitchChanges()
             User.decMultiFuncLevel()
 
-            User.PrintCmd("model.split_model(" & parentFileName & ", " & childFileName & ")", True)
+            User.PrintCmd("model.split_model(" & parentFileName & ", " & childFileName & ", " & regX1_ & ", " & regY1_ & ", " & regZ1_ & ", " & regX2_ & ", " & regY2_ & ", " & regZ2_ & ", " & splitType_ & ")", True)
             User.PrintComment("Model split into " & parentFileName & " and " & childFileName & ")", False)
 
         End Sub
