@@ -271,9 +271,11 @@ Module GlbRunE
                 If EMod.ModelVars.FlgRst = 1 Then
                     rstrtfname = EMod.RestartFile
                 End If
+                ' The folder is quoted once, below, and without its trailing backslash, which would
+                ' escape the closing quote.
                 Dim interFolder As String = ""
                 If (Interface_Folder_ <> "") Then
-                    interFolder = " " & QUOTE & Interface_Folder_ & QUOTE
+                    interFolder = Interface_Folder_.TrimEnd("\")
                 End If
 
 
