@@ -91,7 +91,15 @@ Module EfloSolver
         Dim fluxBoxes As New List(Of Double())  ' x1 x2 y1 y2 z1 z2 W/m2
         Dim points As New List(Of Double())     ' i j k (0-based) value type (1 heat, 2 temperature)
         Try
-            maxSweeps = Math.Max(1, CInt(Words(Find("Ver  FlgSD") + 2)(6)))
+            ' The GUI lines the ModelVars row up with TAB(n), which starts a new line when a value is
+            ' wider than its column (e.g. MNTr = 100000), so the row is read as a run of words.
+            Dim mv As New List(Of String)
+            Dim mvRow As Integer = Find("Ver  FlgSD") + 2
+            Do While mv.Count < 7
+                mv.AddRange(Words(mvRow))
+                mvRow += 1
+            Loop
+            maxSweeps = Math.Max(1, CInt(mv(6)))
             Dim w As String() = Words(Find("DTime") + 2)
             tRef = Num(w(1)) : tolT = Num(w(5))
 
