@@ -3289,18 +3289,18 @@ OutOfLoop:
         ' the amount of memory used by the results files, 
         Public Function numBytesOnDrive(ByVal location As String) As Long
 
-            ' Parse the drive
-            Dim drive As String = location.Split(CType(":", Char))(0)
+            ' Parse the drive: "C:\" on Windows, "/" under Mono
+            Dim drive As String = Path.GetPathRoot(location)
 
             ' Get the drive properties
             Dim drives As DriveInfo() = DriveInfo.GetDrives()
 
-            ' The drive is the text before the first colon, matched case-sensitively by
-            ' StartsWith against names such as "C:\". When no drive matches, the function ends
-            ' without a Return and yields 0.
+            ' The drive is the root of the location, matched case-sensitively against names
+            ' such as "C:\". When no drive matches, the function ends without a Return and
+            ' yields 0.
             For Each drvInfo As DriveInfo In drives
 
-                If drvInfo.Name.StartsWith(drive) Then
+                If drvInfo.Name = drive Then
                     Return drvInfo.AvailableFreeSpace
                 End If
 
