@@ -295,16 +295,10 @@ Public Class AnalysisTests
                    CreateMesh(main)
                    Dim mark = Program.ConsoleLines().Count
                    Dim messages = Ui.Messages.Count
-                   ' A successful licence check leaves the licence timer running (CheckOutHPU).
-                   main.TimerLicense.Start()
-                   Try
-                       main.RunAnalysisToolStripMenuItem.PerformClick()
-                       frmAnalysis.NameTextBox.Text = "Run1"
-                       frmAnalysis.RunButton.PerformClick()
-                       Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60), String.Join(vbLf, Ui.Messages.Skip(messages)))
-                   Finally
-                       main.TimerLicense.Stop()
-                   End Try
+                   main.RunAnalysisToolStripMenuItem.PerformClick()
+                   frmAnalysis.NameTextBox.Text = "Run1"
+                   frmAnalysis.RunButton.PerformClick()
+                   Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60), String.Join(vbLf, Ui.Messages.Skip(messages)))
                    Dim run = Path.Combine(Path.GetDirectoryName(file), "Run1")
                    For Each f In {"run.inp", "run.eflo", "run.3d.log", "run.log", "run.vtr"}
                        Assert.True(IO.File.Exists(Path.Combine(run, f)), f)
@@ -342,20 +336,15 @@ Public Class AnalysisTests
                    Dim mark = Program.ConsoleLines().Count
                    Dim messages = Ui.Messages.Count
                    Dim run = Path.Combine(Path.GetDirectoryName(file), "Run1")
-                   main.TimerLicense.Start()
-                   Try
-                       main.ModifyRunToolStripMenuItem.PerformClick()
-                       main.RunAnalysisToolStripMenuItem.PerformClick()
-                       frmAnalysis.NameTextBox.Text = "Run1"
-                       frmAnalysis.RunButton.PerformClick()
-                       ' The job is submitted and starts sweeping; Quit reaches it long before it converges.
-                       main.ModifyRunToolStripMenuItem.PerformClick()
-                       frmAnalysisMod.JobLocTextBox.Text = run
-                       frmAnalysisMod.QuitButton.PerformClick()
-                       Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60))
-                   Finally
-                       main.TimerLicense.Stop()
-                   End Try
+                   main.ModifyRunToolStripMenuItem.PerformClick()
+                   main.RunAnalysisToolStripMenuItem.PerformClick()
+                   frmAnalysis.NameTextBox.Text = "Run1"
+                   frmAnalysis.RunButton.PerformClick()
+                   ' The job is submitted and starts sweeping; Quit reaches it long before it converges.
+                   main.ModifyRunToolStripMenuItem.PerformClick()
+                   frmAnalysisMod.JobLocTextBox.Text = run
+                   frmAnalysisMod.QuitButton.PerformClick()
+                   Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Contains("(quit.dat found)", IO.File.ReadAllText(Path.Combine(run, "quit.3detail.log")))
                    Assert.True(IO.File.Exists(Path.Combine(run, "quit.vtr")))
@@ -417,16 +406,11 @@ Public Class AnalysisTests
                    Dim mark = Program.ConsoleLines().Count
                    Dim messages = Ui.Messages.Count
                    Dim run = Path.Combine(Path.GetDirectoryName(file), "Run1")
-                   main.TimerLicense.Start()
-                   Try
-                       main.RunAnalysisToolStripMenuItem.PerformClick()
-                       frmAnalysis.NameTextBox.Text = "Run1"
-                       frmAnalysis.RunButton.PerformClick()
-                       Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(run, "airsolid.vtr")) AndAlso IO.File.Exists(Path.Combine(run, "airsolid_Air.vtr")), 60),
-                                   String.Join(vbLf, Ui.Messages.Skip(messages)))
-                   Finally
-                       main.TimerLicense.Stop()
-                   End Try
+                   main.RunAnalysisToolStripMenuItem.PerformClick()
+                   frmAnalysis.NameTextBox.Text = "Run1"
+                   frmAnalysis.RunButton.PerformClick()
+                   Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(run, "airsolid.vtr")) AndAlso IO.File.Exists(Path.Combine(run, "airsolid_Air.vtr")), 60),
+                               String.Join(vbLf, Ui.Messages.Skip(messages)))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    ' The interface files link the air model (system 1) to the solid model (system 2).
                    Assert.Equal({" 1", " 1 1 2"}, IO.File.ReadAllLines(Path.Combine(run, "Interface.dat")).Take(2).ToArray())

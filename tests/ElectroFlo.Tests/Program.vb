@@ -2,7 +2,7 @@ Imports ElectroFlo.GlbDefinition
 
 ''' <summary>
 ''' The program as it is after a successful licence check: the main window shown (its Load has run),
-''' Get_GUI_Permission's full permission set, and models made through the main window's New.
+''' Get_GUI_Permission's full permission and CheckOutHPU's licence timer set, and models made through the main window's New.
 ''' </summary>
 Public Module Program
     Private started As Boolean
@@ -11,6 +11,8 @@ Public Module Program
         If Not started Then
             GlbLicenseE.licenseE_Permission = 1
             ElectroFlo.My.MyProject.Forms.MDI3D.Show()
+            ' CheckOutHPU leaves the licence heartbeat running after a successful check.
+            ElectroFlo.My.MyProject.Forms.MDI3D.TimerLicense.Start()
             Application.DoEvents()
             started = True
         End If

@@ -223,6 +223,8 @@ Public Class ResultsTests
                    Dim main = Program.Main()
                    main.ReadResults(ModelWithResults("critical"))
                    Dim mark = Program.ConsoleLines().Count
+                   ' The list view reloads the model when it is activated, which Xvfb never does: a new one loads it.
+                   frmListview.Close()
                    main.ListviewToolStripMenuItem.PerformClick()
                    frmListview.Table1.TableModel.Selections.SelectCells(0, 0, frmListview.Table1.TableModel.Rows.Count - 1, 0)
                    Dialogs.Answer(Of frmListViewSetCriticalTemp)(Sub(dlg)

@@ -321,16 +321,18 @@ Public Class SessionFileTests
                    Program.NewModel("j61")
                    Program.Cmd(Box1)
                    Dim mark = Program.ConsoleLines().Count
+                   ' The width in pixels that the model takes in the XY view.
+                   Dim drawnWidth = Function() GlbDrawE.getXYx(GlbDrawE.ModelsXmax) - GlbDrawE.getXYx(GlbDrawE.ModelsXmin)
                    main.ResetButton.PerformClick()
-                   Dim fitted = GlbDrawE.ZoomXY
+                   Dim fitted = drawnWidth()
                    main.ZoomInButton.PerformClick()
-                   Dim zoomedIn = GlbDrawE.ZoomXY
+                   Dim zoomedIn = drawnWidth()
                    Assert.True(GlbDrawE.XYZoomFlg AndAlso zoomedIn > fitted)
                    main.ZoomOutButton.PerformClick()
-                   Assert.True(GlbDrawE.ZoomXY < zoomedIn)
+                   Assert.True(drawnWidth() < zoomedIn)
                    main.ResetButton.PerformClick()
                    Assert.False(GlbDrawE.XYZoomFlg)
-                   Assert.Equal(fitted, GlbDrawE.ZoomXY, 6)
+                   Assert.Equal(fitted, drawnWidth(), 6)
                    main.RefreshButton.PerformClick()
                    main.MeshCheckBox.Checked = True
                    Assert.Contains(EMod, GlbDrawE.MeshModelsDrawn)
