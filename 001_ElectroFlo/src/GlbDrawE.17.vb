@@ -68,12 +68,11 @@ Partial Module GlbDrawE
 		'-------------------------------------------------------------------
 		'Fit old region into new
 		'-------------------------------------------------------------------
+		' The region's limiting side is drawn over 0.8 of the box's same side. The zoom is taken from
+		' that box side and XYScale, not from the model's larger extent, because ResetXYZoom may have
+		' fitted XYScale to the other side (a tall model in a wide box).
 		If PicHeight / regionHeight > PicWidth / regionWidth Then
-			If VpX > VpY Then
-				ZoomXY = 0.8 * VpX / RW
-			Else
-				ZoomXY = 0.8 * VpY / RW
-			End If
+			ZoomXY = 0.8 * PicWidth / (XYScale * RW)
 			' Offsets are zeroed first so that x1 to y2 are the region's scaled positions with no
 			' shift. The new offsets are then solved from them.
 			xyXoffset = 0#
@@ -88,11 +87,7 @@ Partial Module GlbDrawE
 			xyXoffset = (PicWidth - (x2 - x1)) / 2 - x1
 			xyYoffset = (PicHeight - (y2 - y1)) / 2 - y1
 		Else
-			If VpX > VpY Then
-				ZoomXY = 0.8 * VpX / RH
-			Else
-				ZoomXY = 0.8 * VpY / RH
-			End If
+			ZoomXY = 0.8 * PicHeight / (XYScale * RH)
 			xyXoffset = 0#
 			xyYoffset = 0#
 			x1 = getXYx(XMod1)
@@ -164,11 +159,7 @@ Partial Module GlbDrawE
 		'Fit old region into new
 		'-------------------------------------------------------------------
 		If PicHeight / regionHeight > PicWidth / regionWidth Then
-			If VpX > VpZ Then
-				ZoomXZ = 0.8 * VpX / RW
-			Else
-				ZoomXZ = 0.8 * VpZ / RW
-			End If
+			ZoomXZ = 0.8 * PicWidth / (XZScale * RW)
 			xzXoffset = 0#
 			xzZoffset = 0#
 			x1 = getXZx(XMod1)
@@ -178,11 +169,7 @@ Partial Module GlbDrawE
 			xzXoffset = (PicWidth - (x2 - x1)) / 2 - x1
 			xzZoffset = (PicHeight - (Z2 - Z1)) / 2 - Z1
 		Else
-			If VpX > VpZ Then
-				ZoomXZ = 0.8 * VpX / RH
-			Else
-				ZoomXZ = 0.8 * VpZ / RH
-			End If
+			ZoomXZ = 0.8 * PicHeight / (XZScale * RH)
 			xzXoffset = 0#
 			xzZoffset = 0#
 			x1 = getXZx(XMod1)
@@ -254,11 +241,7 @@ Partial Module GlbDrawE
 		'Fit old region into new
 		'-------------------------------------------------------------------
 		If PicHeight / regionHeight > PicWidth / regionWidth Then
-			If VpY > VpZ Then
-				ZoomYZ = 0.8 * VpY / RW
-			Else
-				ZoomYZ = 0.8 * VpZ / RW
-			End If
+			ZoomYZ = 0.8 * PicWidth / (YZScale * RW)
 			yzYoffset = 0#
 			yzZoffset = 0#
 			y1 = getYZy(YMod1)
@@ -268,11 +251,7 @@ Partial Module GlbDrawE
 			yzYoffset = (PicWidth - (y2 - y1)) / 2 - y1
 			yzZoffset = (PicHeight - (Z2 - Z1)) / 2 - Z1
 		Else
-			If VpY > VpZ Then
-				ZoomYZ = 0.8 * VpY / RH
-			Else
-				ZoomYZ = 0.8 * VpZ / RH
-			End If
+			ZoomYZ = 0.8 * PicHeight / (YZScale * RH)
 			yzYoffset = 0#
 			yzZoffset = 0#
 			y1 = getYZy(YMod1)
