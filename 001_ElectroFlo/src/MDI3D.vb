@@ -121,7 +121,10 @@ Public Class MDI3D
             Set_MDI_Caption()
             GlbDrawE.FitView()
             ' The opened state becomes the first snapshot (.cmod), so the first command can be undone.
-            If Not BackgroundWorkerUndo.IsBusy Then BackgroundWorkerUndo.RunWorkerAsync()
+            ' It is written here rather than by BackgroundWorkerUndo, so that a command run straight
+            ' after the open (a session file, a typed line) cannot enter the model while it is being
+            ' serialized.
+            User.SaveUndoFiles()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
@@ -157,6 +160,8 @@ Public Class MDI3D
     ''' Returns the window to the no-model state.
     ''' </summary>
     Private Sub CloseModel()
+        ' The snapshot of the last command is finished first: the worker serializes EMod, cleared below.
+        WaitForUndoFiles()
         GlbFormDeclaration.CloseForms()
         GlbFormDeclaration.CloseDisableToolStrip()
         GlbFile.CloseSession()

@@ -44,6 +44,11 @@ Public Class frmCmd
                 ' with no arguments.
                 If args.Length = 1 And args(0) = "" Then args = Nothing
                 GlbDefinition.User.resetMultiFuncLevel()
+                ' The snapshot of the command before (BackgroundWorkerUndo serializes EMod) is
+                ' finished first, so this command cannot enter it.
+                While MDI3D.BackgroundWorkerUndo.IsBusy
+                    GlbDefinition.User.DoEvents()
+                End While
 
                 ' Class names match in any case. Each call gets a new object, except the empty
                 ' class and "result", which use shared instances.
