@@ -252,7 +252,11 @@ Friend Module Dialogs
             Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
             If dlg IsNot Nothing Then
                 Application.RemoveMessageFilter(Me)
-                Action(dlg)
+                Try
+                    Action(dlg)
+                Catch ex As Exception
+                    Ui.AnswerFailed(dlg, ex)
+                End Try
             End If
             Return False
         End Function

@@ -437,7 +437,11 @@ Public Class SessionFileTests
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
-                    f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = Button).PerformClick()
+                    Try
+                        f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = Button).PerformClick()
+                    Catch ex As Exception
+                        Ui.AnswerFailed(f, ex)
+                    End Try
                 End If
             Next
             Return False

@@ -7,12 +7,14 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
+    Private answerFailure As Exception
+    Private lastModals As New List(Of Form)
     Private ReadOnly Queue As New BlockingCollection(Of Action)
     Private ReadOnly Worker As Thread = StartWorker()
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
-                                Dim closer As New System.Windows.Forms.Timer With {.Interval = 300}
+                                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
                                 AddHandler closer.Tick, AddressOf CloseModals
                                 closer.Start()
                                 For Each work In Queue.GetConsumingEnumerable()
@@ -25,14 +27,29 @@ Public Module Ui
         Return t
     End Function
 
+    ''' <summary>
+    ''' Closes the modal windows that were already open at the last tick. A window gets a whole tick for
+    ''' the tests' message filters to answer it: an overdue tick can come before its first message. A
+    ''' dialog that is answered but still ends its loop is hidden, so it is not taken for a message.
+    ''' </summary>
     Private Sub CloseModals(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Modal Then
-                Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Messages.Add(f.Text & ": " & If(field Is Nothing, f.GetType().Name, CStr(field.GetValue(f))))
-                f.Close()
-            End If
+        Dim modals = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+        For Each f In modals.Intersect(lastModals).ToList()
+            Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Messages.Add(f.Text & ": " & If(field Is Nothing, f.GetType().Name, CStr(field.GetValue(f))))
+            f.Close()
         Next
+        lastModals = modals
+    End Sub
+
+    ''' <summary>
+    ''' Closes a modal window whose answer failed and fails the running work with ex when it ends. The
+    ''' failure must not leave the window's message loop: Mono would keep the main window disabled, and
+    ''' every later test's clicks would do nothing.
+    ''' </summary>
+    Public Sub AnswerFailed(ByVal dialog As Form, ByVal ex As Exception)
+        dialog.Close()
+        If answerFailure Is Nothing Then answerFailure = ex
     End Sub
 
     ''' <summary>Runs work on the UI thread, lets the window messages it queued run, and rethrows its failure.</summary>
@@ -46,6 +63,8 @@ Public Module Ui
                           Catch ex As Exception
                               failure = ex
                           Finally
+                              If answerFailure IsNot Nothing Then failure = New Exception("A dialog was answered wrongly.", answerFailure)
+                              answerFailure = Nothing
                               done.Set()
                           End Try
                       End Sub)
