@@ -223,6 +223,7 @@ Public Class ResultsTests
                    Dim main = Program.Main()
                    main.ReadResults(ModelWithResults("critical"))
                    Dim mark = Program.ConsoleLines().Count
+                   frmListview.Close()                 ' a list view left open shows the last model until activated
                    main.ListviewToolStripMenuItem.PerformClick()
                    frmListview.Table1.TableModel.Selections.SelectCells(0, 0, frmListview.Table1.TableModel.Rows.Count - 1, 0)
                    Dialogs.Answer(Of frmListViewSetCriticalTemp)(Sub(dlg)
@@ -266,10 +267,10 @@ Friend Module Dialogs
         Application.AddMessageFilter(New Answerer(Of T) With {.Action = action})
     End Sub
 
-    ''' <summary>Types the file name into the file dialog and presses Open (or Save).</summary>
+    ''' <summary>Types the file name over the last one the file dialog kept and presses Open (or Save).</summary>
     Public Sub AnswerFileDialog(ByVal fileName As String)
         Answer(Of Form)(Sub(dlg)
-                            dlg.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "").Text = fileName
+                            dlg.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
                             dlg.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                         End Sub)
     End Sub
