@@ -68,9 +68,10 @@ Partial Module GlbDrawE
 		'-------------------------------------------------------------------
 		'Fit old region into new
 		'-------------------------------------------------------------------
+		' The region's limiting side is drawn over 0.8 of the box's same side. The zoom is taken from
+		' that box side and XYScale, not from the model's larger extent, because ResetXYZoom may have
+		' fitted XYScale to the other side (a tall model in a wide box).
 		If PicHeight / regionHeight > PicWidth / regionWidth Then
-			' The region's limiting side fills 80% of the picture's, as the whole model does after a
-			' reset, whichever of the model's extents set the scale.
 			ZoomXY = 0.8 * PicWidth / (XYScale * RW)
 			' Offsets are zeroed first so that x1 to y2 are the region's scaled positions with no
 			' shift. The new offsets are then solved from them.
@@ -158,8 +159,6 @@ Partial Module GlbDrawE
 		'Fit old region into new
 		'-------------------------------------------------------------------
 		If PicHeight / regionHeight > PicWidth / regionWidth Then
-			' The region's limiting side fills 80% of the picture's, as the whole model does after a
-			' reset, whichever of the model's extents set the scale.
 			ZoomXZ = 0.8 * PicWidth / (XZScale * RW)
 			xzXoffset = 0#
 			xzZoffset = 0#
@@ -242,8 +241,6 @@ Partial Module GlbDrawE
 		'Fit old region into new
 		'-------------------------------------------------------------------
 		If PicHeight / regionHeight > PicWidth / regionWidth Then
-			' The region's limiting side fills 80% of the picture's, as the whole model does after a
-			' reset, whichever of the model's extents set the scale.
 			ZoomYZ = 0.8 * PicWidth / (YZScale * RW)
 			yzYoffset = 0#
 			yzZoffset = 0#

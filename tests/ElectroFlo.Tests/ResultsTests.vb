@@ -255,7 +255,11 @@ Friend Module Dialogs
             Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso (Accept Is Nothing OrElse Accept(f)))
             If dlg IsNot Nothing Then
                 Application.RemoveMessageFilter(Me)
-                Action(dlg)
+                Try
+                    Action(dlg)
+                Catch ex As Exception
+                    Ui.AnswerFailed(dlg, ex)
+                End Try
             End If
             Return False
         End Function
@@ -265,7 +269,7 @@ Friend Module Dialogs
         Application.AddMessageFilter(New Answerer(Of T) With {.Action = action, .Accept = accept})
     End Sub
 
-    ''' <summary>Types the file name into the file dialog and presses Open (or Save).</summary>
+    ''' <summary>Types the file name over the last one the file dialog kept and presses Open (or Save).</summary>
     Public Sub AnswerFileDialog(ByVal fileName As String)
         Answer(Of Form)(Sub(dlg)
                             dlg.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
