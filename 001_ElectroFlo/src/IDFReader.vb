@@ -98,7 +98,7 @@ Module IDFReader
         Dim warning_lst As New List(Of String) 'creates list of warnings
         Dim output As String
 
-        Dim filename_split() As String = Filename.Split("\")
+        Dim filename_split() As String = Filename.Split("\/".ToCharArray())
         Dim filename_last As String = filename_split(filename_split.Length - 1)
         Dim CoordFrm_Instance As New GlbBlk.CoordFrame
         Dim newcoordframename As String = "Coord_" & filename_last

@@ -59,8 +59,9 @@ Partial Public Class formAnalysisMod
             OpenFileDialog1.Filter = "Input File (*.inp)|*.inp"
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                 Dim fn As String = OpenFileDialog1.FileName
-                ' Cutting at the last backslash keeps only the folder of the chosen .inp file.
-                Dim loc As Integer = fn.LastIndexOf("\")
+                ' Cutting at the last backslash (or slash, as Mono's dialogs give) keeps only the folder
+                ' of the chosen .inp file.
+                Dim loc As Integer = fn.LastIndexOfAny("\/".ToCharArray())
                 fn = fn.Substring(0, loc)
                 JobLocTextBox.Text = fn
             End If
