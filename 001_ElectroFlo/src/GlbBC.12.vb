@@ -88,6 +88,15 @@ Partial Module GlbBC
         End Sub
 
         ''' <summary>
+        ''' Removes the model correlation (the formCorr Delete button), as delete_table removes a table.
+        ''' </summary>
+        Public Sub delete_correlation(ByVal name_ As String)
+            If Not EMod.BCCorrels_Model.ContainsKey(name_) Then Throw New Exception("Correlation < " & name_ & " > does not exist")
+            EMod.BCCorrels_Model.Remove(name_)
+            User.PrintCmd("correl.delete_correlation(" & name_ & ")", True)
+            User.PrintComment("Correlation < " & name_ & " > deleted successfully", False)
+        End Sub
+        ''' <summary>
         ''' True when type, all fourteen constants and n equal this correlation's.
         ''' </summary>
         Public Function HasSameProperties(ByVal type_ As Byte, ByVal natC0_ As Single, ByVal natC1_ As Single, ByVal natC2_ As Single, ByVal natC3_ As Single, ByVal natC4_ As Single, ByVal natC5_ As Single, ByVal natC6_ As Single, _

@@ -46,6 +46,21 @@ Public Class formCorr
         NewCorr = 0
     End Sub
 
+    ''' <summary>
+    ''' Deletes the model correlation selected in cbocorrel (the button is enabled only for model
+    ''' correlations).
+    ''' </summary>
+    Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+        Try
+            Dim correl As GlbBC.Correlation = CType(cbocorrel.SelectedItem, GlbBC.Correlation)
+            If correl Is Nothing Then Exit Sub
+            correl.delete_correlation(correl.Name)
+            cbocorrel.Items.Remove(correl)
+        Catch ex As Exception
+            GlbDefinition.User.PrintErr(ex, False, "")
+        End Try
+    End Sub
+
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Try
             Me.Close()
