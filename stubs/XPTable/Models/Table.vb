@@ -6,7 +6,7 @@
 ' grid asks the model for every value it paints, so the model is the only copy of the data).
 ' - Selection: whole rows (FullRowSelect); SelectedItems gives the selected Rows in row order. Changes to the
 '   model's Rows keep the selected rows selected.
-' - Sorting: Sort(column, order), or a click on a column header; NumberColumns sort by value, the others by text.
+' - Sorting: Sort(column, order); NumberColumns sort by value, the others by text.
 ' - Editing: a double-click (or F2) on a cell of an Editable column raises BeginEditing with the column's editor
 '   laid over the cell; Enter or leaving the editor raises EditingStopped and then stores the value in the cell,
 '   which raises CellPropertyChanged with the old value; Escape drops the edit. A ColorColumn cell is picked in a
@@ -293,13 +293,6 @@ Namespace Models
             Dim col As Column = _columnModel.Columns(hit.ColumnIndex)
             If e.Button = MouseButtons.Left AndAlso TypeOf col Is CheckBoxColumn AndAlso col.Editable Then cell.Checked = Not cell.Checked
             RaiseEvent CellClick(Me, New CellMouseEventArgs(cell, hit.ColumnIndex, hit.RowIndex))
-        End Sub
-
-        Protected Overrides Sub OnColumnHeaderMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
-            MyBase.OnColumnHeaderMouseClick(e)
-            If e.Button <> MouseButtons.Left OrElse e.ColumnIndex < 0 Then Return
-            Dim desc As Boolean = Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Ascending
-            Sort(e.ColumnIndex, If(desc, SortOrder.Descending, SortOrder.Ascending))
         End Sub
 
         Protected Overrides Sub OnCellDoubleClick(ByVal e As DataGridViewCellEventArgs)
