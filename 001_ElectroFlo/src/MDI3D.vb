@@ -942,56 +942,40 @@ Public Class MDI3D
     ''' goes to .redo1 (the SaveUndoFiles files).
     ''' </summary>
     Private Sub UndoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoButton.Click
-        Try
-            Dim filePath As String = EMod.FilePathAndName
-            WaitForUndoFiles()
-            If Not File.Exists(filePath & ".undo1") Then Throw New Exception("Nothing to undo")
-            ShiftFiles(filePath, ".redo")
-            File.Copy(filePath & ".cmod", filePath & ".redo1", True)
-            File.Copy(filePath & ".undo1", filePath & ".cmod", True)
-            For i As Integer = 1 To 4
-                If File.Exists(filePath & ".undo" & (i + 1)) Then
-                    File.Copy(filePath & ".undo" & (i + 1), filePath & ".undo" & i, True)
-                Else
-                    File.Delete(filePath & ".undo" & i)
-                End If
-            Next
-            File.Delete(filePath & ".undo5")
-            Dim cmd As String = ""
-            If UndoStack.Count > 0 Then
-                cmd = UndoStack.Pop()
-                RedoStack.Push(cmd)
-            End If
-            ReloadSnapshot(filePath)
-            User.PrintComment("Undo: " & cmd, False)
-        Catch ex As Exception
-            User.PrintErr(ex, False, "")
-        End Try
+        StepSnapshot(".undo", ".redo", UndoStack, RedoStack, "Undo")
     End Sub
 
     Private Sub RedoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RedoButton.Click
+        StepSnapshot(".redo", ".undo", RedoStack, UndoStack, "Redo")
+    End Sub
+
+    ''' <summary>
+    ''' Makes the newest fromExt snapshot the current .cmod, keeps the current one as the newest
+    ''' toExt snapshot, moves the command between the stacks and reloads the model.
+    ''' </summary>
+    Private Sub StepSnapshot(ByVal fromExt As String, ByVal toExt As String, ByVal fromStack As Stack(Of String), ByVal toStack As Stack(Of String), ByVal label As String)
         Try
             Dim filePath As String = EMod.FilePathAndName
             WaitForUndoFiles()
-            If Not File.Exists(filePath & ".redo1") Then Throw New Exception("Nothing to redo")
-            ShiftFiles(filePath, ".undo")
-            File.Copy(filePath & ".cmod", filePath & ".undo1", True)
-            File.Copy(filePath & ".redo1", filePath & ".cmod", True)
+            If Not File.Exists(filePath & fromExt & "1") Then Throw New Exception("Nothing to " & label.ToLower)
+            ShiftFiles(filePath, toExt)
+            File.Copy(filePath & ".cmod", filePath & toExt & "1", True)
+            File.Copy(filePath & fromExt & "1", filePath & ".cmod", True)
             For i As Integer = 1 To 4
-                If File.Exists(filePath & ".redo" & (i + 1)) Then
-                    File.Copy(filePath & ".redo" & (i + 1), filePath & ".redo" & i, True)
+                If File.Exists(filePath & fromExt & (i + 1)) Then
+                    File.Copy(filePath & fromExt & (i + 1), filePath & fromExt & i, True)
                 Else
-                    File.Delete(filePath & ".redo" & i)
+                    File.Delete(filePath & fromExt & i)
                 End If
             Next
-            File.Delete(filePath & ".redo5")
+            File.Delete(filePath & fromExt & "5")
             Dim cmd As String = ""
-            If RedoStack.Count > 0 Then
-                cmd = RedoStack.Pop()
-                UndoStack.Push(cmd)
+            If fromStack.Count > 0 Then
+                cmd = fromStack.Pop()
+                toStack.Push(cmd)
             End If
             ReloadSnapshot(filePath)
-            User.PrintComment("Redo: " & cmd, False)
+            User.PrintComment(label & ": " & cmd, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
