@@ -98,12 +98,10 @@ Public Class MDI3D
     ''' Asks for a model file and opens it, closing the current model first.
     ''' </summary>
     Public Sub OpenEFloModel()
-        OpenFileDialog1.Title = "Open Model"
-        OpenFileDialog1.Filter = "ElectroFlo Files (*.eflo;*.epak;*.efl)|*.eflo;*.epak;*.efl|All Files (*.*)|*.*"
-        OpenFileDialog1.FileName = ""
-        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim fileName As String = AskOpenFile("Open Model", "ElectroFlo Files (*.eflo;*.epak;*.efl)|*.eflo;*.epak;*.efl")
+        If fileName = "" Then Exit Sub
         CheckOpenedModel()
-        OpenFile(OpenFileDialog1.FileName, "")
+        OpenFile(fileName, "")
     End Sub
 
     ''' <summary>
@@ -389,12 +387,10 @@ Public Class MDI3D
             If User.isNotLicensed Then
                 Throw New Exception("Unable to make session calls in Demo mode. Please contact Pelrolia for a license.")
             End If
-            OpenFileDialog1.Title = "Play Session"
-            OpenFileDialog1.Filter = "Session Files (*.ses;*.hist)|*.ses;*.hist|All Files (*.*)|*.*"
-            OpenFileDialog1.FileName = ""
-            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+            Dim fileName As String = AskOpenFile("Play Session", "Session Files (*.ses;*.hist)|*.ses;*.hist")
+            If fileName = "" Then Exit Sub
             ' UserCall splits on CRLF, so the lines are joined that way whatever the file uses.
-            Dim commands As String = String.Join(vbCrLf, File.ReadAllLines(OpenFileDialog1.FileName))
+            Dim commands As String = String.Join(vbCrLf, File.ReadAllLines(fileName))
             User.PlayingSessionFile = True
             Try
                 frmCmd.UserCall(commands)
@@ -409,10 +405,10 @@ Public Class MDI3D
     End Sub
 
     ''' <summary>
-    ''' Asks for the file that an Import item reads; an empty name means the user cancelled.
+    ''' Asks for the file that a menu item reads; an empty name means the user cancelled.
     ''' </summary>
-    Private Function AskImportFile(ByVal filter As String) As String
-        OpenFileDialog1.Title = "Import"
+    Private Function AskOpenFile(ByVal title As String, ByVal filter As String) As String
+        OpenFileDialog1.Title = title
         OpenFileDialog1.Filter = filter & "|All Files (*.*)|*.*"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Return ""
@@ -421,7 +417,7 @@ Public Class MDI3D
 
     Private Sub ImportModelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportModelToolStripMenuItem.Click
         Try
-            Dim file As String = AskImportFile("ElectroFlo Files (*.eflo;*.epak)|*.eflo;*.epak")
+            Dim file As String = AskOpenFile("Import", "ElectroFlo Files (*.eflo;*.epak)|*.eflo;*.epak")
             If file <> "" Then GlbUtilityE.EUtil.import(file)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -432,7 +428,7 @@ Public Class MDI3D
     ''' The Import Geometry panel converts the STL named here into blocks.
     ''' </summary>
     Private Sub ImportSTLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportSTLToolStripMenuItem.Click
-        Dim file As String = AskImportFile("STL Files (*.stl)|*.stl")
+        Dim file As String = AskOpenFile("Import", "STL Files (*.stl)|*.stl")
         If file = "" Then Exit Sub
         AddTab(TabFrmImportGeom, frmImportGeom, "Import Geometry", FormEnum.ImportGeom)
         frmImportGeom.mdlFormat = IE.ModelFormat.STL
@@ -471,7 +467,7 @@ Public Class MDI3D
     ''' </summary>
     Private Sub ImportIDFToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportIDFToolStripMenuItem.Click
         Try
-            Dim file As String = AskImportFile("IDF Board (*.emn)|*.emn")
+            Dim file As String = AskOpenFile("Import", "IDF Board (*.emn)|*.emn")
             If file <> "" Then IDFReader.IDFImport(file.Substring(0, file.Length - Path.GetExtension(file).Length))
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -480,7 +476,7 @@ Public Class MDI3D
 
     Private Sub ImportGerberToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportGerberToolStripMenuItem.Click
         Try
-            Dim file As String = AskImportFile("Gerber Files (*.gbr;*.ger)|*.gbr;*.ger")
+            Dim file As String = AskOpenFile("Import", "Gerber Files (*.gbr;*.ger)|*.gbr;*.ger")
             If file <> "" Then GlbGerber.ImportGerber(file)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -743,11 +739,8 @@ Public Class MDI3D
 
     Private Sub ReadResultsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadResultsToolStripMenuItem.Click
         Try
-            OpenFileDialog1.Title = "Read Results"
-            OpenFileDialog1.Filter = "ElectroFlo Results (*.vtr)|*.vtr|All Files (*.*)|*.*"
-            OpenFileDialog1.FileName = ""
-            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
-            ReadResults(OpenFileDialog1.FileName)
+            Dim fileName As String = AskOpenFile("Read Results", "ElectroFlo Results (*.vtr)|*.vtr")
+            If fileName <> "" Then ReadResults(fileName)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
