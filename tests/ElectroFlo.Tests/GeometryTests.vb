@@ -17,27 +17,6 @@ Public Class GeometryTests
         Return String.Format("{0} {1} {2} {3} {4} {5}", b.X1, b.X2, b.Y1, b.Y2, b.Z1, b.Z2)
     End Function
 
-    ''' <summary>Answers the next modal dialog of type T (before Ui's closer cancels it) with the given action.</summary>
-    Private Class Answer(Of T As Form)
-        Implements IMessageFilter
-        Private ReadOnly act As Action(Of T)
-        Public Done As Boolean
-
-        Public Sub New(ByVal a As Action(Of T))
-            act = a
-            Application.AddMessageFilter(Me)
-        End Sub
-
-        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
-            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-            If Not Done AndAlso f IsNot Nothing Then
-                Done = True
-                Application.RemoveMessageFilter(Me)
-                act(f)
-            End If
-            Return False
-        End Function
-    End Class
 
     <Fact>
     Public Sub J13_GeometryPanelAddsEachSolidTypeAndTheLoggedWordsReplay()
@@ -219,7 +198,7 @@ Public Class GeometryTests
                    Dim lv = frmListview
                    lv.Table1.TableModel.Selections.SelectCells(0, 0, 0, 5)
                    Dim blk = Sol("A").Components(0)
-                   Dim to2D As New Answer(Of frmListView3Dto2D)(Sub(d)
+                   Dim to2D = Dialogs.Answer(Of frmListView3Dto2D)(Sub(d)
                                                                    d.rdbZ.Checked = True
                                                                    d.rdbMin.Checked = True
                                                                    d.btnApply.PerformClick()
@@ -230,7 +209,7 @@ Public Class GeometryTests
                    Assert.Equal(Direction2DEnum.TwoDZ, blk.direction2D)
                    Assert.Equal(0.0, blk.Z2)
                    Assert.Equal(1.0, blk.thickness)
-                   Dim to3D As New Answer(Of frmListView2Dto3D)(Sub(d)
+                   Dim to3D = Dialogs.Answer(Of frmListView2Dto3D)(Sub(d)
                                                                    d.rdbMax.Checked = True
                                                                    d.btnApply.PerformClick()
                                                                End Sub)
@@ -376,7 +355,7 @@ Public Class GeometryTests
                    Assert.Equal("Copper", Sol("A1").mat.Name)
                    Assert.False(Sol("B").Include)
                    tm.Selections.SelectCells(0, 0, 1, 5)
-                   Dim edit As New Answer(Of frmListViewSolEdit)(Sub(d)
+                   Dim edit = Dialogs.Answer(Of frmListViewSolEdit)(Sub(d)
                                                                     d.XoriCheckBox.Checked = True
                                                                     d.XoriTextBox.Text = "10"
                                                                     d.btnOK.PerformClick()

@@ -73,3 +73,42 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 End Module
+
+''' <summary>
+''' Answers the next modal dialog of a type as the user would, as soon as its message loop runs (before Ui closes it).
+''' </summary>
+Friend Module Dialogs
+    Public Class Answerer(Of T As Form)
+        Implements IMessageFilter
+        Public Done As Boolean
+        Public Action As Action(Of T)
+        Public Accept As Func(Of T, Boolean)
+
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso (Accept Is Nothing OrElse Accept(f)))
+            If dlg IsNot Nothing Then
+                Application.RemoveMessageFilter(Me)
+                Done = True
+                Try
+                    Action(dlg)
+                Catch ex As Exception
+                    Ui.AnswerFailed(dlg, ex)
+                End Try
+            End If
+            Return False
+        End Function
+    End Class
+
+    Public Function Answer(Of T As Form)(ByVal action As Action(Of T), Optional ByVal accept As Func(Of T, Boolean) = Nothing) As Answerer(Of T)
+        Answer = New Answerer(Of T) With {.Action = action, .Accept = accept}
+        Application.AddMessageFilter(Answer)
+    End Function
+
+    ''' <summary>Types the file name over the last one the file dialog kept and presses Open (or Save).</summary>
+    Public Sub AnswerFileDialog(ByVal fileName As String)
+        Answer(Of Form)(Sub(dlg)
+                            dlg.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                            dlg.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                        End Sub, Function(dlg) dlg.Controls.OfType(Of ComboBox).Any())
+    End Sub
+End Module
