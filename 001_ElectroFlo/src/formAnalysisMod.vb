@@ -58,12 +58,8 @@ Partial Public Class formAnalysisMod
             OpenFileDialog1.FileName = ElectroFlo.User.getFilePathFromFileName(EMod.lastInputRunLocation)
             OpenFileDialog1.Filter = "Input File (*.inp)|*.inp"
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-                Dim fn As String = OpenFileDialog1.FileName
-                ' Cutting at the last backslash (or slash, as Mono's dialogs give) keeps only the folder
-                ' of the chosen .inp file.
-                Dim loc As Integer = fn.LastIndexOfAny("\/".ToCharArray())
-                fn = fn.Substring(0, loc)
-                JobLocTextBox.Text = fn
+                ' Only the folder of the chosen .inp file is kept.
+                JobLocTextBox.Text = ElectroFlo.User.getFilePathFromFileName(OpenFileDialog1.FileName)
             End If
         Catch ex As Exception
             ElectroFlo.User.PrintErr(ex, False, "")
