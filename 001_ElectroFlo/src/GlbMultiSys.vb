@@ -1670,7 +1670,11 @@ nextj:
             ' From here on the grids belong to pMdl, while the SubBry arrays still hold cMdl
             ' positions.
             GlbModelE.EMod = pMdl
-            pMdl.MeshProperties.mesh()
+            If pMdl.MeshProperties.MeshCreated = False Then
+                pMdl.MeshProperties.Create_Mesh(0, 0, 0, 0, 0)
+            Else
+                pMdl.MeshProperties.mesh()
+            End If
             CalcMatGrid(False)
             EMod.MeshProperties.CalcPID()
             EMod.MeshProperties.CalcDcMT123()

@@ -436,6 +436,10 @@ Public Class AnalysisTests
                    Assert.Equal(1, frmMultiSys.TreeView1.Nodes.Count)
                    Assert.Equal("inner", frmMultiSys.TreeView1.Nodes(0).Nodes(0).Text)
                    Assert.True(frmMultiSys.CreateInterfaceButton.Enabled)
+                   ' The interface files are made on the unmeshed models.
+                   Dialogs.AnswerFileDialog(Path.Combine(dir, "Interface.dat"))
+                   frmMultiSys.CreateInterfaceButton.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
 End Class
