@@ -436,10 +436,18 @@ Public Class AnalysisTests
                    Assert.Equal(1, frmMultiSys.TreeView1.Nodes.Count)
                    Assert.Equal("inner", frmMultiSys.TreeView1.Nodes(0).Nodes(0).Text)
                    Assert.True(frmMultiSys.CreateInterfaceButton.Enabled)
-                   ' The interface files are made on the unmeshed models.
+                   ' The interface files are made on the unmeshed models, and Run MultiSystem solves both.
                    Dialogs.AnswerFileDialog(Path.Combine(dir, "Interface.dat"))
                    frmMultiSys.CreateInterfaceButton.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
+                   frmMultiSys.RunMultiSystemButton.PerformClick()
+                   Dim vtrs = {Path.Combine(dir, "outer_Run1", "outer.vtr"), Path.Combine(dir, "inner_Run1", "inner.vtr")}
+                   Assert.True(WaitFor(Function() vtrs.All(AddressOf IO.File.Exists), 60))
+                   ' Run MS w/o creating inp solves the decks that Run MultiSystem wrote again.
+                   Array.ForEach(vtrs, AddressOf IO.File.Delete)
+                   frmMultiSys.RunMSwoInpButton.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.True(WaitFor(Function() vtrs.All(AddressOf IO.File.Exists), 60))
                End Sub)
     End Sub
 End Class
