@@ -13,7 +13,7 @@ Partial Module GlbUtilityE
         Public Sub vtk_msh(ByVal fileName As String)
             ' Every array below reads eresult, so the export cannot proceed without loaded
             ' results.
-            If IsNothing(GlbResultsE.eresult) = True Then
+            If GlbResultsE.eresult.ResultsRead = False Then
                 Throw New Exception("Please read results before trying to output the VTK results")
             End If
             ' These run before any cell flags are read below.

@@ -152,9 +152,16 @@ Public Class ImportExportTests
     Public Sub ParaviewAndMusesExportsOfTheResults()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   main.ReadResults(ResultsTests.ModelWithResults("export"))
+                   Dim results = ResultsTests.ModelWithResults("export")
                    Dim mark = Program.ConsoleLines().Count
                    Dim vtk = Path.ChangeExtension(EMod.FilePathAndName, ".vtk")
+                   ' Before results are read (earlier tests may have read some), vtk_msh asks for them and writes nothing.
+                   eresult.ResultsRead = False
+                   Program.Cmd("vtk_msh(" & vtk & ")")
+                   Assert.Contains("Please read results", Program.ErrorsAfter(mark))
+                   Assert.False(IO.File.Exists(vtk))
+                   main.ReadResults(results)
+                   mark = Program.ConsoleLines().Count
                    main.ParaviewToolStripMenuItem.PerformClick()
                    frmParaview.FileTextBox.Text = vtk
                    frmParaview.ExportButton.PerformClick()
