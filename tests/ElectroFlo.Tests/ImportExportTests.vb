@@ -198,9 +198,14 @@ Public Class ImportExportTests
                    Assert.Equal(eresult.ResultElts(1, 1, 1).blnSolid, (firstSolidByte And &H80) <> 0)
 
                    main.ExportMuSESToolStripMenuItem.PerformClick()
+                   Dim neu = Path.ChangeExtension(vtk, ".neu")
+                   Dialogs.AnswerFileDialog(neu)
                    frmExportMuSES.ExportButton.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
-                   Assert.Matches("^// [1-9][0-9]* Nodes\. [1-9][0-9]* Elements\.$", Program.ConsoleLines().Last())
+                   Dim counts = Program.ConsoleLines().Last()
+                   Assert.Matches("^// [1-9][0-9]* Nodes\. [1-9][0-9]* Elements\.$", counts)
+                   Assert.Equal(counts.Split(" "c).Where(Function(w) IsNumeric(w)), IO.File.ReadLines(neu).ElementAt(2).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(4).Take(2))
+                   Assert.True(IO.File.Exists(Path.ChangeExtension(neu, Nothing) & "_Interface.dat"))
                End Sub)
     End Sub
 
