@@ -569,55 +569,58 @@ Nextsurf1:
             Dim s As New IO.FileStream(filename, IO.FileMode.Create)
             Dim wr As New IO.StreamWriter(s, System.Text.Encoding.ASCII)
 
-            ' The material grid is rebuilt before it is read below.
-            CalcMatGrid(False)
-            Dim msh As Mesh = EMod.MeshProperties
+            Try
+                ' The material grid is rebuilt before it is read below.
+                CalcMatGrid(False)
+                Dim msh As Mesh = EMod.MeshProperties
 
-            wr.WriteLine("< # X Elements, # Y Elements, # Z Elements >")
-            wr.WriteLine(EMod.MeshProperties.imax & " " & EMod.MeshProperties.jmax & " " & EMod.MeshProperties.kmax)
-            wr.WriteLine("< Boundary Locations (X -> Y -> Z) - 1 more boundary location than # Elements >")
-            ' Each axis writes max+1 boundary locations, indices 0 through max.
-            For i = 0 To msh.imax
-                wr.WriteLine(msh.x1fm(i))
-            Next
-            For i = 0 To msh.jmax
-                wr.WriteLine(msh.x2fm(i))
-            Next
-            For i = 0 To msh.kmax
-                wr.WriteLine(msh.x3fm(i))
-            Next
-            wr.WriteLine("< element material IDs (0 = air) - for each Z (for each Y (for each X(print element material(x,y,z)))) >")
-            ' Output order is Z outermost and X innermost. Each key region covers Ncv elements
-            ' starting at FirstMeshEltIndex.
-            For kkk = 0 To msh.KeyPntsZ.Count - 1
-                Dim Zkey As Key = msh.KeyPntsZ(kkk)
-                For kk = Zkey.FirstMeshEltIndex To Zkey.FirstMeshEltIndex + Zkey.Ncv - 1
-                    For jkj = 0 To msh.KeyPntsY.Count - 1
-                        Dim Ykey As Key = msh.KeyPntsY(jkj)
-                        For jj = Ykey.FirstMeshEltIndex To Ykey.FirstMeshEltIndex + Ykey.Ncv - 1
-                            For j = 0 To msh.KeyPntsX.Count - 1
-                                Dim Xkey As Key = msh.KeyPntsX(j)
-                                For i = Xkey.FirstMeshEltIndex To Xkey.FirstMeshEltIndex + Xkey.Ncv - 1
-                                    ' MatGrid is indexed by key region, not element, so every
-                                    ' element of a region gets that region's material.
-                                    Dim temp As MaterialE = GlbGeom.MatGrid(j, jkj, kkk)
-                                    ' Nothing and fluid materials are both written as 0, meaning
-                                    ' air.
-                                    If temp Is Nothing OrElse MaterialE.isMaterialFluid(temp) Then
-                                        wr.WriteLine("0" & " ( " & i & " " & jj & " " & kk & " )")
-                                    Else
-                                        wr.WriteLine(temp.getInputFileMatID & " ( " & i & " " & jj & " " & kk & " )")
-                                    End If
+                wr.WriteLine("< # X Elements, # Y Elements, # Z Elements >")
+                wr.WriteLine(EMod.MeshProperties.imax & " " & EMod.MeshProperties.jmax & " " & EMod.MeshProperties.kmax)
+                wr.WriteLine("< Boundary Locations (X -> Y -> Z) - 1 more boundary location than # Elements >")
+                ' Each axis writes max+1 boundary locations, indices 0 through max.
+                For i = 0 To msh.imax
+                    wr.WriteLine(msh.x1fm(i))
+                Next
+                For i = 0 To msh.jmax
+                    wr.WriteLine(msh.x2fm(i))
+                Next
+                For i = 0 To msh.kmax
+                    wr.WriteLine(msh.x3fm(i))
+                Next
+                wr.WriteLine("< element material IDs (0 = air) - for each Z (for each Y (for each X(print element material(x,y,z)))) >")
+                ' Output order is Z outermost and X innermost. Each key region covers Ncv elements
+                ' starting at FirstMeshEltIndex.
+                For kkk = 0 To msh.KeyPntsZ.Count - 1
+                    Dim Zkey As Key = msh.KeyPntsZ(kkk)
+                    For kk = Zkey.FirstMeshEltIndex To Zkey.FirstMeshEltIndex + Zkey.Ncv - 1
+                        For jkj = 0 To msh.KeyPntsY.Count - 1
+                            Dim Ykey As Key = msh.KeyPntsY(jkj)
+                            For jj = Ykey.FirstMeshEltIndex To Ykey.FirstMeshEltIndex + Ykey.Ncv - 1
+                                For j = 0 To msh.KeyPntsX.Count - 1
+                                    Dim Xkey As Key = msh.KeyPntsX(j)
+                                    For i = Xkey.FirstMeshEltIndex To Xkey.FirstMeshEltIndex + Xkey.Ncv - 1
+                                        ' MatGrid is indexed by key region, not element, so every
+                                        ' element of a region gets that region's material.
+                                        Dim temp As MaterialE = GlbGeom.MatGrid(j, jkj, kkk)
+                                        ' Nothing and fluid materials are both written as 0, meaning
+                                        ' air.
+                                        If temp Is Nothing OrElse MaterialE.isMaterialFluid(temp) Then
+                                            wr.WriteLine("0" & " ( " & i & " " & jj & " " & kk & " )")
+                                        Else
+                                            wr.WriteLine(temp.getInputFileMatID & " ( " & i & " " & jj & " " & kk & " )")
+                                        End If
+                                    Next
                                 Next
                             Next
                         Next
                     Next
                 Next
-            Next
-            wr.WriteLine("< End of File >")
-            msh = Nothing
-            wr.Flush()
-            s.Close()
+                wr.WriteLine("< End of File >")
+                msh = Nothing
+            Finally
+                wr.Flush()
+                s.Close()
+            End Try
             User.PrintComment("Mesh Material grid written to file < " & filename & " > successfully.", False)
         End Sub
 

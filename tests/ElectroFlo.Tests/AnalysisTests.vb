@@ -122,10 +122,14 @@ Public Class AnalysisTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim dir = Path.GetDirectoryName(BoardWithChip("selt"))
-                   CreateMesh(main)
                    ' getsuperelements writes its files in the working folder.
                    Directory.SetCurrentDirectory(dir)
+                   ' Before a mesh it fails, and leaves its file closed for the next call.
                    Dim mark = Program.ConsoleLines().Count
+                   Program.Cmd("getsuperelements()" & vbCrLf & "getsuperelements()")
+                   Assert.DoesNotContain("Sharing violation", Program.ErrorsAfter(mark))
+                   CreateMesh(main)
+                   mark = Program.ConsoleLines().Count
                    Program.Cmd("getsuperelements()")
                    Dim selt = Path.Combine(dir, "mesh_mat_file_selt_SElt.txt")
                    Assert.True(File.Exists(selt), "MeshToolBox wrote no super elements")
