@@ -1984,7 +1984,7 @@ finish_z_positive_kk:
         Dim numElts As Integer = projE.MSData.lstElts.Count
         Dim numNodes As Integer = projE.MSData.lstEltNodes.Count
         sw.WriteLine("26       0       0       1" & sp7 & numNodes & sp7 & numElts & sp7 & "1       1       0")
-        sw.WriteLine(Format(Today, "mm/dd/yy") & "   " & Format(TimeOfDay, "hh:mm:ss") & "   2.5")
+        sw.WriteLine(Format(Today, "MM/dd/yy") & "   " & Format(TimeOfDay, "hh:mm:ss") & "   2.5")
 
         'create a dictionary of nodes and their associating x y z key values.
         GlbModelE.EMod.UnitChange = GlbModelE.EMod.LengthUnit.ConversionMult
@@ -1998,7 +1998,7 @@ finish_z_positive_kk:
             nodNdx = projE.MSData.lstEltNodes.IndexOf(kydNode) + 1
 
             ' The @ format right-aligns the number in eight characters.
-            sw.WriteLine(" 1" & Format(nodNdx, "@@@@@@@@") & "       0       2       0       0       0       0       0")
+            sw.WriteLine(" 1" & RSet(nodNdx, 8) & "       0       2       0       0       0       0       0")
             ' Coordinates are scaled by the length unit's ConversionMult. Non-negative values get
             ' a leading space so that they line up with negative values, which start with a minus
             ' sign.
@@ -2021,8 +2021,8 @@ finish_z_positive_kk:
 
         For Each elt As MultiSysData.Element In projE.MSData.lstElts
             eltNum = projE.MSData.lstElts.IndexOf(elt) + 1
-            sw.WriteLine(" 2" & Format(eltNum, "@@@@@@@@") & "       4       2       0       0       0       0       0")
-            sw.WriteLine("       4       0" & Format(nodeNdx0, "@@@@@@@@") & "       0 0.000000000E+00 0.000000000E+00 0.000000000E+00")
+            sw.WriteLine(" 2" & RSet(eltNum, 8) & "       4       2       0       0       0       0       0")
+            sw.WriteLine("       4       0" & RSet(nodeNdx0, 8) & "       0 0.000000000E+00 0.000000000E+00 0.000000000E+00")
             Dim ndNum1, ndNum2, ndNum3, ndNum4 As Integer
             ' Corners are written in Node1 to Node4 order. IndexOf returns -1 for a node not in
             ' the list, which would be written as 0.
@@ -2030,7 +2030,7 @@ finish_z_positive_kk:
             ndNum2 = projE.MSData.lstEltNodes.IndexOf(elt.Node2) + 1
             ndNum3 = projE.MSData.lstEltNodes.IndexOf(elt.Node3) + 1
             ndNum4 = projE.MSData.lstEltNodes.IndexOf(elt.Node4) + 1
-            sw.WriteLine(Format(ndNum1, "@@@@@@@@") & Format(ndNum2, "@@@@@@@@") & Format(ndNum3, "@@@@@@@@") & Format(ndNum4, "@@@@@@@@"))
+            sw.WriteLine(RSet(ndNum1, 8) & RSet(ndNum2, 8) & RSet(ndNum3, 8) & RSet(ndNum4, 8))
 
         Next
         ' The remaining records are the same for every model; only the node and element sections

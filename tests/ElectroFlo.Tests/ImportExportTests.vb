@@ -206,6 +206,7 @@ Public Class ImportExportTests
                    Assert.Matches("^// [1-9][0-9]* Nodes\. [1-9][0-9]* Elements\.$", counts)
                    Assert.Equal(counts.Split(" "c).Where(Function(w) IsNumeric(w)), IO.File.ReadLines(neu).ElementAt(2).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(4).Take(2))
                    Assert.True(IO.File.Exists(Path.ChangeExtension(neu, Nothing) & "_Interface.dat"))
+                   Assert.Contains(" 1       1       0       2", IO.File.ReadAllText(neu))
                End Sub)
     End Sub
 
