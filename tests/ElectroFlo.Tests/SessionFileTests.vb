@@ -28,17 +28,15 @@ Public Class SessionFileTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    main.CheckOpenedModel()
-                   Dim source = GlbDefinition.PthGUI & "Examples\t1\ex.eflo"
-                   Directory.CreateDirectory(Path.GetDirectoryName(source))
-                   System.IO.File.Copy(GlbDefinition.User.getTemplateFileName(), source, True)
-                   Dim example As New ListViewItem("Example") With {.Tag = New GlbTraining.TrainingExample With {.modelPath = "t1\ex.eflo", .helpPath = ""}}
-                   main.StartPage.lstExampleModels.Items.Add(example)
+                   Dim training = CType(main.StartPage.lstTrainingExs.Items.Cast(Of ListViewItem).Single().Tag, GlbTraining.TrainingExample)
+                   Assert.True(System.IO.File.Exists(training.GetFullModelPath()))
                    Dim mark = Program.ConsoleLines().Count
-                   Activate(main.StartPage.lstExampleModels, example)
-                   main.StartPage.lstExampleModels.Items.Remove(example)
-                   Dim copy = Path.GetFullPath(GlbDefinition.User.GetEFloDocsDir() & "\Examples\t1\ex.eflo")
+                   Activate(main.StartPage.lstExampleModels, main.StartPage.lstExampleModels.Items.Cast(Of ListViewItem).Single())
+                   Dim copy = Path.GetFullPath(GlbDefinition.User.GetEFloDocsDir() & "\Examples\Board.eflo")
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
+                   Assert.Equal({"Board", "Chip"}, EMod.Solids.Select(Function(s) s.Name))
+                   Assert.Equal(2.0F, EMod.BCHeatedVolumes("q1").Heat)
                    main.CheckOpenedModel()
                    Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
                    Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
