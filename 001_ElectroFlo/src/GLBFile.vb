@@ -116,9 +116,9 @@ Partial Module GlbFile
         End If
     End Sub
 
-    Public Sub ImportModelSelector(ByVal fileName As String, Optional ByVal offSetX As String = "0.0", Optional ByVal offSetY As String = "0.0", Optional ByVal offSetZ As String = "0.0",
+    Public Function ImportModelSelector(ByVal fileName As String, Optional ByVal offSetX As String = "0.0", Optional ByVal offSetY As String = "0.0", Optional ByVal offSetZ As String = "0.0",
                                    Optional ByVal glbXDir As String = "X+", Optional ByVal glbYDir As String = "Y+", Optional ByVal impType As Integer = 0, Optional ByVal objName As String = "",
-                                   Optional ByVal solConcat As String = "", Optional ByVal varsString As String = "")
+                                   Optional ByVal solConcat As String = "", Optional ByVal varsString As String = "") As Boolean
         Dim FileStream As FileStream = File.Open(fileName, FileMode.Open)
         Dim streamReader As New StreamReader(FileStream)
         Dim firstLine As String = streamReader.ReadLine
@@ -127,10 +127,11 @@ Partial Module GlbFile
         If firstLine.StartsWith("<?xml") Then
             Dim modelE As GlbXML.DBModel = GlbXML.DeserializeModelE(fileName)
             GlbXML.ImportFromXML(modelE, fileName, True, CDbl(offSetX), CDbl(offSetY), CDbl(offSetZ), glbXDir, glbYDir, CType(impType, GlbXML.ImportType), objName, solConcat, varsString)
+            Return True
         Else
             User.PrintWarn("Unable to import file < " & fileName & " >. Please open the file to make sure it is not corrupt and re-save it.")
         End If
-    End Sub
+    End Function
 
     Public Sub OpenFile(ByVal FileName As String)
 

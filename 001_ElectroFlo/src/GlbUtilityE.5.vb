@@ -536,7 +536,13 @@ Partial Module GlbUtilityE
                             Optional ByVal solConcat As String = "", _
                             Optional ByVal varsString As String = "")
 
-            GlbFile.ImportModelSelector(filename, offSetX, offSetY, offSetZ, glbXDir, glbYDir, impType, objName, solConcat, varsString)
+            ' The import's own commands are not logged: replaying the import line repeats them.
+            User.DontAddUndo = True
+            Try
+                If Not GlbFile.ImportModelSelector(filename, offSetX, offSetY, offSetZ, glbXDir, glbYDir, impType, objName, solConcat, varsString) Then Exit Sub
+            Finally
+                User.DontAddUndo = False
+            End Try
 
             User.PrintCmd("import(" & filename & ", " & offSetX & ", " & offSetY & ", " & offSetZ & ", " & glbXDir & ", " _
                           & glbYDir & ", " & CStr(impType) & ", " & objName & ", " & solConcat & ")", True)

@@ -222,6 +222,10 @@ Public Class SessionFileTests
                    Assert.Equal(2, EMod.Solids.Count)
                    Dim imported = EMod.Solids.Single(Function(s) s.Name <> "box1")
                    Assert.Equal(5.0, imported.Xmin, 6)
+                   Assert.Equal({"import("}, Program.ConsoleLines().Skip(mark).Where(Function(l) Not l.StartsWith("//")).Select(Function(l) l.Substring(0, 7)))
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & Path.ChangeExtension(other, ".hist") & ")")
+                   Assert.Equal({"// Unable to import file"}, Program.ConsoleLines().Skip(mark).Select(Function(l) l.Substring(0, 24)))
                End Sub)
     End Sub
 
