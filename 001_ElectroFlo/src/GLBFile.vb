@@ -13,6 +13,7 @@ Partial Module GlbFile
     Public RedoStack As New Stack(Of String)
     Public UndoStack As New Stack(Of String)
     Public UndoIndices As New Stack(Of Integer)
+    Public RedoLines As New Stack(Of List(Of User_Functions.StringColorCmd))
 
 
 

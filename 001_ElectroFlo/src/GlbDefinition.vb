@@ -522,6 +522,7 @@ Module GlbDefinition
                     ' are discarded.
                     If User.Undo = False And User.Redo = False Then
                         RedoStack.Clear()
+                        RedoLines.Clear()
                         DeleteRedoFiles()
                     End If
 

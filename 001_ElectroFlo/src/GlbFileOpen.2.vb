@@ -103,18 +103,6 @@ Partial Module GlbFile
         M.FileName = User.getFilePathAndNameFromFileName(fileName) + ".eflo"
         GlbModelE.EMod = M
         GlbModelE.GlbModels.Add(GlbModelE.EMod)
-        If GlbModelE.EMod.Changed Then
-            FileClose(10)
-            FileClose(9)
-            If IO.File.Exists(GlbModelE.EMod.FilePathAndName + ".ses") Then
-                IO.File.Copy(GlbModelE.EMod.FilePathAndName + ".ses", GlbModelE.EMod.FilePathAndName + ".hist", True)
-            ElseIf IO.File.Exists(GlbModelE.EMod.FilePathAndName + ".hist") Then
-                User.PrintWarn("Session file could not be found, so changes made after last save are not in the history file")
-            Else
-                User.PrintWarn("History and Session File could not be found, so they will restart from this session")
-            End If
-        End If
-        GlbModelE.EMod.OpenSessionFiles()
         GlbFormDeclaration.InitialEnableToolStrip()
         MDI3D.OpenGraphicWindows()
         Set_MDI_Caption()

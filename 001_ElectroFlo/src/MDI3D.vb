@@ -944,7 +944,9 @@ Public Class MDI3D
 
     ''' <summary>
     ''' Makes the newest fromExt snapshot the current .cmod, keeps the current one as the newest
-    ''' toExt snapshot, moves the command between the stacks and reloads the model.
+    ''' toExt snapshot, moves the command between the stacks and reloads the model. Undo moves the
+    ''' step's console lines (those after the previous UndoIndices entry) out of the console list
+    ''' and the .ses into RedoLines; Redo puts them back.
     ''' </summary>
     Private Sub StepSnapshot(ByVal fromExt As String, ByVal toExt As String, ByVal fromStack As Stack(Of String), ByVal toStack As Stack(Of String), ByVal label As String)
         Try
@@ -968,6 +970,19 @@ Public Class MDI3D
                 toStack.Push(cmd)
             End If
             ReloadSnapshot(filePath)
+            Dim lines = User_Functions.lstCommands_
+            If fromExt = ".undo" Then
+                Dim last As Integer = UndoIndices.Peek()
+                If UndoIndices.Count > 1 Then UndoIndices.Pop()
+                RedoLines.Push(lines.GetRange(UndoIndices.Peek() + 1, last - UndoIndices.Peek()))
+                lines.RemoveRange(UndoIndices.Peek() + 1, last - UndoIndices.Peek())
+            ElseIf RedoLines.Count > 0 Then
+                lines.AddRange(RedoLines.Pop())
+                UndoIndices.Push(lines.Count - 1)
+            End If
+            FileClose(10)
+            File.WriteAllLines(filePath & ".ses", lines.Select(Function(c) c.str))
+            FileOpen(10, filePath & ".ses", OpenMode.Append)
             User.PrintComment(label & ": " & cmd, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -994,7 +1009,6 @@ Public Class MDI3D
     ''' </summary>
     Private Sub ReloadSnapshot(ByVal filePath As String)
         GlbModels.Remove(EMod)
-        FileClose(10)
         GlbFile.OpenCmodFile(filePath & ".cmod")
         EMod.Changed = True
         Set_MDI_Caption()
