@@ -28,17 +28,15 @@ Public Class SessionFileTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    main.CheckOpenedModel()
-                   Dim source = GlbDefinition.PthGUI & "Examples\t1\ex.eflo"
-                   Directory.CreateDirectory(Path.GetDirectoryName(source))
-                   System.IO.File.Copy(GlbDefinition.User.getTemplateFileName(), source, True)
-                   Dim example As New ListViewItem("Example") With {.Tag = New GlbTraining.TrainingExample With {.modelPath = "t1\ex.eflo", .helpPath = ""}}
-                   main.StartPage.lstExampleModels.Items.Add(example)
+                   Dim training = CType(main.StartPage.lstTrainingExs.Items.Cast(Of ListViewItem).Single().Tag, GlbTraining.TrainingExample)
+                   Assert.True(System.IO.File.Exists(training.GetFullModelPath()))
                    Dim mark = Program.ConsoleLines().Count
-                   Activate(main.StartPage.lstExampleModels, example)
-                   main.StartPage.lstExampleModels.Items.Remove(example)
-                   Dim copy = Path.GetFullPath(GlbDefinition.User.GetEFloDocsDir() & "\Examples\t1\ex.eflo")
+                   Activate(main.StartPage.lstExampleModels, main.StartPage.lstExampleModels.Items.Cast(Of ListViewItem).Single())
+                   Dim copy = Path.GetFullPath(GlbDefinition.User.GetEFloDocsDir() & "\Examples\Board.eflo")
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
+                   Assert.Equal({"Board", "Chip"}, EMod.Solids.Select(Function(s) s.Name))
+                   Assert.Equal(2.0F, EMod.BCHeatedVolumes("q1").Heat)
                    main.CheckOpenedModel()
                    Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
                    Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
@@ -78,15 +76,23 @@ Public Class SessionFileTests
     Public Sub J05_UndoAndRedoButtonsStepThroughTheSnapshots()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j05")
-                   Program.Cmd(Box1)
+                   Dim file = Program.NewModel("j05")
                    Dim mark = Program.ConsoleLines().Count
+                   Program.Cmd(Box1)
+                   Program.Cmd(Box1.Replace("box1", "box2"))
+                   main.UndoButton.PerformClick()
                    main.UndoButton.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.False(EMod.Solids_Dict.ContainsKey("box1"))
                    main.RedoButton.PerformClick()
                    Assert.True(EMod.Solids_Dict.ContainsKey("box1"))
                    Assert.Equal("", Program.ErrorsAfter(mark))
+                   Dim commands = Function(lines As IEnumerable(Of String)) lines.Where(Function(l) l.StartsWith("cuboid."))
+                   Assert.Equal({Box1}, commands(Program.ConsoleLines()))
+                   Assert.Equal({Box1}, commands(SessionText(file).Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)))
+                   Program.NewModel("j05b")
+                   Answering(main.OpenFileDialog1, Path.ChangeExtension(file, ".ses"), Sub() main.PlaySessionToolStripMenuItem.PerformClick())
+                   Assert.Equal({"box1"}, EMod.Solids.Select(Function(s) s.Name))
                End Sub)
     End Sub
 
@@ -224,6 +230,10 @@ Public Class SessionFileTests
                    Assert.Equal(2, EMod.Solids.Count)
                    Dim imported = EMod.Solids.Single(Function(s) s.Name <> "box1")
                    Assert.Equal(5.0, imported.Xmin, 6)
+                   Assert.Equal({"import("}, Program.ConsoleLines().Skip(mark).Where(Function(l) Not l.StartsWith("//")).Select(Function(l) l.Substring(0, 7)))
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & Path.ChangeExtension(other, ".hist") & ")")
+                   Assert.Equal({"// Unable to import file"}, Program.ConsoleLines().Skip(mark).Select(Function(l) l.Substring(0, 24)))
                End Sub)
     End Sub
 
