@@ -34,9 +34,10 @@ Partial Module GlbUtilityE
                 iCol = dgv.SelectedCells.Item(0).ColumnIndex
             End If
 
-            ' With 5 rows, iRow = 3 and 4 pasted lines, 2 rows are added.
-            If dgv.Rows.Count < (iRow + r.Length) Then
-                dgv.Rows.Add(iRow + r.Length - dgv.Rows.Count) ' add more rows
+            ' With 5 rows (the new-row placeholder not counted), iRow = 3 and 4 pasted lines, 2 rows are added.
+            Dim nRows As Integer = dgv.Rows.Count - If(dgv.AllowUserToAddRows, 1, 0)
+            If nRows < (iRow + r.Length) Then
+                dgv.Rows.Add(iRow + r.Length - nRows) ' add more rows
             End If
             'loop all cells  (use the CELLS as a guide, then jump in the array by +1)
             For i As Integer = 0 To r.Length - 1

@@ -60,6 +60,12 @@ Public Class GeometryTests
                    f.setCell(4, 1, "0") : f.setCell(4, 2, "4")
                    f.Ir_X.Text = "40"
                    f.ApplyButton.PerformClick()
+                   ' Four pasted corner lines give a four-point section.
+                   f.btnClear.PerformClick()
+                   Clipboard.SetText("0" & vbTab & "0" & vbCrLf & "4" & vbTab & "0" & vbCrLf & "4" & vbTab & "4" & vbCrLf & "0" & vbTab & "4")
+                   f.btnPaste.PerformClick()
+                   f.Ir_X.Text = "50"
+                   f.ApplyButton.PerformClick()
 
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal("8 12 9 11 7 13", Box(Sol("Solid_1")))
@@ -68,11 +74,12 @@ Public Class GeometryTests
                    Assert.Equal("0 5 0 3 20 20", Box(Sol("Solid_3")))
                    Assert.Equal(2.0, CType(Sol("Solid_4"), Prism).L1)
                    Assert.IsType(Of Solid_UserDefined)(Sol("Solid_5"))
-                   Assert.Equal("Solid_6", f.SolidName.Text)
+                   Assert.Equal(4, CType(Sol("Solid_6"), Solid_UserDefined).UserXY.Count)
+                   Assert.Equal("Solid_7", f.SolidName.Text)
 
                    ' The words the panel logged rebuild the same solids in a new model.
                    Dim words = Program.ConsoleLines().Skip(mark).Where(Function(l) Not l.StartsWith("//")).ToList()
-                   Assert.Equal(5, words.Count)
+                   Assert.Equal(6, words.Count)
                    Dim types = EMod.Solids.Select(Function(s) s.Name & ":" & s.GetType().Name).OrderBy(Function(s) s).ToList()
                    Program.NewModel("j13replay")
                    mark = Program.ConsoleLines().Count
