@@ -693,9 +693,7 @@ Public Class FoRMCNV
         End If
 
         If CorrelationComboBox.Items.Count > 0 Then
-            ' And evaluates both sides, but Contains(Nothing) returns False, so a null previous
-            ' selection falls to index 0.
-            If prevcorrel IsNot Nothing And CorrelationComboBox.Items.Contains(prevcorrel) Then
+            If prevcorrel IsNot Nothing AndAlso CorrelationComboBox.Items.Contains(prevcorrel) Then
                 CorrelationComboBox.SelectedItem = prevcorrel
             Else
                 CorrelationComboBox.SelectedIndex = 0
