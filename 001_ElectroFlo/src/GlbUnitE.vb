@@ -33,9 +33,12 @@ Module GlbUnitE
             ByVal conversionMult_ As String, ByVal conversionConst_ As String, _
             ByVal comment_ As String, Optional ByVal used_ As String = "False")
 
-            ' CBool accepts Boolean text such as "True" or "False". Other text throws before any
-            ' list is changed, so a bad flag leaves no partial unit behind.
+            ' CBool accepts Boolean text such as "True" or "False", and CDbl parses the numbers with
+            ' the current culture's number format. Other text throws before any list is changed, so
+            ' a bad flag or number leaves no partial unit behind.
             Dim used As Boolean = CBool(used_)
+            Me.ConversionMult = CDbl(conversionMult_)
+            Me.ConversionConst = CDbl(conversionConst_)
 
             ' Type names match in any letter case. Me.Type keeps the spelling the caller passed.
             Select Case typeName_.ToLower
@@ -238,16 +241,11 @@ Module GlbUnitE
                 Case Else
             End Select
 
-            ' The fields are filled only after the unit has been added to its list and possibly
-            ' made the default. Anything that reads this unit inside the Select Case sees the
-            ' values it had before this call.
+            ' The name, type and comment are filled only after the unit has been added to its list
+            ' and possibly made the default. Anything that reads them inside the Select Case sees
+            ' the values they had before this call.
             Me.Name = name_
             Me.Type = typeName_
-            ' CDbl parses the text with the current culture's number format, so the decimal
-            ' separator depends on the machine settings. Text that does not parse throws at this
-            ' point, after the unit was already added to its list.
-            Me.ConversionMult = CDbl(conversionMult_)
-            Me.ConversionConst = CDbl(conversionConst_)
             Me.Comment = comment_
 
             ' The echoed command carries every argument, so a session file replays it.

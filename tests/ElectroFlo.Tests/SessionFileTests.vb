@@ -270,6 +270,11 @@ Public Class SessionFileTests
                    Dim unit = GlbFormDeclaration.frmUnit
                    unit.cboUnitType.SelectedIndex = GlbUnitE.EnumUnitE.Length
                    unit.UnitNameTextBox.Text = "mil"
+                   ' A multiplier that is no number adds no unit, so the corrected one applies.
+                   unit.ConvMultTextBox.Text = "abc"
+                   unit.ApplyButton.PerformClick()
+                   Assert.DoesNotContain(EMod.LengthUnits, Function(u) u.Name = "mil")
+                   mark = Program.ConsoleLines().Count
                    unit.ConvMultTextBox.Text = "0.0000254"
                    unit.ApplyButton.PerformClick()
                    Assert.Equal(0.0000254, EMod.LengthUnits.Single(Function(u) u.Name = "mil").ConversionMult, 10)
