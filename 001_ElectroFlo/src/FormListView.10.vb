@@ -206,6 +206,7 @@ Partial Public Class FormListView
         Dim grp As New Group
         grp.delete_groups(groupstr, DeleteBCsGeom)
         Load_Tree()
+        LoadPreviouslyCheckedBoxes()
         Load_ListViewCheckBoxes()
         EMod = tmpSavedModel
     End Sub

@@ -350,7 +350,8 @@ Public Class GeometryTests
                    Dim main = Program.Main()
                    Program.NewModel("j20")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 1, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
-                               "cuboid.create_cuboid(B, Global, Aluminum, 0, 5, 6, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)")
+                               "cuboid.create_cuboid(B, Global, Aluminum, 0, 5, 6, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
+                               "grp.create_group(G, [Cuboid A][Cuboid B])")
                    Dim mark = Program.ConsoleLines().Count
                    frmListview.Close()                 ' the user closes the list view and opens it anew
                    main.ListviewToolStripMenuItem.PerformClick()
@@ -371,6 +372,11 @@ Public Class GeometryTests
                    Assert.True(edit.Done)
                    Assert.Equal("10 11", Sol("A1").Xmin & " " & Sol("A1").Xmax)
                    Assert.Equal(10.0, CType(Sol("B"), Solid_Basic).X1)
+                   ' Delete Groups Only restores the tree's filter ticks, so the table still lists the solids.
+                   frmListview.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "By Group").Nodes(0).Checked = True
+                   frmListview.DeleteGroupsOnlyToolStripMenuItem.PerformClick()
+                   Assert.Empty(EMod.Groups)
+                   Assert.Equal(2, frmListview.Table1.TableModel.Rows.Count)
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
