@@ -313,7 +313,8 @@ Partial Public Class EModel
         'Point Sources
         PrintLine(2, "[No of Sources]")
 
-        ' Point sources have no 2D list to merge, so only lstPointSources is counted.
+        ' The model's point sources join the point conditions in lstPointSources, which is counted.
+        Input_PointSources()
         Dim K As Integer = inpInfo.lstPointSources.Count
         PrintLine(2, K)
 

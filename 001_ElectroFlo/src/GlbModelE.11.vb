@@ -7,147 +7,97 @@ Partial Module GlbModelE
 
     Partial Public Class EModel
 
+        ''' <summary>
+        ''' Adds the model's included point sources to inpInfo.lstPointSources, which Input_PointSources_4_4
+        ''' writes: heat and temperature sources always, current and voltage ones with the electrical
+        ''' solution on. A non-plane source gives one row for each included block, a plane source one row.
+        ''' </summary>
         Private Sub Input_PointSources()
-            Dim NSrcs As Integer
             Dim VarTyp As Byte, SourceVarTyp As Byte
             Dim SVal As Single
             Dim VarTyps As String
             Dim pntsrc As BCPointSource.PointSource
 
-            ' ============================================================
-            '               Point Source Information
-            ' ============================================================
-
-            PrintLine(2, "==========================================================")
-            PrintLine(2, "<< Point Source >>")
-            PrintLine(2)
-
-            ' *** No of Point Sources
-            PrintLine(2, "[No of Sources]")
-  
-            ' *** Non-Plane Point Sources
-            NSrcs = 0
             For Each pntsrc In BCPointSources.Values
                 If pntsrc.Include Then
-                    ' With the electrical solution off, only Heat and Temperature sources are
-                    ' counted. This filter must stay identical to the one in the writing loop
-                    ' below, or the count written here will not match the rows that follow it.
                     If EMod.ModelVars.swElect OrElse pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Heat OrElse
                         pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Temperature Then
-                        ' A non-plane source gives one row for each included block. A plane source
-                        ' gives a single row however many blocks it has.
-                        If pntsrc.PlaneSW = BCPointSource.PlaneSwitchEnum.OFF Then
-                            For Each blk As GlbBlk.Block In pntsrc.Blocks
-                                If blk.Solid.Include Then NSrcs += 1
-                            Next
-                        Else
-                            NSrcs += 1
+                        SVal = pntsrc.am
+                        ' Type is 1 for Current and Heat and 2 for Temperature and Voltage.
+                        ' SwEl is 1 for the electrical kinds (Current and Voltage) and 0 for
+                        ' the thermal ones.
+                        Select Case pntsrc.SourceSW
+                            Case BCPointSource.PSrcTypeEnum.Current
+                                SourceVarTyp = 1
+                                VarTyp = 1
+
+                                GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Current)
+                            Case BCPointSource.PSrcTypeEnum.Heat
+                                SourceVarTyp = 1
+                                VarTyp = 0
+
+                                GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Power)
+                            Case BCPointSource.PSrcTypeEnum.Temperature
+                                SourceVarTyp = 2
+                                VarTyp = 0
+                                GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Temperature)
+                            Case BCPointSource.PSrcTypeEnum.Voltage
+                                SourceVarTyp = 2
+                                VarTyp = 1
+                                GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Voltage)
+                        End Select
+                        ' SVal is already in SI at this point. For example, 1.5 becomes
+                        ' "1.50000000e+00".
+                        VarTyps = Utility.CSciStrInvariant(SVal, "#.00000000e+00")
+
+                        Dim I1 = 0
+                        Dim J1 = 0
+                        Dim K1 = 0
+                        ' Multiplier 1 and offset 0 apply when no unit is picked below. They
+                        ' are only passed on when DataSW is 1.
+                        Dim conv1 As Double = 1.0
+                        Dim offset1 As Double = 0.0
+                        If pntsrc.DataSW = 1 Then
+                            If pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Current Then           'current
+                                conv1 = EMod.CurrentUnit.ConversionMult
+                                offset1 = EMod.CurrentUnit.ConversionConst
+                            ElseIf pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Heat Then     'power 
+                                conv1 = EMod.PowerUnit.ConversionMult
+                                offset1 = EMod.PowerUnit.ConversionConst
+                            ElseIf pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Voltage Then    'Voltage
+                                conv1 = EMod.VoltageUnit.ConversionMult
+                                offset1 = EMod.VoltageUnit.ConversionConst
+                            ElseIf pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Temperature Then    'temperature
+                                conv1 = EMod.TemperatureUnit.ConversionMult
+                                offset1 = EMod.TemperatureUnit.ConversionConst
+                            End If
                         End If
+
+                        ' A plane source is located by its X1, Y1 and Z1 corner alone.
+                        If pntsrc.PlaneSW = BCPointSource.PlaneSwitchEnum.ON Then
+                            I1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.X1, MeshProperties.x1fm, MeshProperties.imax, True)
+                            J1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.Y1, MeshProperties.x2fm, MeshProperties.jmax, True)
+                            K1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.Z1, MeshProperties.x3fm, MeshProperties.kmax, True)
+
+                            inpInfo.lstPointSources.Add(New clsInputE.inpPointSource(VarTyps, I1, J1, K1, SourceVarTyp, VarTyp, pntsrc.DataSW, conv1, offset1, pntsrc.Functs, pntsrc.Tables, pntsrc.Name))
+                        Else
+                            For Each blk As GlbBlk.Block In pntsrc.Blocks
+                                If blk.Solid.Include Then
+                                    Dim X As Double = 0, Y As Double = 0, Z As Double = 0
+                                    pntsrc.getXYZblkValues(blk, X, Y, Z)
+
+                                    I1 = GlbDefinition.User.getMeshIJKOfLocation(X, MeshProperties.x1fm, MeshProperties.imax, True)
+                                    J1 = GlbDefinition.User.getMeshIJKOfLocation(Y, MeshProperties.x2fm, MeshProperties.jmax, True)
+                                    K1 = GlbDefinition.User.getMeshIJKOfLocation(Z, MeshProperties.x3fm, MeshProperties.kmax, True)
+
+                                    inpInfo.lstPointSources.Add(New clsInputE.inpPointSource(VarTyps, I1, J1, K1, SourceVarTyp, VarTyp, pntsrc.DataSW, conv1, offset1, pntsrc.Functs, pntsrc.Tables, pntsrc.Name))
+                                End If
+                            Next
+                        End If
+
                     End If
                 End If
             Next
-
-            ' *** Plane Point Sources
-            PrintLine(2, NSrcs)
-            If NSrcs > 0 Then
-                ' Each header title is as wide as its field, and SPC(2) separates the columns.
-                PrintLine(2, "    Value     ", SPC(2), "IPnt", SPC(2), "JPnt", SPC(2), "KPnt", SPC(2), "Type", SPC(2), "SwEl", SPC(2), _
-                    "VrTp", SPC(2), "NFT ", SPC(2), "   CurrVolt   ")
-                PrintLine(2, "--------------", SPC(2), "----", SPC(2), "----", SPC(2), "----", SPC(2), "----", SPC(2), "----", SPC(2), "----", SPC(2), _
-                    "----", SPC(2), "--------------")
-                For Each pntsrc In BCPointSources.Values
-                    If pntsrc.Include Then
-                        If EMod.ModelVars.swElect OrElse pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Heat OrElse
-                            pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Temperature Then
-                            SVal = pntsrc.am
-                            ' Type is 1 for Current and Heat and 2 for Temperature and Voltage.
-                            ' SwEl is 1 for the electrical kinds (Current and Voltage) and 0 for
-                            ' the thermal ones.
-                            Select Case pntsrc.SourceSW
-                                Case BCPointSource.PSrcTypeEnum.Current
-                                    SourceVarTyp = 1
-                                    VarTyp = 1
-
-                                    GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Current)
-                                Case BCPointSource.PSrcTypeEnum.Heat
-                                    SourceVarTyp = 1
-                                    VarTyp = 0
-
-                                    GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Power)
-                                Case BCPointSource.PSrcTypeEnum.Temperature
-                                    SourceVarTyp = 2
-                                    VarTyp = 0
-                                    GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Temperature)
-                                Case BCPointSource.PSrcTypeEnum.Voltage
-                                    SourceVarTyp = 2
-                                    VarTyp = 1
-                                    GlbDefinition.User.Convert_Value_To_SI(SVal, GlbUnitE.EnumUnitE.Voltage)
-                            End Select
-                            ' SVal is already in SI at this point. For example, 1.5 becomes
-                            ' "1.50000000e+00".
-                            VarTyps = Format(SVal, "#.00000000e+00")
-
-                            Dim I1 = 0
-                            Dim J1 = 0
-                            Dim K1 = 0
-                            ' Multiplier 1 and offset 0 apply when no unit is picked below. They
-                            ' are only passed on when DataSW is 1.
-                            Dim conv1 As Double = 1.0
-                            Dim offset1 As Double = 0.0
-                            If pntsrc.DataSW = 1 Then
-                                If pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Current Then           'current
-                                    conv1 = EMod.CurrentUnit.ConversionMult
-                                    offset1 = EMod.CurrentUnit.ConversionConst
-                                ElseIf pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Heat Then     'power 
-                                    conv1 = EMod.PowerUnit.ConversionMult
-                                    offset1 = EMod.PowerUnit.ConversionConst
-                                ElseIf pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Voltage Then    'Voltage
-                                    conv1 = EMod.VoltageUnit.ConversionMult
-                                    offset1 = EMod.VoltageUnit.ConversionConst
-                                ElseIf pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Temperature Then    'temperature
-                                    conv1 = EMod.TemperatureUnit.ConversionMult
-                                    offset1 = EMod.TemperatureUnit.ConversionConst
-                                End If
-                            End If
-
-                            ' A plane source is located by its X1, Y1 and Z1 corner alone.
-                            If pntsrc.PlaneSW = BCPointSource.PlaneSwitchEnum.ON Then
-                                I1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.X1, MeshProperties.x1fm, MeshProperties.imax, True)
-                                J1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.Y1, MeshProperties.x2fm, MeshProperties.jmax, True)
-                                K1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.Z1, MeshProperties.x3fm, MeshProperties.kmax, True)
-
-                                ' Columns are Value, I, J, K, Type, SwEl, DataSW and the number of
-                                ' functions plus tables. CurrVolt is always written as zero.
-                                PrintLine(2, VarTyps, SPC(2), Format(I1, "0000"), SPC(2), Format(J1, "0000"), SPC(2), Format(K1, "0000"), SPC(2), _
-                                          Format(SourceVarTyp, "0000"), SPC(2), Format(VarTyp, "0000"), SPC(2), Format(pntsrc.DataSW, "0000"), SPC(2), _
-                                          pntsrc.Functs.Count + pntsrc.Tables.Count, SPC(2), Format(0, "#.00000000e+00"))
-
-                                ' The function and table rows must directly follow the source row
-                                ' they belong to.
-                                If pntsrc.DataSW = 1 Then Input_BC_FunsTabs(pntsrc.Functs, pntsrc.Tables, conv1, offset1)
-                            Else
-                                For Each blk As GlbBlk.Block In pntsrc.Blocks
-                                    If blk.Solid.Include Then
-                                        Dim X As Double = 0, Y As Double = 0, Z As Double = 0
-                                        pntsrc.getXYZblkValues(blk, X, Y, Z)
-
-                                        I1 = GlbDefinition.User.getMeshIJKOfLocation(X, MeshProperties.x1fm, MeshProperties.imax, True)
-                                        J1 = GlbDefinition.User.getMeshIJKOfLocation(Y, MeshProperties.x2fm, MeshProperties.jmax, True)
-                                        K1 = GlbDefinition.User.getMeshIJKOfLocation(Z, MeshProperties.x3fm, MeshProperties.kmax, True)
-
-                                        PrintLine(2, VarTyps, SPC(2), Format(I1, "0000"), SPC(2), Format(J1, "0000"), SPC(2), Format(K1, "0000"), SPC(2), _
-                                                  Format(SourceVarTyp, "0000"), SPC(2), Format(VarTyp, "0000"), SPC(2), Format(pntsrc.DataSW, "0000"), SPC(2), _
-                                                  pntsrc.Functs.Count + pntsrc.Tables.Count, SPC(2), Format(0, "#.00000000e+00"))
-
-                                        If pntsrc.DataSW = 1 Then Input_BC_FunsTabs(pntsrc.Functs, pntsrc.Tables, conv1, offset1)
-                                    End If
-                                Next
-                            End If
-
-                        End If
-                    End If
-                Next
-            End If
 
         End Sub
 

@@ -292,6 +292,7 @@ Public Class AnalysisTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = BoardWithChip("run")
+                   Program.Cmd("pointsource.create_PointSource(P1, 0, 0, 0, 0, [Chip.0], 0, , True, 2, 0, )")
                    CreateMesh(main)
                    Dim mark = Program.ConsoleLines().Count
                    Dim messages = Ui.Messages.Count
@@ -320,7 +321,8 @@ Public Class AnalysisTests
                    Dim table = IO.File.ReadAllLines(Path.Combine(run, "run.log")).Skip(3).Select(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) Single.Parse(s, Globalization.CultureInfo.InvariantCulture)).ToArray()).ToArray()
                    Assert.Equal(table(1)(2), chip.Temp_Avg)
                    Assert.Equal(table(0)(1), board.Temp_Max)
-                   Assert.Equal(2.0, chip.Power, 3)
+                   ' The 2 W heated volume and the 2 W point source.
+                   Assert.Equal(4.0, chip.Power, 3)
                    ' The heated chip is hotter than the 20 degree ambient, and the field read holds it.
                    Assert.True(chip.Temp_Min > 20.0F, "chip " & chip.Temp_Min)
                    Assert.True(res.Tmax >= chip.Temp_Max - 0.001F AndAlso res.Tmin >= 20.0F - 0.001F)
