@@ -387,8 +387,9 @@ Module EfloSolver
             Next
             If lo(a) < 0 Then
                 Dim mid As Double = (box(2 * a) + box(2 * a + 1)) / 2
+                Dim tol As Double = 0.000001 * (f(a)(nn(a)) - f(a)(0))   ' the faces are sums of single-precision widths
                 For i As Integer = 0 To nn(a) - 1
-                    If f(a)(i) <= mid AndAlso mid <= f(a)(i + 1) Then lo(a) = i : hi(a) = i : Exit For
+                    If f(a)(i) - tol <= mid AndAlso mid <= f(a)(i + 1) + tol Then lo(a) = i : hi(a) = i : Exit For
                 Next
             End If
         Next

@@ -292,7 +292,8 @@ Public Class AnalysisTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = BoardWithChip("run")
-                   Program.Cmd("pointsource.create_PointSource(P1, 0, 0, 0, 0, [Chip.0], 0, , True, 2, 0, )")
+                   Program.Cmd("pointsource.create_PointSource(P1, 0, 0, 0, 0, [Chip.0], 0, , True, 2, 0, )" & vbCrLf &
+                               "temperature.create_temperature(T2, 0, 0.05, 0, 0.1, 0.05, 0.01, 1, , 0, , True, 30, 4, 0, 1, 0, 0, )")
                    CreateMesh(main)
                    Dim mark = Program.ConsoleLines().Count
                    Dim messages = Ui.Messages.Count
@@ -326,6 +327,9 @@ Public Class AnalysisTests
                    ' The heated chip is hotter than the 20 degree ambient, and the field read holds it.
                    Assert.True(chip.Temp_Min > 20.0F, "chip " & chip.Temp_Min)
                    Assert.True(res.Tmax >= chip.Temp_Max - 0.001F AndAlso res.Tmin >= 20.0F - 0.001F)
+                   ' The 30 degree plane on the board's y = 0.05 side, the mesh's outer face, holds the cells along it.
+                   Dim k = Enumerable.Range(1, res.numZelts).First(Function(n) res.x3fm(n) > 0.005)
+                   Assert.Equal(30.0F, res.T(1, res.numYelts, k))
                End Sub)
     End Sub
 
