@@ -22,7 +22,7 @@
 ' Convection, radiation, flow, electrics, links and transients in the deck are not solved; velocities
 ' and pressures are reported as 0. Outputs, in the units the deck's Output Variables lines give: <Model>.3d.log
 ' (a row per sweep), <Model>.3detail.log, <Model>.log (the block table ReadBlockResults reads) and last <Model>.vtr
-' (ASCII VTK XML RectilinearGrid: face coordinates, cell arrays Temperature and blockid), written under another
+' (ASCII VTK XML RectilinearGrid: face coordinates, cell arrays Temperature, blockid and Conductivity), written under another
 ' name and renamed so the GUI never sees it half written. A deck it cannot read gives <job>\Error.log with the reason.
 Imports System.Globalization
 Imports System.IO
@@ -82,7 +82,7 @@ Module EfloSolver
         Lines = File.ReadAllLines(inp)
         Dim section As String = "ModelVars"
         Dim maxSweeps, ni, nj, nk As Integer
-        Dim tRef, tolT, lenScale, tScale, tOffset, powScale, kFluid As Double
+        Dim tRef, tolT, lenScale, tScale, tOffset, powScale, kScale, kFluid As Double
         Dim f(2)() As Double
         Dim blocks As New List(Of Double())     ' x1 x2 y1 y2 z1 z2 MID TdatSR SWT
         Dim mats As New Dictionary(Of Integer, Double())
@@ -109,6 +109,7 @@ Module EfloSolver
             w = Words(Find("Temperature", o) + 1)
             tScale = Num(w(1)) : tOffset = Num(w(2))
             powScale = Num(Words(Find("Power", o) + 1)(1))
+            kScale = Num(Words(Find("Conductivity", o) + 1)(1))
 
             section = "Array Max Vals"
             w = Words(Find("<< Array Max Vals") + 3)
@@ -199,7 +200,7 @@ Module EfloSolver
         Dim stride As Integer() = {1, ni, ni * nj}
         Dim n As Integer = ni * nj * nk
         Dim blockId(n - 1) As Integer, temp(n - 1) As Double, q(n - 1) As Double, vol(n - 1) As Double
-        Dim fixedCell(n - 1) As Boolean
+        Dim fixedCell(n - 1) As Boolean, cond(n - 1)() As Double
         Dim half(2)() As Double     ' k * area / (width / 2) per axis: the conductance from the centre to a face
         For a As Integer = 0 To 2
             half(a) = New Double(n - 1) {}
@@ -224,6 +225,7 @@ Module EfloSolver
                     Exit For
                 End If
             Next
+            cond(c) = k
             For a As Integer = 0 To 2
                 half(a)(c) = k(a) * (vol(c) / d(a)) / (d(a) / 2)
             Next
@@ -350,6 +352,7 @@ Module EfloSolver
         sb.AppendLine("<CellData Scalars=""Temperature"">")
         AppendArray(sb, "Float64", "Temperature", temp.Select(Function(x) Fmt(x * tScale + tOffset)))
         AppendArray(sb, "Int32", "blockid", blockId.Select(Function(x) x.ToString(Inv)))
+        AppendArray(sb, "Float64", "Conductivity", cond.Select(Function(x) String.Join(" ", x.Select(Function(v) Fmt(v * kScale)))), 3)
         sb.AppendLine("</CellData>")
         sb.AppendLine("<Coordinates>")
         For a As Integer = 0 To 2
@@ -364,8 +367,8 @@ Module EfloSolver
         File.Move(baseName & ".vtr.part", baseName & ".vtr")
     End Sub
 
-    Sub AppendArray(ByVal sb As StringBuilder, ByVal type As String, ByVal name As String, ByVal values As IEnumerable(Of String))
-        sb.AppendLine("<DataArray type=""" & type & """ Name=""" & name & """ format=""ascii"">")
+    Sub AppendArray(ByVal sb As StringBuilder, ByVal type As String, ByVal name As String, ByVal values As IEnumerable(Of String), Optional ByVal components As Integer = 1)
+        sb.AppendLine("<DataArray type=""" & type & """ Name=""" & name & """ NumberOfComponents=""" & components & """ format=""ascii"">")
         sb.AppendLine(String.Join(" ", values))
         sb.AppendLine("</DataArray>")
     End Sub

@@ -31,7 +31,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>Lets the window messages run until done holds or the seconds pass.</summary>
-    Private Shared Function WaitFor(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
+    Friend Shared Function WaitFor(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim t0 = DateTime.Now
         Do Until done()
             If (DateTime.Now - t0).TotalSeconds > seconds Then Return False
