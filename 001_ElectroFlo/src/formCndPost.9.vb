@@ -477,10 +477,10 @@ Partial Public Class formCndPost
                         Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point
                             For Each pt As GlbGeom.Point_XYZ In volt.getAllPoints(True)
                                 ' The -1 shifts the index returned for each coordinate down by one
-                                ' to address MeshGrid.
-                                ix = User.getMeshIJKOfLocation_new(pt.X, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True) - 1
-                                jy = User.getMeshIJKOfLocation_new(pt.Y, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True) - 1
-                                kz = User.getMeshIJKOfLocation_new(pt.Z, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True) - 1
+                                ' to address MeshGrid; a point on the mesh's upper face takes the last cell.
+                                ix = Math.Min(User.getMeshIJKOfLocation_new(pt.X, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True), EMod.MeshProperties.imax) - 1
+                                jy = Math.Min(User.getMeshIJKOfLocation_new(pt.Y, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True), EMod.MeshProperties.jmax) - 1
+                                kz = Math.Min(User.getMeshIJKOfLocation_new(pt.Z, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True), EMod.MeshProperties.kmax) - 1
                                 ' Negating through Abs keeps the region number and marks the cell
                                 ' as held at a voltage. Marking the same cell twice leaves it
                                 ' negative, and a cell outside every active region stays 0.
@@ -569,9 +569,9 @@ Partial Public Class formCndPost
 
                     Select Case volt.GeomType
                         Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point
-                            ix = User.getMeshIJKOfLocation_new(volt.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True) - 1
-                            jy = User.getMeshIJKOfLocation_new(volt.Y1, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True) - 1
-                            kz = User.getMeshIJKOfLocation_new(volt.Z1, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True) - 1
+                            ix = Math.Min(User.getMeshIJKOfLocation_new(volt.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True), EMod.MeshProperties.imax) - 1
+                            jy = Math.Min(User.getMeshIJKOfLocation_new(volt.Y1, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True), EMod.MeshProperties.jmax) - 1
+                            kz = Math.Min(User.getMeshIJKOfLocation_new(volt.Z1, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True), EMod.MeshProperties.kmax) - 1
                             MeshGrid(ix, jy, kz) = -Abs(MeshGrid(ix, jy, kz))
                         Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D
                             setMeshGridWithPlane(volt.X1,
@@ -596,9 +596,9 @@ Partial Public Class formCndPost
                     ' PlaneSW 1 marks the single cell at X1, Y1, Z1, PlaneSW 0 marks one cell per
                     ' included block, and other values mark nothing.
                     If Hsource.PlaneSW = 1 Then
-                        ix = User.getMeshIJKOfLocation_new(Hsource.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True) - 1
-                        jy = User.getMeshIJKOfLocation_new(Hsource.Y1, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True) - 1
-                        kz = User.getMeshIJKOfLocation_new(Hsource.Z1, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True) - 1
+                        ix = Math.Min(User.getMeshIJKOfLocation_new(Hsource.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True), EMod.MeshProperties.imax) - 1
+                        jy = Math.Min(User.getMeshIJKOfLocation_new(Hsource.Y1, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True), EMod.MeshProperties.jmax) - 1
+                        kz = Math.Min(User.getMeshIJKOfLocation_new(Hsource.Z1, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True), EMod.MeshProperties.kmax) - 1
                         MeshGrid(ix, jy, kz) = -Abs(MeshGrid(ix, jy, kz))
                     ElseIf Hsource.PlaneSW = 0 Then
                         For Each blk In Hsource.Blocks
@@ -606,9 +606,9 @@ Partial Public Class formCndPost
                                 ' A voltage source given as blocks marks only the cell holding
                                 ' each block's centre. Example: X1 = 0, X2 = 2 marks the cell at x
                                 ' = 1.
-                                ix = User.getMeshIJKOfLocation_new((blk.X1 + blk.X2) / 2.0, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True) - 1
-                                jy = User.getMeshIJKOfLocation_new((blk.Y1 + blk.Y2) / 2.0, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True) - 1
-                                kz = User.getMeshIJKOfLocation_new((blk.Z1 + blk.Z2) / 2.0, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True) - 1
+                                ix = Math.Min(User.getMeshIJKOfLocation_new((blk.X1 + blk.X2) / 2.0, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True), EMod.MeshProperties.imax) - 1
+                                jy = Math.Min(User.getMeshIJKOfLocation_new((blk.Y1 + blk.Y2) / 2.0, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True), EMod.MeshProperties.jmax) - 1
+                                kz = Math.Min(User.getMeshIJKOfLocation_new((blk.Z1 + blk.Z2) / 2.0, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True), EMod.MeshProperties.kmax) - 1
                                 MeshGrid(ix, jy, kz) = -Abs(MeshGrid(ix, jy, kz))
                             End If
                         Next
