@@ -32,6 +32,8 @@ Public Class MDI3D
             ' The console: its constructor makes it a child of this window.
             frmCmd.Show()
             User.PrintStartSessionComment()
+            ' The start page ends where the console begins, so the console stays in view below it.
+            StartPage.Height = frmCmd.Top
             StartPage.BringToFront()
             If prefs.GUImode = Preferences.guiModeEnum.Wizard Then ShowWizard()
         Catch ex As Exception

@@ -17,7 +17,10 @@ Public Class SessionFileTests
                    main.CheckOpenedModel()
                    Assert.Equal("Pelrolia ElectroFlo™ 2018.0", main.Text)
                    Assert.True(main.StartPage.Visible)
-                   Assert.True(ElectroFlo.My.MyProject.Forms.frmCmd.Visible)
+                   Dim console = ElectroFlo.My.MyProject.Forms.frmCmd
+                   Assert.True(console.Visible)
+                   ' The console is not covered by the start page.
+                   Assert.False(main.StartPage.RectangleToScreen(main.StartPage.ClientRectangle).IntersectsWith(console.RectangleToScreen(console.ClientRectangle)))
                    Assert.Contains(file, main.StartPage.lstRecentFiles.Items(0).Text)
                    Assert.Equal(file, CStr(main.RecentModelsToolStripMenuItem.DropDownItems(0).Tag))
                End Sub)
