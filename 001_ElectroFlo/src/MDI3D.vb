@@ -127,6 +127,8 @@ Public Class MDI3D
             User.SaveUndoFiles()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
+            ' A failed open that leaves no model returns to the start page.
+            If GlbModels.Count = 0 Then StartPage.Show()
         End Try
     End Sub
 

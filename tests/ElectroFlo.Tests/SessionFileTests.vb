@@ -45,6 +45,12 @@ Public Class SessionFileTests
                    main.CheckOpenedModel()
                    Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
                    Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
+                   ' A recent model whose file is gone fails to open and leaves the start page shown.
+                   main.CheckOpenedModel()
+                   System.IO.File.Delete(copy)
+                   Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
+                   Assert.Equal(0, GlbModels.Count)
+                   Assert.True(main.StartPage.Visible)
                End Sub)
     End Sub
 
@@ -158,6 +164,7 @@ Public Class SessionFileTests
                    Answering(main.OpenFileDialog1, access, Sub() main.OpenToolStripMenuItem.PerformClick())
                    Assert.NotEqual("", Program.ErrorsAfter(mark))
                    Assert.Equal(0, GlbModels.Count)
+                   Assert.True(main.StartPage.Visible)
                End Sub)
     End Sub
 
