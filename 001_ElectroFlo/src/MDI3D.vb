@@ -134,7 +134,7 @@ Public Class MDI3D
 
     ''' <summary>
     ''' Creates a model from the template that LoadTemplateXML writes. An empty name asks for the
-    ''' new model's file.
+    ''' new model's file; the open model is closed only once the name is known.
     ''' </summary>
     Public Sub CreateNewModel(ByVal fileName As String)
         If fileName = "" Then
@@ -144,6 +144,7 @@ Public Class MDI3D
             If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             fileName = SaveFileDialog1.FileName
         End If
+        CheckOpenedModel()
         File.Copy(User.getTemplateFileName(), fileName, True)
         OpenFile(fileName, "")
     End Sub
@@ -300,7 +301,6 @@ Public Class MDI3D
 
     Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
         Try
-            CheckOpenedModel()
             CreateNewModel("")
         Catch ex As Exception
             User.PrintErr(ex, False, "")

@@ -103,6 +103,10 @@ Public Class SessionFileTests
     Public Sub J06_FileNewCreatesAnEmptyModelWithItsSessionFile()
         Ui.Run(Sub()
                    Dim main = Program.Main()
+                   ' Cancelling the dialog (closed unanswered) leaves the open model as it was.
+                   Dim kept = Program.NewModel("j06kept")
+                   main.NewToolStripMenuItem.PerformClick()
+                   Assert.Equal(kept, EMod?.FileName)
                    main.CheckOpenedModel()
                    Dim file = Path.Combine(Path.GetTempPath(), "eflo-tests", "j06-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".eflo")
                    Dim mark = Program.ConsoleLines().Count
