@@ -865,6 +865,7 @@ Public Class MDI3D
     Private Sub ShowAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAllToolStripMenuItem.Click
         Try
             EUtil.showall()
+            EUtil.draw()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
@@ -873,6 +874,7 @@ Public Class MDI3D
     Private Sub HideAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideAllToolStripMenuItem.Click
         Try
             EUtil.hideall()
+            EUtil.draw()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try

@@ -348,6 +348,12 @@ Public Class SessionFileTests
                    Assert.False(GlbDrawE.XYZoomFlg)
                    Assert.Equal(fitted, drawnWidth(), 6)
                    main.RefreshButton.PerformClick()
+                   ' View > Hide All and Show All redraw the XY view at once: box1's left edge goes and comes back.
+                   Dim edge = Function() CType(GlbFormDeclaration.frmDraw3d_xy.PicBox.BackgroundImage, System.Drawing.Bitmap).GetPixel(CInt(GlbDrawE.getXYx(0)), CInt(GlbDrawE.getXYy(1))).ToArgb()
+                   main.HideAllToolStripMenuItem.PerformClick()
+                   Assert.Equal(EMod.BackgroundColor.ToArgb(), edge())
+                   main.ShowAllToolStripMenuItem.PerformClick()
+                   Assert.NotEqual(EMod.BackgroundColor.ToArgb(), edge())
                    main.MeshCheckBox.Checked = True
                    Assert.Contains(EMod, GlbDrawE.MeshModelsDrawn)
                    main.KeyCheckBox.Checked = True
