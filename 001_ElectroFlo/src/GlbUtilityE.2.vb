@@ -23,14 +23,22 @@ Partial Module GlbUtilityE
 
         Public Sub undock3d(ByVal undock As Boolean)
             If frmDraw3D Is Nothing = False Then
+                ' The 3D window's constructor and size_forms read Dock3D.
+                prefs.Dock3D = Not undock
                 If undock Then
-                    frmDraw3D.MdiParent = Nothing
+                    ' Mono leaves an MDI child's handlers on the form when its MdiParent is cleared;
+                    ' they throw on the form's next move and the program exits. A new top-level 3D
+                    ' window takes the place of the docked one instead.
+                    Dim shown As Boolean = frmDraw3D.Visible
+                    frmDraw3D.Dispose()
+                    frmDraw3D = New IE.formDraw3D
+                    If shown Then frmDraw3D.Show()
                 Else
                     frmDraw3D.MdiParent = MDI3D
                 End If
 
                 ' The GL control is re-added and its view reinitialised only when the form is
-                ' visible. A hidden form just changes parent.
+                ' visible. A hidden form is just docked or replaced.
                 If frmDraw3D.Visible Then
                     frmDraw3D.Panel1.Controls.Add(frmDraw3D.OGLControl)
                     frmDraw3D.OGLControl.Show()

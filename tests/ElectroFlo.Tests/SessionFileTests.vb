@@ -308,6 +308,14 @@ Public Class SessionFileTests
                    prefsPanel.SaveButton.PerformClick()
                    Dim saved = System.IO.File.ReadAllLines(prefs.GetPrefsLocation())
                    Assert.Equal({"0", "False"}, {saved(1), saved(3)})
+                   ' Dock 3D off makes the 3D view a window of its own with the main window still open; on docks it back.
+                   prefsPanel.Dock3DCheckBox.Checked = False
+                   prefsPanel.ApplyButton.PerformClick()
+                   Assert.True(main.Visible AndAlso Not main.IsDisposed)
+                   Assert.True(GlbFormDeclaration.frmDraw3D.TopLevel AndAlso GlbFormDeclaration.frmDraw3D.Visible)
+                   prefsPanel.Dock3DCheckBox.Checked = True
+                   prefsPanel.ApplyButton.PerformClick()
+                   Assert.Same(main, GlbFormDeclaration.frmDraw3D.MdiParent)
                    prefsPanel.WizardRadioButton.Checked = True
                    prefsPanel.ApplyButton.PerformClick()
                    Dim wizard = GlbFormDeclaration.frmWizard
