@@ -32,6 +32,8 @@ Public Class MDI3D
             ' The console: its constructor makes it a child of this window.
             frmCmd.Show()
             User.PrintStartSessionComment()
+            ' The start page ends where the console begins, so the console stays in view below it.
+            StartPage.Height = frmCmd.Top
             StartPage.BringToFront()
             If prefs.GUImode = Preferences.guiModeEnum.Wizard Then ShowWizard()
         Catch ex As Exception
@@ -125,12 +127,14 @@ Public Class MDI3D
             User.SaveUndoFiles()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
+            ' A failed open that leaves no model returns to the start page.
+            If GlbModels.Count = 0 Then StartPage.Show()
         End Try
     End Sub
 
     ''' <summary>
     ''' Creates a model from the template that LoadTemplateXML writes. An empty name asks for the
-    ''' new model's file.
+    ''' new model's file; the open model is closed only once the name is known.
     ''' </summary>
     Public Sub CreateNewModel(ByVal fileName As String)
         If fileName = "" Then
@@ -140,6 +144,7 @@ Public Class MDI3D
             If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             fileName = SaveFileDialog1.FileName
         End If
+        CheckOpenedModel()
         File.Copy(User.getTemplateFileName(), fileName, True)
         OpenFile(fileName, "")
     End Sub
@@ -296,7 +301,6 @@ Public Class MDI3D
 
     Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
         Try
-            CheckOpenedModel()
             CreateNewModel("")
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -861,6 +865,7 @@ Public Class MDI3D
     Private Sub ShowAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAllToolStripMenuItem.Click
         Try
             EUtil.showall()
+            EUtil.draw()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
@@ -869,6 +874,7 @@ Public Class MDI3D
     Private Sub HideAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideAllToolStripMenuItem.Click
         Try
             EUtil.hideall()
+            EUtil.draw()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try

@@ -17,7 +17,10 @@ Public Class SessionFileTests
                    main.CheckOpenedModel()
                    Assert.Equal("Pelrolia ElectroFlo™ 2018.0", main.Text)
                    Assert.True(main.StartPage.Visible)
-                   Assert.True(ElectroFlo.My.MyProject.Forms.frmCmd.Visible)
+                   Dim console = ElectroFlo.My.MyProject.Forms.frmCmd
+                   Assert.True(console.Visible)
+                   ' The console is not covered by the start page.
+                   Assert.False(main.StartPage.RectangleToScreen(main.StartPage.ClientRectangle).IntersectsWith(console.RectangleToScreen(console.ClientRectangle)))
                    Assert.Contains(file, main.StartPage.lstRecentFiles.Items(0).Text)
                    Assert.Equal(file, CStr(main.RecentModelsToolStripMenuItem.DropDownItems(0).Tag))
                End Sub)
@@ -40,6 +43,12 @@ Public Class SessionFileTests
                    main.CheckOpenedModel()
                    Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
                    Assert.Equal(copy, Path.GetFullPath(EMod.FileName))
+                   ' A recent model whose file is gone fails to open and leaves the start page shown.
+                   main.CheckOpenedModel()
+                   System.IO.File.Delete(copy)
+                   Activate(main.StartPage.lstRecentFiles, main.StartPage.lstRecentFiles.Items(0))
+                   Assert.Equal(0, GlbModels.Count)
+                   Assert.True(main.StartPage.Visible)
                End Sub)
     End Sub
 
@@ -100,6 +109,10 @@ Public Class SessionFileTests
     Public Sub J06_FileNewCreatesAnEmptyModelWithItsSessionFile()
         Ui.Run(Sub()
                    Dim main = Program.Main()
+                   ' Cancelling the dialog (closed unanswered) leaves the open model as it was.
+                   Dim kept = Program.NewModel("j06kept")
+                   main.NewToolStripMenuItem.PerformClick()
+                   Assert.Equal(kept, EMod?.FileName)
                    main.CheckOpenedModel()
                    Dim file = Path.Combine(Path.GetTempPath(), "eflo-tests", "j06-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".eflo")
                    Dim mark = Program.ConsoleLines().Count
@@ -161,6 +174,7 @@ Public Class SessionFileTests
                    Answering(main.OpenFileDialog1, access, Sub() main.OpenToolStripMenuItem.PerformClick())
                    Assert.NotEqual("", Program.ErrorsAfter(mark))
                    Assert.Equal(0, GlbModels.Count)
+                   Assert.True(main.StartPage.Visible)
                End Sub)
     End Sub
 
@@ -309,6 +323,14 @@ Public Class SessionFileTests
                    prefsPanel.SaveButton.PerformClick()
                    Dim saved = System.IO.File.ReadAllLines(prefs.GetPrefsLocation())
                    Assert.Equal({"0", "False"}, {saved(1), saved(3)})
+                   ' Dock 3D off makes the 3D view a window of its own with the main window still open; on docks it back.
+                   prefsPanel.Dock3DCheckBox.Checked = False
+                   prefsPanel.ApplyButton.PerformClick()
+                   Assert.True(main.Visible AndAlso Not main.IsDisposed)
+                   Assert.True(GlbFormDeclaration.frmDraw3D.TopLevel AndAlso GlbFormDeclaration.frmDraw3D.Visible)
+                   prefsPanel.Dock3DCheckBox.Checked = True
+                   prefsPanel.ApplyButton.PerformClick()
+                   Assert.Same(main, GlbFormDeclaration.frmDraw3D.MdiParent)
                    prefsPanel.WizardRadioButton.Checked = True
                    prefsPanel.ApplyButton.PerformClick()
                    Dim wizard = GlbFormDeclaration.frmWizard
@@ -349,6 +371,12 @@ Public Class SessionFileTests
                    Assert.False(GlbDrawE.XYZoomFlg)
                    Assert.Equal(fitted, drawnWidth(), 6)
                    main.RefreshButton.PerformClick()
+                   ' View > Hide All and Show All redraw the XY view at once: box1's left edge goes and comes back.
+                   Dim edge = Function() CType(GlbFormDeclaration.frmDraw3d_xy.PicBox.BackgroundImage, System.Drawing.Bitmap).GetPixel(CInt(GlbDrawE.getXYx(0)), CInt(GlbDrawE.getXYy(1))).ToArgb()
+                   main.HideAllToolStripMenuItem.PerformClick()
+                   Assert.Equal(EMod.BackgroundColor.ToArgb(), edge())
+                   main.ShowAllToolStripMenuItem.PerformClick()
+                   Assert.NotEqual(EMod.BackgroundColor.ToArgb(), edge())
                    main.MeshCheckBox.Checked = True
                    Assert.Contains(EMod, GlbDrawE.MeshModelsDrawn)
                    main.KeyCheckBox.Checked = True
