@@ -980,8 +980,9 @@ Public Class MDI3D
             If fromExt = ".undo" Then
                 Dim last As Integer = UndoIndices.Peek()
                 If UndoIndices.Count > 1 Then UndoIndices.Pop()
-                RedoLines.Push(lines.GetRange(UndoIndices.Peek() + 1, last - UndoIndices.Peek()))
-                lines.RemoveRange(UndoIndices.Peek() + 1, last - UndoIndices.Peek())
+                Dim first As Integer = UndoIndices.Peek() + 1
+                RedoLines.Push(lines.GetRange(first, last - first + 1))
+                lines.RemoveRange(first, last - first + 1)
             ElseIf RedoLines.Count > 0 Then
                 lines.AddRange(RedoLines.Pop())
                 UndoIndices.Push(lines.Count - 1)
