@@ -31,7 +31,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>Lets the window messages run until done holds or the seconds pass.</summary>
-    Friend Shared Function WaitFor(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
+    Private Shared Function WaitFor(ByVal done As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim t0 = DateTime.Now
         Do Until done()
             If (DateTime.Now - t0).TotalSeconds > seconds Then Return False
@@ -40,6 +40,15 @@ Public Class AnalysisTests
         Loop
         Return True
     End Function
+
+    ''' <summary>Runs the current model from the Analysis panel as the named job and waits for the run to complete.</summary>
+    Friend Shared Sub RunJob(ByVal main As MDI3D, ByVal name As String)
+        Dim messages = Ui.Messages.Count
+        main.RunAnalysisToolStripMenuItem.PerformClick()
+        frmAnalysis.NameTextBox.Text = name
+        frmAnalysis.RunButton.PerformClick()
+        Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60), String.Join(vbLf, Ui.Messages.Skip(messages)))
+    End Sub
 
     <Fact>
     Public Sub KeyPlanesPanelAddsAUserKeyAndMergeKeyPlanesJoinsCloseKeys()
@@ -300,11 +309,7 @@ Public Class AnalysisTests
                                "temperature.create_temperature(T2, 0, 0.05, 0, 0.1, 0.05, 0.01, 1, , 0, , True, 30, 4, 0, 1, 0, 0, )")
                    CreateMesh(main)
                    Dim mark = Program.ConsoleLines().Count
-                   Dim messages = Ui.Messages.Count
-                   main.RunAnalysisToolStripMenuItem.PerformClick()
-                   frmAnalysis.NameTextBox.Text = "Run1"
-                   frmAnalysis.RunButton.PerformClick()
-                   Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60), String.Join(vbLf, Ui.Messages.Skip(messages)))
+                   RunJob(main, "Run1")
                    Dim run = Path.Combine(Path.GetDirectoryName(file), "Run1")
                    For Each f In {"run.inp", "run.eflo", "run.3d.log", "run.log", "run.vtr"}
                        Assert.True(IO.File.Exists(Path.Combine(run, f)), f)

@@ -213,11 +213,7 @@ Public Class ResultsTests
                    Assert.Equal({0.00008, 0.00002, 0.0001, 2 * 0.00008}, {x("Fluid Area"), x("Solid Area"), x("Total Area"), x("Flow Rate (Volumetric)")}.Select(Function(v) Math.Round(v, 9)))
                    Assert.Equal({0.00016, 0.00004, 0.0002, 0}, {y("Fluid Area"), y("Solid Area"), y("Total Area"), y("Flow Rate (Volumetric)")}.Select(Function(v) Math.Round(v, 9)))
                    ' The same plane over the stand-in solver's own results of the model (its conductivities, 20 degrees everywhere).
-                   Dim messages = Ui.Messages.Count
-                   main.RunAnalysisToolStripMenuItem.PerformClick()
-                   frmAnalysis.NameTextBox.Text = "Run1"
-                   frmAnalysis.RunButton.PerformClick()
-                   Assert.True(AnalysisTests.WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60))
+                   AnalysisTests.RunJob(main, "Run1")
                    main.ReadResults(Path.Combine(EMod.FilePath, "Run1", "mixed.vtr"))
                    main.PlanarRegionResultsToolStripMenuItem.PerformClick()
                    x = calc(0, "0.05", "0.05")
