@@ -1997,7 +1997,7 @@ finish_z_positive_kk:
             ' time grows with the square of the node count.
             nodNdx = projE.MSData.lstEltNodes.IndexOf(kydNode) + 1
 
-            ' The @ format right-aligns the number in eight characters.
+            ' RSet right-aligns the node number in eight characters.
             sw.WriteLine(" 1" & RSet(nodNdx, 8) & "       0       2       0       0       0       0       0")
             ' Coordinates are scaled by the length unit's ConversionMult. Non-negative values get
             ' a leading space so that they line up with negative values, which start with a minus

@@ -192,6 +192,53 @@ Public Class formMultiSys
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs only the single projE.ParentModel/ChildModel pair, not each entry of lstMSGroups. The
+    ''' child run is started before the parent's, and EMod is restored in Finally even when a step
+    ''' throws.
+    ''' </summary>
+    Private Sub RunMultiSystem(Optional ByVal create_input As Boolean = True)
+        If projE.ParentModel Is Nothing OrElse projE.ChildModel Is Nothing Then
+            Throw New Exception("There must be a parent and a child model")
+        End If
+
+        Dim store As EModel = EMod
+        Try
+
+            Dim InputFileName As String = ""
+            Dim OutputFileName As String = ""
+            Dim sing As String = My.Application.Info.DirectoryPath & "\" & Solver_Name
+            projE.ParentModel.ModelVars.SwMultiSys = 1
+            projE.ChildModel.ModelVars.SwMultiSys = 2
+
+            EMod = projE.ChildModel
+            InputFileName = EMod.FilePath & "\Eflo_fname.dat"
+            OutputFileName = EMod.FilePathAndName & ".inp"
+
+            If create_input Then
+                EMod.Create_Input_File(InputFileName, OutputFileName, True, "")
+            End If
+            run.RunModel(OutputFileName, sing, projE.Interface_Path & "\")
+
+            User.DoEvents()
+            System.Threading.Thread.Sleep(2000)
+
+            EMod = projE.ParentModel
+            InputFileName = EMod.FilePath & "\Eflo_fname.dat"
+            OutputFileName = EMod.FilePathAndName & ".inp"
+
+            If create_input Then
+                EMod.Create_Input_File(InputFileName, OutputFileName, True, "")
+            End If
+            run.RunModel(OutputFileName, sing, projE.Interface_Path & "\")
+
+        Catch ex As Exception
+            Throw ex
+        Finally
+            EMod = store
+        End Try
+    End Sub
+
     Private Sub RunMSwoInpButton_Click(sender As Object, e As EventArgs) Handles RunMSwoInpButton.Click
         Try
             projE.RunMultiSystem_new(False, True, "")
