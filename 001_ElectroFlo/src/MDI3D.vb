@@ -123,8 +123,11 @@ Public Class MDI3D
             ' The opened state becomes the first snapshot (.cmod), so the first command can be undone.
             ' It is written here rather than by BackgroundWorkerUndo, so that a command run straight
             ' after the open (a session file, a typed line) cannot enter the model while it is being
-            ' serialized.
+            ' serialized. The snapshots and stacks of an earlier opening are dropped, so Undo stops
+            ' at the opened state.
             User.SaveUndoFiles()
+            User.DeleteUndoFiles() : User.DeleteRedoFiles()
+            UndoStack.Clear() : RedoStack.Clear() : RedoLines.Clear()
         Catch ex As Exception
             User.PrintErr(ex, False, "")
             ' A failed open that leaves no model returns to the start page.
