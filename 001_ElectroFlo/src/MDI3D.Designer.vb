@@ -946,7 +946,6 @@ Partial Class MDI3D
         '
         'SidePanel
         '
-        Me.SidePanel.Controls.Add(Me.TabControl)
         Me.SidePanel.Controls.Add(Me.PickPanel)
         Me.SidePanel.Controls.Add(Me.DisplayPanel)
         Me.SidePanel.Dock = System.Windows.Forms.DockStyle.Right
@@ -1342,8 +1341,8 @@ Partial Class MDI3D
         '
         'TabControl
         '
-        Me.TabControl.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TabControl.Location = New System.Drawing.Point(0, 192)
+        Me.TabControl.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TabControl.Location = New System.Drawing.Point(824, 241)
         Me.TabControl.Name = "TabControl"
         Me.TabControl.SelectedIndex = 0
         Me.TabControl.Size = New System.Drawing.Size(360, 520)
@@ -1387,6 +1386,7 @@ Partial Class MDI3D
         Me.ClientSize = New System.Drawing.Size(1184, 761)
         Me.Controls.Add(Me.txtNotify)
         Me.Controls.Add(Me.StartPage)
+        Me.Controls.Add(Me.TabControl)
         Me.Controls.Add(Me.SidePanel)
         Me.Controls.Add(Me.ToolStrip)
         Me.Controls.Add(Me.MenuStrip)

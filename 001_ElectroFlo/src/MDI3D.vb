@@ -4,7 +4,8 @@ Imports System.IO
 ''' Main window of ElectroFlo. It hosts the 2D/3D views and the console as MDI children, the task
 ''' panels as pages of TabControl (AddTab/RemoveTab), the display check boxes read by GlbDrawE and
 ''' the pick controls read by the views. The licence check runs before this form is loaded (see
-''' ApplicationEvents.vb).
+''' ApplicationEvents.vb). TabControl lies on this window itself, anchored at the right below
+''' SidePanel's display and pick controls: the layout code reads its bounds as the side area.
 ''' </summary>
 Public Class MDI3D
 
