@@ -948,7 +948,7 @@ Partial Class MDI3D
         '
         Me.SidePanel.Controls.Add(Me.PickPanel)
         Me.SidePanel.Controls.Add(Me.DisplayPanel)
-        Me.SidePanel.Dock = System.Windows.Forms.DockStyle.Right
+        Me.SidePanel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.SidePanel.Location = New System.Drawing.Point(824, 49)
         Me.SidePanel.Name = "SidePanel"
         Me.SidePanel.Size = New System.Drawing.Size(360, 712)
@@ -1387,9 +1387,9 @@ Partial Class MDI3D
         Me.Controls.Add(Me.txtNotify)
         Me.Controls.Add(Me.StartPage)
         Me.Controls.Add(Me.TabControl)
-        Me.Controls.Add(Me.SidePanel)
         Me.Controls.Add(Me.ToolStrip)
         Me.Controls.Add(Me.MenuStrip)
+        Me.Controls.Add(Me.SidePanel)
         Me.IsMdiContainer = True
         Me.MainMenuStrip = Me.MenuStrip
         Me.Name = "MDI3D"

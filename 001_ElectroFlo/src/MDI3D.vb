@@ -6,6 +6,8 @@ Imports System.IO
 ''' the pick controls read by the views. The licence check runs before this form is loaded (see
 ''' ApplicationEvents.vb). TabControl lies on this window itself, anchored at the right below
 ''' SidePanel's display and pick controls: the layout code reads its bounds as the side area.
+''' Both lie over the MDI area rather than docked beside it, so the views sized from TabControl
+''' fit the MDI area's client rectangle (inside its border) and no scroll bar covers the console.
 ''' </summary>
 Public Class MDI3D
 

@@ -56,6 +56,9 @@ Public Class SessionFileTests
     Public Sub J03_TypedCommandChangesTheModelAndIsLoggedToTheSessionFile()
         Ui.Run(Sub()
                    Dim file = Program.NewModel("j03")
+                   ' The model's windows lie within the MDI area, so no scroll bar shows there to lie over the console's command line.
+                   Dim mdiArea = Program.Main().Controls.OfType(Of MdiClient).Single()
+                   Assert.All(mdiArea.Controls.OfType(Of Form).Where(Function(f) f.Visible), Sub(f) Assert.True(mdiArea.ClientRectangle.Contains(f.Bounds), f.Name & " " & f.Bounds.ToString()))
                    Dim mark = Program.ConsoleLines().Count
                    TypeCommand(Box1)
                    Assert.Equal("", Program.ErrorsAfter(mark))
