@@ -4,7 +4,10 @@ Imports System.IO
 ''' Main window of ElectroFlo. It hosts the 2D/3D views and the console as MDI children, the task
 ''' panels as pages of TabControl (AddTab/RemoveTab), the display check boxes read by GlbDrawE and
 ''' the pick controls read by the views. The licence check runs before this form is loaded (see
-''' ApplicationEvents.vb).
+''' ApplicationEvents.vb). TabControl lies on this window itself, anchored at the right below
+''' SidePanel's display and pick controls: the layout code reads its bounds as the side area.
+''' Both lie over the MDI area rather than docked beside it, so the views sized from TabControl
+''' fit the MDI area's client rectangle (inside its border) and no scroll bar covers the console.
 ''' </summary>
 Public Class MDI3D
 
