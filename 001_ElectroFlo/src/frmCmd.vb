@@ -239,7 +239,10 @@ Public Class frmCmd
     Private Sub CommandTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CommandTextBox.KeyPress
         Try
             If e.KeyChar = Chr(Keys.Enter) Then
-                ' Empty text does nothing, and the box is cleared only after the call returns.
+                ' Enter is marked handled so the multiline box never inserts its newline (under Mono a
+                ' lone LF, which would start the next typed command). Empty text does nothing, and the
+                ' box is cleared only after the call returns.
+                e.Handled = True
                 If CommandTextBox.Text = "" Then Exit Sub
                 If GlbDefinition.User.isNotLicensed Then
                     Throw New Exception("Unable to make session calls in Demo mode. Please contact Pelrolia for a license.")

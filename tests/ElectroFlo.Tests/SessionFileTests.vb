@@ -57,12 +57,21 @@ Public Class SessionFileTests
         Ui.Run(Sub()
                    Dim file = Program.NewModel("j03")
                    Dim mark = Program.ConsoleLines().Count
-                   TypeCommand(Box1)
-                   Assert.Equal("", Program.ErrorsAfter(mark))
-                   Assert.True(EMod.Solids_Dict.ContainsKey("box1"))
+                   ' Commands typed one after another, each ended with Enter, all run.
+                   Dim commands = {Box1, "solid.move_solids(box1, 1, 0, 0, Global)", Box1.Replace("box1", "box2")}
+                   For Each typed In commands
+                       TypeCommand(typed)
+                       Assert.Equal("", Program.ErrorsAfter(mark))
+                       Assert.Equal("", ElectroFlo.My.MyProject.Forms.frmCmd.CommandTextBox.Text)
+                       Assert.Contains(typed, Program.ConsoleLines().Skip(mark))
+                   Next
+                   ' Enter in the empty box leaves it empty.
+                   TypeCommand("")
                    Assert.Equal("", ElectroFlo.My.MyProject.Forms.frmCmd.CommandTextBox.Text)
-                   Assert.Contains(Box1, Program.ConsoleLines().Skip(mark))
-                   Assert.Contains(Box1, SessionText(file))
+                   Assert.True(EMod.Solids_Dict.ContainsKey("box2"))
+                   Assert.Equal(1.0, EMod.Solids_Dict("box1").Xmin, 6)
+                   Dim session = SessionText(file)
+                   Assert.All(commands, Sub(c) Assert.Contains(c, session))
                End Sub)
     End Sub
 
@@ -416,6 +425,7 @@ Public Class SessionFileTests
                        GlbFormDeclaration.frmAnalysis.RunButton.PerformClick()
                        Assert.Contains("Unable to run analysis in Demo mode", Program.ErrorsAfter(mark))
                    Finally
+                       ElectroFlo.My.MyProject.Forms.frmCmd.CommandTextBox.Text = ""
                        GlbLicenseE.licenseE_Permission = 1
                        GlbFile.Set_MDI_Caption()
                    End Try
@@ -500,11 +510,15 @@ Public Class SessionFileTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Types text into the console's command line and presses Enter.</summary>
+    ''' <summary>
+    ''' Types text into the console's command line and presses Enter, each key as a WM_CHAR to the box's
+    ''' window procedure, where Mono's box inserts what its KeyPress handler leaves unhandled.
+    ''' </summary>
     Private Sub TypeCommand(ByVal text As String)
         Dim box = ElectroFlo.My.MyProject.Forms.frmCmd.CommandTextBox
-        box.Text = text
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+        For Each c In text & vbCr
+            GetType(TextBox).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+        Next
         Application.DoEvents()
     End Sub
 
