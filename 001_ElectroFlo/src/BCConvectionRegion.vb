@@ -89,12 +89,12 @@ Module BCConvectionRegion
                 ' Mode 2 takes the ambient temperature from a node and registers this region on
                 ' that node.
                 TNode = CType(GlbDefinition.User.getObjectFromList(NodeName_, EMod.Nodes), Node)
-                TNode.OtherObjects.Add(Me)
             End If
             Tolerance = CSng(Tolerance_)
             ' Registration comes after the parsing above, so a bad value before this line leaves
             ' the region out of the model.
             GlbModelE.EMod.BCConvectionRegions.Add(Me.Name, Me)
+            If TambSW = 2 Then TNode.OtherObjects.Add(Me)
             GlbDefinition.User.PrintCmd("convregion.create_convection_region(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & XDir_ & ", " & YDir_ & ", " & ZDir_ & ", " & DataSW_ & ", " + CnvMultFunTabStr + ", " & Include_ & ", " & Hvalue_ & ", " & CharLength_ & ", " & Correlation_ & ", " & TambSW_ & ", " & Tambient_ & ", " & NodeName_ & ", " & CorrSW_ & ", " & Velocity_ & ", " & Tolerance_ & ", " & TambFunTabStr & ")")
             GlbDefinition.User.PrintComment("Convection Region < " & Name_ & " > created successfully. Convections will be created in the appropriate locations when the input file is created.")
         End Sub
@@ -348,6 +348,7 @@ Module BCConvectionRegion
         ''' </summary>
         Public Sub create_convections(ByVal Name_ As String, ByVal X1_ As String, ByVal Y1_ As String, ByVal Z1_ As String, ByVal X2_ As String, ByVal Y2_ As String, ByVal Z2_ As String, ByVal XDir_ As String, ByVal YDir_ As String, ByVal ZDir_ As String, ByVal DataSW_ As String, ByVal FunctsTablesStr As String, ByVal Include_ As String, ByVal Hvalue_ As String, ByVal CharLength_ As String, ByVal Correlation_ As String, ByVal TambSW_ As String, ByVal Tambient_ As String, ByVal NodeName_ As String, ByVal CorrSW_ As String, ByVal Velocity_ As String, ByVal Tolerance_ As String, Optional TambFunTabStr As String = "")
             GlbDefinition.User.incMultiFuncLevel() 'the command create plane should increment the multifunctlevel so I will increament it here
+            Try
             Dim tmpPlaneXs As New List(Of GlbBC.PlaneMatEms) 'y and z values change x is constant
             Dim tmpPlaneYs As New List(Of GlbBC.PlaneMatEms) 'x and z values change y is constant
             Dim tmpPlaneZs As New List(Of GlbBC.PlaneMatEms) 'x and y values change z is constant
@@ -456,7 +457,9 @@ Module BCConvectionRegion
                 Next
             End If
             GlbDrawE.RefreshGraphics()
+            Finally
             GlbDefinition.User.decMultiFuncLevel()
+            End Try
             GlbDefinition.User.PrintCmd("convregion.create_convections(" & Name_ & ", " & X1_ & ", " & Y1_ & ", " & Z1_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & XDir_ & ", " & YDir_ & ", " & ZDir_ & ", " & DataSW_ & ", " & FunctsTablesStr & ", " & Include_ & ", " & Hvalue_ & ", " & CharLength_ & ", " & Correlation_ & ", " & TambSW_ & ", " & Tambient_ & ", " & NodeName_ & ", " & CorrSW_ & ", " & Velocity_ & ", " & Tolerance_ & ", " & TambFunTabStr & ")")
             GlbDefinition.User.PrintComment("Convections in Region < " & Name_ & " > created successfully. Individual Convections have been created and can be accessed from the convection form.")
         End Sub
