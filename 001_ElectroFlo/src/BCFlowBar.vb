@@ -116,13 +116,14 @@ Public Module BCFlowBar
             ' than two characters throws.
             FBPtStr = FBPtStr.Substring(1, FBPtStr.Length - 2)
 
-            strPoints = FBPtStr.Split("]"c)
+            strPoints = FBPtStr.Split(New Char() {"]"c}, StringSplitOptions.RemoveEmptyEntries)
 
             ' The old points are cleared before parsing. If a later entry throws, lstPts keeps
             ' only the points parsed so far.
             lstPts.Clear()
             For j = 0 To strPoints.Length - 1
                 objobjPts = New FBPoint
+                strPoints(j) = strPoints(j).Trim()
                 If strPoints(j).StartsWith("[") Then
                     FBPtStr = strPoints(j).Remove(0, 1)
                 Else
@@ -155,12 +156,13 @@ Public Module BCFlowBar
             FBSegStr = FBSegStr_
             FBSegStr = FBSegStr.Substring(1, FBSegStr.Length - 2)
 
-            strSegments = FBSegStr.Split("]"c)
+            strSegments = FBSegStr.Split(New Char() {"]"c}, StringSplitOptions.RemoveEmptyEntries)
 
             lstFBSegments.Clear()
 
             For j = 0 To strSegments.Length - 1
                 objSegment = New FBSegment
+                strSegments(j) = strSegments(j).Trim()
                 If strSegments(j).StartsWith("[") Then
                     FBSegStr = strSegments(j).Remove(0, 1)
                 Else
