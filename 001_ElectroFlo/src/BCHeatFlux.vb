@@ -141,6 +141,9 @@ Module BCHeatFlux
             Dim hfluxCmd As String = "heatflux.modify_heatflux_data(" & hflux.Name & ", " & CStr(hflux.DataSW) & ", " & hflux.getFunTabStr(hflux.HFluxVar_) & ", " & CStr(hflux.HFlux) & ")"
             hflux.check_BCwSurfs_parameters(Name_, CStr(hflux.X1), CStr(hflux.Y1), CStr(hflux.Z1), CStr(hflux.X2), CStr(hflux.Y2), CStr(hflux.Z2), DataSW_, CStr(hflux.Include), _
             CStr(hflux.PlaneSW), CStr(hflux.Direction))
+            If CDbl(DataSW_) <> 1 AndAlso Not IsNumeric(HeatFlux_) Then
+                Throw New Exception("Invalid Heat Flux Value")
+            End If
             hflux.DataSW = CByte(DataSW_)
             ' Switching to 1 leaves the stored HFlux untouched, and switching to 0 leaves the
             ' functions and tables untouched.
