@@ -67,14 +67,15 @@ Module BCInletOutlet
                                ByVal x2_ As String, ByVal y2_ As String, ByVal z2_ As String, _
                                ByVal Include_ As String, ByVal Hidden_ As String)
             Dim bc As InletOutlet = EMod.BCInletOutlets(name_)
+            Dim wasIncluded As Boolean = bc.Include
             bc.setBCValues(name_, Include_)
             bc.Hidden = CBool(Hidden_)
             bc.ioType = CInt(ioType_)
             bc.direction = CInt(direction_)
             bc.setGlobalBCDimensions(CDbl(x1_), CDbl(y1_), CDbl(z1_), CDbl(x2_), CDbl(y2_), CDbl(z2_))
-            If Not bc.Include AndAlso CBool(Include_) Then
+            If Not wasIncluded AndAlso CBool(Include_) Then
                 bc.includeBC()
-            ElseIf bc.Include AndAlso Not CBool(Include_) Then
+            ElseIf wasIncluded AndAlso Not CBool(Include_) Then
                 bc.unincludeBC()
             End If
             User.PrintCmd("inout.modify_inletoutlet(" & name_ & ", " & ioType_ & ", " & direction_ & ", " & x1_ & ", " & y1_ & ", " & z1_ & ", " & x2_ & ", " & y2_ & ", " & z2_ & ", " & Include_ & ", " & Hidden_ & ")", True)
