@@ -171,9 +171,9 @@ Module BCRadiation
 
             Else
                 If Not IsNumeric(Tambient_) Then Throw New Exception("Invalid Tambient value")
-                If Not IsNumeric(ViewFactor_) Then Throw New Exception("Invalid ViewFactor value")
+                If dataVFSW_ = 0 AndAlso Not IsNumeric(ViewFactor_) Then Throw New Exception("Invalid ViewFactor value")
                 Rad.Tambient = Tambient_
-                Rad.ViewFactor = ViewFactor_
+                If dataVFSW_ = 0 Then Rad.ViewFactor = ViewFactor_
 
             End If
             ' DataVFSW is stored before its value is checked, so an invalid switch throws with
@@ -296,7 +296,7 @@ Module BCRadiation
                             ' After the retry, the counter jumps to the returned index and later
                             ' names continue from there. The retry is not caught, so a second
                             ' failure ends the whole command.
-                            newRadiationCnt = User.getNextNameIndexDict(Name_ & "_", EMod.BCConvections)
+                            newRadiationCnt = User.getNextNameIndexDict(Name_ & "_", EMod.BCRadiations)
                             newRadiation.create_radiation(Name_ & "_" & newRadiationCnt, xPln.X, xPln.Y1, xPln.Z1, xPln.X, xPln.Y2, xPln.Z2, 1, "", "0", "", "True", Emiss_, xPln.Direction, Tamb_, ViewF_, "0", "")
                         End Try
 
@@ -323,7 +323,7 @@ Module BCRadiation
                             newRadiation.create_radiation(Name_ & "_" & newRadiationCnt, yPln.X1, yPln.Y, yPln.Z1, yPln.X2, yPln.Y, yPln.Z2, 1, "", "0", "", "True", Emiss_, yPln.Direction, Tamb_, ViewF_, "0", "")
                         Catch ex As ArgumentException
 
-                            newRadiationCnt = User.getNextNameIndexDict(Name_ & "_", EMod.BCConvections)
+                            newRadiationCnt = User.getNextNameIndexDict(Name_ & "_", EMod.BCRadiations)
                             newRadiation.create_radiation(Name_ & "_" & newRadiationCnt, yPln.X1, yPln.Y, yPln.Z1, yPln.X2, yPln.Y, yPln.Z2, 1, "", "0", "", "True", Emiss_, yPln.Direction, Tamb_, ViewF_, "0", "")
                         End Try
 
@@ -347,7 +347,7 @@ Module BCRadiation
                         Try
                             newRadiation.create_radiation(Name_ & "_" & newRadiationCnt, zPln.X1, zPln.Y1, zPln.Z, zPln.X2, zPln.Y2, zPln.Z, 1, "", "0", "", "True", Emiss_, zPln.Direction, Tamb_, ViewF_, "0", "")
                         Catch ex As ArgumentException
-                            newRadiationCnt = User.getNextNameIndexDict(Name_ & "_", EMod.BCConvections)
+                            newRadiationCnt = User.getNextNameIndexDict(Name_ & "_", EMod.BCRadiations)
                             newRadiation.create_radiation(Name_ & "_" & newRadiationCnt, zPln.X1, zPln.Y1, zPln.Z, zPln.X2, zPln.Y2, zPln.Z, 1, "", "0", "", "True", Emiss_, zPln.Direction, Tamb_, ViewF_, "0", "")
                         End Try
 
