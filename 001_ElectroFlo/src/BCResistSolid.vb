@@ -44,6 +44,7 @@ Module BCResistSolid
             ' Each single create call echoes its own command while the level is raised. The batch
             ' command is echoed only after the level is lowered again.
             GlbDefinition.User.incMultiFuncLevel()
+            Try
 
             Dim solListMain As List(Of GlbGeom.Solid) = getSolidsFromSListStr(SolidMainList_)
 
@@ -64,7 +65,9 @@ Module BCResistSolid
                                   YPos_, YNeg_, ZPos_, ZNeg_)
             Next
 
-            GlbDefinition.User.decMultiFuncLevel()
+            Finally
+                GlbDefinition.User.decMultiFuncLevel()
+            End Try
             GlbDefinition.User.PrintCmd("sresistance.create_solidresistances(" & NamePrefix_ & ", " & SolidMainList_ & ", " & SListstr & ", " & Include_ & ", " & _
                                 MatName_ & ", " & Thickness_ & ", " & _
                                 ResistToFluid_ & ", " & Hidden_ & ", " & ResToAllSolids_ & ", " & XPos_ & ", " & Xneg_ & ", " & _
@@ -166,7 +169,6 @@ Module BCResistSolid
 
                 ' Every named resistance gets the same main solid and the same group list.
                 Dim solMain As GlbGeom.Solid = GlbModelE.EMod.Solid_GetByName(SolidMain_)
-                sRes.SetMainSolid(solMain)
 
                 'Set up for resistances between all solids and the fluid
                 For Each sol As GlbGeom.Solid In sRes.solids
@@ -174,6 +176,7 @@ Module BCResistSolid
                 Next
 
                 sRes.solids.Clear()
+                sRes.SetMainSolid(solMain)
                 sRes.resistanceToAllSolids = CBool(ResToAllSolids_)
                 If Not sRes.resistanceToAllSolids Then
                     sRes.setPlaneInfo(SListstr)
