@@ -122,6 +122,7 @@ Public Class Temperature
         Dim Temp_ As Temperature = GlbModelE.EMod.BCTemperatures.Item(name_)
         Dim UndoString As String = "temperature.modify_BC_value(" + name_ + ", " + CStr(Temp_.an) + ")"
         Temp_.an = CSng(value)
+        User.PrintUndoRedo(UndoString)
         User.PrintCmd("temperature.modify_BC_value(" + name_ + ", " + value + ")", True)
         User.PrintComment("Temperature < " + name_ + " > modified successfully", False)
     End Sub
@@ -283,6 +284,8 @@ Public Class Temperature
                         Next
                         For Each blk As Block In conflictedBlocks
                             If (PtSurfBlkBC.Blocks.Contains(blk) = True) Then
+                                PtSurfBlkBC.Blocks.Remove(blk)
+                                blk.BCList.Remove(PtSurfBlkBC)
                             End If
                         Next
                     End If
