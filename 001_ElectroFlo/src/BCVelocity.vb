@@ -147,6 +147,7 @@ Module BCVelocity
             If IsNumeric(XVec_) = False Then Throw New Exception("Invalid X Vector Value")
             If IsNumeric(YVec_) = False Then Throw New Exception("Invalid Y Vector Value")
             If IsNumeric(ZVec_) = False Then Throw New Exception("Invalid Z Vector Value")
+            If CByte(DataSW_) <> 1 AndAlso IsNumeric(Velocity_) = False Then Throw New Exception("Invalid Velocity Value")
             V.XVec = XVec_
             V.YVec = YVec_
             V.ZVec = ZVec_
