@@ -71,6 +71,7 @@ Module BCVent
             End If
 
             ' Stored from the integer code. check_vent_parameters holds the accepted range.
+            check_vent_parameters(Direction_)
             Direction = CInt(Direction_)
             OpenRatio = CSng(OpenRatio_)
             LossCoefficient = CSng(LossCoef_)
@@ -99,6 +100,8 @@ Module BCVent
                         ByVal PlaneSW_ As String, ByVal Bliststr_ As String, ByVal Direction_ As String)
 
             Dim SelVent As Vent = GlbModelE.EMod.BCVents.Item(Name_)
+
+            check_vent_parameters(Direction_)
 
             ' PlaneSW is converted before the direction and plane data are touched, so PlaneSW
             ' text that does not convert leaves the vent unchanged.
