@@ -51,6 +51,9 @@ Partial Module GlbDataBase
                 ' The point-link flag is reset for every row. It is set only by the layout checks
                 ' below.
                 blnPointLnk = False
+                sTVars = "" : sAVars = "" : sEVars = ""
+                regBlk = "" : strSurf1 = "" : strSurf2 = "" : Blk2Name = ""
+                isFromI2R = False : Side1Pct = 50.0 : Side2Pct = 50.0
                 If blnImportOldLink = True Then
                     ' The old layout stored a resistance, and the coefficient is its reciprocal.
                     ' For example, 4 becomes 0.25. A zero resistance is given a coefficient of
