@@ -111,6 +111,8 @@ Partial Module GlbDataBase
 
                 ' Capacitance and heat input are read only for nodes whose temperature is not
                 ' fixed.
+                heattemp = 0
+                heatDataSw = 0
                 If Not tempSW Then
                     If r.CapacitanceSW Then
                         volmatSW = r.VolumeMaterialSW
