@@ -46,6 +46,7 @@ Partial Module GlbDataBase
         ''' load and goes to PrintErr without being rethrown, so callers get no error back.
         ''' </summary>
         Public Sub LoadFromDatabase(ByVal fileName As String, Optional ByVal showForm As Boolean = True, Optional ByVal LoadingDefaults As Boolean = False)
+            Dim frm As Form = Nothing
             Try
                 Dim DTTimeAssemPartSolid As DateTime
 
@@ -70,7 +71,6 @@ Partial Module GlbDataBase
                 'to time it
                 Dim t1 As DateTime = Now
 
-                Dim frm As Form = Nothing
                 Dim lbl As Label = Nothing
 
                 ' When showForm is False, frm stays Nothing and every progress update below is
@@ -267,6 +267,10 @@ Partial Module GlbDataBase
             Catch ex As System.Exception
                 GlbDefinition.User.PrintErr(ex, False)
             Finally
+                If Not (frm Is Nothing) Then
+                    frm.Dispose()
+                End If
+
                 GlbDraw.LoadingSoDontDraw = False
 
                 GlbDefinition.User.errorCheckAll = True
