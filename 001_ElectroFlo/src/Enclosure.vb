@@ -94,6 +94,7 @@ Partial Module GlbGeom
                 Dim AbodyC As New GlbGeom.Enclosure
                 GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(lxtmp, lytmp, lztmp, GlbDefinition.User.getObjectFromList(Coord, GlbModelE.EMod.CoordFrames), lxtmp, lytmp, lztmp)
                 GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(uxtmp, uytmp, uztmp, GlbDefinition.User.getObjectFromList(Coord, GlbModelE.EMod.CoordFrames), uxtmp, uytmp, uztmp)
+                GlbDefinition.User.FixLeftRight(lxtmp, uxtmp, lytmp, uytmp, lztmp, uztmp)
 
                 ' The wall thickness follows the x factor only.
                 AbodyC.create_parameters(Name & "_" & GlbDefinition.User.getNextNameIndexDict(Name & "_", GlbModelE.EMod.Solids_Dict), Coord, mat.Name, dimType, lxtmp, uxtmp, lytmp, uytmp, lztmp, uztmp, Hidden, Overwrite_, EncThick * xScale, assemblyname, partname, GlbDefinition.User.getColorName(Color), Include, "", is2D)
@@ -174,6 +175,10 @@ Partial Module GlbGeom
             GlbDefinition.User.FixLeftRight(x1temp, x2temp, y1temp, y2temp, z1temp, z2temp)
             ' The blocks are handled in Global values. For that reason the direction and origin
             ' are converted to Global before either block loop.
+            Dim encDir As Byte = idirect
+            Dim encXori As Double = xori
+            Dim encYori As Double = yori
+            Dim encZori As Double = zori
             idirect = GlbDefinition.User.getGlobalRotationOrMirrorDirection(idirect, Coord_)
             Block.getGlobalValuesFromSolidCoordsAndCrdFrm(xori, yori, zori, Coord_, xori, yori, zori)
 
@@ -226,7 +231,9 @@ Partial Module GlbGeom
                     Dim AbodyC As New GlbGeom.Enclosure
                     ' Every copy takes the next free "Name_" index at creation time, so names
                     ' never collide with existing solids.
-                    AbodyC.create_parameters(Name & "_" & GlbDefinition.User.getNextNameIndexDict(Name & "_", GlbModelE.EMod.Solids_Dict), Coord, mat.Name, dimType, x1temp, x2temp, y1temp, y2temp, z1temp, z2temp, Hidden, Overwrite_, EncThick, assemblyname, partname, GlbDefinition.User.getColorName(Color), Include, "", is2D)
+                    Dim cx1, cy1, cz1, cx2, cy2, cz2 As Double
+                    getRotatedBounds(encXori, encYori, encZori, Rotangle * ic, encDir, Coord_, cx1, cy1, cz1, cx2, cy2, cz2)
+                    AbodyC.create_parameters(Name & "_" & GlbDefinition.User.getNextNameIndexDict(Name & "_", GlbModelE.EMod.Solids_Dict), Coord, mat.Name, dimType, cx1, cx2, cy1, cy2, cz1, cz2, Hidden, Overwrite_, EncThick, assemblyname, partname, GlbDefinition.User.getColorName(Color), Include, "", is2D)
 
                     If CopyBCs_ Then CopySolidBCs(Me, AbodyC)
 
@@ -260,6 +267,36 @@ Partial Module GlbGeom
             End If
 
 
+        End Sub
+
+        Private Sub getRotatedBounds(ByVal xori As Double, ByVal yori As Double, ByVal zori As Double, ByVal Rotangle As Single, ByVal idirect As Byte, ByVal Coord_ As GlbBlk.CoordFrame, ByRef x1temp As Double, ByRef y1temp As Double, ByRef z1temp As Double, ByRef x2temp As Double, ByRef y2temp As Double, ByRef z2temp As Double)
+            x1temp = Me.X1
+            y1temp = Me.Y1
+            z1temp = Me.Z1
+            x2temp = Me.X2
+            y2temp = Me.Y2
+            z2temp = Me.Z2
+            If (Me.Coord.ToLower() <> Coord_.Name.ToLower()) Then
+                Block.getGlobalValuesFromSolidCoordsAndCrdFrm(x1temp, y1temp, z1temp, GlbDefinition.User.getObjectFromList(Me.Coord, GlbModelE.EMod.CoordFrames), x1temp, y1temp, z1temp)
+                Block.getGlobalValuesFromSolidCoordsAndCrdFrm(x2temp, y2temp, z2temp, GlbDefinition.User.getObjectFromList(Me.Coord, GlbModelE.EMod.CoordFrames), x2temp, y2temp, z2temp)
+                If Coord_.Name.ToLower() <> "Global".ToLower() Then
+                    Block.getSolidValuesFromBlockValuesAndCoordFrame(x1temp, y1temp, z1temp, Coord_, x1temp, y1temp, z1temp)
+                    Block.getSolidValuesFromBlockValuesAndCoordFrame(x2temp, y2temp, z2temp, Coord_, x2temp, y2temp, z2temp)
+                End If
+            End If
+            GlbDefinition.User.FixLeftRight(x1temp, x2temp, y1temp, y2temp, z1temp, z2temp)
+            GlbDefinition.User.Rotate_Point(idirect, x1temp, y1temp, z1temp, xori, yori, zori, Rotangle)
+            GlbDefinition.User.Rotate_Point(idirect, x2temp, y2temp, z2temp, xori, yori, zori, Rotangle)
+            GlbDefinition.User.FixLeftRight(x1temp, x2temp, y1temp, y2temp, z1temp, z2temp)
+            If (Me.Coord.ToLower() <> Coord_.Name.ToLower()) Then
+                If Coord_.Name.ToLower() <> "Global".ToLower() Then
+                    Block.getGlobalValuesFromSolidCoordsAndCrdFrm(x1temp, y1temp, z1temp, Coord_, x1temp, y1temp, z1temp)
+                    Block.getGlobalValuesFromSolidCoordsAndCrdFrm(x2temp, y2temp, z2temp, Coord_, x2temp, y2temp, z2temp)
+                End If
+                Block.getSolidValuesFromBlockValuesAndCoordFrame(x1temp, y1temp, z1temp, GlbDefinition.User.getObjectFromList(Me.Coord, GlbModelE.EMod.CoordFrames), x1temp, y1temp, z1temp)
+                Block.getSolidValuesFromBlockValuesAndCoordFrame(x2temp, y2temp, z2temp, GlbDefinition.User.getObjectFromList(Me.Coord, GlbModelE.EMod.CoordFrames), x2temp, y2temp, z2temp)
+            End If
+            GlbDefinition.User.FixLeftRight(x1temp, x2temp, y1temp, y2temp, z1temp, z2temp)
         End Sub
     End Class
 End Module
