@@ -148,7 +148,7 @@ Public Class FoRMHFL
     Private Sub IncludeCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncludeCheckBox.CheckedChanged
         'This sub issues the command to change the boundary condition to be included or not included.
         Try
-            If NameListBox.SelectedItems.Count = 0 Then Exit Sub
+            If NameListBox.SelectedItems.Count = 0 OrElse isRefreshing Then Exit Sub
             Dim isDifferent As Boolean = False
             ' In create mode the box is only read when Apply is pressed.
             If ModifyRadioButton.Checked Then
@@ -372,11 +372,13 @@ Public Class FoRMHFL
                 ConstantRadioButton.Checked = True
                 HeatFluxTextBox.Text = hfl.HFlux
             End If
+            isRefreshing = True
             HideCheckBox.Checked = hfl.Hidden
 
-            ' This fires IncludeCheckBox_CheckedChanged. With one flux selected it already has
-            ' this value, so no command is sent.
+            ' This fires IncludeCheckBox_CheckedChanged, which sends no command while
+            ' isRefreshing is set.
             IncludeCheckBox.Checked = hfl.Include
+            isRefreshing = False
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True)
             ' This reuses hfl as the loop variable, so it no longer refers to the first selected
             ' flux after this loop.
@@ -502,7 +504,7 @@ Public Class FoRMHFL
         'This sub changes the selected heat flux between being hidden and being visible
         Try
             ' The list text is empty when nothing is selected, so no command is sent.
-            If NameListBox.Text = "" Then Exit Sub
+            If NameListBox.Text = "" OrElse isRefreshing Then Exit Sub
             Dim var As String = ""
             For count As Integer = 0 To NameListBox.SelectedItems.Count - 1
                 Dim hfl As BCHeatFlux.HeatFlux = NameListBox.SelectedItems(count)
