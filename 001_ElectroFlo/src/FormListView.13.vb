@@ -377,9 +377,9 @@ Partial Public Class FormListView
                     CAD.ScaleFactor = CAD.CADScale
                     For Each solidName As String In nameSolidList
                         Dim solid As Solid = EMod.Solid_GetByName(solidName)
-                        ' EndsWith is case-sensitive here, so a path ending in upper-case STL
-                        ' takes the warning branch.
-                        If solid.ImportFilePath.EndsWith("stl") AndAlso File.Exists(solid.ImportFilePath) Then
+                        ' EndsWith ignores case here, so a path ending in upper-case STL
+                        ' is converted as well.
+                        If solid.ImportFilePath.EndsWith("stl", StringComparison.OrdinalIgnoreCase) AndAlso File.Exists(solid.ImportFilePath) Then
                             Dim strFilePathConverted = EMod.FilePath + "\" + solid.Name + ".blk"
                             Dim Handled As Boolean = True
                             Dim fineL As Double = CDbl(.LengthTolTextBox.Text)
