@@ -35,6 +35,7 @@ Partial Public Class FormListView
         fs = New System.IO.FileStream(MDI3D.SaveFileDialog1.FileName, FileMode.Create)
         ' ASCII encoding writes any non-ASCII character as "?".
         Dim IOStream As New StreamWriter(fs, System.Text.Encoding.ASCII)
+        Try
 
         'Print the Column Text first
         Dim aColumn As XPTable.Models.Column
@@ -270,8 +271,10 @@ Partial Public Class FormListView
 
         ' Flush before closing so buffered text reaches the file.
         IOStream.Flush()
+        Finally
         IOStream.Close()
         fs.Close()
+        End Try
 
 
         ' Reports the full path of the written file.
@@ -443,6 +446,7 @@ Partial Public Class FormListView
             frmTemp.MaximizeBox = False
             ' Enter submits as Set. Closing the window returns Cancel and changes nothing.
             frmTemp.AcceptButton = btn
+            Try
             If frmTemp.ShowDialog = DialogResult.OK Then
                 Dim SolList As String = ""
                 For Each sol As Solid In Solids
@@ -456,6 +460,9 @@ Partial Public Class FormListView
                 ' Refresh so the list view shows the new values.
                 Me.Load_ListViewCheckBoxes()
             End If
+            Finally
+                frmTemp.Dispose()
+            End Try
         Catch ex As Exception
             User.PrintErr(ex)
         End Try
