@@ -180,6 +180,11 @@ Partial Public Class FormListView
                 For Each bc As GlbBC.BC In GlbModelE.EMod.BCResistances.Values
                     getSolidsAssocToThisBCRows(bc)
                 Next
+                ' A solid resistance touches its main solid and its group of solids.
+                For Each bc As BCResistSolid.SolidResistance In GlbModelE.EMod.BCSolidResistances_List
+                    getSolidRows({bc.solidMain})
+                    getSolidRows(bc.solids)
+                Next
             Case "temperature"
                 For Each bc As GlbBC.BC In GlbModelE.EMod.BCTemperatures.Values
                     getSolidsAssocToThisBCRows(bc)
@@ -190,6 +195,10 @@ Partial Public Class FormListView
                 Next
             Case "voltage"
                 For Each bc As GlbBC.BC In GlbModelE.EMod.BCVoltages.Values
+                    getSolidsAssocToThisBCRows(bc)
+                Next
+            Case "heatexchanger", "heat exchanger"
+                For Each bc As GlbBC.BC In GlbModelE.EMod.BCHeatExchangers_List
                     getSolidsAssocToThisBCRows(bc)
                 Next
         End Select
