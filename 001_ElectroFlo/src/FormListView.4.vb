@@ -175,7 +175,7 @@ Partial Public Class FormListView
                                        New Cell(ifan.Name),
                                        New Cell(""),
                                        New Cell(""),
-                                       New Cell("Via"),
+                                       New Cell("Fan"),
                                        New Cell("", ifan.Include),
                                        New Cell(),
                                        New Cell(0),
