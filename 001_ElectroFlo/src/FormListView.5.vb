@@ -442,10 +442,11 @@ NextSolid:
                 Me.LoadPreviouslyCheckedBoxes() 'first time model will suffice do the geometry for now 29/08/12
                 Me.Load_ListViewCheckBoxes() 'we did all we can in the first time
             Else
-                ' On a second failure the method gives up silently and resets the flag, so the
+                ' On a second failure the method resets the flag and reports the error, so the
                 ' next call starts with its own single retry. The TableModel is not replaced here,
                 ' and ListViewNeedsUpdate is left as it was.
                 Load_ListViewError = False
+                GlbDefinition.User.PrintErr(ex, False, "")
             End If
         End Try
 
