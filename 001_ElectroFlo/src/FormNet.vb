@@ -538,7 +538,9 @@ Public Class formNet
 
             ' Clears earlier highlights before drawing the selected link in the highlight color.
             Draw_Model(DrawEnum.Clear_Highlights, True)
-            Draw_Link(a_link, New Pen(EMod.HighlightColor), New SolidBrush(EMod.HighlightColor), True)
+            Using hlPen As New Pen(EMod.HighlightColor), hlBrush As New SolidBrush(EMod.HighlightColor)
+                Draw_Link(a_link, hlPen, hlBrush, True)
+            End Using
             RefreshGraphics()
 
         Catch ex As Exception
@@ -744,7 +746,7 @@ Public Class formNet
                 Draw_Model(DrawEnum.Geometry_Change, True)
             End If
         Catch ex As Exception
-
+            User.PrintErr(ex)
         End Try
     End Sub
   'Changing the first connection region type selected
