@@ -128,6 +128,7 @@ Partial Public Class FrmListView
                 End If
             Next
         Catch ex As Exception
+            User.PrintErr(ex, False)
         End Try
     End Sub
     ''' <summary>
