@@ -116,16 +116,17 @@ Partial Public Class FrmListView
             Table1.TableModel.Rows.Clear()
             ' When the item selected is the root node will load it under the top level function
             Dim childNodes As System.Windows.Forms.TreeNodeCollection = TreeView1.Nodes
-            ' Holds the model that was current before the loop, so a switch is detected by
-            ' reference. CMod is reassigned for each checked model and stays at the last one
+            ' Holds the model that was current before each checked model is assigned, so a switch
+            ' is detected by reference. CMod is reassigned for each checked model and stays at the last one
             ' checked.
             Dim temp As GlbModel.Model = GlbModel.CMod
             For Each myNode As System.Windows.Forms.TreeNode In childNodes
                 If myNode.Checked Then
+                    temp = GlbModel.CMod
                     ' this is the routine to load when no child has been selected
                     GlbModel.CMod = DirectCast(GlbDefinition.User.getObjectFromList(myNode.Text, GlbModel.GlbModels), GlbModel.Model)
                     ' ModelSwitchChanges runs only when the checked model is not the one that was
-                    ' current when this load started.
+                    ' current just before it was assigned.
                     If Not ReferenceEquals(temp, GlbModel.CMod) Then
                         GlbDefinition.User.ModelSwitchChanges()
                     End If
@@ -144,6 +145,7 @@ Partial Public Class FrmListView
                                     ' are kept by name for the same reason.
                                     Dim selected As New List(Of GlbGeom.Solid)
                                     Dim selectedlinks As New Dictionary(Of String, GlbLink.Link)
+                                    Dim clearSelection As Boolean = False
                                     For Each obj In GlbDraw.CurrentGeometry
                                         If TypeOf obj Is GlbGeom.Solid Then
                                             Dim sol As GlbGeom.Solid = DirectCast(obj, GlbGeom.Solid)
@@ -153,7 +155,7 @@ Partial Public Class FrmListView
                                                 If GlbModel.CMod.Solids.Contains(sol) Then
                                                     selected.Add(sol)
                                                 Else
-                                                    GlbDraw.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
                                             End If
                                         ElseIf TypeOf obj Is GlbBlk.Block Then
@@ -161,7 +163,7 @@ Partial Public Class FrmListView
                                                 If GlbModel.CMod.Solids.Contains(DirectCast(obj, GlbBlk.Block).Solid) Then
                                                     selected.Add(DirectCast(obj, GlbBlk.Block).Solid)
                                                 Else
-                                                    GlbDraw.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
                                             End If
                                         ElseIf TypeOf obj Is GlbSurface.Surface Then
@@ -169,7 +171,7 @@ Partial Public Class FrmListView
                                                 If GlbModel.CMod.Solids.Contains(DirectCast(obj, GlbSurface.Surface).Block.Solid) Then
                                                     selected.Add(DirectCast(obj, GlbSurface.Surface).Block.Solid)
                                                 Else
-                                                    GlbDraw.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
                                             End If
                                         ElseIf TypeOf obj Is GlbLink.Link Then
@@ -178,11 +180,14 @@ Partial Public Class FrmListView
                                                 If GlbModel.CMod.Links.ContainsKey(link.Name) Then
                                                     selectedlinks.Add(link.Name, link)
                                                 Else
-                                                    GlbDraw.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
                                             End If
                                         End If
                                     Next
+                                    If clearSelection Then
+                                        GlbDraw.CurrentGeometry.Clear()
+                                    End If
                                     getSolidRows(selected)
                                     getLinkRows(selectedlinks)
                                 Case "By Assembly"
