@@ -71,6 +71,7 @@ Partial Public Class FrmListView
                     ' are selected.
                     AddTab(GlbFormDeclaration.TabFrmVia, frmVia, "Via", FormEnum.Via)
                     frmVia.ModifyRadioButton.Checked = True
+                    frmVia.NameListBox.SelectedItems.Clear()
 
                     For Each obj In listOfObjects
                         frmVia.NameListBox.SelectedItems.Add(obj)
