@@ -11,8 +11,7 @@ Partial Module GlbDrawE
     ''' </summary>
     Public Sub Draw_Convs(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
 
-        Dim p As New Pen(EMod.ConvectionColor)
-        Dim lbr As New SolidBrush(EMod.ConvectionColor)
+        Using p As New Pen(EMod.ConvectionColor), lbr As New SolidBrush(EMod.ConvectionColor)
 
         ' With no convections nothing is drawn, though the pen and brush above are created either
         ' way.
@@ -178,6 +177,7 @@ Partial Module GlbDrawE
                 End If
             End If
         Next
+        End Using
 
     End Sub
 
@@ -191,8 +191,7 @@ Partial Module GlbDrawE
         If GlbDefinition.User.DontDraw Then Exit Sub
 
         ' The highlight pen is width 2, while the bulk passes keep the default pen width.
-        Dim p As New Pen(EMod.HighlightColor)
-        Dim lbr As New SolidBrush(EMod.HighlightColor)
+        Using p As New Pen(EMod.HighlightColor), lbr As New SolidBrush(EMod.HighlightColor)
         p.Width = 2
         If rad.PlaneSW = 1 Then
             Select Case rad.Direction
@@ -266,6 +265,7 @@ Partial Module GlbDrawE
         ' Runs once, after every drawing call for this radiation, so all highlight marks show
         ' together.
         Call RefreshGraphics()
+        End Using
     End Sub
 
     ''' <summary>
@@ -275,8 +275,7 @@ Partial Module GlbDrawE
     ''' </summary>
     Public Sub Draw_Rads(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
 
-        Dim p As New Pen(EMod.RadiationColor)
-        Dim lbr As New SolidBrush(EMod.RadiationColor)
+        Using p As New Pen(EMod.RadiationColor), lbr As New SolidBrush(EMod.RadiationColor)
 
 
         If EMod.BCRadiations.Count = 0 Then Exit Sub
@@ -421,6 +420,7 @@ Partial Module GlbDrawE
                 End If
             End If
         Next
+        End Using
 
     End Sub
 
@@ -442,7 +442,7 @@ Partial Module GlbDrawE
     ''' </summary>
     Public Sub Draw_PSource(ByVal psrc As BCPointSource.PointSource, Optional ByVal temp As Boolean = True)
         If GlbDefinition.User.DontDraw Then Exit Sub
-        Dim lbr As New SolidBrush(EMod.HighlightColor)
+        Using lbr As New SolidBrush(EMod.HighlightColor)
 
         ' A PlaneSW = 1 source is a single point at X1, Y1, Z1. X2, Y2 and Z2 are not read here.
         If psrc.PlaneSW = 1 Then
@@ -465,6 +465,7 @@ Partial Module GlbDrawE
         ' One refresh after all dots, so the highlight appears only once every view has been
         ' drawn.
         Call RefreshGraphics()
+        End Using
 
 
     End Sub
