@@ -79,9 +79,14 @@ Partial Module GlbModelE
                 Case inpLink.InpLinkTypeEnum.Point
                     If ilnk.eltGrp1 <> 0 Then
                         Dim eltGrp As EltGroup = EMod.inpInfo.eltGroups(ilnk.eltGrp1 - 1)
+                        Dim hasCndBeginning As Boolean = False
                         For Each elt In eltGrp.elts
-                            If elt.cndGrp <> 0 Then Exit For
+                            If elt.cndGrp <> 0 Then
+                                hasCndBeginning = True
+                                Exit For
+                            End If
                         Next
+                        If Not hasCndBeginning Then Return False
                     Else
                         Dim idX As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt1X1, EMod.MeshProperties.KeyPntsX)
                         Dim idY As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt1Y1, EMod.MeshProperties.KeyPntsY)
@@ -127,9 +132,14 @@ Partial Module GlbModelE
                 Case inpLink.InpLinkTypeEnum.Point
                     If ilnk.eltGrp2 <> 0 Then
                         Dim eltGrp As EltGroup = EMod.inpInfo.eltGroups(ilnk.eltGrp2 - 1)
+                        Dim hasCndEnd As Boolean = False
                         For Each elt In eltGrp.elts
-                            If elt.cndGrp <> 0 Then Exit For
+                            If elt.cndGrp <> 0 Then
+                                hasCndEnd = True
+                                Exit For
+                            End If
                         Next
+                        If Not hasCndEnd Then Return False
                     Else
                         Dim idX As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt2X1, EMod.MeshProperties.KeyPntsX)
                         Dim idY As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt2Y1, EMod.MeshProperties.KeyPntsY)
