@@ -287,9 +287,6 @@ Module GlbAssembly
             ' Nothing and the sub returns here without error or printout.
             If prtPtr Is Nothing Then Exit Sub
 
-            'Rename Part
-            If newName <> "" Then prtPtr.Name = newName
-
             'Find new Assembly
             If newAsmName = "" Then
                 asmPtr = prtPtr.AssemblyPtr
@@ -298,11 +295,15 @@ Module GlbAssembly
                     If anAsm.Name.ToLower = newAsmName.ToLower Then asmPtr = anAsm
                 Next
             End If
+            If asmPtr Is Nothing Then Throw New Exception("Assembly not found")
 
             If User.errorCheckName Then
                 'Check new part name for errors
                 User.checkValidName(newName)
             End If
+
+            'Rename Part
+            If newName <> "" Then prtPtr.Name = newName
 
             'Make sure new part name is unique
             Dim extraName As Integer = 1
@@ -318,10 +319,12 @@ Module GlbAssembly
             Next
 
             'Link part to Assembly
-            prtPtr.AssemblyPtr.PaRts.Remove(prtPtr)
-            prtPtr.AssemblyPtr = Nothing
-            prtPtr.AssemblyPtr = asmPtr
-            asmPtr.PaRts.Add(prtPtr)
+            If Not ReferenceEquals(prtPtr.AssemblyPtr, asmPtr) Then
+                prtPtr.AssemblyPtr.PaRts.Remove(prtPtr)
+                prtPtr.AssemblyPtr = Nothing
+                prtPtr.AssemblyPtr = asmPtr
+                asmPtr.PaRts.Add(prtPtr)
+            End If
 
             'Set undo redo string
             Dim undoRedoStr As String = "part.modify_part(" & prtPtr.Name & ", " & prtPtr.AssemblyPtr.Name & ", " & name & ", " & asmName & ", " & User.getColorName(prtPtr.Color) & ")"
@@ -365,13 +368,13 @@ Module GlbAssembly
             ' An unknown part or assembly raises an error before anything is changed.
             If partToDelete Is Nothing Then Throw New Exception("Part <" & name & "> in assembly <" & asmName & "> not found")
 
-            'increment level so prints are correct
-            User.incMultiFuncLevel()
-
             'Can NOT delete base part
             If EMod.Assemblies(0).PaRts(0).Equals(partToDelete) Then
                 Throw New Exception("Cannot delete default part")
             End If
+
+            'increment level so prints are correct
+            User.incMultiFuncLevel()
 
             'delete solids (include: links, vias, overlays, maps, components, particles, bcs, named points)
             For i As Integer = partToDelete.SOlids.Count - 1 To 0 Step -1
@@ -752,7 +755,7 @@ Module GlbAssembly
                             sldList.Add(aSolid)
                         Next
                         For Each aSolid In sldList
-                            aSolid.Mirror_Solid(mirV, iDirect, Copies, Coord_, aSolid.Overwrite, CopyBCs_, prtStr, asmStr)
+                            aSolid.Mirror_Solid(mirV, iDirect, 1, Coord_, aSolid.Overwrite, CopyBCs_, prtStr, asmStr)
                         Next
                         'mirror links (this is not part of the copy function)
                         Dim linkList As New List(Of Link)
@@ -760,7 +763,7 @@ Module GlbAssembly
                             linkList.Add(aLink)
                         Next
                         For Each aLink In linkList
-                            aLink.Mirror(refCordFrm, Copies, iDirect, mirV, prtStr, asmStr)
+                            aLink.Mirror(refCordFrm, 1, iDirect, mirV, prtStr, asmStr)
                         Next
                         'mirror nodes (this is not part of the copy function)
                         Dim nodeList As New List(Of Node)
@@ -768,7 +771,7 @@ Module GlbAssembly
                             nodeList.Add(aNode)
                         Next
                         For Each aNode In nodeList
-                            aNode.Mirror(refCordFrm, Copies, iDirect, mirV, prtStr, asmStr)
+                            aNode.Mirror(refCordFrm, 1, iDirect, mirV, prtStr, asmStr)
                         Next
                         'mirror Flowbars (this is not part of the copy function)
                         Dim flowbarList As New List(Of EFlowBarE)
@@ -776,7 +779,7 @@ Module GlbAssembly
                             flowbarList.Add(aFlowbar)
                         Next
                         For Each aFlowbar In flowbarList
-                            aFlowbar.Mirror(refCordFrm, Copies, iDirect, mirV, prtStr, asmStr)
+                            aFlowbar.Mirror(refCordFrm, 1, iDirect, mirV, prtStr, asmStr)
                         Next
                     Next
                 Else 'if no copy
@@ -1108,6 +1111,9 @@ Module GlbAssembly
                 User.checkValidName(newName)
             End If
 
+            Dim dupAsm As Assembly = getAssembly(newName)
+            If dupAsm IsNot Nothing AndAlso Not ReferenceEquals(dupAsm, asmPtr) Then Throw New Exception("Assembly <" & newName & "> already exists")
+
             'Set name
             If newName <> "" Then
                 asmPtr.Name = newName
@@ -1370,7 +1376,7 @@ Module GlbAssembly
                         'create assembly
                         Dim newAsm As New Assembly
                         newAsm.create_assembly(mirrorAsm.Name & "_" & User.getNextNameIndex(mirrorAsm.Name & "_", EMod.Assemblies), "")
-                        EMod.CurrentPart.mirror_parts(asmPrts, mirV, iDirect, Copies, Coord_, CopyBCs_, newAsm.Name)
+                        EMod.CurrentPart.mirror_parts(asmPrts, mirV, iDirect, 1, Coord_, CopyBCs_, newAsm.Name)
                     Next
                 Else
                     'mirror assembly
