@@ -204,8 +204,8 @@ Partial Module GlbBC
             ' copies = 0 rotates the BC itself. Otherwise new BCs are added and this one is left
             ' as it is.
             If copies = 0 Then
-                Call User.Rotate_Point(direct, X1, Y1, Z1, origX, origY, origZ, Rotangle)
-                Call User.Rotate_Point(direct, X2, Y2, Z2, origX, origY, origZ, Rotangle)
+                Call User.Rotate_Point(direct, X1, Y1, Z1, xg, yg, zg, Rotangle)
+                Call User.Rotate_Point(direct, X2, Y2, Z2, xg, yg, zg, Rotangle)
                 ' Rotating can leave a first corner above its second, so the pairs go through
                 ' FixLeftRight before being stored.
                 Call User.FixLeftRight(X1, X2, Y1, Y2, Z1, Z2)
@@ -245,27 +245,27 @@ Partial Module GlbBC
                     X1t = X1 : X2t = X2 : Y1t = Y1 : Y2t = Y2 : Z1t = Z1 : Z2t = Z2
                     ' Each copy is rotated from the unrotated corners by Rotangle * i, so Rotangle
                     ' = 90 with copies = 3 gives copies at 90, 180 and 270 degrees.
-                    Call User.Rotate_Point(direct, X1t, Y1t, Z1t, origX, origY, origZ, CInt(Rotangle * i))
-                    Call User.Rotate_Point(direct, X2t, Y2t, Z2t, origX, origY, origZ, CInt(Rotangle * i))
+                    Call User.Rotate_Point(direct, X1t, Y1t, Z1t, xg, yg, zg, CInt(Rotangle * i))
+                    Call User.Rotate_Point(direct, X2t, Y2t, Z2t, xg, yg, zg, CInt(Rotangle * i))
                     Call User.FixLeftRight(X1t, X2t, Y1t, Y2t, Z1t, Z2t)
                     If TypeOf (Me) Is BCwRegion Then
                         With CType(Me, BCwRegion)
                             dirt = .Direction
-                            For k = 1 To CInt(Rotangle / 90)
+                            For k = 1 To CInt(Rotangle * i / 90)
                                 Call User.RotatePlnDirection90(.Direction, direct)
                             Next
                         End With
                     ElseIf TypeOf (Me) Is BCwSurfs Then
                         With CType(Me, BCwSurfs)
                             dirt = .Direction
-                            For k = 1 To CInt(Rotangle / 90)
+                            For k = 1 To CInt(Rotangle * i / 90)
                                 Call User.RotatePlnDirection90(.Direction, direct)
                             Next
                         End With
                     ElseIf TypeOf (Me) Is BCwPtSurfBlk Then
                         With CType(Me, BCwPtSurfBlk)
                             dirt = .Direction
-                            For k = 1 To CInt(Rotangle / 90)
+                            For k = 1 To CInt(Rotangle * i / 90)
                                 Call User.RotatePlnDirection90(.Direction, direct)
                             Next
                         End With
