@@ -388,7 +388,7 @@ Partial Module GlbBC
                 ' and the six coordinates, which are checked only in that case.
                 If Not IsNumeric(PlaneSW_) Or PlaneSW_ <> "0" And PlaneSW_ <> "1" Then Throw (New Exception("Spec Region / Assoc. Geom flag is invalid"))
                 If CInt(PlaneSW_) = 1 Then
-                    If Not IsNumeric(Direction_) Or CInt(Direction_) < 0 Or CInt(Direction_) > 5 Then Throw (New Exception("Direction is invalid"))
+                    If Not IsNumeric(Direction_) OrElse CInt(Direction_) < 0 OrElse CInt(Direction_) > 5 Then Throw (New Exception("Direction is invalid"))
                     Call check_XYZNumeric(X1_, Y1_, Z1_, X2_, Y2_, Z2_)
                     Call check_XYZPlanar(CDbl(X1_), CDbl(Y1_), CDbl(Z1_), CDbl(X2_), CDbl(Y2_), CDbl(Z2_), CType(Direction_, GlbGeom.PlnDirEnum))
                     ' A condition lying outside the model is allowed and only prints a warning.
