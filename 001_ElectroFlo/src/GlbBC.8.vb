@@ -123,13 +123,13 @@ Partial Module GlbBC
                 ' An empty Direction_ leaves the previous Direction in place. A non-numeric string
                 ' throws on conversion.
                 If Direction_ <> "" Then Me.Direction = CType(Direction_, PlnDirEnum)
+                Dim x1Val As Double = CType(X1_, Double), x2Val As Double = CType(X2_, Double)
+                Dim y1Val As Double = CType(Y1_, Double), y2Val As Double = CType(Y2_, Double)
+                Dim z1Val As Double = CType(Z1_, Double), z2Val As Double = CType(Z2_, Double)
                 ' rearrange data for checking
-                User.FixLeftRight(CType(X1_, Double), CType(X2_, Double), _
-                                 CType(Y1_, Double), CType(Y2_, Double), _
-                                 CType(Z1_, Double), CType(Z2_, Double))
+                User.FixLeftRight(x1Val, x2Val, y1Val, y2Val, z1Val, z2Val)
                 ' find the minium overall max/min XYZXYZ
-                setGlobalBCDimensions(CType(X1_, Double), CType(Y1_, Double), CType(Z1_, Double), _
-                                      CType(X2_, Double), CType(Y2_, Double), CType(Z2_, Double))
+                setGlobalBCDimensions(x1Val, y1Val, z1Val, x2Val, y2Val, z2Val)
             End If
         End Sub
 
@@ -294,13 +294,13 @@ Partial Module GlbBC
                     End If
                 Next i
             Else
+                Dim x1Val As Double = CType(X1_, Double), x2Val As Double = CType(X2_, Double)
+                Dim y1Val As Double = CType(Y1_, Double), y2Val As Double = CType(Y2_, Double)
+                Dim z1Val As Double = CType(Z1_, Double), z2Val As Double = CType(Z2_, Double)
                 ' rearrange data for checking
-                User.FixLeftRight(CType(X1_, Double), CType(X2_, Double), _
-                                 CType(Y1_, Double), CType(Y2_, Double), _
-                                 CType(Z1_, Double), CType(Z2_, Double))
+                User.FixLeftRight(x1Val, x2Val, y1Val, y2Val, z1Val, z2Val)
                 ' find the minium overall max/min XYZXYZ
-                setGlobalBCDimensions(CType(X1_, Double), CType(Y1_, Double), CType(Z1_, Double), _
-                                      CType(X2_, Double), CType(Y2_, Double), CType(Z2_, Double))
+                setGlobalBCDimensions(x1Val, y1Val, z1Val, x2Val, y2Val, z2Val)
             End If
         End Sub
 
@@ -458,13 +458,13 @@ Partial Module GlbBC
                     End If
                 Next i
             Else
+                Dim x1Val As Double = CType(X1_, Double), x2Val As Double = CType(X2_, Double)
+                Dim y1Val As Double = CType(Y1_, Double), y2Val As Double = CType(Y2_, Double)
+                Dim z1Val As Double = CType(Z1_, Double), z2Val As Double = CType(Z2_, Double)
                 ' rearrange data for checking
-                User.FixLeftRight(CType(X1_, Double), CType(X2_, Double), _
-                                 CType(Y1_, Double), CType(Y2_, Double), _
-                                 CType(Z1_, Double), CType(Z2_, Double))
+                User.FixLeftRight(x1Val, x2Val, y1Val, y2Val, z1Val, z2Val)
                 ' find the minium overall max/min XYZXYZ
-                setGlobalBCDimensions(CType(X1_, Double), CType(Y1_, Double), CType(Z1_, Double), _
-                                      CType(X2_, Double), CType(Y2_, Double), CType(Z2_, Double))
+                setGlobalBCDimensions(x1Val, y1Val, z1Val, x2Val, y2Val, z2Val)
             End If
         End Sub
 
