@@ -1,3 +1,5 @@
+Imports System.Diagnostics
+
 Module GlbCAD
     Public Const CAD_SCALE As Double = 1.0 'added this compatibility 1/18/2017
     Private CAD_ As clsCAD
@@ -132,7 +134,7 @@ Module GlbCAD
                     Dim x1, x2, y1, y2, z1, z2 As Double
                     ' For example, UnitChange 1 and ScaleFactor 4 give a divisor of 4000, so a raw
                     ' value of 8000 becomes 2.
-                    Dim convToMM As Double = 1000 * EMod.UnitChange * ScaleFactor
+                    Dim convToMM As Double = 1000 * EMod.UnitChange * If(ScaleFactor = 0, CAD.CADScale * CAD.CADScale, ScaleFactor)
                     ' The values are parsed with the invariant culture, so "." is the decimal
                     ' separator whatever the system locale.
                     x1 = Utility.CDblInvariant(pieces(0)) / convToMM
@@ -292,6 +294,7 @@ Module GlbCAD
                 Dim dateTime1 As Date = Now
                 User.PlayingSessionFile = True
                 User.DontAddUndo = True
+                Try
                 curSolName = baseName
                 Dim numSTL As Integer = frmDraw3D.OGLControl.numSelected
                 Nameslist.Clear()
@@ -330,7 +333,9 @@ Module GlbCAD
                     IO.Directory.SetCurrentDirectory(User.GetEFloDocsTEMPDir())
                     Dim exeName As String = q & PthGUI & "STL2BLK.exe" & q
 
-                    Dim result As Integer = Shell(exeName & " -b " & q & convStr2BlktempFile & q, AppWinStyle.NormalFocus, True)
+                    Dim proc As Process = Process.Start(PthGUI & "STL2BLK.exe", "-b " & q & convStr2BlktempFile & q)
+                    proc.WaitForExit()
+                    Dim result As Integer = proc.ExitCode
                     If result = 3 Then Throw New Exception("The tolerance specified was too small. Please try a larger tolerance.")
 
                     ' The batch step deleted any earlier block file, so a missing file here means
@@ -346,10 +351,11 @@ Module GlbCAD
                     End If
                     CADImport(blkFileName, curSolName, blnMultiSol, matName, blnLength, lngTol, prctTol, minPlnAdjPrct, maxPlnAdjPrct, blnDlgStay, maxMemEst, importFileName, False)
                 Next counter
-                ' These flags are only cleared on normal completion. The exceptions at 277 and 279
-                ' leave PlayingSessionFile and DontAddUndo set to True.
+                Finally
+                ' These flags are cleared on completion and on the exceptions alike.
                 User.DontAddUndo = False
                 User.PlayingSessionFile = False
+                End Try
                 frmDraw3D.OGLControl.ShowCADPart(Nameslist)
 
                 User.PrintComment("Conversion created " & EMod.Solids.Count & " Solids, " & EMod.NumBlocks & " Blocks, and " & EMod.NumKeyElts & " Key Elements.", False)
@@ -359,6 +365,7 @@ Module GlbCAD
         Public Sub ConvertSTLtoBLK(ByVal SName As String, ByVal fileName As String, ByVal blnLength As Boolean, ByVal lengthTol As Single, ByVal percent As Single, ByVal blnOneSolTime As Boolean, ByVal minPlnAdj As Single, ByVal maxPlnAdj As Single, ByVal blnDlgStay As Boolean, ByVal maxMem As Single, ByVal matName As String)
             User.PlayingSessionFile = True
             User.DontAddUndo = True
+            Try
             Dim SolName As String = SName
             Nameslist.Clear()
 
@@ -375,20 +382,22 @@ Module GlbCAD
 
             convStr2BlktempFile = EMod.FilePath & "\" & "STL2BLK.bat"
 
-            minPlnAdj *= 0.01
-            maxPlnAdj *= 0.01
             CreateSTL2BLKBatch(convStr2BlktempFile, fileName, fileName & ".blk", blnLength, lengthTol, percent, blnOneSolTime, minPlnAdj, maxPlnAdj, blnDlgStay, maxMemEst, True)
 
             Dim q As String = """"
             IO.Directory.SetCurrentDirectory(User.GetEFloDocsTEMPDir())
             Dim exeName As String = q & PthGUI & "STL2BLK.exe" & q
-            Dim result As Integer = Shell(exeName & " -b " & q & convStr2BlktempFile & q, AppWinStyle.NormalFocus, True)
+            Dim proc As Process = Process.Start(PthGUI & "STL2BLK.exe", "-b " & q & convStr2BlktempFile & q)
+            proc.WaitForExit()
+            Dim result As Integer = proc.ExitCode
             If result = 3 Then Throw New Exception("The tolerance specified was too small. Please try a larger tolerance.")
             If Not IO.File.Exists(fileName & ".blk") Then Throw New Exception("The step file conversion was prematurely exited and the blocks were not created.")
             CADImport(fileName & ".blk", SolName, blnOneSolTime, matName, blnLength, lengthTol, percent, minPlnAdj, maxPlnAdj, blnDlgStay, maxMemEst, fileName, False)
 
+            Finally
             User.DontAddUndo = False
             User.PlayingSessionFile = False
+            End Try
             frmDraw3D.OGLControl.ShowCADPart(Nameslist)
             User.PrintComment("Conversion created " & EMod.Solids.Count & " Solids, " & EMod.NumBlocks & " Blocks, and " & EMod.NumKeyElts & " Key Elements.", False)
         End Sub
@@ -406,8 +415,9 @@ Module GlbCAD
 
             Dim minPlnAdjP As Single = minPlnAdj / 100
             Dim maxPlnAdjP As Single = maxPlnAdj / 100
-            ' On return both flags are False, whatever they were before. Callers that need them
-            ' True set them again, as CADImport does with PlayingSessionFile.
+            ' On return both flags are restored to the values they had on entry.
+            Dim prevPlaying As Boolean = User.PlayingSessionFile
+            Dim prevNoUndo As Boolean = User.DontAddUndo
             User.PlayingSessionFile = True
             User.DontAddUndo = True
             Dim skin As Single
@@ -455,8 +465,8 @@ Module GlbCAD
             ' Passing False overwrites any earlier batch, so each run carries only the current
             ' settings.
             My.Computer.FileSystem.WriteAllText(BatchFileName, ln1, False)
-            User.PlayingSessionFile = False
-            User.DontAddUndo = False
+            User.PlayingSessionFile = prevPlaying
+            User.DontAddUndo = prevNoUndo
         End Sub
     End Class
 End Module
