@@ -150,6 +150,7 @@ Partial Module GlbDataBase
                             sldRow.L2 = CType(sld, GlbGeom.Prism).L2
                             sldRow.L2Scale = CType(sld, GlbGeom.Prism).L2Scale
                         ElseIf TypeOf sld Is GlbGeom.Solid_UserDefined Then
+                            Dim ptIdx As Integer = 0
                             For Each kp As GlbGeom.Point_XY In CType(sld, GlbGeom.Solid_UserDefined).UserXY
                                 sldUsrRow = sldUsrDT.NewSolid_UserTableRow
                                 ' User points refer to their solid only by name, so points of two
@@ -157,10 +158,11 @@ Partial Module GlbDataBase
                                 sldUsrRow.SolidName = sld.Name
                                 sldUsrRow.X = kp.X
                                 sldUsrRow.Y = kp.Y
-                                ' IndexOf returns the first match, so equal points share an index:
-                                ' a list A, B, A is stored as 0, 1, 0.
-                                sldUsrRow.Index = CType(sld, GlbGeom.Solid_UserDefined).UserXY.IndexOf(kp)
+                                ' Index is the point's position in the list, so equal points keep
+                                ' distinct indexes: a list A, B, A is stored as 0, 1, 2.
+                                sldUsrRow.Index = ptIdx
                                 sldUsrDT.Rows.Add(sldUsrRow)
+                                ptIdx += 1
                             Next
                         End If
                     End With
