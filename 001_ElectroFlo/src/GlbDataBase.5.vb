@@ -37,6 +37,9 @@ Partial Module GlbDataBase
                 ' This is reset on every row so a row without readable geometry-type data gets
                 ' Region_2D, not the previous row's type.
                 resType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D
+                resist = 0
+                sResDataSW = "0"
+                sResPortVelName = ""
 
                 'get the resistance
                 If Not blnReadResVel Then
@@ -55,6 +58,10 @@ Partial Module GlbDataBase
                             sResPortVelName = getBCFunTabStr(blnImport)
                         End If
                     Catch ex As Exception
+                        resist = 0
+                        resType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D
+                        sResDataSW = "0"
+                        sResPortVelName = ""
                     End Try
                 End If
 
