@@ -226,12 +226,12 @@ Partial Module GlbDataBase
                             Rad.Pln = Plane
                     End Select
                     Rad.Emiss = Emiss
-                    ' If the material lookup throws, the exception is swallowed and the plane is
-                    ' added without a material.
+                    ' If the material lookup throws, a warning is printed unless the stored name is
+                    ' empty (a plane saved without a material), and the plane is added without one.
                     Try
                         Rad.Mat = CType(User.getObjectFromList(MatName, CMod.Materials_Model), GlbMat.Material)
                     Catch ex As Exception
-
+                        If MatName <> "" Then User.PrintWarn("Radiation Network plane material not found: " & MatName)
                     End Try
                     CMod.BCRadiationNetworkPlanes.Add(Rad)
                 Next
