@@ -22,6 +22,8 @@ Partial Module GlbDataBase
             Dim BCFunStrTemp As String = ""
             For Each CnvRgnRow As dsEFlo.ConvectionRegionRow In DTConvRgn
                 Dim Hvalue As Single
+                BCFunStrCnvMult = ""
+                BCFunStrTemp = ""
                 If CnvRgnRow.DataSW = 1 Then
                     ' Function and table rows are fetched only when the switch is 1, keyed by the
                     ' region name and "Type.CnvMult".
@@ -177,7 +179,7 @@ Partial Module GlbDataBase
                         ' without its link; the link is set in the second pass from DicHEFromHE. A
                         ' second row with the same lower-cased name makes Add throw.
                         If FromHEName <> "" Then
-                            DicHEFromHE.Add(name.ToLower, FromHEName.ToLower)
+                            DicHEFromHE.Add(name.ToLower, HeatExchRow.From_HeatEx_Name)
                             FromHEName = ""
                         End If
 
@@ -194,7 +196,13 @@ Partial Module GlbDataBase
                     For Each HeatEx As BCHeatExchanger.HeatExchanger In CMod.BCHeatExchangers.Values
                         If DicHEFromHE.ContainsKey(HeatEx.Name.ToLower) Then
                             Dim toname As String = DicHEFromHE(HeatEx.Name.ToLower)
-                            HeatEx.From_HeatEx = CMod.BCHeatExchangers(toname)
+                            If blnImport Then
+                                Dim dickey As String = GetType(BCHeatExchanger.HeatExchanger).Name & " " & toname
+                                If dicNames.ContainsKey(dickey) Then
+                                    toname = dicNames(dickey)
+                                End If
+                            End If
+                            HeatEx.From_HeatEx = CMod.BCHeatExchangers(toname.ToLower)
                             Dim frmName As String = HeatEx.From_HeatEx.Name
                         End If
                     Next
