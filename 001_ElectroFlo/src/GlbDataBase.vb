@@ -9,6 +9,7 @@ Partial Module GlbDataBase
                                       Optional ByVal offSetZ As Double = 0, Optional ByVal glbXDir As String = "X+", _
                                       Optional ByVal glbYDir As String = "Y+", Optional ByVal impType As ImportType = ImportType.All, _
                                       Optional ByVal objName As String = "", Optional ByVal solConcat As String = "")
+            Dim lblLoading As System.Windows.Forms.Form = Nothing
             Try
                 Dim warningSolidTemp As Boolean = False
                 fileName_ = fileName
@@ -20,7 +21,6 @@ Partial Module GlbDataBase
                 ' the flag.
                 LoadingSoDontDraw = True
                 Dim dtNow As Date = Now()
-                Dim lblLoading As System.Windows.Forms.Form = Nothing
                 Dim lbl As System.Windows.Forms.Label = Nothing
                 ' The progress form exists only when showForm is set. Later updates check it for
                 ' Nothing and change Controls(0), the single label. DoEvents lets the form repaint
@@ -358,6 +358,7 @@ Partial Module GlbDataBase
                 ' This Finally runs after the Exit Sub above and after any error. It re-enables
                 ' drawing, turns error checking back on and forces a full redraw, so the session
                 ' is never left with drawing suppressed.
+                If Not lblLoading Is Nothing AndAlso Not lblLoading.IsDisposed Then lblLoading.Close()
                 LoadingSoDontDraw = False
                 User.errorCheckAll = True
                 Draw_Model(DrawEnum.Force_Draw, True, Draw2DWindow.All, True)
