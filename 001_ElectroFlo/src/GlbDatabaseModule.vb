@@ -333,9 +333,19 @@ Partial Module GlbDataBase
                 If dr_loop.Isolated Then
                     For Each excep_dr As dsEFlo.ViaExceptionRow In excep_dt
                         ' Each exception becomes "[Cmin Cmax ThermRes ElecRes]", with the values
-                        ' taken from the row unconverted.
-                        ViaExceptionStr &= "[" & excep_dr.Cmin & " " & excep_dr.Cmax & _
-                                           " " & excep_dr.ThermRes & " " & excep_dr.ElecRes & "]"
+                        ' converted to the document's units on import.
+                        Dim excCmin As Double = excep_dr.Cmin
+                        Dim excCmax As Double = excep_dr.Cmax
+                        Dim excThermRes As Single = excep_dr.ThermRes
+                        Dim excElecRes As Single = excep_dr.ElecRes
+                        If blnImport Then
+                            ConvertImportedLength(excCmin)
+                            ConvertImportedLength(excCmax)
+                            excThermRes = (excThermRes + resCnvConst) * resCnvMult
+                            excElecRes = (excElecRes + ersceCnvConst) * ersceCnvMult
+                        End If
+                        ViaExceptionStr &= "[" & excCmin & " " & excCmax & _
+                                           " " & excThermRes & " " & excElecRes & "]"
                     Next
                 End If
 
