@@ -646,9 +646,12 @@ Module GlbDefinition
             ' .undo1 first. BinaryFormatter writes the whole object graph reachable from EMod,
             ' so every type in that graph must be serializable.
             Dim fs As FileStream = File.Open(fname, FileMode.Create)
-            Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            bf.Serialize(fs, EMod)
-            fs.Close()
+            Try
+                Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                bf.Serialize(fs, EMod)
+            Finally
+                fs.Close()
+            End Try
         End Sub
 
         'Prints an error to the console and stops the code
@@ -1602,6 +1605,10 @@ Module GlbDefinition
             If now.Millisecond < start.Millisecond Then
                 milliseconds = now.Millisecond + 1000 - start.Millisecond
                 seconds -= 1
+                If seconds < 0 Then
+                    seconds += 60
+                    minutes -= 1
+                End If
             Else
                 milliseconds = now.Millisecond - start.Millisecond
             End If
@@ -3313,9 +3320,9 @@ OutOfLoop:
         'This returns true if the current tab being selected is the results tab
         'This code does not work in the print preview page as the results tab is not mdi-child
         Public Function isResultMode() As Boolean
-            ' Control.Contains is true whenever frmResults sits anywhere inside the tab
-            ' control, whether or not its tab is selected.
-            If MDI3D.TabControl.Contains(frmResults) Then
+            ' Control.Contains is true when frmResults sits anywhere inside the selected
+            ' tab page.
+            If MDI3D.TabControl.SelectedTab IsNot Nothing AndAlso MDI3D.TabControl.SelectedTab.Contains(frmResults) Then
                 Return True
             Else
                 Return False
