@@ -7,8 +7,7 @@ Partial Module GlbDraw
     ''' </summary>
     Public Sub Draw_Volts(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
         Dim V As BCVoltage.Voltage
-        Dim pen As New System.Drawing.Pen(CMod.VoltageColor)
-        Dim brush As New SolidBrush(CMod.VoltageColor)
+        Using pen As New System.Drawing.Pen(CMod.VoltageColor), brush As New SolidBrush(CMod.VoltageColor)
         pen.Width = 1
         ' With no voltage conditions there is nothing to draw, so the loop and all view output are
         ' skipped.
@@ -192,19 +191,19 @@ Partial Module GlbDraw
                             Dim Blocks As List(Of Block) = V.getAllBlocks
                             If draw2d = Draw2DWindow.All Then
                                 ' Expanded blocks are drawn as outlines only, with no name label.
-                                For Each B As Block In V.Blocks
+                                For Each B As Block In Blocks
                                     Draw_Block(B, pen, False, False)
                                 Next
                             ElseIf draw2d = Draw2DWindow.XY Then
-                                For Each B As Block In V.Blocks
+                                For Each B As Block In Blocks
                                     Draw_BlockXY(B, pen, False, False)
                                 Next
                             ElseIf draw2d = Draw2DWindow.XZ Then
-                                For Each B As Block In V.Blocks
+                                For Each B As Block In Blocks
                                     Draw_BlockXZ(B, pen, False, False)
                                 Next
                             ElseIf draw2d = Draw2DWindow.YZ Then
-                                For Each B As Block In V.Blocks
+                                For Each B As Block In Blocks
                                     Draw_BlockYZ(B, pen, False, False)
                                 Next
                             End If
@@ -212,6 +211,7 @@ Partial Module GlbDraw
                 End If
             End If
         Next V
+        End Using
     End Sub
 #End Region
 
