@@ -30,6 +30,7 @@ Partial Module GlbDraw
         ' Spacing between neighbouring arrows, used as the loop step through CInt (10).
         Dim marks As Single = 10
         Dim myBrush As New SolidBrush(GlbModel.CMod.HighlightColor)
+        Try
 
         'Draw
         If curr.PlaneSW = 1 Then 'Plane
@@ -256,6 +257,11 @@ Partial Module GlbDraw
                     Next
             End Select
         End If
+
+        Finally
+            myPen.Dispose()
+            myBrush.Dispose()
+        End Try
 
         ' Runs once, after every view has been drawn to. It is skipped when DontDraw is set or
         ' when an invalid direction throws.
