@@ -8,8 +8,8 @@ Partial Module GlbDraw
     ''' </summary>
     Public Sub Draw_Currs(Optional ByVal draw2d As GlbDraw.Draw2DWindow = GlbDraw.Draw2DWindow.All)
         ' Pen and brush share the model's CurrentColor, so outlines, markers and labels match.
-        Dim CurPen As Pen = New Pen(GlbModel.CMod.CurrentColor)
-        Dim CurBrush As New SolidBrush(GlbModel.CMod.CurrentColor)
+        Using CurPen As Pen = New Pen(GlbModel.CMod.CurrentColor)
+        Using CurBrush As New SolidBrush(GlbModel.CMod.CurrentColor)
 
         ' With no currents defined there is nothing to draw.
         If GlbModel.CMod.BCCurrents.Count = 0 Then Exit Sub
@@ -221,6 +221,8 @@ Partial Module GlbDraw
 
             End If
         Next
+        End Using
+        End Using
     End Sub
 
 
