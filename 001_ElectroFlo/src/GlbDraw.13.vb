@@ -14,6 +14,7 @@ Partial Module GlbDraw
         ScreenD = 10
         ' Point markers are filled with the same highlight color used for the outlines and arrows.
         Dim FScreenD As New SolidBrush(GlbModel.CMod.HighlightColor)
+        Try
         Dim i As Integer, j As Integer, k As Integer, m As Integer, n As Integer, o As Integer
         Dim q As Integer, x As Integer, y As Integer, z As Integer, r As Integer, s As Integer
 
@@ -64,7 +65,7 @@ Partial Module GlbDraw
                             Next
                             Arr_xy(getXYx(ExW.X2), getXYy(ExW.Y1) - BeginArr, getXYx(ExW.X2), getXYy(ExW.Y1), Color, temp)
                             'bot Line
-                            For m = 0 To CSng(getYZz(ExW.Z1) - getXZz(ExW.Z2)) Step ScreenD
+                            For m = 0 To CSng(getYZz(ExW.Z1) - getYZz(ExW.Z2)) Step ScreenD
                                 Arr_yz(getYZy(ExW.Y1) + BeginArr, getYZz(ExW.Z1) - m, getYZy(ExW.Y1), getYZz(ExW.Z1) - m, Color, temp)
                             Next
                             Arr_yz(getYZy(ExW.Y1) + BeginArr, getYZz(ExW.Z2), getYZy(ExW.Y1), getYZz(ExW.Z2), Color, temp)
@@ -112,7 +113,7 @@ Partial Module GlbDraw
                             Next
                             Arr_xy(getXYx(ExW.X2), getXYy(ExW.Y1) + BeginArr, getXYx(ExW.X2), getXYy(ExW.Y1), Color, temp)
                             'bot Line
-                            For z = 0 To CSng(getYZz(ExW.Z1) - getXZz(ExW.Z2)) Step ScreenD
+                            For z = 0 To CSng(getYZz(ExW.Z1) - getYZz(ExW.Z2)) Step ScreenD
                                 Arr_yz(getYZy(ExW.Y1) - BeginArr, getYZz(ExW.Z1) - z, getYZy(ExW.Y1), getYZz(ExW.Z1) - z, Color, temp)
                             Next
                             Arr_yz(getYZy(ExW.Y1) - BeginArr, getYZz(ExW.Z2), getYZy(ExW.Y1), getYZz(ExW.Z2), Color, temp)
@@ -189,7 +190,7 @@ Partial Module GlbDraw
                                             Arr_xy(getXYx(Srf.Block.X1) + t, getXYy(Srf.Block.Y2) - BeginArr, getXYx(Srf.Block.X1) + t, getXYy(Srf.Block.Y2), Color, temp)
                                         Next
                                         Arr_xy(getXYx(Srf.Block.X2), getXYy(Srf.Block.Y2) - BeginArr, getXYx(Srf.Block.X2), getXYy(Srf.Block.Y2), Color, temp)
-                                        For t As Integer = 0 To CSng(getYZz(Srf.Block.Z1) - getXZz(Srf.Block.Z2)) Step ScreenD
+                                        For t As Integer = 0 To CSng(getYZz(Srf.Block.Z1) - getYZz(Srf.Block.Z2)) Step ScreenD
                                             Arr_yz(getYZy(Srf.Block.Y2) + BeginArr, getYZz(Srf.Block.Z1) - t, getYZy(Srf.Block.Y2), getYZz(Srf.Block.Z1) - t, Color, temp)
                                         Next
                                         Arr_yz(getYZy(Srf.Block.Y2) + BeginArr, getYZz(Srf.Block.Z2), getYZy(Srf.Block.Y2), getYZz(Srf.Block.Z2), Color, temp)
@@ -198,7 +199,7 @@ Partial Module GlbDraw
                                             Arr_xy(getXYx(Srf.Block.X1) + t, getXYy(Srf.Block.Y1) + BeginArr, getXYx(Srf.Block.X1) + t, getXYy(Srf.Block.Y1), Color, temp)
                                         Next
                                         Arr_xy(getXYx(Srf.Block.X2), getXYy(Srf.Block.Y1) + BeginArr, getXYx(Srf.Block.X2), getXYy(Srf.Block.Y1), CMod.HighlightColor, temp)
-                                        For t As Integer = 0 To CSng(getYZz(Srf.Block.Z1) - getXZz(Srf.Block.Z2)) Step ScreenD
+                                        For t As Integer = 0 To CSng(getYZz(Srf.Block.Z1) - getYZz(Srf.Block.Z2)) Step ScreenD
                                             Arr_yz(getYZy(Srf.Block.Y1) - BeginArr, getYZz(Srf.Block.Z1) - t, getYZy(Srf.Block.Y1), getYZz(Srf.Block.Z1) - t, Color, temp)
                                         Next
                                         Arr_yz(getYZy(Srf.Block.Y1) - BeginArr, getYZz(Srf.Block.Z2), getYZy(Srf.Block.Y1), getYZz(Srf.Block.Z2), Color, temp)
@@ -231,6 +232,10 @@ Partial Module GlbDraw
 
             End Select
         End If
+        Finally
+            BC.Dispose()
+            FScreenD.Dispose()
+        End Try
         ' This runs on every path that draws, including when no surface passed the Include test,
         ' so the views always show the final state.
         RefreshGraphics()
