@@ -6,8 +6,8 @@ Partial Module GlbDraw
     ''' one view given by draw2d. Wires are drawn with temp = False.
     ''' </summary>
     Public Sub Draw_ExternalWires(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
-        Dim penLink_temp As System.Drawing.Pen = New Pen(CMod.LinkThermalColor)
-        Dim Brush As SolidBrush = New SolidBrush(GlbModel.CMod.LinkThermalColor)
+        Using penLink_temp As System.Drawing.Pen = New Pen(CMod.LinkThermalColor), _
+              Brush As SolidBrush = New SolidBrush(GlbModel.CMod.LinkThermalColor)
 
         '' Check for Zero wire count
         If CMod.BCExternalWires.Count = 0 Then
@@ -233,6 +233,7 @@ Partial Module GlbDraw
 
         Next
 
+        End Using
     End Sub
 #End Region
 
