@@ -243,6 +243,8 @@ Skip3:
                 End If
             End If
         Next
+        FanPen.Dispose()
+        FanBrush.Dispose()
     End Sub
 
 #End Region
@@ -272,6 +274,7 @@ Skip3:
 
 
         RefreshGraphics()
+        ventsolidPen.Dispose()
 
 
     End Sub
@@ -361,6 +364,8 @@ Skip3:
                 End If
             End If
         Next
+        VentPen.Dispose()
+        VentBrush.Dispose()
 
     End Sub
 
@@ -396,6 +401,7 @@ Skip3:
         Next
 
         RefreshGraphics()
+        FBarSolidPen.Dispose()
 
     End Sub
 
