@@ -366,7 +366,7 @@ Partial Friend Module GlbDraw
         End If
         Dim grafx As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(img)
         grafx.DrawLine(pen, xPt1, yPt1, xPt2, yPt2)
-        grafx = Nothing
+        grafx.Dispose()
 
     End Sub
 
@@ -552,9 +552,9 @@ Partial Friend Module GlbDraw
                         ByVal draw2d As Draw2DWindow, _
                         Optional ByVal diam As Byte = 4)
         'Draws a point in each of the 2d Guis given a set of 3D world coordinates
-        If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.XY Then DrawPSetXY(x1, y1, brush, 8, temp)
-        If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.XZ Then DrawPSetXZ(x1, z1, brush, 8, temp)
-        If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.YZ Then DrawPSetYZ(y1, z1, brush, 8, temp)
+        If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.XY Then DrawPSetXY(x1, y1, brush, diam, temp)
+        If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.XZ Then DrawPSetXZ(x1, z1, brush, diam, temp)
+        If draw2d = Draw2DWindow.All OrElse draw2d = Draw2DWindow.YZ Then DrawPSetYZ(y1, z1, brush, diam, temp)
     End Sub
 
     Public Sub DrawStrXY(ByVal str As String, _
@@ -578,7 +578,11 @@ Partial Friend Module GlbDraw
         ' The backing box approximates the text extent at 8 px per character and 15 px high,
         ' anchored at the text's top-left. A 5-character label covers 40 x 15 px. It hides lines
         ' under the label on the chosen layer.
-        If background Then grafx.FillRectangle(New SolidBrush(CMod.BackgroundColor), xPt, yPt, str.Length * 8, 15)
+        If background Then
+            Using bgBrush As New SolidBrush(CMod.BackgroundColor)
+                grafx.FillRectangle(bgBrush, xPt, yPt, str.Length * 8, 15)
+            End Using
+        End If
         grafx.DrawString(str, font, color, xPt, yPt)
         grafx = Nothing
 
@@ -803,7 +807,7 @@ Partial Friend Module GlbDraw
         grafx.DrawLine(mypen, x1, frmDraw3d_xy.PicBox.Height * 0.9F, x1 + xDelta, frmDraw3d_xy.PicBox.Height - y1)
         grafx.DrawLine(mypen, x1, frmDraw3d_xy.PicBox.Height * 0.9F, x1 - xDelta, frmDraw3d_xy.PicBox.Height - y1)
         grafx.DrawLine(mypen, x1 - xDelta, frmDraw3d_xy.PicBox.Height - y1, x1 + xDelta, frmDraw3d_xy.PicBox.Height - y1)
-        grafx = Nothing
+        grafx.Dispose()
 
         ' Same pair of vertical arrows in the XZ view at the horizontal position z1.
         grafx = Graphics.FromImage(frmDraw3d_xz.PicBox.Image)
@@ -814,7 +818,8 @@ Partial Friend Module GlbDraw
         grafx.DrawLine(mypen, z1, frmDraw3d_xz.PicBox.Height * 0.9F, z1 + xDelta, frmDraw3d_xz.PicBox.Height - y1)
         grafx.DrawLine(mypen, z1, frmDraw3d_xz.PicBox.Height * 0.9F, z1 - xDelta, frmDraw3d_xz.PicBox.Height - y1)
         grafx.DrawLine(mypen, z1 - xDelta, frmDraw3d_xz.PicBox.Height - y1, z1 + xDelta, frmDraw3d_xz.PicBox.Height - y1)
-        grafx = Nothing
+        grafx.Dispose()
+        mypen.Dispose()
 
     End Sub
 
