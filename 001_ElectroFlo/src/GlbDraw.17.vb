@@ -10,6 +10,7 @@ Partial Module GlbDraw
         ' The label is shifted left by one pixel per character rather than by its measured width,
         ' so longer text sits only roughly centred. It is placed at 95% of the box height.
         g.DrawString(str, frmDraw3d_xz.Font, Brushes.White, frmDraw3d_xz.PicBox.Width * 0.5 - str.Length, frmDraw3d_xz.PicBox.Height * 0.95)
+        g.Dispose()
         g = Nothing
 
     End Sub
@@ -20,6 +21,7 @@ Partial Module GlbDraw
         Dim g As Graphics = Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage)
 
         g.DrawString(str, frmDraw3d_xy.Font, Brushes.White, frmDraw3d_xy.PicBox.Width * 0.5 - str.Length, frmDraw3d_xy.PicBox.Height * 0.95)
+        g.Dispose()
         g = Nothing
 
     End Sub
@@ -159,6 +161,7 @@ Partial Module GlbDraw
             End If
         End If
 
+        g.Dispose() : pen.Dispose()
         g = Nothing
 
     End Sub
@@ -262,6 +265,7 @@ Partial Module GlbDraw
             End If
         End If
 
+        g.Dispose() : pen.Dispose()
         g = Nothing
 
     End Sub
@@ -377,6 +381,7 @@ Partial Module GlbDraw
             End If
         End If
 
+        g.Dispose() : pen.Dispose()
         g = Nothing
 
     End Sub
@@ -682,7 +687,7 @@ Partial Module GlbDraw
         End If
 
         ' This also exits when both are Nothing, so moving across empty space redraws only once.
-        If block Is LastBlock Then Exit Sub 'prevents flickering
+        If block Is LastBlock Then pen.Dispose() : Exit Sub 'prevents flickering
         LastBlock = block : Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
 
         ' last_dis is still -1 only when no block contains the point; then only the selection is
@@ -714,6 +719,7 @@ Partial Module GlbDraw
         Next
 
         RefreshGraphics()
+        pen.Dispose()
     End Sub
     ''' <summary>
     ''' Selection is made by the solid's ToString text. A miss clears the selection unless Shift is
