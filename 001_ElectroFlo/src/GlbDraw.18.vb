@@ -176,6 +176,7 @@ Partial Module GlbDraw
         ' and redraw are skipped. It also means CurrentGeometry is only redrawn here when the
         ' hovered solid changes.
         If ReferenceEquals(MinSol, LastSolid) Then
+            p.Dispose()
             Exit Sub
         End If
 
@@ -217,6 +218,7 @@ Partial Module GlbDraw
         Next
         ' The view is refreshed once, after all highlights are drawn.
         RefreshGraphics()
+        p.Dispose()
     End Sub
 
     ''' <summary>
