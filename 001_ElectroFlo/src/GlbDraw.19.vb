@@ -489,6 +489,16 @@ Partial Module GlbDraw
             ' This branch is reached only with Shift held, because without Shift CurrentGeometry
             ' was just cleared. A second Shift click on a selected surface removes it.
             CurrentGeometry.Remove(surfSelection)
+            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
+            ' The surfaces still selected are redrawn, so only the removed one loses its highlight.
+            Pencil = New System.Drawing.Pen(CMod.HighlightColor)
+            Pencil.Width = 2
+            For Each geometry In CurrentGeometry
+                If TypeOf geometry Is GlbSurface.Surface Then
+                    If CType(geometry, GlbSurface.Surface).Block.Solid.Include Then Draw_Surface(CType(geometry, GlbSurface.Surface), Pencil, True)
+                End If
+            Next geometry
+            Pencil.Dispose()
         Else
             Pencil = New System.Drawing.Pen(CMod.HighlightColor)
             Pencil.Width = 2
@@ -511,6 +521,7 @@ Partial Module GlbDraw
                     If CType(geometry, GlbSurface.Surface).Block.Solid.Include Then Draw_Surface(CType(geometry, GlbSurface.Surface), Pencil, True)
                 End If
             Next geometry
+            Pencil.Dispose()
 
         End If
 
@@ -600,6 +611,7 @@ Partial Module GlbDraw
                     If CType(geometry, GlbBlk.Block).Solid.Include Then Draw_Block(CType(geometry, GlbBlk.BlockBase), Pencil, False, True)
                 End If
             Next geometry
+            Pencil.Dispose()
 
         End If
 
@@ -667,6 +679,7 @@ Partial Module GlbDraw
             MDI3D.PossibleComboBox.SelectedItem = solidSelection
 
             Pencil.Color = CMod.HighlightColor
+            Pencil.Dispose()
 
         End If
 
