@@ -248,6 +248,8 @@ Partial Module GlbDraw
             Next 'j (y index)
         End If
 
+        pen.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -304,6 +306,7 @@ Partial Module GlbDraw
                         FillRectXY(block.X1, block.Y1, block.X2, block.Y2, brush, temp)
                         FillRectYZ(block.Y1, block.Z1, block.Y2, block.Z2, brush, temp)
                         FillRectXZ(block.X1, block.Z1, block.X2, block.Z2, brush, temp)
+                        brush.Dispose()
                     End If
                 ' A TwoDX plate has no X extent, so in the XY and XZ views it collapses to a line,
                 ' and only the YZ view shows its area.
@@ -501,6 +504,7 @@ Partial Module GlbDraw
                     End If
             End Select
         Next
+        elementPen.Dispose()
 
         'Nodes
         Dim nodeBrush As SolidBrush = CType(System.Drawing.Brushes.White, SolidBrush)
@@ -543,6 +547,7 @@ Partial Module GlbDraw
             FillRectXY(sblk.X1, sblk.Y1, sblk.X2, sblk.Y2, brush, False)
             FillRectYZ(sblk.Y1, sblk.Z1, sblk.Y2, sblk.Z2, brush, False)
             FillRectXZ(sblk.X1, sblk.Z1, sblk.X2, sblk.Z2, brush, False)
+            brush.Dispose()
         Next
 
         'Drawing Shadow Outline must be done after drawing the fill so fill is behind outline
@@ -551,6 +556,7 @@ Partial Module GlbDraw
             DrawRectYZ(sblk.Y1, sblk.Z1, sblk.Y2, sblk.Z2, shadowPen, False)
             DrawRectXZ(sblk.X1, sblk.Z1, sblk.X2, sblk.Z2, shadowPen, False)
         Next
+        shadowPen.Dispose()
 
         ' Called last, so the shadow key points are drawn over both the fills and the outlines.
         Draw_ShadowKeys()
