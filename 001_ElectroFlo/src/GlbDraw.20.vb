@@ -65,7 +65,7 @@ Partial Module GlbDraw
 
         ' With nothing under the cursor, the previous highlight and LastSurface are left as they
         ' are.
-        If viewList.Count = 0 Then Exit Sub
+        If viewList.Count = 0 Then drawPen.Dispose() : Exit Sub
 
         ' Seeded with the first candidate so the Area tie-break never reads Nothing.
         surf = viewList(0)
@@ -122,7 +122,7 @@ Partial Module GlbDraw
 
         ' Mouse moves over the same surface end here. Without this check, every mouse move would
         ' clear and redraw the whole view.
-        If ReferenceEquals(surf, LastSurface) = True Then Exit Sub
+        If ReferenceEquals(surf, LastSurface) = True Then drawPen.Dispose() : Exit Sub
         LastSurface = surf
 
         Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
@@ -148,6 +148,7 @@ Partial Module GlbDraw
         Next
 
         RefreshGraphics()
+        drawPen.Dispose()
     End Sub
 
 
@@ -229,7 +230,7 @@ Partial Module GlbDraw
         End If
         ' When no block contains the cursor, surf is Nothing. If a surface was highlighted before,
         ' the code goes on, so the highlight is cleared and only the selection is redrawn.
-        If ReferenceEquals(surf, LastSurface) = True Then Exit Sub
+        If ReferenceEquals(surf, LastSurface) = True Then drawPen.Dispose() : Exit Sub
         LastSurface = surf
 
         Draw_Model(DrawEnum.Clear_Highlights, True, Draw2DWindow.All, False)
@@ -251,6 +252,7 @@ Partial Module GlbDraw
         Next
 
         RefreshGraphics()
+        drawPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -344,7 +346,7 @@ Partial Module GlbDraw
             ' directly. Otherwise the first key is compared with the second.
             If index = 0 Then
                 If lst(index).XK >= val Then Return index
-                If Math.Abs(lst(index).XK - val) < Math.Abs(lst(index + 1).XK - val) Then Return index
+                If index + 1 >= lst.Count OrElse Math.Abs(lst(index).XK - val) < Math.Abs(lst(index + 1).XK - val) Then Return index
                 Return index + 1
             Else
                 ' When val lies strictly between two neighbours, the nearer one wins. On equal
@@ -355,7 +357,7 @@ Partial Module GlbDraw
                 ElseIf lst(index).XK > val Then
                     max = index - 1
                 ElseIf lst(index).XK = val Then
-                    Return index - 1
+                    Return index
                 ElseIf lst(index).XK < val Then
                     min = index + 1
                 End If
@@ -431,7 +433,7 @@ Partial Module GlbDraw
                 Next
             End With
             ' An unchanged snap point ends here, before the clear, the draw and the refresh.
-            If LastPointX = xval And LastPointY = yval Then Exit Sub
+            If LastPointX = xval And LastPointY = yval Then mouseBrush.Dispose() : Exit Sub
             LastPointX = xval
             LastPointY = yval
 
@@ -454,7 +456,7 @@ Partial Module GlbDraw
                     End If
                 Next
             End With
-            If LastPointX = xval And LastPointY = zval Then Exit Sub
+            If LastPointX = xval And LastPointY = zval Then mouseBrush.Dispose() : Exit Sub
             LastPointX = xval
             LastPointY = zval
 
@@ -477,7 +479,7 @@ Partial Module GlbDraw
                     End If
                 Next
             End With
-            If LastPointX = yval And LastPointY = zval Then Exit Sub
+            If LastPointX = yval And LastPointY = zval Then mouseBrush.Dispose() : Exit Sub
             LastPointX = yval
             LastPointY = zval
 
@@ -486,6 +488,7 @@ Partial Module GlbDraw
         End If
 
         RefreshGraphics()
+        mouseBrush.Dispose()
     End Sub
 
     ''' <summary>
