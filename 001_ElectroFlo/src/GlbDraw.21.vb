@@ -316,14 +316,13 @@ Partial Module GlbDraw
             ElseIf CurrentTab = GlbFormDeclaration.TabFrmHst.Text Then
                 With frmHst
                     If .PointRadioButton.Checked = True Then
-                        ' The axis the clicked view does not show is taken to be the one that is
-                        ' exactly 0.0, checked x first and then y. If neither is zero, X and Y are
-                        ' written. For example, a click at (0, 3.2, 1.5) writes Y and Z and leaves
-                        ' X alone.
-                        If x = 0.0 Then
+                        ' The axis the clicked view does not show is taken from the view name,
+                        ' checked YZ first and then XZ. Any other view writes X and Y. For
+                        ' example, a click in the YZ view writes Y and Z and leaves X alone.
+                        If coords = "YZ" Then
                             .YTextBox.Text = y
                             .ZTextBox.Text = z
-                        ElseIf y = 0.0 Then
+                        ElseIf coords = "XZ" Then
                             .XTextBox.Text = x
                             .ZTextBox.Text = z
                         Else '(z = 0) Then
@@ -472,9 +471,13 @@ Partial Module GlbDraw
                                         If .CtlFlowBarPoint1.rdbNew.Checked Then
                                             ptX = CDbl(.CtlFlowBarPoint1.txtX.Text)
                                             ptY = CDbl(.CtlFlowBarPoint1.txtY.Text)
-                                            ' txtZ must hold a number here, because only txtX and
-                                            ' txtY were checked for text; CDbl throws otherwise.
-                                            ptZ = CDbl(.CtlFlowBarPoint1.txtZ.Text)
+                                            ' An empty txtZ takes the click's z, because only txtX
+                                            ' and txtY were checked for text.
+                                            If .CtlFlowBarPoint1.txtZ.Text <> "" Then
+                                                ptZ = CDbl(.CtlFlowBarPoint1.txtZ.Text)
+                                            Else
+                                                ptZ = z
+                                            End If
                                         Else
                                             Dim myFBP As BCFlowBar.EFlowBar.FBPoint = CType(.CtlFlowBarPoint1.cboExisting.SelectedItem, BCFlowBar.EFlowBar.FBPoint)
                                             ptX = myFBP.X
@@ -547,7 +550,11 @@ Partial Module GlbDraw
                                         Dim ptX, ptY, ptZ As Double
                                         If .CtlFlowBarPoint1.rdbNew.Checked Then
                                             ptX = CDbl(.CtlFlowBarPoint1.txtX.Text)
-                                            ptY = CDbl(.CtlFlowBarPoint1.txtY.Text)
+                                            If .CtlFlowBarPoint1.txtY.Text <> "" Then
+                                                ptY = CDbl(.CtlFlowBarPoint1.txtY.Text)
+                                            Else
+                                                ptY = y
+                                            End If
                                             ptZ = CDbl(.CtlFlowBarPoint1.txtZ.Text)
                                         Else
                                             Dim myFBP As BCFlowBar.EFlowBar.FBPoint = CType(.CtlFlowBarPoint1.cboExisting.SelectedItem, BCFlowBar.EFlowBar.FBPoint)
@@ -610,7 +617,11 @@ Partial Module GlbDraw
                                     If .CtlFlowBarPoint1.txtY.Text <> "" AndAlso .CtlFlowBarPoint1.txtZ.Text <> "" AndAlso .CtlFlowBarPoint2.rdbNew.Checked Then
                                         Dim ptX, ptY, ptZ As Double
                                         If .CtlFlowBarPoint1.rdbNew.Checked Then
-                                            ptX = CDbl(.CtlFlowBarPoint1.txtX.Text)
+                                            If .CtlFlowBarPoint1.txtX.Text <> "" Then
+                                                ptX = CDbl(.CtlFlowBarPoint1.txtX.Text)
+                                            Else
+                                                ptX = x
+                                            End If
                                             ptY = CDbl(.CtlFlowBarPoint1.txtY.Text)
                                             ptZ = CDbl(.CtlFlowBarPoint1.txtZ.Text)
                                         Else
