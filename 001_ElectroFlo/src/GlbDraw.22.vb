@@ -395,6 +395,7 @@ Partial Module GlbDraw
                 Case ""
                     'do nothing
             End Select 'End coordinator
+            gpen.Dispose()
         End If
     End Sub
     Function Get_Length(ByVal x As Single, ByVal y As Single, ByVal z As Single, ByVal coords As String, ByRef xLength As Single, ByRef yLength As Single, ByRef zLength As Single, ByVal dimension As Byte) As Single
@@ -434,7 +435,7 @@ Partial Module GlbDraw
             End If
         End If
 
-        Dim gpen As New System.Drawing.Pen(CMod.HighlightColor)
+        Using gpen As New System.Drawing.Pen(CMod.HighlightColor)
         gpen.Width = 2
 
         ' Clearing FirstCoords before returning makes the next click start a new pair.
@@ -485,6 +486,7 @@ Partial Module GlbDraw
                 Return zLength
             End If
         End If
+        End Using
     End Function
 
     ''' <summary>
