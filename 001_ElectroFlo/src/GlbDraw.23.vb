@@ -310,6 +310,7 @@ Partial Module GlbDraw
             For idx = 0 To GlbModel.GlbModels.Count - 1
                 GlbDraw.KeyModelsDrawn.Add(GlbModel.GlbModels(idx))
             Next
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True)
             GlbDefinition.User.PrintCmd("draw.AllKeyPlanes()", True)
             GlbDefinition.User.PrintComment("All Key Planes drawn.", False)
         End Sub
@@ -351,6 +352,7 @@ Partial Module GlbDraw
             For idx = 0 To GlbModel.GlbModels.Count - 1
                 GlbDraw.MeshModelsDrawn.Add(GlbModel.GlbModels(idx))
             Next
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True)
             GlbDefinition.User.PrintCmd("draw.AllMesh()", True)
             GlbDefinition.User.PrintComment("All Mesh drawn.", False)
         End Sub
