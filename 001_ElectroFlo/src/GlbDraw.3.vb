@@ -79,6 +79,7 @@ Partial Module GlbDraw
         Next
       End If
     End If
+    pen.Dispose()
 
 
   End Sub
@@ -297,6 +298,7 @@ Partial Module GlbDraw
         ' are offset up and left of the tips.
         g.DrawString(xylines, GlbFormDeclaration.frmDraw3d_xy.Font, Brushes.White, R3.X, R3.Y)
         g.DrawString(xzlines, GlbFormDeclaration.frmDraw3d_xy.Font, Brushes.White, R5.X, R5.Y)
+        g.Dispose()
         g = Nothing
 
         Arr_xy(R1.X, R1.Y, R2.X, R2.Y, GlbModel.CMod.CoordFrameColor, False)
@@ -307,6 +309,7 @@ Partial Module GlbDraw
         g = System.Drawing.Graphics.FromImage(GlbFormDeclaration.frmDraw3d_xz.PicBox.BackgroundImage)
         g.DrawString(xylines, GlbFormDeclaration.frmDraw3d_xz.Font, Brushes.White, R3b.X, R3b.Y)
         g.DrawString(ydir, GlbFormDeclaration.frmDraw3d_xz.Font, Brushes.White, R6b.X, R6b.Y)
+        g.Dispose()
         g = Nothing
         'draw x arrow
         Arr_xz(R6.X, R6.Y, R5b.X, R5b.Y, GlbModel.CMod.CoordFrameColor, False)
@@ -317,6 +320,7 @@ Partial Module GlbDraw
         g = System.Drawing.Graphics.FromImage(GlbFormDeclaration.frmDraw3d_yz.PicBox.BackgroundImage)
         g.DrawString(xzlines, GlbFormDeclaration.frmDraw3d_yz.Font, Brushes.White, R3a.X, R3a.Y)
         g.DrawString(ydir, GlbFormDeclaration.frmDraw3d_yz.Font, Brushes.White, R6a.X, R6a.Y)
+        g.Dispose()
         g = Nothing
         'draw y arrow
         Arr_yz(R1a.X, R1a.Y, R2ab.X, R2ab.Y, GlbModel.CMod.CoordFrameColor, False)
