@@ -33,6 +33,9 @@ Partial Module GlbDraw
                 Draw_Link(lk, dpen, dbrush, , draw2d, )
             End If
         Next
+        redpen.Dispose() : redbrush.Dispose()
+        bluepen.Dispose() : bluebrush.Dispose()
+        purplepen.Dispose() : purplebrush.Dispose()
 
     End Sub
 #End Region
@@ -97,6 +100,7 @@ Partial Module GlbDraw
         For Each vi In CMod.Vias.Values
             Draw_Via(vi, viaPen, draw2d)
         Next
+        viaPen.Dispose()
     End Sub
 
 #End Region
@@ -169,6 +173,7 @@ Partial Module GlbDraw
         Dim WhitePen As Pen = New Pen(CMod.HighlightColor) ' Thermal BC
         Dim WhiteBrush As SolidBrush = New SolidBrush(CMod.HighlightColor) ' Thermal BC
         WhitePen.Width = 2
+        Try
 
         ' With PlaneSW = 1 the condition is drawn from its own X1..Z2 box. Otherwise it is drawn
         ' from the point, surface or block lists it refers to.
@@ -240,10 +245,15 @@ Partial Module GlbDraw
 
         ' The graphics refresh once, after every shape for this condition has been drawn.
         RefreshGraphics()
+        Finally
+            WhitePen.Dispose()
+            WhiteBrush.Dispose()
+        End Try
     End Sub
     Public Sub Draw_Temps(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
         Dim brownpen As Pen = New Pen(CMod.TemperatureColor) ' Thermal BC
         Dim brownbrush As SolidBrush = New SolidBrush(CMod.TemperatureColor) ' Thermal BC
+        Try
         ' The pens are created before this check, so they exist even when there is nothing to
         ' draw.
         If CMod.BCTemperatures.Count = 0 Then Exit Sub
@@ -365,19 +375,19 @@ Partial Module GlbDraw
                             ' Each block is drawn in full for All, or only its projection for a
                             ' single view.
                             If draw2d = Draw2DWindow.All Then
-                                For Each bk As GlbBlk.Block In temp.Blocks
+                                For Each bk As GlbBlk.Block In Blks
                                     Draw_Block(bk, brownpen, , )
                                 Next
                             ElseIf draw2d = Draw2DWindow.XY Then
-                                For Each bk As GlbBlk.Block In temp.Blocks
+                                For Each bk As GlbBlk.Block In Blks
                                     Draw_BlockXY(bk, brownpen, , )
                                 Next
                             ElseIf draw2d = Draw2DWindow.XZ Then
-                                For Each bk As GlbBlk.Block In temp.Blocks
+                                For Each bk As GlbBlk.Block In Blks
                                     Draw_BlockXZ(bk, brownpen, , )
                                 Next
                             ElseIf draw2d = Draw2DWindow.YZ Then
-                                For Each bk As GlbBlk.Block In temp.Blocks
+                                For Each bk As GlbBlk.Block In Blks
                                     Draw_BlockYZ(bk, brownpen, , )
                                 Next
                             End If
@@ -385,6 +395,10 @@ Partial Module GlbDraw
                 End If
             End If
         Next
+        Finally
+            brownpen.Dispose()
+            brownbrush.Dispose()
+        End Try
     End Sub
 #End Region
 End Module
