@@ -16,7 +16,7 @@ Partial Module GlbDraw
         Dim color As Color = CMod.HighlightColor
 
         ' The pen is used only for the outlines. The arrows take the plain color.
-        Dim myPen As New Pen(color)
+        Using myPen As New Pen(color)
         myPen.Width = 2
 
         gridOffset = 20
@@ -71,7 +71,7 @@ Partial Module GlbDraw
                     Call Arr_xy(getXYx(hflux.X2), getXYy(hflux.Y1) - gridOffset, getXYx(hflux.X2), getXYy(hflux.Y1), color, temp)
 
                     ' YZ view
-                    For j = 0 To CInt(getYZz(hflux.Z1) - getXZz(hflux.Z2)) Step CInt(grid)
+                    For j = 0 To CInt(getYZz(hflux.Z1) - getYZz(hflux.Z2)) Step CInt(grid)
                         Call Arr_yz(getYZy(hflux.Y1) + gridOffset, getYZz(hflux.Z1) - j, getYZy(hflux.Y1), getYZz(hflux.Z1) - j, color, temp)
                     Next
 
@@ -145,7 +145,7 @@ Partial Module GlbDraw
 
 
                     ' YZ veiw 
-                    For m = 0 To CInt(getYZz(hflux.Z1) - getXZz(hflux.Z2)) Step CInt(grid)
+                    For m = 0 To CInt(getYZz(hflux.Z1) - getYZz(hflux.Z2)) Step CInt(grid)
                         Call Arr_yz(getYZy(hflux.Y1) - gridOffset, getYZz(hflux.Z1) - m, getYZy(hflux.Y1), getYZz(hflux.Z1) - m, color, temp)
                     Next
 
@@ -244,7 +244,7 @@ Partial Module GlbDraw
 
                                 Call Arr_xy(getXYx(s.Block.X2), getXYy(s.Block.Y2) - gridOffset, getXYx(s.Block.X2), getXYy(s.Block.Y2), color, temp)
 
-                                For i = 0 To CInt(getYZz(s.Block.Z1) - getXZz(s.Block.Z2)) Step CInt(grid)
+                                For i = 0 To CInt(getYZz(s.Block.Z1) - getYZz(s.Block.Z2)) Step CInt(grid)
                                     Call Arr_yz(getYZy(s.Block.Y2) + gridOffset, getYZz(s.Block.Z1) - i, getYZy(s.Block.Y2), getYZz(s.Block.Z1) - i, color, temp)
                                 Next
 
@@ -258,7 +258,7 @@ Partial Module GlbDraw
 
                                 Call Arr_xy(getXYx(s.Block.X2), getXYy(s.Block.Y1) + gridOffset, getXYx(s.Block.X2), getXYy(s.Block.Y1), color, temp)
 
-                                For i = 0 To CInt(getYZz(s.Block.Z1) - getXZz(s.Block.Z2)) Step CInt(grid)
+                                For i = 0 To CInt(getYZz(s.Block.Z1) - getYZz(s.Block.Z2)) Step CInt(grid)
                                     Call Arr_yz(getYZy(s.Block.Y1) - gridOffset, getYZz(s.Block.Z1) - i, getYZy(s.Block.Y1), getYZz(s.Block.Z1) - i, color, temp)
                                 Next
 
@@ -318,6 +318,8 @@ Partial Module GlbDraw
         ' The refresh comes once, after all outlines and arrows, so they show together. It is
         ' skipped when DontDraw is set or the direction is invalid.
         Call RefreshGraphics()
+
+        End Using
 
     End Sub
 
