@@ -17,6 +17,7 @@ Partial Module GlbDraw
         Dim solidbrush1 As SolidBrush
         Dim pen1 As New Pen(GlbModel.CMod.HeatFluxColor)
         solidbrush1 = New SolidBrush(GlbModel.CMod.HeatFluxColor)
+        Try
 
         If (GlbModel.CMod.BCHeatFluxes.Count = 0) Then Exit Sub
 
@@ -96,6 +97,10 @@ Partial Module GlbDraw
                 End If
             End If
         Next
+        Finally
+            pen1.Dispose()
+            solidbrush1.Dispose()
+        End Try
     End Sub
 
 #End Region
@@ -113,6 +118,7 @@ Partial Module GlbDraw
         'Draws plane in all three 2d planes
         pen1 = New Pen(GlbModel.CMod.HighlightColor)
         pen1.Width = 2
+        Try
         ' A plane heated volume is drawn as a rectangle in all three views, whatever way it faces,
         ' so the views where it is seen edge-on show a flat rectangle.
         If hvol.PlaneSW = 1 Then
@@ -137,6 +143,9 @@ Partial Module GlbDraw
         ' Reached on every path through this sub, so the highlight shows at once without the
         ' caller refreshing.
         RefreshGraphics()
+        Finally
+            pen1.Dispose()
+        End Try
     End Sub
     '****************************************
     'Purpose: Draws heated volumes throughout
@@ -150,6 +159,7 @@ Partial Module GlbDraw
         Dim pen1 As Pen = New Pen(GlbModel.CMod.HeatedVolumeColor)
         solidbrush1 = New SolidBrush(GlbModel.CMod.HeatedVolumeColor)
         NameBrush = solidbrush1
+        Try
 
         'Volumes
         For Each HeatVol As BCHeatedVolume.HeatedVolume In GlbModel.CMod.BCHeatedVolumes.Values
@@ -254,6 +264,10 @@ Partial Module GlbDraw
                 End If
             End If
         Next
+        Finally
+            pen1.Dispose()
+            solidbrush1.Dispose()
+        End Try
     End Sub
 
 #End Region
@@ -272,6 +286,7 @@ Partial Module GlbDraw
         pen1 = New Pen(GlbModel.CMod.HighlightColor)
         solidbrush1 = New SolidBrush(GlbModel.CMod.HighlightColor)
         pen1.Width = 2
+        Try
         If conv.PlaneSW = 1 Then
             ' The plane is drawn as a rectangle in the view that faces it and as lines in the two
             ' edge-on views. Labels go only in the edge-on views.
@@ -340,6 +355,10 @@ Partial Module GlbDraw
 
         ' Also runs after surface-mode drawing, so the highlight is shown in either mode.
         RefreshGraphics()
+        Finally
+            pen1.Dispose()
+            solidbrush1.Dispose()
+        End Try
 
     End Sub
 #End Region
