@@ -8,8 +8,7 @@ Partial Module GlbDraw
     ' All. It uses the convection colour and passes False for temp, unlike the single-item
     ' highlight routines.
     Dim surf As GlbSurface.Surface
-    Dim pen As New Pen(CMod.ConvectionColor)
-    Dim Brush As New SolidBrush(CMod.ConvectionColor)
+    Using pen As New Pen(CMod.ConvectionColor), Brush As New SolidBrush(CMod.ConvectionColor)
 
     ' With no convections there is nothing to draw.
     If CMod.BCConvections.Count = 0 Then Exit Sub
@@ -140,6 +139,7 @@ Partial Module GlbDraw
 
       End If
     Next
+    End Using
 
   End Sub
 
@@ -152,8 +152,7 @@ Partial Module GlbDraw
     ' caller decides which item is shown. The temp flag goes to every drawing call.
     If User.DontDraw Then Exit Sub
 
-    Dim pen As New Pen(CMod.HighlightColor)
-    Dim Brush As New SolidBrush(CMod.HighlightColor)
+    Using pen As New Pen(CMod.HighlightColor), Brush As New SolidBrush(CMod.HighlightColor)
 
     ' The default pen width is 1, so a width of 2 sets the highlight apart from the normal
     ' drawing.
@@ -216,6 +215,7 @@ Partial Module GlbDraw
     '-------------------------
 
     RefreshGraphics()
+    End Using
 
   End Sub
 
@@ -226,8 +226,7 @@ Partial Module GlbDraw
     ' Follows the same layout as Draw_Convs, using the radiation colour and the radiation
     ' collection.
     Dim surf As GlbSurface.Surface
-    Dim pen As New Pen(CMod.RadiationColor)
-    Dim Brush As New SolidBrush(CMod.RadiationColor)
+    Using pen As New Pen(CMod.RadiationColor), Brush As New SolidBrush(CMod.RadiationColor)
 
     ' With no radiations there is nothing to draw.
     If CMod.BCRadiations.Count = 0 Then Exit Sub
@@ -336,6 +335,7 @@ Partial Module GlbDraw
 
       End If
     Next
+    End Using
 
   End Sub
 
@@ -357,7 +357,7 @@ Partial Module GlbDraw
 
     ' Highlights one point source in all three views, with no Hidden or Include check on the
     ' source itself.
-    Dim Brush As New SolidBrush(CMod.HighlightColor)
+    Using Brush As New SolidBrush(CMod.HighlightColor)
     Dim blk As GlbBlk.Block
 
     ' PlaneSW = 1 means the source sits at the single point X1, Y1, Z1.
@@ -379,6 +379,7 @@ Partial Module GlbDraw
 
     ' Shows the drawn points at once, as Draw_Rad does after its highlight.
     RefreshGraphics()
+    End Using
   End Sub
 
 End Module
