@@ -11,7 +11,7 @@ Partial Module GlbDraw
 	''' </summary>
 	Public Sub Draw_PSources(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
 		
-        Dim PSolid As New SolidBrush(GlbModel.CMod.PointSourceColor)
+        Using PSolid As New SolidBrush(GlbModel.CMod.PointSourceColor)
         ' With no point sources, nothing is drawn and the brush above goes unused.
         If GlbModel.CMod.BCPointSources.Count = 0 Then Exit Sub
 
@@ -74,6 +74,7 @@ Partial Module GlbDraw
                 End If
             End If
         Next
+        End Using
 
     End Sub
 
@@ -87,8 +88,8 @@ Partial Module GlbDraw
         If GlbDefinition.User.DontDraw Then Exit Sub
 
         Dim MnCol As Color = GlbModel.CMod.HighlightColor
-        Dim mpen As New Pen(MnCol)
-        Dim msolid As New SolidBrush(MnCol)
+        Using mpen As New Pen(MnCol)
+        Using msolid As New SolidBrush(MnCol)
 
         Dim xoffset, yoffset As Single
 
@@ -162,6 +163,8 @@ Partial Module GlbDraw
         End Select
         ' The repaint happens only after every part of the velocity has been drawn.
         RefreshGraphics()
+        End Using
+        End Using
     End Sub
 
     ''' <summary>
@@ -173,8 +176,8 @@ Partial Module GlbDraw
 
         Dim xoffset, yoffset As Single
         Dim mrgb As Color = GlbModel.CMod.VelocityColor
-        Dim mpen As New Pen(mrgb)
-        Dim msolid As New SolidBrush(mrgb)
+        Using mpen As New Pen(mrgb)
+        Using msolid As New SolidBrush(mrgb)
         yoffset = 20
         xoffset = 10
 
@@ -244,6 +247,8 @@ Partial Module GlbDraw
                 End Select
             End If
         Next
+        End Using
+        End Using
 
     End Sub
 
@@ -255,9 +260,9 @@ Partial Module GlbDraw
 
         If GlbDefinition.User.DontDraw Then Exit Sub
 
-        Dim mpen As New Pen(GlbModel.CMod.HighlightColor)
+        Using mpen As New Pen(GlbModel.CMod.HighlightColor)
         mpen.Width = 2
-        Dim msolid As New SolidBrush(GlbModel.CMod.HighlightColor)
+        Using msolid As New SolidBrush(GlbModel.CMod.HighlightColor)
 
         ' PlaneSW 1 takes the face from the resistance's own box and Direction. Any other value
         ' draws each surface in TSurfaces whose block solid is included.
@@ -329,6 +334,8 @@ Partial Module GlbDraw
             Next
         End If
         RefreshGraphics()
+        End Using
+        End Using
 
     End Sub
 
