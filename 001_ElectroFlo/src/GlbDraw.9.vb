@@ -6,10 +6,10 @@ Partial Module GlbDraw
     ''' three. Unlike Draw_Volt, this does not call RefreshGraphics.
     ''' </summary>
     Public Sub Draw_Resists(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
-        Dim aPen As Pen = New Pen(CMod.ResistanceColor)
+        Using aPen As Pen = New Pen(CMod.ResistanceColor)
         aPen.Width = 2
 
-        Dim aBrush As SolidBrush = New SolidBrush(CMod.ResistanceColor)
+        Using aBrush As SolidBrush = New SolidBrush(CMod.ResistanceColor)
         Dim BlockResist As BCResist.Resistance
         Dim Surf As Surface
 
@@ -182,6 +182,8 @@ Partial Module GlbDraw
                 End If
             End If
         Next BlockResist
+        End Using
+        End Using
     End Sub
 
     ''' <summary>
@@ -192,10 +194,10 @@ Partial Module GlbDraw
         ' When User.DontDraw is set, the sub returns before drawing and before RefreshGraphics.
         If User.DontDraw = True Then Exit Sub
 
-        Dim aPen As Pen = New Pen(CMod.HighlightColor)
+        Using aPen As Pen = New Pen(CMod.HighlightColor)
         aPen.Width = 2
 
-        Dim aBrush As SolidBrush = New SolidBrush(CMod.HighlightColor)
+        Using aBrush As SolidBrush = New SolidBrush(CMod.HighlightColor)
 
         ' When PlaneSW is 1, the geometry comes from the item's own coordinates. Otherwise it
         ' comes from the point, surface or block lists the voltage returns.
@@ -264,6 +266,8 @@ Partial Module GlbDraw
         End If
         ' The graphics are refreshed once, after all the parts of this voltage have been drawn.
         RefreshGraphics()
+        End Using
+        End Using
     End Sub
 #End Region
 
