@@ -228,17 +228,17 @@ Partial Module GlbDraw
             If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XY Then
                 Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xy.PicBox.Image)
                 graph.Clear(Color.Transparent)
-                graph = Nothing
+                graph.Dispose()
             End If
             If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XZ Then
                 Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xz.PicBox.Image)
                 graph.Clear(Color.Transparent)
-                graph = Nothing
+                graph.Dispose()
             End If
             If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.YZ Then
                 Dim graph As Graphics = Graphics.FromImage(frmDraw3d_yz.PicBox.Image)
                 graph.Clear(Color.Transparent)
-                graph = Nothing
+                graph.Dispose()
             End If
         Catch ex As Exception
         End Try
@@ -248,11 +248,11 @@ Partial Module GlbDraw
         If blnBackground Then
             Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage)
             graph.Clear(CMod.BackgroundColor)
-            graph = Nothing
+            graph.Dispose()
         Else
             Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xy.PicBox.Image)
             graph.Clear(Color.Transparent)
-            graph = Nothing
+            graph.Dispose()
         End If
     End Sub
 
@@ -260,11 +260,11 @@ Partial Module GlbDraw
         If blnBackground Then
             Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage)
             graph.Clear(CMod.BackgroundColor)
-            graph = Nothing
+            graph.Dispose()
         Else
             Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xz.PicBox.Image)
             graph.Clear(Color.Transparent)
-            graph = Nothing
+            graph.Dispose()
         End If
     End Sub
 
@@ -272,11 +272,11 @@ Partial Module GlbDraw
         If blnBackground Then
             Dim graph As Graphics = Graphics.FromImage(frmDraw3d_yz.PicBox.BackgroundImage)
             graph.Clear(CMod.BackgroundColor)
-            graph = Nothing
+            graph.Dispose()
         Else
             Dim graph As Graphics = Graphics.FromImage(frmDraw3d_yz.PicBox.Image)
             graph.Clear(Color.Transparent)
-            graph = Nothing
+            graph.Dispose()
         End If
     End Sub
 
@@ -311,17 +311,17 @@ Partial Module GlbDraw
                 If (draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XY) Then
                     Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage)
                     graph.Clear(CMod.BackgroundColor)
-                    graph = Nothing
+                    graph.Dispose()
                 End If
                 If (draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XZ) Then
                     Dim graph As Graphics = Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage)
                     graph.Clear(CMod.BackgroundColor)
-                    graph = Nothing
+                    graph.Dispose()
                 End If
                 If (draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.YZ) Then
                     Dim graph As Graphics = Graphics.FromImage(frmDraw3d_yz.PicBox.BackgroundImage)
                     graph.Clear(CMod.BackgroundColor)
-                    graph = Nothing
+                    graph.Dispose()
                 End If
             Catch ex As Exception
                 ' If any background cannot be cleared, the whole redraw is abandoned, and views
@@ -473,6 +473,7 @@ Partial Module GlbDraw
                 End If
             Next
         End If
+        highlightPen.Dispose()
     End Sub
 
     Sub Draw_Grid(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
@@ -511,6 +512,7 @@ Partial Module GlbDraw
                     i = i + tol
                 Loop
             End If
+            gridPen.Dispose()
 
         End If
 
@@ -540,7 +542,7 @@ Partial Module GlbDraw
             graph = Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage)
             graph.DrawString("X", frmDraw3d_xy.Font, Brushes.White, x1x + length_x * 1.25, y1y - length_x * 0.25)
             graph.DrawString("Y", frmDraw3d_xy.Font, Brushes.White, x1x - length_x * 0.05, y1y - length_x * 1.75)
-            graph = Nothing
+            graph.Dispose()
 
             ' Screen y grows downward, so the vertical arrow ends at y1y minus the length. ygauge
             ' is reused for the horizontal arrow's x end.
@@ -563,7 +565,7 @@ Partial Module GlbDraw
             graph = Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage)
             graph.DrawString("X", frmDraw3d_xz.Font, Brushes.White, x1z + length_z * 1.25, y1z - length_z * 0.25)
             graph.DrawString("Z", frmDraw3d_xz.Font, Brushes.White, x1z - length_z * 0.05, y1z - length_z * 1.75)
-            graph = Nothing
+            graph.Dispose()
 
             ygauge = y1z - length_z
             Arr_xz(x1z, y1z, x1z, ygauge, Color.Red)
@@ -586,7 +588,7 @@ Partial Module GlbDraw
             graph.DrawString("Y", frmDraw3d_yz.Font, Brushes.White, x1y + length_y * 1.25, y1y - length_y * 0.25)
             graph.DrawString("Z", frmDraw3d_yz.Font, Brushes.White, x1y - length_y * 0.05, y1y - length_y * 1.75)
 
-            graph = Nothing
+            graph.Dispose()
 
             ygauge = y1y - length_y
             Arr_yz(x1y, y1y, x1y, ygauge, Color.Red)
@@ -609,6 +611,7 @@ Partial Module GlbDraw
                 If tmp.Solid.Hidden = False And tmp.Solid.Include Then
                     blockPen = New Pen(tmp.Color)
                     Draw_Block(tmp, blockPen, , )
+                    blockPen.Dispose()
                 End If
             Next
             GoTo EndRoutine
@@ -617,6 +620,7 @@ Partial Module GlbDraw
                 If tmp.Solid.Hidden = False And tmp.Solid.Include Then
                     blockPen = New Pen(tmp.Color)
                     Draw_BlockXY(tmp, blockPen, , )
+                    blockPen.Dispose()
                 End If
             Next
             GoTo EndRoutine
@@ -625,6 +629,7 @@ Partial Module GlbDraw
                 If tmp.Solid.Hidden = False And tmp.Solid.Include Then
                     blockPen = New Pen(tmp.Color)
                     Draw_BlockXZ(tmp, blockPen, , )
+                    blockPen.Dispose()
                 End If
             Next
             GoTo EndRoutine
@@ -633,6 +638,7 @@ Partial Module GlbDraw
                 If tmp.Solid.Hidden = False And tmp.Solid.Include Then
                     blockPen = New Pen(tmp.Color)
                     Draw_BlockYZ(tmp, blockPen, , )
+                    blockPen.Dispose()
                 End If
             Next
             GoTo EndRoutine
