@@ -10,6 +10,7 @@ Partial Module GlbDrawE
         Dim D_Pen As New Pen(EMod.ResistanceColor)
         D_Pen.Width = 2
         Dim D_Brush As New System.Drawing.SolidBrush(EMod.ResistanceColor)
+        Try
 
         If EMod.BCResistances.Count <> 0 Then
             For Each Resistance As BCResist.Resistance In EMod.BCResistances.Values
@@ -169,6 +170,10 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
+        Finally
+            D_Pen.Dispose()
+            D_Brush.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Draws one voltage boundary in the highlight colour in all 2D views, then refreshes once.
@@ -180,6 +185,7 @@ Partial Module GlbDrawE
         Dim HPen As New Pen(EMod.HighlightColor)
         HPen.Width = 2
         Dim HBrush As New System.Drawing.SolidBrush(EMod.HighlightColor)
+        Try
         ' PlaneSW = 1 uses the voltage's stored corner coordinates. Any other value uses the
         ' points, surfaces or blocks the voltage returns.
         If volt.PlaneSW = 1 Then
@@ -245,5 +251,9 @@ Partial Module GlbDrawE
         End If
         ' The refresh comes once, after every shape for this voltage has been drawn.
         RefreshGraphics()
+        Finally
+            HPen.Dispose()
+            HBrush.Dispose()
+        End Try
     End Sub
 End Module
