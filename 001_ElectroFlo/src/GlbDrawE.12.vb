@@ -15,6 +15,7 @@ Partial Module GlbDrawE
         Dim thePen As New System.Drawing.Pen(EMod.VoltageColor)
         thePen.Width = 1
         Dim theBrush As New System.Drawing.SolidBrush(EMod.VoltageColor)
+        Try
 
         'if there are points in the list
         If EMod.BCVoltages.Count <> 0 Then
@@ -277,6 +278,10 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
+        Finally
+            thePen.Dispose()
+            theBrush.Dispose()
+        End Try
     End Sub
 
 
