@@ -10,8 +10,7 @@ Partial Module GlbDrawE
   ''' plus the surface lines and labels in every side view.
   ''' </summary>
   Public Sub Draw_Currs(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
-    Dim color As New Drawing.Pen(EMod.CurrentColor)
-    Dim colorbrush As New Drawing.SolidBrush(EMod.CurrentColor)
+    Using color As New Drawing.Pen(EMod.CurrentColor), colorbrush As New Drawing.SolidBrush(EMod.CurrentColor)
 
     ' An empty collection draws nothing.
     If EMod.BCCurrents.Count = 0 Then Exit Sub
@@ -167,5 +166,6 @@ Partial Module GlbDrawE
       End With
     Next
 
+    End Using
   End Sub
 End Module
