@@ -21,6 +21,7 @@ Partial Module GlbDrawE
         Dim xSpace As Single = 10 'pixels
         Dim xGap As Integer
         Dim BCPolyColor As New SolidBrush(EMod.HighlightColor)
+        Try
         ' With PlaneSW = 1 the marker comes from the wire's own box X1..Z2. Otherwise it comes
         ' from the model points or surfaces the wire returns. Geometry types other than Point and
         ' Region_2D draw nothing in either branch, but the graphics are still refreshed.
@@ -69,7 +70,7 @@ Partial Module GlbDrawE
 
                             Arr_xy(getXYx(ExW.X2), getXYy(ExW.Y1) - xLength, getXYx(ExW.X2), getXYy(ExW.Y1), Bcolor, temp)
 
-                            For xGap = 0 To getYZz(ExW.Z1) - getXZz(ExW.Z2) Step xSpace
+                            For xGap = 0 To getYZz(ExW.Z1) - getYZz(ExW.Z2) Step xSpace
                                 Arr_yz(getYZy(ExW.Y1) + xLength, getYZz(ExW.Z1) - xGap, getYZy(ExW.Y1), getYZz(ExW.Z1) - xGap, Bcolor, temp)
                             Next
 
@@ -120,7 +121,7 @@ Partial Module GlbDrawE
 
                             Arr_xy(getXYx(ExW.X2), getXYy(ExW.Y1) + xLength, getXYx(ExW.X2), getXYy(ExW.Y1), Bcolor, temp)
 
-                            For xGap = 0 To getYZz(ExW.Z1) - getXZz(ExW.Z2) Step xSpace
+                            For xGap = 0 To getYZz(ExW.Z1) - getYZz(ExW.Z2) Step xSpace
                                 Arr_yz(getYZy(ExW.Y1) - xLength, getYZz(ExW.Z1) - xGap, getYZy(ExW.Y1), getYZz(ExW.Z1) - xGap, Bcolor, temp)
                             Next
 
@@ -206,7 +207,7 @@ Partial Module GlbDrawE
                                             Arr_xy(getXYx(srfBC.Block.X1) + xGap, getXYy(srfBC.Block.Y2) - xLength, getXYx(srfBC.Block.X1) + xGap, getXYy(srfBC.Block.Y2), Bcolor, temp)
                                         Next
                                         Arr_xy(getXYx(srfBC.Block.X2), getXYy(srfBC.Block.Y2) - xLength, getXYx(srfBC.Block.X2), getXYy(srfBC.Block.Y2), Bcolor, temp)
-                                        For xGap = 0 To getYZz(srfBC.Block.Z1) - getXZz(srfBC.Block.Z2) Step xSpace
+                                        For xGap = 0 To getYZz(srfBC.Block.Z1) - getYZz(srfBC.Block.Z2) Step xSpace
                                             Arr_yz(getYZy(srfBC.Block.Y2) + xLength, getYZz(srfBC.Block.Z1) - xGap, getYZy(srfBC.Block.Y2), getYZz(srfBC.Block.Z1) - xGap, Bcolor, temp)
                                         Next
                                         Arr_yz(getYZy(srfBC.Block.Y2) + xLength, getYZz(srfBC.Block.Z2), getYZy(srfBC.Block.Y2), getYZz(srfBC.Block.Z2), Bcolor, temp)
@@ -215,7 +216,7 @@ Partial Module GlbDrawE
                                             Arr_xy(getXYx(srfBC.Block.X1) + xGap, getXYy(srfBC.Block.Y1) + xLength, getXYx(srfBC.Block.X1) + xGap, getXYy(srfBC.Block.Y1), Bcolor, temp)
                                         Next
                                         Arr_xy(getXYx(srfBC.Block.X2), getXYy(srfBC.Block.Y1) + xLength, getXYx(srfBC.Block.X2), getXYy(srfBC.Block.Y1), EMod.HighlightColor, temp)
-                                        For xGap = 0 To getYZz(srfBC.Block.Z1) - getXZz(srfBC.Block.Z2) Step xSpace
+                                        For xGap = 0 To getYZz(srfBC.Block.Z1) - getYZz(srfBC.Block.Z2) Step xSpace
                                             Arr_yz(getYZy(srfBC.Block.Y1) - xLength, getYZz(srfBC.Block.Z1) - xGap, getYZy(srfBC.Block.Y1), getYZz(srfBC.Block.Z1) - xGap, Bcolor, temp)
                                         Next
                                         Arr_yz(getYZy(srfBC.Block.Y1) - xLength, getYZz(srfBC.Block.Z2), getYZy(srfBC.Block.Y1), getYZz(srfBC.Block.Z2), Bcolor, temp)
@@ -256,6 +257,10 @@ Partial Module GlbDrawE
 
         ' One refresh runs after every view has been drawn, and it runs even when no case matched.
         RefreshGraphics()
+        Finally
+            bluePen.Dispose()
+            BCPolyColor.Dispose()
+        End Try
     End Sub
 #End Region
 
