@@ -6,9 +6,8 @@ Partial Module GlbDrawE
     '==========================================================================
     Public Sub Draw_ExternalWires(Optional ByVal draw2d As Draw2DWindow = Draw2DWindow.All)
         '
-        Dim SolidBrshforFont As New Drawing.SolidBrush(EMod.LinkThermalColor)
-
-        Dim PenforWire As New Drawing.Pen(EMod.LinkThermalColor)
+        Using SolidBrshforFont As New Drawing.SolidBrush(EMod.LinkThermalColor), _
+              PenforWire As New Drawing.Pen(EMod.LinkThermalColor)
 
         If EMod.BCExternalWires.Count <> 0 Then
             For Each WireTemp As BCExternalWire.ExternalWire In EMod.BCExternalWires.Values
@@ -272,7 +271,7 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
-
+        End Using
 
     End Sub
 
@@ -333,6 +332,7 @@ Partial Module GlbDrawE
                     DrawRectXY(XCent, YCent, XCentEnd, YCentEnd, Pen, temp)
                     DrawRectXZ(XCent, ZCent, XCentEnd, ZCentEnd, Pen, temp)
                     DrawRectYZ(YCent, ZCent, YCentEnd, ZCentEnd, Pen, temp)
+                    Pen.Dispose()
 
                     ' The label is centred on the box. For example, X 1..3 and Y 0..4 puts the XY
                     ' label at (2, 2).
@@ -350,6 +350,7 @@ Partial Module GlbDrawE
 
         ' Refresh is done once, after all three views are drawn.
         RefreshGraphics()
+        Brsh.Dispose()
 
     End Sub
 
@@ -367,6 +368,7 @@ Partial Module GlbDrawE
         DrawPSetXZ(nod.X, nod.Z, SBrush, 10, temp)
         DrawPSetYZ(nod.Y, nod.Z, SBrush, 10, temp)
         RefreshGraphics()
+        SBrush.Dispose()
     End Sub
 
     '============================================================================
@@ -456,6 +458,7 @@ Partial Module GlbDrawE
 
         ' Refresh is done once, after the outlines and circles are all drawn.
         RefreshGraphics()       'refresh the screen
+        Pen.Dispose()
 
     End Sub
 
