@@ -56,8 +56,8 @@ Partial Module GlbDrawE
                             If draw2d = Draw2DWindow.All Then
                                 DrawLineXY(Fan.X1Bounds, Fan.Width1, Fan.X2Bounds, Fan.Width2, Fan_Pen, False)
                                 DrawLineXY(Fan.X1Bounds, Fan.Width2, Fan.X2Bounds, Fan.Width1, Fan_Pen, False)
-                                DrawLineYZ(Fan.Width1, Fan.Z1, Fan.Width2, Fan.Z2, Fan_Pen, False)
-                                DrawLineYZ(Fan.Width1, Fan.Z2, Fan.Width2, Fan.Z1, Fan_Pen, False)
+                                DrawLineYZ(Fan.Width1, Fan.Z1Bounds, Fan.Width2, Fan.Z2Bounds, Fan_Pen, False)
+                                DrawLineYZ(Fan.Width1, Fan.Z2Bounds, Fan.Width2, Fan.Z1Bounds, Fan_Pen, False)
                             End If
                         ElseIf Fan.blnCircular = False Then
                             DrawRectXZ(Fan.X1, Fan.Z1, Fan.X2, Fan.Z2, Fan_Pen, False)
@@ -336,6 +336,8 @@ Partial Module GlbDrawE
                 End If
             End If
         Next Fan
+        Fan_Pen.Dispose()
+        Fan_Brush.Dispose()
     End Sub
 
     ''' <summary>
@@ -359,6 +361,7 @@ Partial Module GlbDrawE
         End If
         ' Repaints at once so the highlight shows without waiting for a full model redraw.
         RefreshGraphics()
+        Pen1.Dispose()
     End Sub
 
     ''' <summary>
@@ -429,6 +432,8 @@ Partial Module GlbDrawE
                 End If
             End If
         Next vent
+        Vent_Pen.Dispose()
+        Vent_Brush.Dispose()
     End Sub
 
     ''' <summary>
@@ -471,6 +476,7 @@ Partial Module GlbDrawE
         Next seg
 
         RefreshGraphics()
+        highlight.Dispose()
     End Sub
 
     ''' <summary>
@@ -519,6 +525,7 @@ Partial Module GlbDrawE
                 Next seg
             End If
         Next FB
+        String_Pen.Dispose()
 
     End Sub
 
