@@ -607,6 +607,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawRectangle(pen, getRectXY(x1, y1, x2, y2))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawRectXZ(ByVal x1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal z2 As Double, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -621,6 +622,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawRectangle(pen, getRectXZ(x1, z1, x2, z2))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawRectYZ(ByVal y1 As Double, ByVal z1 As Double, ByVal y2 As Double, ByVal z2 As Double, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -635,6 +637,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawRectangle(pen, getRectYZ(y1, z1, y2, z2))
+		DrawArea.Dispose()
 	End Sub
 	''' <summary>
 	''' Filled rectangle in the top view; corners are ordered as getRectXY expects.
@@ -652,6 +655,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.FillRectangle(brush, getRectXY(x1, y1, x2, y2))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub FillRectXZ(ByVal x1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal z2 As Double, ByVal brush As Brush, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -666,6 +670,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.FillRectangle(brush, getRectXZ(x1, z1, x2, z2))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub FillRectYZ(ByVal y1 As Double, ByVal z1 As Double, ByVal y2 As Double, ByVal z2 As Double, ByVal brush As Brush, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -680,6 +685,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.FillRectangle(brush, getRectYZ(y1, z1, y2, z2))
+		DrawArea.Dispose()
 	End Sub
 	Public Function getRectXY(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double) As Rectangle
 		'----------------------------------------------------------------------
@@ -787,6 +793,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawLine(pen, px1, pY1, px2, pY2)
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawLineXZ(ByVal x1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal z2 As Double, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -811,6 +818,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawLine(pen, px1, pZ1, px2, pZ2)
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawLineYZ(ByVal y1 As Double, ByVal z1 As Double, ByVal y2 As Double, ByVal z2 As Double, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -835,6 +843,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawLine(pen, py1, pZ1, py2, pZ2)
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawLine(ByVal x1 As Double, ByVal y1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal z2 As Double, ByVal pen As Pen, ByVal temp As Boolean, ByVal draw2d As Draw2DWindow)
 		' Each Draw2DWindow value picks one view, and All draws in all three, each using the two
@@ -909,6 +918,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.FillEllipse(brush, pX, pY, CSng(diam), CSng(diam))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawPSetXZ(ByVal x1 As Double, ByVal z1 As Double, ByVal brush As Brush, Optional ByVal diam As Byte = 4, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -929,6 +939,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.FillEllipse(brush, pX, pZ, CSng(diam), CSng(diam))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawPSetYZ(ByVal y1 As Double, ByVal z1 As Double, ByVal brush As Brush, Optional ByVal diam As Byte = 4, Optional ByVal temp As Boolean = False)
 		'----------------------------------------------------------------------
@@ -949,6 +960,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.FillEllipse(brush, py, pZ, CSng(diam), CSng(diam))
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawPSet(ByVal x1 As Double, ByVal y1 As Double, ByVal z1 As Double, ByVal brush As Brush, ByVal temp As Boolean, ByVal draw2d As Draw2DWindow, Optional ByVal diam As Byte = 4)
 		' Each chosen view gets a filled dot 8 pixels across.
@@ -984,9 +996,10 @@ Partial Module GlbDrawE
 			Dim BColor As SolidBrush
 			BColor = New SolidBrush(EMod.BackgroundColor)
 			DrawArea.FillRectangle(BColor, pX, pY, CSng(str.Length * 8), 15.0F)
+			BColor.Dispose()
 		End If
 		DrawArea.DrawString(str, font, color, pX, pY)
-		DrawArea = Nothing
+		DrawArea.Dispose()
 	End Sub
 	''' <summary>
 	''' Same as DrawStrXY for the front view. LinePen must be set, since its Color is read here.
@@ -1010,9 +1023,10 @@ Partial Module GlbDrawE
 			Dim BColor As SolidBrush
 			BColor = New SolidBrush(EMod.BackgroundColor)
 			DrawArea.FillRectangle(BColor, pX, pZ, CSng(str.Length * 8), 15.0F)
+			BColor.Dispose()
 		End If
 		DrawArea.DrawString(str, font, color, pX, pZ)
-		DrawArea = Nothing
+		DrawArea.Dispose()
 	End Sub
 	''' <summary>
 	''' Same as DrawStrXY for the side view. LinePen must be set, since its Color is read here.
@@ -1036,9 +1050,10 @@ Partial Module GlbDrawE
 			Dim BColor As SolidBrush
 			BColor = New SolidBrush(EMod.BackgroundColor)
 			DrawArea.FillRectangle(BColor, py, pZ, CSng(str.Length * 8), 15.0F)
+			BColor.Dispose()
 		End If
 		DrawArea.DrawString(str, font, color, py, pZ)
-		DrawArea = Nothing
+		DrawArea.Dispose()
 	End Sub
 	''' <summary>
 	''' Draws the outline as three edges, with the last one closing back to the first vertex.
@@ -1088,6 +1103,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawEllipse(pen, px1, pY1, w, H)
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawOvalXZ(ByVal x1 As Single, ByVal z1 As Single, ByVal x2 As Single, ByVal z2 As Single, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
 		Dim px1 As Single
@@ -1116,6 +1132,7 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawEllipse(pen, px1, pZ1, w, H)
+		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawOvalYZ(ByVal y1 As Single, ByVal z1 As Single, ByVal y2 As Single, ByVal z2 As Single, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
 		Dim py1 As Single
@@ -1144,5 +1161,6 @@ Partial Module GlbDrawE
 		Dim DrawArea As Graphics
 		DrawArea = Graphics.FromImage(PicboxImage)
 		DrawArea.DrawEllipse(pen, py1, pZ1, w, H)
+		DrawArea.Dispose()
 	End Sub
 End Module
