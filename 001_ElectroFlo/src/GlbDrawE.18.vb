@@ -36,6 +36,9 @@ Partial Module GlbDrawE
         g2.DrawLine(pen1, x2, frmDraw3d_xz.PicBox.Height * 0.9F, x2 + ArrowWidth, frmDraw3d_xz.PicBox.Height - ArrowLength)
         g2.DrawLine(pen1, x2, frmDraw3d_xz.PicBox.Height * 0.9F, x2 - ArrowWidth, frmDraw3d_xz.PicBox.Height - ArrowLength)
         g2.DrawLine(pen1, x2 - ArrowWidth, frmDraw3d_xz.PicBox.Height - ArrowLength, x2 + ArrowWidth, frmDraw3d_xz.PicBox.Height - ArrowLength)
+        g1.Dispose()
+        g2.Dispose()
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' Same marks for a y position. In the xy view y is the vertical pixel axis, so the triangles
@@ -66,6 +69,9 @@ Partial Module GlbDrawE
         g2.DrawLine(pen1, y2, frmDraw3d_yz.PicBox.Height * 0.9F, y2 + ArrowWidth, frmDraw3d_yz.PicBox.Height - ArrowLength)
         g2.DrawLine(pen1, y2, frmDraw3d_yz.PicBox.Height * 0.9F, y2 - ArrowWidth, frmDraw3d_yz.PicBox.Height - ArrowLength)
         g2.DrawLine(pen1, y2 - ArrowWidth, frmDraw3d_yz.PicBox.Height - ArrowLength, y2 + ArrowWidth, frmDraw3d_yz.PicBox.Height - ArrowLength)
+        g1.Dispose()
+        g2.Dispose()
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' z is the vertical pixel axis in both the xz and yz views, so the triangles sit at the left
@@ -95,6 +101,9 @@ Partial Module GlbDrawE
         g2.DrawLine(pen1, frmDraw3d_yz.PicBox.Width - ArrowLength, z2 - ArrowWidth, frmDraw3d_yz.PicBox.Width * 0.9F, z2)
         g2.DrawLine(pen1, frmDraw3d_yz.PicBox.Width - ArrowLength, z2 + ArrowWidth, frmDraw3d_yz.PicBox.Width * 0.9F, z2)
         g2.DrawLine(pen1, frmDraw3d_yz.PicBox.Width - ArrowLength, z2 - ArrowWidth, frmDraw3d_yz.PicBox.Width - ArrowLength, z2 + ArrowWidth)
+        g1.Dispose()
+        g2.Dispose()
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' Writes into the yz view's BackgroundImage at 95% of the height. On a 400-pixel view the text
@@ -105,6 +114,7 @@ Partial Module GlbDrawE
         Dim G As Graphics
         G = Graphics.FromImage(frmDraw3d_yz.PicBox.BackgroundImage)
         G.DrawString(str, frmDraw3d_yz.Font, Brushes.White, frmDraw3d_yz.PicBox.Width * 0.5 - str.Length, frmDraw3d_yz.PicBox.Height * 0.95)
+        G.Dispose()
     End Sub
     ''' <summary>
     ''' Same placement as DrawXStrBottomMid, on the xz view.
@@ -113,6 +123,7 @@ Partial Module GlbDrawE
         Dim G As Graphics
         G = Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage)
         G.DrawString(str, frmDraw3d_xz.Font, Brushes.White, frmDraw3d_xz.PicBox.Width * 0.5 - str.Length, frmDraw3d_xz.PicBox.Height * 0.95)
+        G.Dispose()
     End Sub
     ''' <summary>
     ''' Same placement as DrawXStrBottomMid, on the xy view.
@@ -121,6 +132,7 @@ Partial Module GlbDrawE
         Dim G As Graphics
         G = Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage)
         G.DrawString(str, frmDraw3d_xy.Font, Brushes.White, frmDraw3d_xy.PicBox.Width * 0.5 - str.Length, frmDraw3d_xy.PicBox.Height * 0.95)
+        G.Dispose()
     End Sub
     Public Sub DrawArrowXY(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal pen As Pen, Optional ByVal temp As Boolean = False)
         'just draw, don't change real world coordinates
@@ -291,6 +303,8 @@ Partial Module GlbDrawE
                     End If
                 End If
             End If
+            g.Dispose()
+            pend.Dispose()
             g = Nothing
         End If
     End Sub
@@ -413,6 +427,8 @@ Partial Module GlbDrawE
                     End If
                 End If
             End If
+            g.Dispose()
+            pend.Dispose()
             g = Nothing
         End If
     End Sub
@@ -536,6 +552,8 @@ Partial Module GlbDrawE
                     End If
                 End If
             End If
+            g.Dispose()
+            pend.Dispose()
             g = Nothing
         End If
     End Sub
