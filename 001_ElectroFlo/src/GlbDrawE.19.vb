@@ -145,6 +145,7 @@ Partial Module GlbDrawE
 
             RefreshGraphics()
         End If
+        p.Dispose()
     End Sub
 
     Public Sub Click_Solid(x As Double, y As Double, z As Double, coords As String)
@@ -287,6 +288,7 @@ Partial Module GlbDrawE
             Next
             RefreshGraphics()
         End If
+        p.Dispose()
     End Sub
 
     ''' <summary>
