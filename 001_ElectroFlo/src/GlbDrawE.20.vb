@@ -249,9 +249,11 @@ Partial Module GlbDrawE
                                     ' With surfaces at both ends, every pairing of a start surface
                                     ' with an end surface is scored.
                                     For Each srf2 As GlbSurface.Surface In lnk.Surfaces2
-                                        srf2.getSurfaceMidPt(coords, a, b, c)
-                                        If isLinkCloser(x, y, x_split, y_split, a, b, d) Then
-                                            closestLink = lnk
+                                        If srf2.Block.Solid.Include() Then
+                                            srf2.getSurfaceMidPt(coords, a, b, c)
+                                            If isLinkCloser(x, y, x_split, y_split, a, b, d) Then
+                                                closestLink = lnk
+                                            End If
                                         End If
                                     Next
                                 End If
@@ -492,6 +494,7 @@ Partial Module GlbDrawE
                     End If
                 End If
             Next
+            pn.Dispose()
         End If
         MDI3D.setTextBoxesWithSelections(True)
         RefreshGraphics()
@@ -543,6 +546,7 @@ Partial Module GlbDrawE
                     End If
                 End If
             Next
+            pn.Dispose()
         End If
         MDI3D.setTextBoxesWithSelections(True)
         RefreshGraphics()
