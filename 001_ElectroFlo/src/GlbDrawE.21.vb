@@ -283,6 +283,7 @@ Partial Module GlbDrawE
                 RefreshGraphics()
             End If
         End If
+        currentSelectedPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -422,7 +423,7 @@ Partial Module GlbDrawE
             If mid = 0 Then
                 If lst.Item(mid).XK >= val Then
                     Return mid 'If the value is the first one
-                ElseIf Math.Abs(lst.Item(mid).XK - val) < Math.Abs(lst.Item(mid + 1).XK - val) Then
+                ElseIf mid = lst.Count - 1 OrElse Math.Abs(lst.Item(mid).XK - val) < Math.Abs(lst.Item(mid + 1).XK - val) Then
                     Return mid 'If the first one is closer
                 Else
                     Return mid + 1
@@ -438,7 +439,7 @@ Partial Module GlbDrawE
                 'Search first half
                 max = mid - 1
             ElseIf lst.Item(mid).XK = val Then
-                Return mid - 1
+                Return mid
             ElseIf lst.Item(mid).XK < val Then
                 min = mid + 1
             End If
