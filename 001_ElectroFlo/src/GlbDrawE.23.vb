@@ -540,13 +540,12 @@ Partial Module GlbDrawE
                 Case TabFrmHst.Text
                     With frmHst
                         If .PointRadioButton.Checked Then
-                            ' The view is told from which coordinate is exactly zero, not from
-                            ' coords. x = 0 fills Y and Z, y = 0 fills X and Z, and anything else
-                            ' fills X and Y. So a pick at x = 0 in the XY view fills Y and Z.
-                            If x = 0 Then
+                            ' The view is told from coords. YZ fills Y and Z, XZ fills X and Z,
+                            ' and anything else fills X and Y.
+                            If coords = "YZ" Then
                                 .YTextBox.Text = CStr(y)
                                 .ZTextBox.Text = CStr(z)
-                            ElseIf y = 0 Then
+                            ElseIf coords = "XZ" Then
                                 .XTextBox.Text = CStr(x)
                                 .ZTextBox.Text = CStr(z)
                             Else
