@@ -470,6 +470,7 @@ Partial Module GlbDrawE
                     DrawPSetYZ(y, z, PointBrush, 4, False)
                     frmDraw3d_yz.Refresh()
             End Select
+            PointBrush.Dispose()
         End If
     End Sub
 
@@ -560,6 +561,7 @@ Partial Module GlbDrawE
                     length = zLength
                 End If
             End If
+            PointLine.Dispose()
         End If
         Get_Length = length
     End Function
