@@ -15,6 +15,7 @@ Partial Module GlbDrawE
             FillRectXY(sh.X1, sh.Y1, sh.X2, sh.Y2, brushS, False)
             FillRectYZ(sh.Y1, sh.Z1, sh.Y2, sh.Z2, brushS, False)
             FillRectXZ(sh.X1, sh.Z1, sh.X2, sh.Z2, brushS, False)
+            brushS.Dispose()
         Next
 
         For Each sh As GlbBlk.ShadowBlock In EMod.ShadowBlocks
@@ -22,6 +23,7 @@ Partial Module GlbDrawE
             DrawRectYZ(sh.Y1, sh.Z1, sh.Y2, sh.Z2, penS, False)
             DrawRectXZ(sh.X1, sh.Z1, sh.X2, sh.Z2, penS, False)
         Next
+        penS.Dispose()
 
         ' Key lines are drawn last so they sit on top of the hatching and outlines.
         Draw_ShadowKeys()
@@ -44,6 +46,7 @@ Partial Module GlbDrawE
             DrawLineXZ(EMod.FirstXkeyVal, I.ValNK, EMod.LastXkeyVal, I.ValNK, pen, False)
             DrawLineYZ(EMod.FirstYkeyVal, I.ValNK, EMod.LastYkeyVal, I.ValNK, pen, False)
         Next
+        pen.Dispose()
 
     End Sub
 
@@ -81,6 +84,7 @@ Partial Module GlbDrawE
             FillRectXY(x1, y1, x2, y2, brushT, temp)
             FillRectYZ(y1, z1, y2, z2, brushT, temp)
             FillRectXZ(x1, z1, x2, z2, brushT, temp)
+            brushT.Dispose()
         End If
     End Sub
     '------------------------------------------------------------------------------------------
@@ -100,8 +104,10 @@ Partial Module GlbDrawE
             Draw_Link(lnk, pen, brushL, False, Draw2DWindow.All, False)
         Next
         For Each nd As GlbLink.Node In grp.Nodes
-            Draw_Node(nd, False)
+            Draw_Node(nd, temp)
         Next
+        brushL.Dispose()
+        pen.Dispose()
     End Sub
 
     'Assemblies
@@ -126,6 +132,8 @@ Partial Module GlbDrawE
         For Each nd As GlbLink.Node In prt.Nodes
             Draw_Node(nd, temp)
         Next
+        brushL.Dispose()
+        pen.Dispose()
     End Sub
 
     'MISC.
