@@ -315,6 +315,7 @@ Partial Module GlbDrawE
                 Next
             End If
         End If
+        pen.Dispose()
     End Sub
 #End Region
 #Region "KeyPlanes"
@@ -344,6 +345,7 @@ Partial Module GlbDrawE
                 DrawLineYZ(.LastYkeyVal, key2.XK, .FirstYkeyVal, key2.XK, pen)
             End If
         End With
+        pen.Dispose()
     End Sub
 #End Region
 End Module
