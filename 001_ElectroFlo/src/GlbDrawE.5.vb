@@ -100,6 +100,7 @@ Partial Module GlbDrawE
             End If
 
         End If
+        pen.Dispose()
     End Sub
 #End Region
 
@@ -376,6 +377,7 @@ Partial Module GlbDrawE
                         g = Graphics.FromImage(GlbFormDeclaration.frmDraw3d_xy.PicBox.BackgroundImage)
                         g.DrawString(crdfrmXlab, frmDraw3d_xy.Font, System.Drawing.Brushes.White, xyXlabPt.X, xyXlabPt.Y)
                         g.DrawString(crdfrmYlab, frmDraw3d_xy.Font, System.Drawing.Brushes.White, xyYlabPt.X, xyYlabPt.Y)
+                        g.Dispose()
 
                         ' The shared ax1/yy1/ax2/yy2 locals are loaded from the points before each
                         ' arrow call and copied back after it. Any change the arrow routine makes
@@ -406,6 +408,7 @@ Partial Module GlbDrawE
                         g = Graphics.FromImage(GlbFormDeclaration.frmDraw3d_xz.PicBox.BackgroundImage)
                         g.DrawString(crdfrmXlab, GlbFormDeclaration.frmDraw3d_xz.Font, System.Drawing.Brushes.White, xzXlabPt.X, xzXlabPt.Y)
                         g.DrawString(crdfrmZlab, GlbFormDeclaration.frmDraw3d_xz.Font, System.Drawing.Brushes.White, xzZlabPt.X, xzZlabPt.Y)
+                        g.Dispose()
 
                         ax1 = crdfrmXZpt.X
                         yy1 = crdfrmXZpt.Y
@@ -432,6 +435,7 @@ Partial Module GlbDrawE
                         g = Graphics.FromImage(GlbFormDeclaration.frmDraw3d_yz.PicBox.BackgroundImage)
                         g.DrawString(crdfrmYlab, GlbFormDeclaration.frmDraw3d_yz.Font, System.Drawing.Brushes.White, yzYlabPt.X, yzYlabPt.Y)
                         g.DrawString(crdfrmZlab, GlbFormDeclaration.frmDraw3d_yz.Font, System.Drawing.Brushes.White, yzZlabPt.X, yzZlabPt.Y)
+                        g.Dispose()
 
 
                         ax1 = crdfrmYZpt.X
@@ -721,6 +725,13 @@ Partial Module GlbDrawE
             End If
         Next
 
+        thermpen.Dispose()
+        thermbrush.Dispose()
+        elecpen.Dispose()
+        elecbrush.Dispose()
+        thermelecpen.Dispose()
+        thermelecbrush.Dispose()
+
     End Sub
 #End Region
 
@@ -824,6 +835,7 @@ Partial Module GlbDrawE
         For Each vi As GlbVia.Via In EMod.Vias.Values()
             Draw_Via(vi, penv, draw2d)
         Next vi
+        penv.Dispose()
 
     End Sub
 #End Region
