@@ -10,8 +10,7 @@ Partial Module GlbDrawE
         ' Uses the highlight colour so a selected condition stands out against the others, which
         ' Draw_Temps paints in TemperatureColor.
         Dim color As System.Drawing.Color = GlbModelE.EMod.HighlightColor
-        Dim pen As New System.Drawing.Pen(color)
-        Dim brush As New System.Drawing.SolidBrush(color)
+        Using pen As New System.Drawing.Pen(color), brush As New System.Drawing.SolidBrush(color)
         ' Twice the default width of 1, so the selection is thicker than the outlines Draw_Temps
         ' draws.
         pen.Width = 2
@@ -82,14 +81,14 @@ Partial Module GlbDrawE
         ' Repaints the views so the drawing becomes visible. Draw_Temps makes no such call, so its
         ' caller must refresh.
         RefreshGraphics()
+        End Using
     End Sub
     '*****************************************************************************
     Public Sub Draw_Temps(Optional ByVal draw2d As Draw2DWindow = ElectroFlo.GlbDrawE.Draw2DWindow.All)
         ' 2021/05/11; 05/14
 
         Dim color As System.Drawing.Color = GlbModelE.EMod.TemperatureColor
-        Dim pen As New System.Drawing.Pen(color)
-        Dim brush As New System.Drawing.SolidBrush(color)
+        Using pen As New System.Drawing.Pen(color), brush As New System.Drawing.SolidBrush(color)
 
         ' Returns before the loop when there are no conditions.
         If GlbModelE.EMod.BCTemperatures.Count = 0 Then Exit Sub
@@ -243,6 +242,7 @@ Partial Module GlbDrawE
 
         Next
 
+        End Using
     End Sub
 
 
