@@ -103,7 +103,7 @@ Partial Module GlbDrawE
                     Arr_xy(X1, Y1, X2, Y2, col, temp)
 
 
-                    len = (getYZz(hflux.Z1) - getXZz(hflux.Z2))
+                    len = (getYZz(hflux.Z1) - getYZz(hflux.Z2))
                     For ii = 0 To len Step Marker_Step
                         Y1 = getYZy(hflux.Y1) + Marker_Length
                         Z1 = getYZz(hflux.Z1) - ii
@@ -216,7 +216,7 @@ Partial Module GlbDrawE
                     Y2 = getXYy(hflux.Y1)
                     Arr_xy(X1, Y1, X2, Y2, col, temp)
 
-                    len = (getYZz(hflux.Z1) - getXZz(hflux.Z2))
+                    len = (getYZz(hflux.Z1) - getYZz(hflux.Z2))
                     For ii = 0 To len Step Marker_Step
                         Y1 = getYZy(hflux.Y1) - Marker_Length
                         Z1 = getYZz(hflux.Z1) - ii
@@ -384,7 +384,7 @@ Partial Module GlbDrawE
                             Y2 = getXYy(surf.Block.Y2)
                             Arr_xy(X1, Y1, X2, Y2, col, temp)
 
-                            len = (getYZz(surf.Block.Z1) - getXZz(surf.Block.Z2))
+                            len = (getYZz(surf.Block.Z1) - getYZz(surf.Block.Z2))
                             For ii = 0 To len Step Marker_Step
                                 Y1 = getYZy(surf.Block.Y2) + Marker_Length
                                 Z1 = getYZz(surf.Block.Z1) - ii
@@ -418,7 +418,7 @@ Partial Module GlbDrawE
                             Y2 = getXYy(surf.Block.Y1)
                             Arr_xy(X1, Y1, X2, Y2, col, temp)
 
-                            len = (getYZz(surf.Block.Z1) - getXZz(surf.Block.Z2))
+                            len = (getYZz(surf.Block.Z1) - getYZz(surf.Block.Z2))
                             For ii = 0 To len Step Marker_Step
                                 Y1 = getYZy(surf.Block.Y1) - Marker_Length
                                 Z1 = getYZz(surf.Block.Z1) - ii
