@@ -17,8 +17,7 @@ Partial Module GlbDrawE
         'Note: the inputs to the Draw_Line procedure must be in data coordinates
 
         'set the global color of heat fluxes pen
-        Dim Pen As New System.Drawing.Pen(EMod.HeatFluxColor)
-        Dim Brush As New System.Drawing.SolidBrush(EMod.HeatFluxColor)
+        Using Pen As New System.Drawing.Pen(EMod.HeatFluxColor), Brush As New System.Drawing.SolidBrush(EMod.HeatFluxColor)
 
         ' Returns with nothing drawn when no heat fluxes are defined.
         If EMod.BCHeatFluxes.Count = 0 Then Exit Sub
@@ -113,6 +112,7 @@ Partial Module GlbDrawE
                 End If
             End If
         Next
+        End Using
     End Sub 'Draw_HFluxes
 
     ''' <summary>
@@ -123,8 +123,7 @@ Partial Module GlbDrawE
     Public Sub Draw_HVol(ByVal hvol As BCHeatedVolume.HeatedVolume, Optional ByVal temp As Boolean = True)
         ' With drawing suppressed, nothing is drawn and the graphics are not refreshed.
         If User.DontDraw Then Exit Sub
-        Dim Pen As System.Drawing.Pen
-        Pen = New System.Drawing.Pen(EMod.HighlightColor)
+        Using Pen As New System.Drawing.Pen(EMod.HighlightColor)
         Pen.Width = 2
         If (hvol.PlaneSW = 1) Then
             ' draw on all three 2D windows
@@ -152,6 +151,7 @@ Partial Module GlbDrawE
         ' Refresh happens once, after every shape is drawn; Draw_HVols and Draw_HFluxes do not
         ' call RefreshGraphics themselves.
         RefreshGraphics()
+        End Using
     End Sub
 
     'DRAW HEATED VOLUMES
@@ -160,8 +160,7 @@ Partial Module GlbDrawE
         If EMod.BCHeatedVolumes.Count = 0 Then Exit Sub
         ' The pen keeps the System.Drawing default width of 1, thinner than the 2-wide highlight
         ' pens.
-        Dim Pen As New System.Drawing.Pen(EMod.HeatedVolumeColor)
-        Dim Brush As New System.Drawing.SolidBrush(EMod.HeatedVolumeColor)
+        Using Pen As New System.Drawing.Pen(EMod.HeatedVolumeColor), Brush As New System.Drawing.SolidBrush(EMod.HeatedVolumeColor)
 
         For Each hvol As BCHeatedVolume.HeatedVolume In EMod.BCHeatedVolumes.Values
             ' Not binds tighter than And, so this reads (Not Hidden) And Include; And does not
@@ -319,6 +318,7 @@ Partial Module GlbDrawE
                 End If
             End If
         Next
+        End Using
     End Sub  'Draw_HVols
 
     ''' <summary> sub highlights a convection with a pen </summary>
@@ -326,8 +326,7 @@ Partial Module GlbDrawE
     Public Sub Draw_Conv(ByVal conv As BCConvection.Convection, Optional ByVal temp As Boolean = True)
         'this procedure draws highlights a single convection with a pen
         If User.DontDraw Then Exit Sub
-        Dim Pen As New System.Drawing.Pen(EMod.HighlightColor)
-        Dim Brush As New System.Drawing.SolidBrush(EMod.HighlightColor)
+        Using Pen As New System.Drawing.Pen(EMod.HighlightColor), Brush As New System.Drawing.SolidBrush(EMod.HighlightColor)
         ' Width 2 sets the highlight apart from the default width of 1 used by Draw_HFluxes and
         ' Draw_HVols.
         Pen.Width = 2
@@ -411,6 +410,7 @@ Partial Module GlbDrawE
         End If
         ' One refresh after all surfaces and labels are drawn.
         RefreshGraphics()
+        End Using
     End Sub 'Draw_Conv
 
 #End Region
