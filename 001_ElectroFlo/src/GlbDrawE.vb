@@ -203,13 +203,19 @@ Partial Module GlbDrawE
         End Get
     End Property
 
+    Private Sub ClearImage(ByVal img As Image, ByVal clr As Color)
+        Using g As Graphics = Graphics.FromImage(img)
+            g.Clear(clr)
+        End Using
+    End Sub
+
     Public Sub ClearHighlights(Optional ByVal draw2D As Draw2DWindow = Draw2DWindow.All)
         Try
             ' Highlights live in the overlay Image and are cleared to transparent so the
             ' background drawing shows through. The background image itself is left alone.
-            If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XY Then Graphics.FromImage(frmDraw3d_xy.PicBox.Image).Clear(Color.Transparent)
-            If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XZ Then Graphics.FromImage(frmDraw3d_xz.PicBox.Image).Clear(Color.Transparent)
-            If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.YZ Then Graphics.FromImage(frmDraw3d_yz.PicBox.Image).Clear(Color.Transparent)
+            If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XY Then ClearImage(frmDraw3d_xy.PicBox.Image, Color.Transparent)
+            If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XZ Then ClearImage(frmDraw3d_xz.PicBox.Image, Color.Transparent)
+            If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.YZ Then ClearImage(frmDraw3d_yz.PicBox.Image, Color.Transparent)
         Catch ex As Exception
 
         End Try
@@ -221,25 +227,25 @@ Partial Module GlbDrawE
     ''' </summary>
     Public Sub ClearXY(Optional blnBackground As Boolean = True)
         If blnBackground Then
-            Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage).Clear(EMod.BackgroundColor)
+            ClearImage(frmDraw3d_xy.PicBox.BackgroundImage, EMod.BackgroundColor)
         Else
-            Graphics.FromImage(frmDraw3d_xy.PicBox.Image).Clear(Drawing.Color.Transparent)
+            ClearImage(frmDraw3d_xy.PicBox.Image, Drawing.Color.Transparent)
         End If
     End Sub
 
     Public Sub ClearXZ(Optional blnBackground As Boolean = True)
         If blnBackground Then
-            Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage).Clear(EMod.BackgroundColor)
+            ClearImage(frmDraw3d_xz.PicBox.BackgroundImage, EMod.BackgroundColor)
         Else
-            Graphics.FromImage(frmDraw3d_xz.PicBox.Image).Clear(Drawing.Color.Transparent)
+            ClearImage(frmDraw3d_xz.PicBox.Image, Drawing.Color.Transparent)
         End If
     End Sub
 
     Public Sub ClearYZ(Optional blnBackground As Boolean = True)
         If blnBackground Then
-            Graphics.FromImage(frmDraw3d_yz.PicBox.BackgroundImage).Clear(EMod.BackgroundColor)
+            ClearImage(frmDraw3d_yz.PicBox.BackgroundImage, EMod.BackgroundColor)
         Else
-            Graphics.FromImage(frmDraw3d_yz.PicBox.Image).Clear(Drawing.Color.Transparent)
+            ClearImage(frmDraw3d_yz.PicBox.Image, Drawing.Color.Transparent)
         End If
     End Sub
 
@@ -275,13 +281,13 @@ Partial Module GlbDrawE
         If INoClrDrSR <> 1 Then
             Try
                 If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XY Then
-                    Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage).Clear(EMod.BackgroundColor)
+                    ClearImage(frmDraw3d_xy.PicBox.BackgroundImage, EMod.BackgroundColor)
                 End If
                 If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.XZ Then
-                    Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage).Clear(EMod.BackgroundColor)
+                    ClearImage(frmDraw3d_xz.PicBox.BackgroundImage, EMod.BackgroundColor)
                 End If
                 If draw2D = Draw2DWindow.All OrElse draw2D = Draw2DWindow.YZ Then
-                    Graphics.FromImage(frmDraw3d_yz.PicBox.BackgroundImage).Clear(EMod.BackgroundColor)
+                    ClearImage(frmDraw3d_yz.PicBox.BackgroundImage, EMod.BackgroundColor)
                 End If
             Catch ex As Exception
                 ' If a background cannot be cleared, nothing further is drawn or refreshed.
@@ -437,6 +443,7 @@ Partial Module GlbDrawE
             Next
         End If
 
+        hilitePen.Dispose()
     End Sub
 
     Public Sub Draw_Grid(Optional draw2d As Draw2DWindow = Draw2DWindow.All)
@@ -510,6 +517,7 @@ Partial Module GlbDrawE
                 Call DrawLineYZ(yLeft, j, yRight, j, gridPen, False)
             Next
         End If
+        gridPen.Dispose()
     End Sub
 
     Public Sub Draw_Axes(Optional draw2d As Draw2DWindow = Draw2DWindow.All)
@@ -550,6 +558,7 @@ Partial Module GlbDrawE
             Dim gr_xy As Graphics = Graphics.FromImage(frmDraw3d_xy.PicBox.BackgroundImage)
             gr_xy.DrawString("X", frmDraw3d_xy.Font, clrAxis, axisXOSpce + axislength * 1.25, axisYOSpce - axislength * 0.25)
             gr_xy.DrawString("Y", frmDraw3d_xy.Font, clrAxis, axisXOSpce - axislength * 0.05, axisYOSpce - axislength * 1.75)
+            gr_xy.Dispose()
 
             ' Screen y grows downward, so the vertical arrow ends above the origin by subtracting
             ' the length.
@@ -573,6 +582,7 @@ Partial Module GlbDrawE
             Dim gr_xz As Graphics = Graphics.FromImage(frmDraw3d_xz.PicBox.BackgroundImage)
             gr_xz.DrawString("X", frmDraw3d_xz.Font, clrAxis, axisXxzOSpce + axislengthxz * 1.25, axisYxzOSpce - axislengthxz * 0.25)
             gr_xz.DrawString("Z", frmDraw3d_xz.Font, clrAxis, axisXxzOSpce - axislengthxz * 0.05, axisYxzOSpce - axislengthxz * 1.75)
+            gr_xz.Dispose()
 
             TmpY0 = axisYxzOSpce - axislengthxz
             Arr_xz(axisXxzOSpce, axisYxzOSpce, axisXxzOSpce, TmpY0, Color.Red, False)
@@ -593,6 +603,7 @@ Partial Module GlbDrawE
             Dim gr_yz As Graphics = Graphics.FromImage(frmDraw3d_yz.PicBox.BackgroundImage)
             gr_yz.DrawString("Y", frmDraw3d_yz.Font, clrAxis, axisXyzOSpce + axislengthyz * 1.25, axisYyzOSpce - axislengthyz * 0.25)
             gr_yz.DrawString("Z", frmDraw3d_yz.Font, clrAxis, axisXyzOSpce - axislengthyz * 0.05, axisYyzOSpce - axislengthyz * 1.75)
+            gr_yz.Dispose()
 
             TmpY0 = axisYyzOSpce - axislengthyz
             Arr_yz(axisXyzOSpce, axisYyzOSpce, axisXyzOSpce, TmpY0, Color.Red, False)
