@@ -30,6 +30,7 @@ Partial Module GlbDraw
             DrawLineXZ(GlbModel.CMod.FirstXkeyVal, zSKey.ValNK, GlbModel.CMod.LastXkeyVal, zSKey.ValNK, pKey)
             DrawLineYZ(GlbModel.CMod.FirstYkeyVal, zSKey.ValNK, GlbModel.CMod.LastYkeyVal, zSKey.ValNK, pKey)
         Next zSKey
+        pKey.Dispose()
 
     End Sub
 
@@ -79,6 +80,7 @@ Partial Module GlbDraw
             FillRectXY(x1, y1, x2, y2, brush, temp)
             FillRectYZ(y1, z1, y2, z2, brush, temp)
             FillRectXZ(x1, z1, x2, z2, brush, temp)
+            brush.Dispose()
         End If
 
     End Sub
@@ -112,10 +114,12 @@ Partial Module GlbDraw
             Draw_Link(lnk, pen, lnkBrush)
         Next lnk
 
-        ' Nodes here are drawn without the temp flag, while Draw_Part passes it.
+        ' Nodes here are drawn with the temp flag, as in Draw_Part.
         For Each nd In grp.Nodes 'draw each node in the group
-            Draw_Node(nd)
+            Draw_Node(nd, temp)
         Next nd
+        lnkBrush.Dispose()
+        pen.Dispose()
 
     End Sub
 
@@ -158,6 +162,8 @@ Partial Module GlbDraw
         For Each nd In prt.Nodes
             Draw_Node(nd, temp)
         Next nd
+        lnkBrush.Dispose()
+        pen.Dispose()
 
     End Sub
 
