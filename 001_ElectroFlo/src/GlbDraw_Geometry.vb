@@ -376,6 +376,7 @@ Partial Module GlbDraw
                 End If
             End With
         End If
+        pen.Dispose()
     End Sub
 
 #End Region
@@ -415,6 +416,7 @@ Partial Module GlbDraw
                 DrawLineYZ(.LastYkeyVal, key2.XK, .FirstYkeyVal, key2.XK, pen, False)
             End If
         End With
+        pen.Dispose()
     End Sub
 
 #End Region
