@@ -98,8 +98,11 @@ Partial Module GlbFile
         Dim f As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
         Dim s As New FileStream(fileName, FileMode.Open)
         Dim M As GlbModelE.EModel
-        M = CType(f.Deserialize(s), GlbModelE.EModel)
-        s.Close()
+        Try
+            M = CType(f.Deserialize(s), GlbModelE.EModel)
+        Finally
+            s.Close()
+        End Try
         M.FileName = User.getFilePathAndNameFromFileName(fileName) + ".eflo"
         GlbModelE.EMod = M
         GlbModelE.GlbModels.Add(GlbModelE.EMod)
@@ -128,7 +131,7 @@ Partial Module GlbFile
                 History = History + 1
             End If
 
-        Loop While (My.Computer.FileSystem.FileExists("Session\eflo." & CStr(session) & CStr(History) & ".ses"))
+        Loop While (My.Computer.FileSystem.FileExists(GlbDefinition.PthGUI + "Session\eflo." & CStr(session) & CStr(History) & ".ses"))
 
         FileOpen(FileNumber.Session, GlbDefinition.PthGUI + "Session\eflo." & CStr(session) & CStr(History) & ".ses", OpenMode.Output)
         PrintLine(FileNumber.Session, "//     " & Now.ToShortDateString & " - " & Now.ToShortTimeString)
@@ -158,7 +161,7 @@ L1:
         ' Display message.
         MyString = MsgBox(Msg, Style, Title)    ' Display message.
 
-        FileClose(03)
+        FileClose(FileNumber.Undo)
         Exit Sub
     End Sub
 
@@ -208,7 +211,7 @@ L1:
         OpenFile.FilterIndex = 3
         SaveFile.FilterIndex = 3
         OpenFile.ShowReadOnly = False
-        SaveFile.ShowDialog()
+        If SaveFile.ShowDialog() <> DialogResult.OK Then Exit Sub
         OpenFile.FileName = SaveFile.FileName
         File_Out = OpenFile.FileName
         i = File_Out.LastIndexOf("\") + 1
@@ -216,9 +219,11 @@ L1:
 
         On Error GoTo 0
         If File_Out = "" Then Exit Sub
-        Select Case OpenFile.FilterIndex
+        Select Case SaveFile.FilterIndex
             Case 1
             Case 2
+                File_Out = File_Out & CStr(IIf((Right(File_Out, 4) <> ".dat"), ".dat", ""))
+            Case 3
                 File_Out = File_Out & CStr(IIf((Right(File_Out, 4) <> ".efl"), ".efl", ""))
                 'need to check if length of File_Out is greater than dat+db_name
                 'then the right 4 characters should be left as the extension if the extension is .dat,
