@@ -63,6 +63,9 @@ Partial Module GlbFile
                 S = System.IO.File.ReadAllLines(FileName)
             Catch ex As Exception
                 MsgBox("Error Opening File (Version Mismatch?).  " & Temp)
+                If frm IsNot Nothing Then
+                    frm.Close()
+                End If
                 FileClose(1)
                 Exit Sub
             End Try
@@ -1169,6 +1172,7 @@ Continue1:
                 Flu.create_fluid(fluidNm, finalfluidval)
                 EMod.set_current_model_fluid(fluidNm)
             Catch ex As Exception
+                User.PrintWarn("Fluid Properties not loaded correctly. " & ex.Message)
             End Try
 
             POSI = Array.IndexOf(S, " Section: 008     << Turbulence Parameters >>")
@@ -2958,6 +2962,7 @@ l3:
                     Next
                 End If
             Catch ex As Exception
+                User.PrintWarn("Material Emissivity not loaded correctly. " & ex.Message)
             End Try
 
 
