@@ -131,8 +131,8 @@ Partial Module GlbGeom
             User.PrintUndoRedo(undoRedo_cmd_str)
             User.decMultiFuncLevel()
 
-            User.PrintCmd("sol_userdef.delete_userdef(" & Name & ")", True)
-            User.PrintComment("User Defined Solid < " & Name & " > deleted successfully.", False)
+            User.PrintCmd("sol_userdef.delete_userdef(" & Name_ & ")", True)
+            User.PrintComment("User Defined Solid < " & Name_ & " > deleted successfully.", False)
         End Sub
 
         Public Sub set_userdef_blocks()
@@ -243,7 +243,7 @@ Partial Module GlbGeom
             ElseIf (ExtDir = Solid_Complex.ExtDirEnum.Y_Axis) Then
                 'Grab key point locations from global key list within area of solid
                 For Each tmpkey In EMod.MeshProperties.KeyPntsX
-                    If (tmpkey.XK > xmin + Tolerance And tmpkey.XK - Tolerance < xmax) Then
+                    If (tmpkey.XK + Tolerance > xmin And tmpkey.XK - Tolerance < xmax) Then
                         xgmax += 1
                         xg.Add(tmpkey.XK)
                     End If
