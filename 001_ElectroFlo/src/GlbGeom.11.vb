@@ -108,8 +108,8 @@ Partial Module GlbGeom
                 Block.getSolidValuesFromBlockValuesAndCoordFrame(xori, yori, zori, User.getObjectFromList(Coord, EMod.CoordFrames), xori, yori, zori)
                 newsolid.create_parameters(Me.Name & "_" & User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict), Coord, Me.mat.Name, xori, yori, zori, Me.Hidden, Overwrite_, asmnme, prtnme, Me.Include, User.getColorName(Me.Color), Me.BestApprox, Me.Tolerance, Me.ExtDir, newExtDist, Me.getUserXYstrFromList(Me.UserXY), "", is2D)
                 For Each xy As Point_XY In newsolid.UserXY
-                    xy.X *= xScale
-                    xy.Y *= xScale
+                    xy.X *= If(ExtDir = ExtDirEnum.X_Axis, yScale, xScale)
+                    xy.Y *= If(ExtDir = ExtDirEnum.X_Axis OrElse ExtDir = ExtDirEnum.Y_Axis, zScale, yScale)
                 Next
                 If CopyBCs_ Then CopySolidBCs(Me, newsolid)
                 For Each blk As Block In Me.Components.Values
@@ -129,8 +129,8 @@ Partial Module GlbGeom
                 Block.getSolidValuesFromBlockValuesAndCoordFrame(xori, yori, zori, User.getObjectFromList(Coord, EMod.CoordFrames), Me.X1, Me.Y1, Me.Z1)
                 Me.ExtDist = newExtDist
                 For Each xy As Point_XY In Me.UserXY
-                    xy.X *= xScale
-                    xy.Y *= xScale
+                    xy.X *= If(ExtDir = ExtDirEnum.X_Axis, yScale, xScale)
+                    xy.Y *= If(ExtDir = ExtDirEnum.X_Axis OrElse ExtDir = ExtDirEnum.Y_Axis, zScale, yScale)
                 Next
                 scale_solid_blocks_thickness(xScale, yScale, zScale)
                 scale_solid_blocks_from_crdfrm(xScale, yScale, zScale, Coord_)
@@ -242,11 +242,12 @@ Partial Module GlbGeom
 
                     'update the userXY coordinates
                     poi.Clear()
-                    poi = getNewUserXYfromMirror(Coord_, Rotangle * i, idirect)
+                    poi = getNewUserXYfromRotation(Coord_, Rotangle * i, idirect)
 
                     NewVecDir = User.getGlobalRotationOrMirrorDirection(idirect, Coord_)
 
-                    Block.getGlobalValuesFromSolidCoordsAndCrdFrm(xori, yori, zori, Coord_, xori, yori, zori)
+                    Dim gxori, gyori, gzori As Double
+                    Block.getGlobalValuesFromSolidCoordsAndCrdFrm(xori, yori, zori, Coord_, gxori, gyori, gzori)
 
                     Dim newsolid As New Solid_UserDefined
                     ' The name index is looked up for each copy, so every new solid gets the next
@@ -264,8 +265,8 @@ Partial Module GlbGeom
                         Dim Z2 As Double = blk.Z2user
 
                         'Rotate the block coordinates
-                        User.Rotate_Point(NewVecDir, X1, Y1, Z1, xori, yori, zori, Rotangle * i)
-                        User.Rotate_Point(NewVecDir, X2, Y2, Z2, xori, yori, zori, Rotangle * i)
+                        User.Rotate_Point(NewVecDir, X1, Y1, Z1, gxori, gyori, gzori, Rotangle * i)
+                        User.Rotate_Point(NewVecDir, X2, Y2, Z2, gxori, gyori, gzori, Rotangle * i)
                         User.FixLeftRight(X1, X2, Y1, Y2, Z1, Z2)
 
                         ' The direction is worked out in a local copy, so the source block's
