@@ -27,6 +27,7 @@ Partial Module GlbGeom
                         If itm.PlaneSW = 0 AndAlso itm.blnBlocks = False Then
                             If itm.Solids.Contains(Me) Then
                                 If (itm.DataSW = 1) Then
+                                    Dim cntBefore As Integer = strList.Count
                                     For Each VF As GlbBC.VarFunct In itm.Functs
                                         ' Function and table names are pushed to the front, so
                                         ' they sit ahead of any numeric entries already collected.
@@ -38,8 +39,8 @@ Partial Module GlbGeom
                                     ' The "0" placeholder is added only when nothing at all has
                                     ' been collected yet, including entries from earlier heated
                                     ' volumes.
-                                    If strList.Count = 0 Then
-                                        strList.Add("0")
+                                    If strList.Count = cntBefore Then
+                                        If strList.Count = 0 Then strList.Add("0")
                                     Else
                                         blnis_an_function = True
                                     End If
@@ -87,14 +88,15 @@ Partial Module GlbGeom
                             If itm.PlaneSW = 0 AndAlso itm.blnBlocks Then
                                 If itm.Blocks.Contains(blk) Then
                                     If (itm.DataSW = 1) Then
+                                        Dim cntBefore As Integer = strList.Count
                                         For Each VF As GlbBC.VarFunct In itm.Functs
                                             strList.Insert(0, VF.Name)
                                         Next
                                         For Each VT As GlbBC.VarTable In itm.Tables
                                             strList.Insert(0, VT.Name)
                                         Next
-                                        If strList.Count = 0 Then
-                                            strList.Add("0")
+                                        If strList.Count = cntBefore Then
+                                            If strList.Count = 0 Then strList.Add("0")
                                         Else
                                             blnis_an_function = True
                                         End If
@@ -326,7 +328,7 @@ Partial Module GlbGeom
         Public Sub move_solids(ByVal NamesStr As String, ByVal dX_ As String, ByVal dY_ As String, ByVal dZ_ As String, ByVal Coord_ As String, Optional ByVal Overwrite_ As String = "False")
             ' The undo form negates each offset, which converts the strings to numbers, so "2.5"
             ' is logged as -2.5 and replaying it moves the solids back.
-            Dim cmStr As String = "solid.move_solids(" & NamesStr & ", " & -dX_ & ", " & -dY_ & ", " & -dZ_ & ")"
+            Dim cmStr As String = "solid.move_solids(" & NamesStr & ", " & -dX_ & ", " & -dY_ & ", " & -dZ_ & ", " & Coord_ & ")"
 
             ' Names are split on single spaces, so a name containing a space cannot be given, and
             ' repeated spaces produce empty names.
@@ -364,11 +366,11 @@ Partial Module GlbGeom
                     DirectCast(sol, Solid_Basic).Z2 += dZ_
                 End If
             ElseIf Coord_ = "Global" Then
-                ' Global offsets are rewritten into the solid's own frame before use. The three
-                ' variables are updated in place by getMoveValuesFromCoordFrame.
-                Dim cpdx As Double = dX_, cpdy As Double = dY_, cpdz As Double = dZ_
+                ' Global offsets are rewritten into the solid's own frame before use: the offset
+                ' from the frame origin is converted from Global to local.
+                Dim cpdx As Double, cpdy As Double, cpdz As Double
                 Dim localCoord As GlbBlk.CoordFrame = GlbDefinition.User.getObjectFromList(sol.Coord, GlbModelE.EMod.CoordFrames)
-                GlbBlk.Block.getMoveValuesFromCoordFrame(cpdx, cpdy, cpdz, localCoord)
+                GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(localCoord.X + dX_, localCoord.Y + dY_, localCoord.Z + dZ_, localCoord, cpdx, cpdy, cpdz)
                 sol.X1 += cpdx
                 sol.Y1 += cpdy
                 sol.Z1 += cpdz
@@ -382,13 +384,13 @@ Partial Module GlbGeom
                 Throw New Exception("Invalid Coordinate Frame to move w/ respect to")
             End If
 
-            ' Blocks are shifted by the raw offsets in their user coordinates whichever branch ran
-            ' above, while the solid's own corner may have received converted offsets.
+            ' Blocks are in Global, so they are shifted by the offsets converted from Coord_ to
+            ' Global.
             Dim tmpCoord As GlbBlk.CoordFrame = GlbDefinition.User.getObjectFromList(Coord_, GlbModelE.EMod.CoordFrames)
             Dim tmpdx As Double = dX_, tmpdy As Double = dY_, tmpdz As Double = dZ_
             GlbBlk.Block.getMoveValuesFromCoordFrame(tmpdx, tmpdy, tmpdz, tmpCoord)
             For Each blk In sol.Components.Values
-                blk.setGlobalBlockDimensions(blk.X1user + dX_, blk.X2user + dX_, blk.Y1user + dY_, blk.Y2user + dY_, blk.Z1user + dZ_, blk.Z2user + dZ_, True)
+                blk.setGlobalBlockDimensions(blk.X1user + tmpdx, blk.X2user + tmpdx, blk.Y1user + tmpdy, blk.Y2user + tmpdy, blk.Z1user + tmpdz, blk.Z2user + tmpdz, True)
             Next
         End Sub
         Public Sub Copy_Solid(ByVal xTrans As String, ByVal yTrans As String, ByVal zTrans As String, ByVal Copies As String, ByVal Coord_ As String, ByVal Overwrite_ As String, Optional ByVal CopyBCs_ As Boolean = False, Optional ByVal newPrtName As String = "", Optional ByVal newAsmName As String = "")
