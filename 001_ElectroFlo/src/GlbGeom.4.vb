@@ -131,6 +131,7 @@ Partial Module GlbGeom
 
             'Comment out redraw until end of scale
             User.incMultiFuncLevel()
+            Try
 
             For i = 0 To solids_.Length - 1
                 sName = solids_(i)
@@ -154,9 +155,11 @@ Partial Module GlbGeom
                 End If
             Next
 
+            Finally
             ' The level is lowered before Draw_Model, so the batch gets one redraw at the end
             ' instead of one per solid.
             User.decMultiFuncLevel()
+            End Try
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Geometry_Change, True, GlbDrawE.Draw2DWindow.All, False)
 
             'write output to command file and screen
@@ -206,6 +209,7 @@ Partial Module GlbGeom
 
             'comment out redraw until end of rotate
             User.incMultiFuncLevel()
+            Try
 
             For i = 0 To solids.Length - 1
                 sName = solids(i)
@@ -229,7 +233,9 @@ Partial Module GlbGeom
                 End If
             Next
 
+            Finally
             User.decMultiFuncLevel()
+            End Try
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Geometry_Change, True, GlbDrawE.Draw2DWindow.All, False)
 
             'write output to command file and screen
@@ -274,6 +280,7 @@ Partial Module GlbGeom
 
             'redraw comment out until end of draw
             User.incMultiFuncLevel()
+            Try
 
             For i As Integer = 0 To solids.Length - 1
                 sName = solids(i)
@@ -293,7 +300,9 @@ Partial Module GlbGeom
                     DirectCast(solid_, GlbGeom.Solid_Imported).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
                 End If
             Next
+            Finally
             User.decMultiFuncLevel()
+            End Try
             ' mirV is logged through CStr, so the logged value follows the current culture's
             ' number format.
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Geometry_Change, True, GlbDrawE.Draw2DWindow.All, False)
