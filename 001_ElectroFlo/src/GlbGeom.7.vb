@@ -118,6 +118,17 @@ Partial Module GlbGeom
                         ' turn with the block.
                         newBlock.Rotate_Surfaces_Of_Block(newBlock, idirect, Rotangle * i) ' rotation works like +=, always adding to the previous value...
                     Next
+                    ' The next copy's corners and thickness direction are turned once more.
+                    If i < Copies Then
+                        GlbBlk.Block.getGlobalValuesFromSolidCoordsAndCrdFrm(vx1, vy1, vz1, User.getObjectFromList(Coord, EMod.CoordFrames), vx1, vy1, vz1)
+                        GlbBlk.Block.getGlobalValuesFromSolidCoordsAndCrdFrm(vx2, vy2, vz2, User.getObjectFromList(Coord, EMod.CoordFrames), vx2, vy2, vz2)
+                        User.Rotate_Point(idirect, vx1, vy1, vz1, xori, yori, zori, Rotangle)
+                        User.Rotate_Point(idirect, vx2, vy2, vz2, xori, yori, zori, Rotangle)
+                        GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(vx1, vy1, vz1, User.getObjectFromList(Coord, EMod.CoordFrames), vx1, vy1, vz1)
+                        GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(vx2, vy2, vz2, User.getObjectFromList(Coord, EMod.CoordFrames), vx2, vy2, vz2)
+                        User.FixLeftRight(vx1, vx2, vy1, vy2, vz1, vz2)
+                        solDir = User.get2dDirectionFromRotation(solDir, idirect, Rotangle)
+                    End If
                 Next
             End If
         End Sub
@@ -314,11 +325,11 @@ Partial Module GlbGeom
             EncY1 = CDbl(Y1_) : EncY2 = CDbl(Y2_)
             EncZ1 = CDbl(Z1_) : EncZ2 = CDbl(Z2_)
             EncT = CDbl(EncThick_)
-            ' These checks use X2 - X1 before the corners are ordered. Corners given in descending
-            ' order give a negative size, so any positive thickness throws.
-            If EncT >= (EncX2 - EncX1) / 2 Then Throw New Exception("Enclosure thickness must be less than half dX")
-            If EncT >= (EncY2 - EncY1) / 2 Then Throw New Exception("Enclosure thickness must be less than half dY")
-            If EncT >= (EncZ2 - EncZ1) / 2 Then Throw New Exception("Enclosure thickness must be less than half dZ")
+            ' These checks use the absolute size on each axis, so the order in which the corners
+            ' are given does not matter.
+            If EncT >= Math.Abs(EncX2 - EncX1) / 2 Then Throw New Exception("Enclosure thickness must be less than half dX")
+            If EncT >= Math.Abs(EncY2 - EncY1) / 2 Then Throw New Exception("Enclosure thickness must be less than half dY")
+            If EncT >= Math.Abs(EncZ2 - EncZ1) / 2 Then Throw New Exception("Enclosure thickness must be less than half dZ")
 
             ' The helper receives the unordered strings. The ordered corners are written
             ' afterwards and replace whatever it set.
