@@ -439,6 +439,9 @@ Partial Module GlbGeom
         If zN <= FGridzMax AndAlso FluidGrid(x_, y_, zN) > 0 AndAlso GrpAssocs(FluidGrid(x_, y_, zN)) <> GrpAssocs(grpNum_) AndAlso Not lstGrpNums.Contains(FluidGrid(x_, y_, zN)) Then
             lstGrpNums.Add(FluidGrid(x_, y_, zN))
         End If
+        If (x_ = 0 OrElse y_ = 0 OrElse z_ = 0 OrElse x_ = FGridxMax OrElse y_ = FGridyMax OrElse z_ = FGridzMax) AndAlso GrpAssocs(grpNum_) <> 1 AndAlso Not lstGrpNums.Contains(1) Then
+            lstGrpNums.Add(1)
+        End If
         If lstGrpNums.Count > 0 Then
             ' Every entry sharing the neighbour's representative is re-pointed to the current
             ' group's. The exception is 1: if the representative is 1, the current group takes 1
@@ -446,13 +449,14 @@ Partial Module GlbGeom
             ' entry 2 to 3, and touching a group-1 cell sets entry 3 to 1.
             For Each grp As Integer In lstGrpNums
                 Dim assoc As Integer = GrpAssocs(grp)
+                Dim cur As Integer = GrpAssocs(grpNum_)
                 For k As Integer = 0 To GrpAssocs.Count - 1
-                    If GrpAssocs(k) = assoc Then
-                        If GrpAssocs(k) = 1 Then
-                            GrpAssocs(grpNum_) = GrpAssocs(k)
-                        Else
-                            GrpAssocs(k) = GrpAssocs(grpNum_)
+                    If assoc = 1 Then
+                        If GrpAssocs(k) = cur Then
+                            GrpAssocs(k) = 1
                         End If
+                    ElseIf GrpAssocs(k) = assoc Then
+                        GrpAssocs(k) = cur
                     End If
                 Next
             Next
