@@ -17,8 +17,8 @@ Module GlbGrid
 
         ' Check to see if any cell are blank
 
-        If Grid.Item(0, Row - 2).Value = 0 Then BlankCell = True
-        If Grid.Item(1, Row - 2).Value = 0 Then
+        If IsZeroCell(Grid.Item(0, Row - 2).Value) Then BlankCell = True
+        If IsZeroCell(Grid.Item(1, Row - 2).Value) Then
             If BlankCell Then
             Else
                 MsgBox("No text entered in Cell")
@@ -30,7 +30,7 @@ Module GlbGrid
                 Return 1
             End If
         End If
-        If Grid.Item(2, Row - 2).Value = 0 Then
+        If IsZeroCell(Grid.Item(2, Row - 2).Value) Then
             If BlankCell Then
                 If Not Grid.Columns(3).Visible Then Return 2
             Else
@@ -44,7 +44,7 @@ Module GlbGrid
             End If
         End If
         If Grid.Columns(3).Visible Then
-            If Grid.Item(3, Row - 2).Value = 0 Then
+            If IsZeroCell(Grid.Item(3, Row - 2).Value) Then
                 If BlankCell Then
                 Else
                     MsgBox("No text entered in Cell")
@@ -57,7 +57,7 @@ Module GlbGrid
                 End If
             End If
 
-            If Grid.Item(4, Row - 2).Value = 0 Then
+            If IsZeroCell(Grid.Item(4, Row - 2).Value) Then
                 If BlankCell Then
                     Return 2
                 Else
@@ -83,6 +83,12 @@ Module GlbGrid
         Next
         Return 0
 
+    End Function
+
+    Private Function IsZeroCell(ByVal Value As Object) As Boolean
+        If Value Is Nothing Then Return True
+        If Not IsNumeric(Value) Then Return False
+        Return CDbl(Value) = 0
     End Function
     ''' <summary>
     ''' Row is two above the grid index, so Row 2 checks grid row 0. Hidden columns are ignored, and
