@@ -14,6 +14,7 @@ Module GlbKey
             Implements IComparer(Of Key).Compare
             Dim order = 0
             If x.XK < y.XK Then order = -1
+            If x.XK > y.XK Then order = 1
             Return order
         End Function
     End Class
@@ -252,14 +253,16 @@ Module GlbKey
             ' pair valid.
             If ReferenceEquals(keysToBeRemoved, curKeyPoint) Then
                 xKeyPairs(0)(0) = keysToRemain
+                curKeyPoint = keysToRemain
             End If
             If ReferenceEquals(keysToRemain, curKeyPoint) Then
-                If curKeyPoint.XK - keysToRemain.XK > tol Then
+                Dim nextKeyPoint As Key = xKeyPairs(0)(1)
+                If nextKeyPoint.XK - keysToRemain.XK > tol Then
                     'keys no longer within allowable tolerance
                     xKeyPairs.RemoveAt(0)
                 Else
                     'check if these keys would be better as a collapse instead of a merge
-                    If CheckForCollapseSolids(curKeyPoint, keysToRemain, "x") = "" Then
+                    If CheckForCollapseSolids(keysToRemain, nextKeyPoint, "x") = "" Then
                         'do nothing
                     Else
                         xKeyPairs.RemoveAt(0)
@@ -270,14 +273,16 @@ Module GlbKey
             Dim curKeyPoint As Key = yKeyPairs(0)(0)
             If ReferenceEquals(keysToBeRemoved, curKeyPoint) Then
                 yKeyPairs(0)(0) = keysToRemain
+                curKeyPoint = keysToRemain
             End If
             If ReferenceEquals(keysToRemain, curKeyPoint) Then
-                If curKeyPoint.XK - keysToRemain.XK > tol Then
+                Dim nextKeyPoint As Key = yKeyPairs(0)(1)
+                If nextKeyPoint.XK - keysToRemain.XK > tol Then
                     'keys no longer within allowable tolerance
                     yKeyPairs.RemoveAt(0)
                 Else
                     'check if these keys would be better as a collapse instead of a merge
-                    If CheckForCollapseSolids(curKeyPoint, keysToRemain, "y") = "" Then
+                    If CheckForCollapseSolids(keysToRemain, nextKeyPoint, "y") = "" Then
                         'do nothing
                     Else
                         yKeyPairs.RemoveAt(0)
@@ -288,14 +293,16 @@ Module GlbKey
             Dim curKeyPoint As Key = zKeyPairs(0)(0)
             If ReferenceEquals(keysToBeRemoved, curKeyPoint) Then
                 zKeyPairs(0)(0) = keysToRemain
+                curKeyPoint = keysToRemain
             End If
             If ReferenceEquals(keysToRemain, curKeyPoint) Then
-                If curKeyPoint.XK - keysToRemain.XK > tol Then
+                Dim nextKeyPoint As Key = zKeyPairs(0)(1)
+                If nextKeyPoint.XK - keysToRemain.XK > tol Then
                     'keys no longer within allowable tolerance
                     zKeyPairs.RemoveAt(0)
                 Else
                     'check if these keys would be better as a collapse instead of a merge
-                    If CheckForCollapseSolids(curKeyPoint, keysToRemain, "z") = "" Then
+                    If CheckForCollapseSolids(keysToRemain, nextKeyPoint, "z") = "" Then
                         'do nothing
                     Else
                         zKeyPairs.RemoveAt(0)
