@@ -85,9 +85,9 @@ Module GlbLayer
                 If TopOfBoardIsLayer Then 'place first Layer at first index and space at bottom
                     Dim fstLayer As Layer = lstLayers(0)
                     ' Example: board 1.6 with three 0.035 layers puts the first layer at Amin
-                    ' 1.565, gives spacing (1.495 - 0.035)/3 ≈ 0.4867, and places the later layers
-                    ' at 0.4867 and 1.0083.
-                    Dim fstLayerAmin_IR = InsulatSpace - fstLayer.Thickness
+                    ' 1.565, gives spacing 1.495/3 ≈ 0.4983, and places the later layers
+                    ' at 0.4983 and 1.0317.
+                    Dim fstLayerAmin_IR = InsulatSpace
                     fstLayer.Amin = sBrd - fstLayer.Thickness
                     Dim Spacing = fstLayerAmin_IR / lstLayers.Count
                     Dim iterAmin As Double = 0
@@ -123,6 +123,7 @@ Module GlbLayer
                 modify_board_layers(SolidName_, SpecifyDim_, IncludeLayers_, TopBoardIsLayer_, LayerStr_, RecreateMatAtRun_)
             Else
                 GlbDefinition.User.incMultiFuncLevel()
+                Try
                 'first set the board object
                 Board = EMod.Solid_GetByName(SolidName_)
 
@@ -177,9 +178,11 @@ Module GlbLayer
                 If EMod.lstBoardsLayers.ContainsKey(SolidName_) = False Then
                     EMod.lstBoardsLayers.Add(SolidName_, Me)
                 End If
-                GlbDefinition.User.decMultiFuncLevel()
+                Finally
+                    GlbDefinition.User.decMultiFuncLevel()
+                End Try
                 GlbDefinition.User.PrintCmd("blyr.create_board_layers(" & SolidName_ & ", " & SpecifyDim_ & ", " & IncludeLayers_ & ", " & TopBoardIsLayer_ & ", " & LayerStr_ & ", " & RecreateMatAtRun_ & ")", True)
-                GlbDefinition.User.PrintComment("Board Layers for board < " & SolidName_ & " > created successfully. Material < " & GeneratedBoardMat.Name & " > created", False)
+                GlbDefinition.User.PrintComment("Board Layers for board < " & SolidName_ & " > created successfully. Material < " & If(GeneratedBoardMat IsNot Nothing, GeneratedBoardMat.Name, "") & " > created", False)
             End If
         End Sub
 
@@ -266,7 +269,7 @@ Module GlbLayer
 
                                     TDP.Kx += KxInterp * weightAdj
                                     TDP.Ky += KyInterp * weightAdj
-                                    TDP.Kz += L.Thickness / TDP_Layer.Kz 'Summed inverted
+                                    TDP.Kz += L.Thickness / KzInterp 'Summed inverted
                                     TDP.Cp += CpInterp * weightAdj
                                     Exit For
                                 End If
@@ -321,7 +324,7 @@ Module GlbLayer
 
                                 TDP.Kx += KxInterp * bdWeighting
                                 TDP.Ky += KyInterp * bdWeighting
-                                InvKz = CType(TDP.Kz + totSpace / TDP_bd.Kz, Single)
+                                InvKz = CType(TDP.Kz + totSpace / KzInterp, Single)
                                 TDP.Kz = boardThick / InvKz 'Summed inverted
                                 TDP.Cp += CpInterp * bdWeighting
                                 Exit For
@@ -397,7 +400,7 @@ Module GlbLayer
             End If
 
             GlbDefinition.User.PrintCmd("blyr.modify_board_layers(" & SolidName_ & ", " & SpecifyDim_ & ", " & IncludeLayers_ & ", " & TopBoardIsLayer_ & ", " & LayerStr_ & ", " & RecreateMatAtRun_ & ")", True)
-            GlbDefinition.User.PrintComment("Board Layers for board < " & SolidName_ & " > modified successfully. Material < " & boardLayers.GeneratedBoardMat.Name & " > created", False)
+            GlbDefinition.User.PrintComment("Board Layers for board < " & SolidName_ & " > modified successfully. Material < " & If(boardLayers.GeneratedBoardMat IsNot Nothing, boardLayers.GeneratedBoardMat.Name, "") & " > created", False)
         End Sub
     End Class
 End Module
