@@ -58,7 +58,7 @@ Module BCVelocity
             ' before that leaves EMod.BCVelocities unchanged.
             DataSW = DataSW_
             'creates velocity
-            If IsNumeric(Direction_) = False Or Direction_ < 0 Or Direction_ > 5 Then Throw New Exception("Direction is invalid")
+            If IsNumeric(Direction_) = False OrElse Direction_ < 0 OrElse Direction_ > 5 Then Throw New Exception("Direction is invalid")
             Direction = Direction_
             setGlobalBCDimensions(X1_, Y1_, Z1_, X2_, Y2_, Z2_) 'sets dimensions of BC
             If Include = False Then unincludeBC()
@@ -125,7 +125,7 @@ Module BCVelocity
             Dim undo_str As String = "velocity.modify_velocity_plane(" & V.Name & ", " & V.X1user & ", " & V.Y1user & ", " & V.Z1user & ", " & V.X2user & ", " & V.Y2user & ", " & V.Z2user & ", " & V.Direction & ")"
 
             ' A bad direction throws before V is changed or anything is logged.
-            If IsNumeric(Direction_) = False Or Direction_ < 0 Or Direction_ > 5 Then Throw New Exception("Direction is invalid")
+            If IsNumeric(Direction_) = False OrElse Direction_ < 0 OrElse Direction_ > 5 Then Throw New Exception("Direction is invalid")
             V.Direction = Direction_
             V.setGlobalBCDimensions(X1_, Y1_, Z1_, X2_, Y2_, Z2_)
 
