@@ -481,7 +481,7 @@ Module BCFan
 
 
             ' Direction must be an integer from 0 to 5, one value for each PlnDirEnum direction.
-            If Not IsNumeric(Direction_) Or CInt(Direction_) < 0 Or CInt(Direction_) > 5 Then Throw New Exception("Direction is invalid")
+            If Not IsNumeric(Direction_) OrElse CInt(Direction_) < 0 OrElse CInt(Direction_) > 5 Then Throw New Exception("Direction is invalid")
 
             'check circular parameters
             If blnCircular Then
