@@ -11,6 +11,7 @@ Partial Public Module GlbXML
 
 
     Public Sub ImportFromXML(ByVal dbMod As DBModel, ByVal fileName As String, Optional ByVal showForm As Boolean = True, Optional ByVal offSetX As Double = 0, Optional ByVal offSetY As Double = 0, Optional ByVal offSetZ As Double = 0, Optional ByVal glbXDir As String = "X+", Optional ByVal glbYDir As String = "Y+", Optional ByVal impType As ImportType = ImportType.All, Optional ByVal objName As String = "", Optional ByVal solConcat As String = "", Optional ByVal varsString As String = "")
+        Dim frmProgress As Form = Nothing
         Try
             Dim blnWarn As Boolean = False
             m_fileName_ = fileName
@@ -22,7 +23,6 @@ Partial Public Module GlbXML
             ' throws.
             dicNames.Clear()
             Dim dtTime As Date = Now
-            Dim frmProgress As Form = Nothing
             Dim lblProgress As Label = Nothing
             If showForm Then
                 frmProgress = New Form
@@ -317,6 +317,7 @@ Partial Public Module GlbXML
         Finally
             ' The Finally block runs even after an error. It turns drawing back on and forces a
             ' full redraw.
+            If frmProgress IsNot Nothing AndAlso Not frmProgress.IsDisposed Then frmProgress.Close()
             GlbDrawE.LoadingSoDontDraw = False
             GlbDefinition.User.errorCheckAll = True
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Force_Draw, True, GlbDrawE.Draw2DWindow.All, True)
