@@ -164,9 +164,9 @@ Partial Public Module GlbXML
 
             If fromHXName <> "" Then
                 ' Heat exchanger links are resolved only after the loop, because the source
-                ' exchanger may come later in dbMod.heatExchangers. Both names are lowercased, and
-                ' Add throws if two exchangers share a lowercased name.
-                HXsToFrom.Add(name.ToLower, fromHXName.ToLower)
+                ' exchanger may come later in dbMod.heatExchangers and be renamed. The key is
+                ' lowercased, and Add throws if two exchangers share a lowercased name.
+                HXsToFrom.Add(name.ToLower, dbHX.fromHXName)
                 fromHXName = ""     'prevents its use below
             End If
 
@@ -183,6 +183,8 @@ Partial Public Module GlbXML
         For Each HX As BCHeatExchanger.HeatExchanger In GlbModelE.EMod.BCHeatExchangers.Values
             If HXsToFrom.ContainsKey(HX.Name.ToLower) Then
                 Dim fromHX As String = HXsToFrom(HX.Name.ToLower)
+                Dim dicHXName As String = GetType(BCHeatExchanger.HeatExchanger).Name + " " + fromHX
+                If blnImport AndAlso dicNames.ContainsKey(dicHXName) Then fromHX = dicNames(dicHXName)
                 HX.From_HeatEx = GlbModelE.EMod.BCHeatExchangers(fromHX)
                 Dim nm As String = HX.From_HeatEx.Name
             End If
