@@ -57,11 +57,12 @@ Partial Public Module GlbXML
             End Select
 
             NewRadNetMatEm.Emiss = emiss
-            ' If the material cannot be found, Mat stays unset and loading continues.
+            ' If the material cannot be found, a warning is printed unless the stored name is empty
+            ' (a plane saved without a material), Mat stays unset and loading continues.
             Try
                 NewRadNetMatEm.Mat = GlbDefinition.User.getObjectFromList(matName, GlbModelE.EMod.Materials_Model)
             Catch ex As Exception
-
+                If matName <> "" Then GlbDefinition.User.PrintWarn("Radiation Network plane material not found: " & matName)
             End Try
 
             ' A failing block name stops the remaining names from being added, but blocks already
