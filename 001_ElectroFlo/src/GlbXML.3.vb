@@ -409,11 +409,22 @@ Partial Public Module GlbXML
                     vpts += "[" & vx & " " & vy & " " & vz & "]"
                 Next
                 ' Exception ranges are only written for isolated vias, each as "[cMin cMax
-                ' thermRes elecRes]"; otherwise cond stays empty.
+                ' thermRes elecRes]", converted like the via's own values on import; otherwise
+                ' cond stays empty.
                 If dvi.isolated Then
                     For Each dvie As DBModel.DBVia.DBViaExc In dvi.viExcs
-                        cond += "[" & dvie.cMin & " " & dvie.cMax & " " & _
-                            dvie.thermRes & " " & dvie.elecRes & "]"
+                        Dim eMin As Double = dvie.cMin
+                        Dim eMax As Double = dvie.cMax
+                        Dim eResT As Single = dvie.thermRes
+                        Dim eResE As Single = dvie.elecRes
+                        If blnImport Then
+                            ConvertImportedLength(eMin)
+                            ConvertImportedLength(eMax)
+                            eResT = (eResT + resCnvConst) * resCnvMult
+                            eResE = (eResE + ersceCnvConst) * ersceCnvMult
+                        End If
+                        cond += "[" & eMin & " " & eMax & " " & _
+                            eResT & " " & eResE & "]"
                     Next
                 End If
                 If blnImport Then
