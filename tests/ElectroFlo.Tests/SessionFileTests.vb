@@ -273,6 +273,19 @@ Public Class SessionFileTests
                    mark = Program.ConsoleLines().Count
                    Program.Cmd("import(" & Path.ChangeExtension(other, ".hist") & ")")
                    Assert.Equal({"// Unable to import file"}, Program.ConsoleLines().Skip(mark).Select(Function(l) l.Substring(0, 24)))
+                   ' An isolated via from a model in another length unit: its exceptions convert like its end.
+                   Dim milModel = Program.NewModel("j11mil")
+                   Program.Cmd("unit.create_unit(mil, Length, 0.0000254, 0, thou, False)" & vbCrLf & "unit.set_length_unit_default(mil)")
+                   Program.Cmd("via.create_via(v1, 0, 0, 2, , [0 0 0], , 100, True, False, Copper, 1, True, 1, 1, [20 60 1 1], , )")
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("j11m")
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & milModel & ", 0, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Dim toDoc = 0.0000254 / EMod.LengthUnit.ConversionMult
+                   Assert.Equal(100 * toDoc, EMod.Vias("v1").Cpt2, 9)
+                   Assert.Equal(20 * toDoc, EMod.Vias("v1").lstExcs(0).Cmin, 9)
+                   Assert.Equal(60 * toDoc, EMod.Vias("v1").lstExcs(0).Cmax, 9)
                End Sub)
     End Sub
 
