@@ -286,6 +286,17 @@ Public Class SessionFileTests
                    Assert.Equal(100 * toDoc, EMod.Vias("v1").Cpt2, 9)
                    Assert.Equal(20 * toDoc, EMod.Vias("v1").lstExcs(0).Cmin, 9)
                    Assert.Equal(60 * toDoc, EMod.Vias("v1").lstExcs(0).Cmax, 9)
+                   ' An exchanger fed by one saved after it, which the import renames, is fed by the imported one.
+                   Dim hxModel = Program.NewModel("j11hx")
+                   Program.Cmd("heatex.create_heatexchanger(Up, 0, 0, 8, 10, 10, 8, 1, , True, 5, 0, 0.1, 1000, 100, 0, 0, 20, )" & vbCrLf &
+                               "heatex.create_heatexchanger(Down, 0, 0, 6, 10, 10, 6, 1, , True, 5, 0, 0.1, 1000, 100, 0, 1, 20, Up)")
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("j11hx2")
+                   Program.Cmd("heatex.create_heatexchanger(Up, 0, 0, 2, 10, 10, 2, 1, , True, 5, 0, 0.1, 1000, 100, 0, 0, 20, )")
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & hxModel & ", 0, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal("Up2", EMod.BCHeatExchangers("Down").From_HeatEx.Name)
                End Sub)
     End Sub
 
