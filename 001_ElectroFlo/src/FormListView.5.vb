@@ -16,9 +16,9 @@ Partial Public Class FormListView
             Dim NodeCollect As TreeNodeCollection
             NodeCollect = Me.TreeView1.Nodes
 
-            ' The model current on entry is kept for comparison. GlbModelE.EMod is reassigned for
-            ' every checked model and is not restored, so afterwards it holds the last checked
-            ' model.
+            ' The model current before each checked model is assigned is kept for comparison.
+            ' GlbModelE.EMod is reassigned for every checked model and is not restored, so
+            ' afterwards it holds the last checked model.
             Dim startingmodel As GlbModelE.EModel = GlbModelE.EMod
             Dim check_tables = False
 
@@ -42,6 +42,7 @@ Partial Public Class FormListView
                 If model.Checked Then
                     ' Models are found by the tree node's text, so node text must match a name in
                     ' GlbModels.
+                    startingmodel = GlbModelE.EMod
                     GlbModelE.EMod = GlbDefinition.User.getObjectFromList(model.Text, GlbModelE.GlbModels)
                     'not consitency with the model entering
 
@@ -60,6 +61,7 @@ Partial Public Class FormListView
                                     'get the selected
                                     Dim SolidCollection As New List(Of GlbGeom.Solid)
                                     Dim LinksCollection As New Dictionary(Of String, GlbLink.Link)
+                                    Dim clearSelection As Boolean = False
 
                                     'get only geometry in the current model
                                     For Each element In GlbDrawE.CurrentGeometry
@@ -78,7 +80,7 @@ Partial Public Class FormListView
                                                     SolidCollection.Add(gs)
                                                 Else
                                                     'clear erroreous solids from selected collection
-                                                    GlbDrawE.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
                                             End If
                                         ElseIf TypeOf element Is GlbBlk.Block Then
@@ -88,7 +90,7 @@ Partial Public Class FormListView
                                                     SolidCollection.Add(gb.Solid)
                                                 Else
                                                     'clear erroreous solids from selected collection
-                                                    GlbDrawE.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
 
                                             End If
@@ -99,7 +101,7 @@ Partial Public Class FormListView
                                                     SolidCollection.Add(gbs.Block.Solid)
                                                 Else
                                                     'clear erroreous solids from selected collection
-                                                    GlbDrawE.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
                                             End If
                                         ElseIf TypeOf element Is GlbLink.Link Then
@@ -113,12 +115,15 @@ Partial Public Class FormListView
                                                     LinksCollection.Add(glink.Name, glink)
                                                 Else
                                                     'clear erroreous solids from selected collection
-                                                    GlbDrawE.CurrentGeometry.Clear()
+                                                    clearSelection = True
                                                 End If
 
                                             End If
                                         End If
                                     Next
+                                    If clearSelection Then
+                                        GlbDrawE.CurrentGeometry.Clear()
+                                    End If
                                     getSolidRows(SolidCollection)
                                     getLinkRows(LinksCollection)
                                     '======================================================================================================================
