@@ -437,7 +437,7 @@ Next_Solid:
         Catch ex As Exception
             ' This retries at most once. The first failure sets the flag, rebuilds the tree,
             ' restores the checks and reloads. If that reload fails too, its catch finds the flag
-            ' set and only clears it, so the recursion stops.
+            ' set, clears it and reports the error, so the recursion stops.
             If Not Load_ListViewError Then
                 Load_ListViewError = True
                 Load_Tree()
@@ -445,6 +445,7 @@ Next_Solid:
                 Load_ListViewCheckBoxes()
             Else
                 Load_ListViewError = False
+                GlbDefinition.User.PrintErr(ex, False, "")
             End If
 
         End Try
