@@ -144,6 +144,10 @@ Partial Public Class FrmListView
                 For Each bc As BC In CMod.BCResistances.Values
                     getSolidsAssocToThisBCRows(bc)
                 Next
+                For Each bc As BCResistSolid.SolidResistance In CMod.BCSolidResistances_List
+                    getSolidRows({bc.solidMain})
+                    getSolidRows(bc.solids)
+                Next
             Case "temperature"
                 For Each bc As BC In CMod.BCTemperatures.Values
                     getSolidsAssocToThisBCRows(bc)
@@ -155,6 +159,10 @@ Partial Public Class FrmListView
                 Next
             Case "voltage"
                 For Each bc As BC In CMod.BCVoltages.Values
+                    getSolidsAssocToThisBCRows(bc)
+                Next
+            Case "heat exchanger", "heatexchanger"
+                For Each bc As BC In CMod.BCHeatExchangers_List
                     getSolidsAssocToThisBCRows(bc)
                 Next
 
