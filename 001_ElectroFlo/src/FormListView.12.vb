@@ -56,6 +56,7 @@ Partial Public Class FormListView
                     Next
                     AddTab(TabFrmVia, frmVia, "Via", FormEnum.Via)
                     frmVia.ModifyRadioButton.Checked = True
+                    frmVia.NameListBox.SelectedItems.Clear()
                     For Each v As Object In ListSelected
                         frmVia.NameListBox.SelectedItems.Add(v)
                     Next
