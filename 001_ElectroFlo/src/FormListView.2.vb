@@ -148,6 +148,7 @@ Partial Public Class FormListView
             Next nod
 
         Catch ex As Exception
+            User.PrintErr(ex, False, "")
         Finally
             checkingBoxes = False
         End Try
