@@ -25,6 +25,7 @@ Partial Public Class FrmListView
                 i = New System.IO.FileStream(MDI3D.SaveFileDialog1.FileName, IO.FileMode.Create)
                 ' Encoding.ASCII writes characters outside ASCII as "?".
                 StreamW = New System.IO.StreamWriter(i, System.Text.Encoding.ASCII)
+                Try
                 'write the title
                 For Each cc As Column In Me.Table1.ColumnModel.Columns
                     If cc.Visible = True Then
@@ -226,11 +227,13 @@ nextj1:
                     Next
                     StreamW.WriteLine()
                 Next
-                ' The writer is flushed and closed only when every row has been written. An
-                ' exception before this point goes up to the caller.
+                ' The writer is flushed only when every row has been written, and closed in any
+                ' case. An exception before this point goes up to the caller.
                 StreamW.Flush()
+                Finally
                 StreamW.Close()
                 i.Close()
+                End Try
                 User.PrintComment("Listview Rows written to file < " & MDI3D.SaveFileDialog1.FileName & " >", False)
             End If
         Else
