@@ -25,6 +25,7 @@ Partial Module GlbDrawE
                 If Not blk.Solid.Hidden And blk.Solid.Include Then
                     Dim pen = New Pen(blk.Color)
                     Draw_Block(blk, pen, Temp:=False)
+                    pen.Dispose()
                 End If
             Next
 
@@ -33,6 +34,7 @@ Partial Module GlbDrawE
                 If Not blk.Solid.Hidden And blk.Solid.Include Then
                     Dim pen = New Pen(blk.Color)
                     Draw_BlockXY(blk, pen, Temp:=False)
+                    pen.Dispose()
                 End If
             Next
 
@@ -41,6 +43,7 @@ Partial Module GlbDrawE
                 If Not blk.Solid.Hidden And blk.Solid.Include Then
                     Dim pen = New Pen(blk.Color)
                     Draw_BlockXZ(blk, pen, Temp:=False)
+                    pen.Dispose()
                 End If
             Next
 
@@ -49,6 +52,7 @@ Partial Module GlbDrawE
                 If Not blk.Solid.Hidden And blk.Solid.Include Then
                     Dim pen = New Pen(blk.Color)
                     Draw_BlockYZ(blk, pen, Temp:=False)
+                    pen.Dispose()
                 End If
             Next
 
@@ -301,6 +305,7 @@ Partial Module GlbDrawE
                 Next
             Next
         End If
+        pen.Dispose()
     End Sub
 
 
@@ -406,6 +411,7 @@ Partial Module GlbDrawE
                         FillRectXY(block.X1, block.Y1, block.X2, block.Y2, HB, temp)
                         FillRectYZ(block.Y1, block.Z1, block.Y2, block.Z2, HB, temp)
                         FillRectXZ(block.X1, block.Z1, block.X2, block.Z2, HB, temp)
+                        HB.Dispose()
                     End If
             End Select
 
@@ -585,6 +591,7 @@ Partial Module GlbDrawE
                     End If
             End Select
         Next
+        shadowPen.Dispose()
 
         'same for nodes
         If draw2d = Draw2DWindow.XY OrElse draw2d = Draw2DWindow.All Then
