@@ -217,21 +217,21 @@ Partial Module GlbDrawE
                             Next
                         End If
                     Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_3D
-                        tempx.getAllBlocks()
+                        Dim blkList As List(Of GlbBlk.Block) = tempx.getAllBlocks()
                         If draw2d = Draw2DWindow.All Then
-                            For Each blk As GlbBlk.Block In tempx.Blocks
+                            For Each blk As GlbBlk.Block In blkList
                                 Draw_Block(blk, pen, False, False)
                             Next
                         ElseIf (draw2d = Draw2DWindow.XY) Then
-                            For Each blk As GlbBlk.Block In tempx.Blocks
+                            For Each blk As GlbBlk.Block In blkList
                                 Draw_BlockXY(blk, pen, False, False)
                             Next
                         ElseIf (draw2d = Draw2DWindow.XZ) Then
-                            For Each blk As GlbBlk.Block In tempx.Blocks
+                            For Each blk As GlbBlk.Block In blkList
                                 Draw_BlockXZ(blk, pen, False, False)
                             Next
                         ElseIf (draw2d = Draw2DWindow.YZ) Then
-                            For Each blk As GlbBlk.Block In tempx.Blocks
+                            For Each blk As GlbBlk.Block In blkList
                                 Draw_BlockYZ(blk, pen, False, False)
                             Next
                         End If
