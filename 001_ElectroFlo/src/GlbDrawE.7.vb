@@ -11,7 +11,7 @@ Partial Module GlbDrawE
         If GlbDefinition.User.DontDraw = True Then Exit Sub
 
         Dim col As Drawing.Color = GlbModelE.EMod.HighlightColor
-        Dim pen As New Drawing.Pen(col)
+        Using pen As New Drawing.Pen(col)
         ' Only the outlines use this pen. The arrows are given col directly, so changing the width
         ' does not affect them.
         pen.Width = 2
@@ -517,6 +517,7 @@ Partial Module GlbDrawE
 
         ' The refresh runs once, after every outline and arrow from either branch has been drawn.
         RefreshGraphics()
+        End Using
 
     End Sub
 
