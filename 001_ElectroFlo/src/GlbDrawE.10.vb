@@ -5,7 +5,7 @@ Partial Module GlbDrawE
         '****************************************************************
         '   Draw pressure sources
         '****************************************************************
-        Dim color1 As SolidBrush = New SolidBrush(EMod.PointSourceColor)
+        Using color1 As SolidBrush = New SolidBrush(EMod.PointSourceColor)
         ' Marks each pressure source that is not hidden and is included, in the views chosen by
         ' draw2d. Nothing is refreshed here.
         If EMod.BCPointSources.Count <> 0 Then
@@ -73,6 +73,7 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
+        End Using
     End Sub
     '****************************************************************
     Public Sub Draw_Vel(ByVal vel As BCVelocity.Velocity,
@@ -84,8 +85,8 @@ Partial Module GlbDrawE
             ' Draws one inlet in all three views whatever view is active, in the highlight colour
             ' with a 2 px pen. It is skipped entirely when User.DontDraw is set.
             Dim color1 As Color = EMod.HighlightColor
-            Dim Pn As Pen = New Pen(color1)
-            Dim Sb As SolidBrush = New SolidBrush(color1)
+            Using Pn As Pen = New Pen(color1)
+            Using Sb As SolidBrush = New SolidBrush(color1)
             Pn.Width = 2
             Dim Amp As Single                   '<--- Vector Arrows "Amplitude"
             Dim Len As Single                   '<--- Vector Arrows "Amplitude"
@@ -232,6 +233,8 @@ Partial Module GlbDrawE
             ' Only the single-item routines refresh. Draw_Vels and Draw_PSources leave the refresh
             ' to the caller.
             RefreshGraphics()
+            End Using
+            End Using
         End If
     End Sub
     '****************************************************************
@@ -243,8 +246,8 @@ Partial Module GlbDrawE
         ' Draws every visible, included inlet in the views selected by draw2d, with a 1 px pen in
         ' VelocityColor. temp is always False here, where Draw_Vel passes the caller's value,
         ' which defaults to True.
-        Dim Pn As Pen = New Pen(color1)
-        Dim Sb As SolidBrush = New SolidBrush(color1)
+        Using Pn As Pen = New Pen(color1)
+        Using Sb As SolidBrush = New SolidBrush(color1)
         Dim Len As Single = 20                   '<--- Vector Arrows "Amplitude"
         Dim Amp As Single = 10                   '<--- Vector Arrows "Amplitude"
         If EMod.BCVelocities.Count <> 0 Then
@@ -382,6 +385,8 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
+        End Using
+        End Using
     End Sub
     '****************************************************************
     Public Sub Draw_Resist(ByVal resist As BCResist.Resistance,
@@ -392,9 +397,9 @@ Partial Module GlbDrawE
         If Not User.DontDraw Then
             ' Draws one resistance in the highlight colour with a 2 px pen, then refreshes. It is
             ' skipped entirely when User.DontDraw is set.
-            Dim Pn As Pen = New Pen(EMod.HighlightColor)
+            Using Pn As Pen = New Pen(EMod.HighlightColor)
             Pn.Width = 2
-            Dim Sb As SolidBrush = New SolidBrush(EMod.HighlightColor)
+            Using Sb As SolidBrush = New SolidBrush(EMod.HighlightColor)
             ' PlaneSW 1 draws the resistance as one plane from its own extents. Any other value
             ' draws each surface in TSurfaces whose block's solid is included.
             If resist.PlaneSW = 1 Then
@@ -479,6 +484,8 @@ Partial Module GlbDrawE
                 Next
             End If
             RefreshGraphics()
+            End Using
+            End Using
         End If
     End Sub
 #End Region
