@@ -253,23 +253,23 @@ Partial Module GlbDrawE
 
                             Case BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_3D
                                 'draw all of the blocks including the ones that are inside
-                                AVolt.getAllBlocks()
+                                Dim allBlocks As List(Of GlbBlk.Block) = AVolt.getAllBlocks()
                                 ' Blocks resolved this way are outlined without any name label,
                                 ' unlike stored boxes.
                                 If draw2d = Draw2DWindow.All Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_Block(aBlock, thePen, False, False)
                                     Next
                                 ElseIf draw2d = Draw2DWindow.XY Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_BlockXY(aBlock, thePen, False, False)
                                     Next
                                 ElseIf draw2d = Draw2DWindow.XZ Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_BlockXZ(aBlock, thePen, False, False)
                                     Next
                                 ElseIf draw2d = Draw2DWindow.YZ Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_BlockYZ(aBlock, thePen, False, False)
                                     Next
                                 End If
