@@ -29,6 +29,7 @@ Partial Module GlbDrawE
         WidC = 20
         DivC = 10
         CSbrush = New Drawing.SolidBrush(EMod.HighlightColor)
+        Try
 
         ' When PlaneSW is 1, the geometry comes straight from the X1..Z2 fields of curr. Otherwise
         ' it is collected from the points or surfaces that curr returns.
@@ -256,6 +257,10 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
+        Finally
+            pen1.Dispose()
+            CSbrush.Dispose()
+        End Try
 
         ' This runs after every drawing path, so the new markers and arrows appear on screen.
         RefreshGraphics()
