@@ -479,6 +479,9 @@ Partial Public Class formDraw3D
                 End If
             End With
         Next lLink
+        penThermal.Dispose() : brushThermal.Dispose()
+        penElectrical.Dispose() : brushElectrical.Dispose()
+        penThermElectric.Dispose() : brushThermElectric.Dispose()
     End Sub
 
 End Class
