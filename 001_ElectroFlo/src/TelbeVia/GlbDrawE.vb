@@ -77,7 +77,7 @@ Partial Module GlbDrawE
                                 Arr_xy(getXYx(curr.X1) + loop3, getXYy(curr.Y1) - WidC, getXYx(curr.X1) + loop3, getXYy(curr.Y1), Tcolor2, temp)
                             Next
                             Arr_xy(getXYx(curr.X2), getXYy(curr.Y1) - WidC, getXYx(curr.X2), getXYy(curr.Y1), Tcolor2, temp)
-                            For loop3 = 0 To (getYZz(curr.Z1) - getXZz(curr.Z2)) Step DivC
+                            For loop3 = 0 To (getYZz(curr.Z1) - getYZz(curr.Z2)) Step DivC
                                 Arr_yz(getYZy(curr.Y1) + WidC, getYZz(curr.Z1) - loop3, getYZy(curr.Y1), (getYZz(curr.Z1) - loop3), Tcolor2, temp)
                             Next
                             Arr_yz(getYZy(curr.Y1) + WidC, (getYZz(curr.Z2)), getYZy(curr.Y1), getYZz(curr.Z2), Tcolor2, temp)
@@ -128,7 +128,7 @@ Partial Module GlbDrawE
                                 Arr_xy(getXYx(curr.X1) + loop3, getXYy(curr.Y1) + WidC, getXYx(curr.X1) + loop3, getXYy(curr.Y1), Tcolor2, temp)
                             Next
                             Arr_xy(getXYx(curr.X2), getXYy(curr.Y1) + WidC, getXYx(curr.X2), getXYy(curr.Y1), Tcolor2, temp)
-                            For loop3 = 0 To (getYZz(curr.Z1) - getXZz(curr.Z2)) Step DivC
+                            For loop3 = 0 To (getYZz(curr.Z1) - getYZz(curr.Z2)) Step DivC
                                 Arr_yz(getYZy(curr.Y1) - WidC, getYZz(curr.Z1) - loop3, getYZy(curr.Y1), (getYZz(curr.Z1) - loop3), Tcolor2, temp)
                             Next
                             Arr_yz(getYZy(curr.Y1) - WidC, (getYZz(curr.Z2)), getYZy(curr.Y1), getYZz(curr.Z2), Tcolor2, temp)
@@ -211,7 +211,7 @@ Partial Module GlbDrawE
                                     Arr_xy(getXYx(sfc1.Block.X1) + loop3, getXYy(sfc1.Block.Y2) - WidC, getXYx(sfc1.Block.X1) + loop3, getXYy(sfc1.Block.Y2), Tcolor2, temp)
                                 Next
                                 Arr_xy(getXYx(sfc1.Block.X2), getXYy(sfc1.Block.Y2) - WidC, getXYx(sfc1.Block.X2), getXYy(sfc1.Block.Y2), Tcolor2, temp)
-                                For loop3 = 0 To (getYZz(sfc1.Block.Z1) - getXZz(sfc1.Block.Z2)) Step DivC
+                                For loop3 = 0 To (getYZz(sfc1.Block.Z1) - getYZz(sfc1.Block.Z2)) Step DivC
                                     Arr_yz(getYZy(sfc1.Block.Y2) + WidC, getYZz(sfc1.Block.Z1) - loop3, getYZy(sfc1.Block.Y2), (getYZz(sfc1.Block.Z1) - loop3), Tcolor2, temp)
                                 Next
                                 Arr_yz(getYZy(sfc1.Block.Y2) + WidC, getYZz(sfc1.Block.Z2), getYZy(sfc1.Block.Y2), getYZz(sfc1.Block.Z2), Tcolor2, temp)
@@ -221,7 +221,7 @@ Partial Module GlbDrawE
                                     Arr_xy(getXYx(sfc1.Block.X1) + loop3, getXYy(sfc1.Block.Y1) + WidC, getXYx(sfc1.Block.X1) + loop3, getXYy(sfc1.Block.Y1), Tcolor2, temp)
                                 Next
                                 Arr_xy(getXYx(sfc1.Block.X2), getXYy(sfc1.Block.Y1) + WidC, getXYx(sfc1.Block.X2), getXYy(sfc1.Block.Y1), EMod.HighlightColor, temp)
-                                For loop3 = 0 To (getYZz(sfc1.Block.Z1) - getXZz(sfc1.Block.Z2)) Step DivC
+                                For loop3 = 0 To (getYZz(sfc1.Block.Z1) - getYZz(sfc1.Block.Z2)) Step DivC
                                     Arr_yz(getYZy(sfc1.Block.Y1) - WidC, getYZz(sfc1.Block.Z1) - loop3, getYZy(sfc1.Block.Y1), (getYZz(sfc1.Block.Z1) - loop3), Tcolor2, temp)
                                 Next
                                 Arr_yz(getYZy(sfc1.Block.Y1) - WidC, getYZz(sfc1.Block.Z2), getYZy(sfc1.Block.Y1), getYZz(sfc1.Block.Z2), Tcolor2, temp)
