@@ -963,15 +963,15 @@ Partial Module GlbDrawE
 		DrawArea.Dispose()
 	End Sub
 	Public Sub DrawPSet(ByVal x1 As Double, ByVal y1 As Double, ByVal z1 As Double, ByVal brush As Brush, ByVal temp As Boolean, ByVal draw2d As Draw2DWindow, Optional ByVal diam As Byte = 4)
-		' Each chosen view gets a filled dot 8 pixels across.
+		' Each chosen view gets a filled dot diam pixels across.
 		If draw2d = Draw2DWindow.All Or draw2d = Draw2DWindow.XY Then
-			DrawPSetXY(x1, y1, brush, 8, temp)
+			DrawPSetXY(x1, y1, brush, diam, temp)
 		End If
 		If draw2d = Draw2DWindow.All Or draw2d = Draw2DWindow.XZ Then
-			DrawPSetXZ(x1, z1, brush, 8, temp)
+			DrawPSetXZ(x1, z1, brush, diam, temp)
 		End If
 		If draw2d = Draw2DWindow.All Or draw2d = Draw2DWindow.YZ Then
-			DrawPSetYZ(y1, z1, brush, 8, temp)
+			DrawPSetYZ(y1, z1, brush, diam, temp)
 		End If
 	End Sub
 	''' <summary>
