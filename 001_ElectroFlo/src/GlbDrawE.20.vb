@@ -475,6 +475,19 @@ Partial Module GlbDrawE
         Next
         If CurrentGeometry.Contains(closestSurface) And User.ShiftIsPressed() Then
             CurrentGeometry.Remove(closestSurface)
+            ' Highlights are wiped and the surfaces still selected are redrawn, so only the
+            ' removed one loses its highlight.
+            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
+            pn = New Drawing.Pen(EMod.HighlightColor)
+            pn.Width = 2.0
+            For Each obj In CurrentGeometry
+                If TypeOf obj Is GlbSurface.Surface Then
+                    If CType(obj, GlbSurface.Surface).Block.Solid.Include() Then
+                        Draw_Surface(obj, pn, True)
+                    End If
+                End If
+            Next
+            pn.Dispose()
         Else
             pn = New Drawing.Pen(EMod.HighlightColor)
             pn.Width = 2.0
