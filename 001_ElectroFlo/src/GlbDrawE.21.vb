@@ -70,6 +70,7 @@ Partial Module GlbDrawE
                     End If
                 End If
             Next CurrentGeometryObjects
+            currentSelectedPen.Dispose()
 
         End If
 
