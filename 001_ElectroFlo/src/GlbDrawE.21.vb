@@ -398,6 +398,7 @@ Partial Module GlbDrawE
 
             RefreshGraphics()
         End If
+        currentSelectedPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -610,6 +611,7 @@ Partial Module GlbDrawE
                 Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
                 DrawPSetXY(closestXPt, closestYPt, currentSelectedPen, 4, True)
             Else
+                currentSelectedPen.Dispose()
                 Exit Sub
             End If
             '************************************
@@ -639,6 +641,7 @@ Partial Module GlbDrawE
                 Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
                 DrawPSetXZ(closestXPt, closestZPt, currentSelectedPen, 4, True)
             Else
+                currentSelectedPen.Dispose()
                 Exit Sub
             End If
             '************************************
@@ -669,12 +672,14 @@ Partial Module GlbDrawE
                 Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
                 DrawPSetYZ(closestYPt, closestZPt, currentSelectedPen, 4, True)
             Else
+                currentSelectedPen.Dispose()
                 Exit Sub
             End If
             '************************************
         End If
 
         RefreshGraphics()
+        currentSelectedPen.Dispose()
     End Sub
 
     ''' <summary>
