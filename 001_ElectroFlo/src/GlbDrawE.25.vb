@@ -567,13 +567,14 @@ Partial Module GlbDrawE
             User.PrintComment("All Submodels Key Planes drawn.", False)
         End Sub
         ''' <summary>
-        ''' Fills the same list with every model, index 0 included, then logs the command.
+        ''' Fills the same list with every model, index 0 included, redraws, then logs the command.
         ''' </summary>
         Public Sub AllKeyPlanes()
             KeyModelsDrawn.Clear()
             For I = 0 To GlbModels.Count - 1
                 KeyModelsDrawn.Add(GlbModels(I))
             Next
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
 
             User.PrintCmd("draw.AllKeyPlanes()", True)
             User.PrintComment("All Key Planes drawn.", False)
@@ -616,13 +617,14 @@ Partial Module GlbDrawE
             User.PrintComment("All Submodels Mesh drawn.", False)
         End Sub
         ''' <summary>
-        ''' Fills MeshModelsDrawn with every model, index 0 included, then logs the command.
+        ''' Fills MeshModelsDrawn with every model, index 0 included, redraws, then logs the command.
         ''' </summary>
         Public Sub AllMesh()
             MeshModelsDrawn.Clear()
             For I = 0 To GlbModels.Count - 1
                 MeshModelsDrawn.Add(GlbModels(I))
             Next
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
 
             User.PrintCmd("draw.AllMesh()", True)
             User.PrintComment("All Mesh drawn.", False)

@@ -77,8 +77,6 @@ Public Class formMsh
         Dim drw As New GlbDrawE.Draw
         If AllModelsCheckBox.Checked Then
             drw.AllMesh()
-            ' AllMesh only fills the list, so the views are redrawn here.
-            GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Non_Geom_Obj_Change, True, GlbDrawE.Draw2DWindow.All, False)
         Else
             drw.Mesh("1", "[" & EMod.FileName & "]")
         End If
