@@ -123,6 +123,15 @@ Public Class AnalysisTests
                    End With
                    Assert.True(main.MeshCheckBox.Enabled)
                    Assert.Contains(EMod, GlbDrawE.MeshModelsDrawn)
+                   ' The draw.AllMesh() command shows the mesh at once: with the mesh hidden, the
+                   ' pixels around the first mesh line inside the board change when it is typed.
+                   Dim strip = Function() String.Join(" ", Enumerable.Range(-1, 3).Select(Function(d) CType(frmDraw3d_xy.PicBox.BackgroundImage, System.Drawing.Bitmap).GetPixel(CInt(GlbDrawE.getXYx(EMod.MeshProperties.x1fm(1))) + d, CInt(GlbDrawE.getXYy(0.04))).ToArgb()))
+                   main.MeshCheckBox.Checked = True
+                   main.MeshCheckBox.Checked = False
+                   Dim hidden = strip()
+                   Program.Cmd("draw.AllMesh()")
+                   Assert.NotEqual(hidden, strip())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
 
