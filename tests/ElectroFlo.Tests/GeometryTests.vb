@@ -275,6 +275,15 @@ Public Class GeometryTests
                    Dim a = Sol("A")
                    ' Local x runs along global Y and local y along global -X from X = 10.
                    Assert.Equal("8 10 0 1", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
+                   ' Moved by 1 along global X, then along local x: the solid's corners and its blocks move alike.
+                   Program.Cmd("solid.move_solids(A, 1, 0, 0, Global)")
+                   Assert.Equal("9 11 0 1", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
+                   Assert.Equal("0 1 -1 1 0 1", Box(a))
+                   Program.Cmd("solid.move_solids(A, 1, 0, 0, Coord_1)")
+                   Assert.Equal("9 11 1 2", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
+                   Assert.Equal("1 2 -1 1 0 1", Box(a))
+                   Program.Cmd("solid.move_solids(A, -1, 0, 0, Coord_1)" & vbCrLf & "solid.move_solids(A, -1, 0, 0, Global)")
+                   Assert.Equal("8 10 0 1", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
                    c.ModifyRadioButton.Checked = True
                    c.NameListBox.SelectedItem = EMod.CoordFrames(1)
                    c.XorigTextBox.Text = "20"
