@@ -334,8 +334,8 @@ Nextj2:
             p.Delete()
             User.PrintUndoRedo(undoStr)
             User.decMultiFuncLevel()
-            User.PrintCmd("prism.delete_prism(" & Name & ")", True)
-            User.PrintComment("Prism < " & Name & " > deleted successfully.", False)
+            User.PrintCmd("prism.delete_prism(" & Name_ & ")", True)
+            User.PrintComment("Prism < " & Name_ & " > deleted successfully.", False)
         End Sub
 
         ''' <summary>
