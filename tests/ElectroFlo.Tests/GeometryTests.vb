@@ -256,6 +256,14 @@ Public Class GeometryTests
                    Program.Cmd("part.create_part(P2, Board)" & vbCrLf & "asm.move_assemblies(Board, 1, 0, 0, Global, 0, False)")
                    Assert.Equal("P2", EMod.CurrentPart.Name)
                    Assert.Equal("6 7 0 1 5 6", Box(Sol("B")))
+                   ' Two mirrored copies of a part give two new parts, each holding one mirror of every solid and node.
+                   Dim src = Sol("B").PartPtr
+                   Program.Cmd("node.create_node(N, 5, 5, 10, False, Global, 0, 0, 0, 0, 0, , " & src.AssemblyPtr.Name & ", " & src.Name & ", True, 25, 0, 0, , 0, , False, False, 0, 0, , 0, 0, , False)")
+                   Assert.Equal(1, src.Nodes.Count)
+                   Dim before = src.AssemblyPtr.PaRts.Count
+                   Program.Cmd("part.mirror_parts(" & src.AssemblyPtr.Name & "." & src.Name & ", 20, 1, 2, Global, False)")
+                   Assert.Equal(before + 2, src.AssemblyPtr.PaRts.Count)
+                   Assert.All(src.AssemblyPtr.PaRts.Skip(before), Sub(p) Assert.Equal(src.SOlids.Count & " " & src.Nodes.Count, p.SOlids.Count & " " & p.Nodes.Count))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
