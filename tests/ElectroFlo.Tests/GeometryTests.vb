@@ -322,6 +322,13 @@ Public Class GeometryTests
                    frmLayer.ApplyButton.PerformClick()
                    Dim layers = EMod.Solids.Where(Function(s) s.Name.StartsWith("Brd_Lyr_")).Select(Function(s) Box(s)).ToList()
                    Assert.Equal({"0 10 0 10 0.51 0.545", "0 10 0 10 1.055 1.09"}, layers)
+                   ' With the first layer on top, the second sits after one of two equal gaps of (1.6 - 2 * 0.035) / 2.
+                   frmLayer.chkTopIsLayer.Checked = True
+                   frmLayer.ApplyButton.PerformClick()
+                   Assert.Equal(1.565, EMod.lstBoardsLayers("Brd").lstLayers(0).Amin, 6)
+                   Assert.Equal(0.765, EMod.lstBoardsLayers("Brd").lstLayers(1).Amin, 6)
+                   frmLayer.chkTopIsLayer.Checked = False
+                   frmLayer.ApplyButton.PerformClick()
 
                    main.ViasToolStripMenuItem.PerformClick()
                    Dim v = frmVia
