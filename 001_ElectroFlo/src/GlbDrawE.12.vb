@@ -15,6 +15,7 @@ Partial Module GlbDrawE
         Dim thePen As New System.Drawing.Pen(EMod.VoltageColor)
         thePen.Width = 1
         Dim theBrush As New System.Drawing.SolidBrush(EMod.VoltageColor)
+        Try
 
         'if there are points in the list
         If EMod.BCVoltages.Count <> 0 Then
@@ -252,23 +253,23 @@ Partial Module GlbDrawE
 
                             Case BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_3D
                                 'draw all of the blocks including the ones that are inside
-                                AVolt.getAllBlocks()
+                                Dim allBlocks As List(Of GlbBlk.Block) = AVolt.getAllBlocks()
                                 ' Blocks resolved this way are outlined without any name label,
                                 ' unlike stored boxes.
                                 If draw2d = Draw2DWindow.All Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_Block(aBlock, thePen, False, False)
                                     Next
                                 ElseIf draw2d = Draw2DWindow.XY Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_BlockXY(aBlock, thePen, False, False)
                                     Next
                                 ElseIf draw2d = Draw2DWindow.XZ Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_BlockXZ(aBlock, thePen, False, False)
                                     Next
                                 ElseIf draw2d = Draw2DWindow.YZ Then
-                                    For Each aBlock As GlbBlk.Block In AVolt.Blocks
+                                    For Each aBlock As GlbBlk.Block In allBlocks
                                         Draw_BlockYZ(aBlock, thePen, False, False)
                                     Next
                                 End If
@@ -277,6 +278,10 @@ Partial Module GlbDrawE
                 End If
             Next
         End If
+        Finally
+            thePen.Dispose()
+            theBrush.Dispose()
+        End Try
     End Sub
 
 

@@ -249,9 +249,11 @@ Partial Module GlbDrawE
                                     ' With surfaces at both ends, every pairing of a start surface
                                     ' with an end surface is scored.
                                     For Each srf2 As GlbSurface.Surface In lnk.Surfaces2
-                                        srf2.getSurfaceMidPt(coords, a, b, c)
-                                        If isLinkCloser(x, y, x_split, y_split, a, b, d) Then
-                                            closestLink = lnk
+                                        If srf2.Block.Solid.Include() Then
+                                            srf2.getSurfaceMidPt(coords, a, b, c)
+                                            If isLinkCloser(x, y, x_split, y_split, a, b, d) Then
+                                                closestLink = lnk
+                                            End If
                                         End If
                                     Next
                                 End If
@@ -473,6 +475,19 @@ Partial Module GlbDrawE
         Next
         If CurrentGeometry.Contains(closestSurface) And User.ShiftIsPressed() Then
             CurrentGeometry.Remove(closestSurface)
+            ' Highlights are wiped and the surfaces still selected are redrawn, so only the
+            ' removed one loses its highlight.
+            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
+            pn = New Drawing.Pen(EMod.HighlightColor)
+            pn.Width = 2.0
+            For Each obj In CurrentGeometry
+                If TypeOf obj Is GlbSurface.Surface Then
+                    If CType(obj, GlbSurface.Surface).Block.Solid.Include() Then
+                        Draw_Surface(obj, pn, True)
+                    End If
+                End If
+            Next
+            pn.Dispose()
         Else
             pn = New Drawing.Pen(EMod.HighlightColor)
             pn.Width = 2.0
@@ -492,6 +507,7 @@ Partial Module GlbDrawE
                     End If
                 End If
             Next
+            pn.Dispose()
         End If
         MDI3D.setTextBoxesWithSelections(True)
         RefreshGraphics()
@@ -543,6 +559,7 @@ Partial Module GlbDrawE
                     End If
                 End If
             Next
+            pn.Dispose()
         End If
         MDI3D.setTextBoxesWithSelections(True)
         RefreshGraphics()

@@ -70,6 +70,7 @@ Partial Module GlbDrawE
                     End If
                 End If
             Next CurrentGeometryObjects
+            currentSelectedPen.Dispose()
 
         End If
 
@@ -283,6 +284,7 @@ Partial Module GlbDrawE
                 RefreshGraphics()
             End If
         End If
+        currentSelectedPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -396,6 +398,7 @@ Partial Module GlbDrawE
 
             RefreshGraphics()
         End If
+        currentSelectedPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -422,7 +425,7 @@ Partial Module GlbDrawE
             If mid = 0 Then
                 If lst.Item(mid).XK >= val Then
                     Return mid 'If the value is the first one
-                ElseIf Math.Abs(lst.Item(mid).XK - val) < Math.Abs(lst.Item(mid + 1).XK - val) Then
+                ElseIf mid = lst.Count - 1 OrElse Math.Abs(lst.Item(mid).XK - val) < Math.Abs(lst.Item(mid + 1).XK - val) Then
                     Return mid 'If the first one is closer
                 Else
                     Return mid + 1
@@ -438,7 +441,7 @@ Partial Module GlbDrawE
                 'Search first half
                 max = mid - 1
             ElseIf lst.Item(mid).XK = val Then
-                Return mid - 1
+                Return mid
             ElseIf lst.Item(mid).XK < val Then
                 min = mid + 1
             End If
@@ -608,6 +611,7 @@ Partial Module GlbDrawE
                 Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
                 DrawPSetXY(closestXPt, closestYPt, currentSelectedPen, 4, True)
             Else
+                currentSelectedPen.Dispose()
                 Exit Sub
             End If
             '************************************
@@ -637,6 +641,7 @@ Partial Module GlbDrawE
                 Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
                 DrawPSetXZ(closestXPt, closestZPt, currentSelectedPen, 4, True)
             Else
+                currentSelectedPen.Dispose()
                 Exit Sub
             End If
             '************************************
@@ -667,12 +672,14 @@ Partial Module GlbDrawE
                 Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
                 DrawPSetYZ(closestYPt, closestZPt, currentSelectedPen, 4, True)
             Else
+                currentSelectedPen.Dispose()
                 Exit Sub
             End If
             '************************************
         End If
 
         RefreshGraphics()
+        currentSelectedPen.Dispose()
     End Sub
 
     ''' <summary>

@@ -57,11 +57,12 @@ Partial Public Module GlbXML
             End Select
 
             NewRadNetMatEm.Emiss = emiss
-            ' If the material cannot be found, Mat stays unset and loading continues.
+            ' If the material cannot be found, a warning is printed unless the stored name is empty
+            ' (a plane saved without a material), Mat stays unset and loading continues.
             Try
                 NewRadNetMatEm.Mat = GlbDefinition.User.getObjectFromList(matName, GlbModelE.EMod.Materials_Model)
             Catch ex As Exception
-
+                If matName <> "" Then GlbDefinition.User.PrintWarn("Radiation Network plane material not found: " & matName)
             End Try
 
             ' A failing block name stops the remaining names from being added, but blocks already
@@ -164,9 +165,9 @@ Partial Public Module GlbXML
 
             If fromHXName <> "" Then
                 ' Heat exchanger links are resolved only after the loop, because the source
-                ' exchanger may come later in dbMod.heatExchangers. Both names are lowercased, and
-                ' Add throws if two exchangers share a lowercased name.
-                HXsToFrom.Add(name.ToLower, fromHXName.ToLower)
+                ' exchanger may come later in dbMod.heatExchangers and be renamed. The key is
+                ' lowercased, and Add throws if two exchangers share a lowercased name.
+                HXsToFrom.Add(name.ToLower, dbHX.fromHXName)
                 fromHXName = ""     'prevents its use below
             End If
 
@@ -183,6 +184,8 @@ Partial Public Module GlbXML
         For Each HX As BCHeatExchanger.HeatExchanger In GlbModelE.EMod.BCHeatExchangers.Values
             If HXsToFrom.ContainsKey(HX.Name.ToLower) Then
                 Dim fromHX As String = HXsToFrom(HX.Name.ToLower)
+                Dim dicHXName As String = GetType(BCHeatExchanger.HeatExchanger).Name + " " + fromHX
+                If blnImport AndAlso dicNames.ContainsKey(dicHXName) Then fromHX = dicNames(dicHXName)
                 HX.From_HeatEx = GlbModelE.EMod.BCHeatExchangers(fromHX)
                 Dim nm As String = HX.From_HeatEx.Name
             End If

@@ -256,6 +256,14 @@ Public Class GeometryTests
                    Program.Cmd("part.create_part(P2, Board)" & vbCrLf & "asm.move_assemblies(Board, 1, 0, 0, Global, 0, False)")
                    Assert.Equal("P2", EMod.CurrentPart.Name)
                    Assert.Equal("6 7 0 1 5 6", Box(Sol("B")))
+                   ' Two mirrored copies of a part give two new parts, each holding one mirror of every solid and node.
+                   Dim src = Sol("B").PartPtr
+                   Program.Cmd("node.create_node(N, 5, 5, 10, False, Global, 0, 0, 0, 0, 0, , " & src.AssemblyPtr.Name & ", " & src.Name & ", True, 25, 0, 0, , 0, , False, False, 0, 0, , 0, 0, , False)")
+                   Assert.Equal(1, src.Nodes.Count)
+                   Dim before = src.AssemblyPtr.PaRts.Count
+                   Program.Cmd("part.mirror_parts(" & src.AssemblyPtr.Name & "." & src.Name & ", 20, 1, 2, Global, False)")
+                   Assert.Equal(before + 2, src.AssemblyPtr.PaRts.Count)
+                   Assert.All(src.AssemblyPtr.PaRts.Skip(before), Sub(p) Assert.Equal(src.SOlids.Count & " " & src.Nodes.Count, p.SOlids.Count & " " & p.Nodes.Count))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
@@ -274,6 +282,15 @@ Public Class GeometryTests
                    Program.Cmd("cuboid.create_cuboid(A, Coord_1, Aluminum, 0, 0, 1, 0, 2, 0, 1, False, False, , , , , True, False, 0, 0)")
                    Dim a = Sol("A")
                    ' Local x runs along global Y and local y along global -X from X = 10.
+                   Assert.Equal("8 10 0 1", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
+                   ' Moved by 1 along global X, then along local x: the solid's corners and its blocks move alike.
+                   Program.Cmd("solid.move_solids(A, 1, 0, 0, Global)")
+                   Assert.Equal("9 11 0 1", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
+                   Assert.Equal("0 1 -1 1 0 1", Box(a))
+                   Program.Cmd("solid.move_solids(A, 1, 0, 0, Coord_1)")
+                   Assert.Equal("9 11 1 2", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
+                   Assert.Equal("1 2 -1 1 0 1", Box(a))
+                   Program.Cmd("solid.move_solids(A, -1, 0, 0, Coord_1)" & vbCrLf & "solid.move_solids(A, -1, 0, 0, Global)")
                    Assert.Equal("8 10 0 1", a.Xmin & " " & a.Xmax & " " & a.Ymin & " " & a.Ymax)
                    c.ModifyRadioButton.Checked = True
                    c.NameListBox.SelectedItem = EMod.CoordFrames(1)
@@ -305,6 +322,13 @@ Public Class GeometryTests
                    frmLayer.ApplyButton.PerformClick()
                    Dim layers = EMod.Solids.Where(Function(s) s.Name.StartsWith("Brd_Lyr_")).Select(Function(s) Box(s)).ToList()
                    Assert.Equal({"0 10 0 10 0.51 0.545", "0 10 0 10 1.055 1.09"}, layers)
+                   ' With the first layer on top, the second sits after one of two equal gaps of (1.6 - 2 * 0.035) / 2.
+                   frmLayer.chkTopIsLayer.Checked = True
+                   frmLayer.ApplyButton.PerformClick()
+                   Assert.Equal(1.565, EMod.lstBoardsLayers("Brd").lstLayers(0).Amin, 6)
+                   Assert.Equal(0.765, EMod.lstBoardsLayers("Brd").lstLayers(1).Amin, 6)
+                   frmLayer.chkTopIsLayer.Checked = False
+                   frmLayer.ApplyButton.PerformClick()
 
                    main.ViasToolStripMenuItem.PerformClick()
                    Dim v = frmVia

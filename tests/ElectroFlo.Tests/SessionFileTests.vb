@@ -273,6 +273,30 @@ Public Class SessionFileTests
                    mark = Program.ConsoleLines().Count
                    Program.Cmd("import(" & Path.ChangeExtension(other, ".hist") & ")")
                    Assert.Equal({"// Unable to import file"}, Program.ConsoleLines().Skip(mark).Select(Function(l) l.Substring(0, 24)))
+                   ' An isolated via from a model in another length unit: its exceptions convert like its end.
+                   Dim milModel = Program.NewModel("j11mil")
+                   Program.Cmd("unit.create_unit(mil, Length, 0.0000254, 0, thou, False)" & vbCrLf & "unit.set_length_unit_default(mil)")
+                   Program.Cmd("via.create_via(v1, 0, 0, 2, , [0 0 0], , 100, True, False, Copper, 1, True, 1, 1, [20 60 1 1], , )")
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("j11m")
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & milModel & ", 0, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Dim toDoc = 0.0000254 / EMod.LengthUnit.ConversionMult
+                   Assert.Equal(100 * toDoc, EMod.Vias("v1").Cpt2, 9)
+                   Assert.Equal(20 * toDoc, EMod.Vias("v1").lstExcs(0).Cmin, 9)
+                   Assert.Equal(60 * toDoc, EMod.Vias("v1").lstExcs(0).Cmax, 9)
+                   ' An exchanger fed by one saved after it, which the import renames, is fed by the imported one.
+                   Dim hxModel = Program.NewModel("j11hx")
+                   Program.Cmd("heatex.create_heatexchanger(Up, 0, 0, 8, 10, 10, 8, 1, , True, 5, 0, 0.1, 1000, 100, 0, 0, 20, )" & vbCrLf &
+                               "heatex.create_heatexchanger(Down, 0, 0, 6, 10, 10, 6, 1, , True, 5, 0, 0.1, 1000, 100, 0, 1, 20, Up)")
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("j11hx2")
+                   Program.Cmd("heatex.create_heatexchanger(Up, 0, 0, 2, 10, 10, 2, 1, , True, 5, 0, 0.1, 1000, 100, 0, 0, 20, )")
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & hxModel & ", 0, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal("Up2", EMod.BCHeatExchangers("Down").From_HeatEx.Name)
                End Sub)
     End Sub
 
