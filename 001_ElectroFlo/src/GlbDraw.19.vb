@@ -489,41 +489,30 @@ Partial Module GlbDraw
             ' This branch is reached only with Shift held, because without Shift CurrentGeometry
             ' was just cleared. A second Shift click on a selected surface removes it.
             CurrentGeometry.Remove(surfSelection)
-            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
-            ' The surfaces still selected are redrawn, so only the removed one loses its highlight.
-            Pencil = New System.Drawing.Pen(CMod.HighlightColor)
-            Pencil.Width = 2
-            For Each geometry In CurrentGeometry
-                If TypeOf geometry Is GlbSurface.Surface Then
-                    If CType(geometry, GlbSurface.Surface).Block.Solid.Include Then Draw_Surface(CType(geometry, GlbSurface.Surface), Pencil, True)
-                End If
-            Next geometry
-            Pencil.Dispose()
         Else
-            Pencil = New System.Drawing.Pen(CMod.HighlightColor)
-            Pencil.Width = 2
-
             ' this is needed so the draw surface works on the new selected surface
             CurrentGeometry.Add(surfSelection)
 
             ' update the values in the combo box to be the selected surface
             MDI3D.PossibleComboBox.SelectedItem = surfSelection
-
-            ' clear the highlights
-            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
-
-            Pencil.Color = CMod.HighlightColor
-            ' Highlights were cleared just above, so every selected surface is redrawn, not only
-            ' the new one. Items of other kinds are passed over, and surfaces whose solid is
-            ' excluded are not drawn.
-            For Each geometry In CurrentGeometry
-                If TypeOf geometry Is GlbSurface.Surface Then
-                    If CType(geometry, GlbSurface.Surface).Block.Solid.Include Then Draw_Surface(CType(geometry, GlbSurface.Surface), Pencil, True)
-                End If
-            Next geometry
-            Pencil.Dispose()
-
         End If
+
+        Pencil = New System.Drawing.Pen(CMod.HighlightColor)
+        Pencil.Width = 2
+
+        ' clear the highlights
+        Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
+
+        Pencil.Color = CMod.HighlightColor
+        ' Highlights were cleared just above, so every selected surface is redrawn, not only
+        ' the new one (after a removal, the ones still selected). Items of other kinds are
+        ' passed over, and surfaces whose solid is excluded are not drawn.
+        For Each geometry In CurrentGeometry
+            If TypeOf geometry Is GlbSurface.Surface Then
+                If CType(geometry, GlbSurface.Surface).Block.Solid.Include Then Draw_Surface(CType(geometry, GlbSurface.Surface), Pencil, True)
+            End If
+        Next geometry
+        Pencil.Dispose()
 
         ' This runs after CurrentGeometry reaches its final state, so the text boxes show the
         ' updated selection, including after a removal.

@@ -475,40 +475,27 @@ Partial Module GlbDrawE
         Next
         If CurrentGeometry.Contains(closestSurface) And User.ShiftIsPressed() Then
             CurrentGeometry.Remove(closestSurface)
-            ' Highlights are wiped and the surfaces still selected are redrawn, so only the
-            ' removed one loses its highlight.
-            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
-            pn = New Drawing.Pen(EMod.HighlightColor)
-            pn.Width = 2.0
-            For Each obj In CurrentGeometry
-                If TypeOf obj Is GlbSurface.Surface Then
-                    If CType(obj, GlbSurface.Surface).Block.Solid.Include() Then
-                        Draw_Surface(obj, pn, True)
-                    End If
-                End If
-            Next
-            pn.Dispose()
         Else
-            pn = New Drawing.Pen(EMod.HighlightColor)
-            pn.Width = 2.0
             CurrentGeometry.Add(closestSurface)
             ' Set after the items are added, so the selected item is present in the combo box.
             MDI3D.PossibleComboBox.SelectedItem = closestSurface
-            ' Highlights are wiped and every selected surface is redrawn, so surfaces added
-            ' earlier with Shift stay highlighted.
-            Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
-            pn.Color = EMod.HighlightColor
-            For Each obj In CurrentGeometry
-                If TypeOf obj Is GlbSurface.Surface Then
-                    ' Surfaces of excluded solids stay in the selection but are not drawn. Other
-                    ' kinds of object in CurrentGeometry are not redrawn here.
-                    If CType(obj, GlbSurface.Surface).Block.Solid.Include() Then
-                        Draw_Surface(obj, pn, True)
-                    End If
-                End If
-            Next
-            pn.Dispose()
         End If
+        pn = New Drawing.Pen(EMod.HighlightColor)
+        pn.Width = 2.0
+        ' Highlights are wiped and every selected surface is redrawn, so surfaces added
+        ' earlier with Shift stay highlighted and a removed one loses its highlight.
+        Draw_Model(DrawEnum.Clear_Highlights, False, Draw2DWindow.All, False)
+        pn.Color = EMod.HighlightColor
+        For Each obj In CurrentGeometry
+            If TypeOf obj Is GlbSurface.Surface Then
+                ' Surfaces of excluded solids stay in the selection but are not drawn. Other
+                ' kinds of object in CurrentGeometry are not redrawn here.
+                If CType(obj, GlbSurface.Surface).Block.Solid.Include() Then
+                    Draw_Surface(obj, pn, True)
+                End If
+            End If
+        Next
+        pn.Dispose()
         MDI3D.setTextBoxesWithSelections(True)
         RefreshGraphics()
     End Sub
