@@ -9,6 +9,7 @@ Public Module Ui
     Public ReadOnly Messages As New List(Of String)
     Private answerFailure As Exception
     Private lastModals As New List(Of Form)
+    Private ReadOnly watched As New HashSet(Of Form)
     Private ReadOnly Queue As New BlockingCollection(Of Action)
     Private ReadOnly Worker As Thread = StartWorker()
 
@@ -30,10 +31,14 @@ Public Module Ui
     ''' <summary>
     ''' Closes the modal windows that were already open at the last tick. A window gets a whole tick for
     ''' the tests' message filters to answer it: an overdue tick can come before its first message. A
-    ''' dialog that is answered but still ends its loop is hidden, so it is not taken for a message.
+    ''' window that is hidden or shown between ticks (Mono shows a file dialog's window again for the next
+    ''' dialog) starts its tick anew, so an answered dialog that still ends its loop is not taken for a message.
     ''' </summary>
     Private Sub CloseModals(ByVal sender As Object, ByVal e As EventArgs)
         Dim modals = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+        For Each f In modals.Where(Function(m) watched.Add(m))
+            AddHandler f.VisibleChanged, Sub(form, args) lastModals.Remove(CType(form, Form))
+        Next
         For Each f In modals.Intersect(lastModals).ToList()
             Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Messages.Add(f.Text & ": " & If(field Is Nothing, f.GetType().Name, CStr(field.GetValue(f))))
