@@ -435,6 +435,8 @@ Public Class AnalysisTests
                    frmAnalysis.RunButton.PerformClick()
                    Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(run, "airsolid.vtr")) AndAlso IO.File.Exists(Path.Combine(run, "airsolid_Air.vtr")), 60),
                                String.Join(vbLf, Ui.Messages.Skip(messages)))
+                   ' The run's notice comes on the panel's next timer tick, within this test.
+                   Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    ' The interface files link the air model (system 1) to the solid model (system 2).
                    Assert.Equal({" 1", " 1 1 2"}, IO.File.ReadAllLines(Path.Combine(run, "Interface.dat")).Take(2).ToArray())
