@@ -430,13 +430,10 @@ Public Class AnalysisTests
                    Dim mark = Program.ConsoleLines().Count
                    Dim messages = Ui.Messages.Count
                    Dim run = Path.Combine(Path.GetDirectoryName(file), "Run1")
-                   main.RunAnalysisToolStripMenuItem.PerformClick()
-                   frmAnalysis.NameTextBox.Text = "Run1"
-                   frmAnalysis.RunButton.PerformClick()
+                   ' RunJob waits for the run's notice too, so that it does not come up in a later test.
+                   RunJob(main, "Run1")
                    Assert.True(WaitFor(Function() IO.File.Exists(Path.Combine(run, "airsolid.vtr")) AndAlso IO.File.Exists(Path.Combine(run, "airsolid_Air.vtr")), 60),
                                String.Join(vbLf, Ui.Messages.Skip(messages)))
-                   ' The run's notice comes on the panel's next timer tick, within this test.
-                   Assert.True(WaitFor(Function() Ui.Messages.Skip(messages).Any(Function(s) s.Contains("Run Completed Successfully")), 60))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    ' The interface files link the air model (system 1) to the solid model (system 2).
                    Assert.Equal({" 1", " 1 1 2"}, IO.File.ReadAllLines(Path.Combine(run, "Interface.dat")).Take(2).ToArray())
