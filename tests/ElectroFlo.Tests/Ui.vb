@@ -68,6 +68,11 @@ Public Module Ui
                           Catch ex As Exception
                               failure = ex
                           Finally
+                              ' Mono's libgdiplus (pango) frees fonts, formats and images on the finalizer thread, unguarded
+                              ' against this thread's drawing, and now and then corrupts the heap: with a nursery large enough
+                              ' that a test seldom collects (.ci/run), a test's garbage is finalized here, while this thread waits.
+                              GC.Collect()
+                              GC.WaitForPendingFinalizers()
                               If answerFailure IsNot Nothing Then failure = New Exception("A dialog was answered wrongly.", answerFailure)
                               answerFailure = Nothing
                               done.Set()
