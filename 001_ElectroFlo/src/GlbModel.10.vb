@@ -110,7 +110,9 @@ Partial Module GlbModel
             For Each size In Me.BCHeatExchangers.Values
                 If size.Include Then
                     If size.PlaneSW = 0 Then
-                        If size.Blocks.Count > 0 AndAlso size.Blocks(0).Solid.Include Then
+                        If size.Blocks.Count = 0 Then
+                            nbcs += 1
+                        ElseIf size.Blocks(0).Solid.Include Then
                             nbcs += 4
                         End If
                     Else
@@ -163,17 +165,17 @@ Partial Module GlbModel
                             'get the correct id for the from bc
                             i = 0
                             ' Recover the upstream exchanger's row ID by replaying the numbering
-                            ' used for the rows: one ID per exchanger, plus three more when it has
-                            ' blocks, since a block exchanger takes four rows. Example: a block
+                            ' used for the rows: one ID per included exchanger, plus three more when
+                            ' its block solid is included, since a block exchanger takes four rows. Example: a block
                             ' exchanger followed by a plane exchanger gives the plane ID 5. This
                             ' relies on both loops walking Values in the same order.
                             For Each from_he In Me.BCHeatExchangers.Values
-                                i += 1
+                                If from_he.Include Then i += 1
                                 If from_he Is size.From_HeatEx Then
                                     fromhe = CShort(i)
                                     Exit For
                                 End If
-                                If from_he.Blocks.Count > 0 Then
+                                If from_he.Include AndAlso from_he.PlaneSW = 0 AndAlso from_he.Blocks.Count > 0 AndAlso from_he.Blocks(0).Solid.Include Then
                                     i += 3
                                 End If
                             Next
