@@ -11,8 +11,8 @@ Partial Module GlbModel
         ''' </summary>
         Private Sub Input_Fans()
             ' CL/CR hold the X bounds, i/j the Y bounds and k/m the Z bounds, in the column order
-            ' of the header written below. X, Y and Z hold the circle centre and R its radius. All
-            ' of them carry over from one fan to the next and are only partly reassigned.
+            ' of the header written below. X, Y and Z hold the circle centre and R its radius. The
+            ' centre and radius are set to zero for a rectangular fan.
             Dim i, j, k, m, CL, CR, X, Y, Z, R As Double
 
             PrintLine(2, "---------------------------------------------------------------")
@@ -163,6 +163,7 @@ Partial Module GlbModel
                                 End If
                             Else
                                 CS = 1
+                                X = 0 : Y = 0 : Z = 0 : R = 0
                                 If [set].PlaneSW = 1 Then
                                     CL = [set].X1
                                     CR = [set].X2
