@@ -126,7 +126,7 @@ Partial Module GlbModel
                                 For Each srf In lnk.Surfaces1
                                     If srf.Block.Solid.Include Then j += 1
                                 Next srf
-                            ElseIf lnk.AppReg1 = GlbLink.LnkAR1Enum.XYZ Then
+                            ElseIf lnk.AppReg1 = GlbLink.LnkAR1Enum.XYZ OrElse lnk.AppReg1 = GlbLink.LnkAR1Enum.Node Then
                                 j = 1
                             End If
 
