@@ -61,13 +61,14 @@ Partial Module GlbModel
             PrintLine(2, "-------------")
             'Find the total number of thermal grey links to output
             LinkInds = 0
-            ' The header count is 1 per included electrical link plus 1 per included solid among
-            ' Surfaces1, but only when AppReg1 is Surface. SurfaceCenters links count as 1.
+            ' The header count is 1 per included electrical link, or 1 per included solid among
+            ' Surfaces1 when AppReg1 is Surface. SurfaceCenters links count as 1.
             For Each lnk As GlbLink.Link In Links.Values
 
                 If lnk.Include AndAlso lnk.isElectrical Then
                     j2fact = 1
                     If lnk.AppReg1 = GlbLink.LnkAR1Enum.Surface Then
+                        j2fact = 0
                         With lnk
                             For Each srf As GlbSurface.Surface In .Surfaces1
                                 If srf.Block.Solid.Include Then j2fact += 1
@@ -110,6 +111,7 @@ Partial Module GlbModel
                                         End If
                                     End With
                                 Next
+                                Continue For
                         End Select
 
                         If ThisLink.AppReg2 = GlbLink.LnkAR2Enum.XYZ Then ' X2Y2Z2 Coordinates
@@ -122,7 +124,7 @@ Partial Module GlbModel
                             With srfAr2
                                 If Not .Block.Solid.Include() Then
                                     ' Skips the rest of this link when the AR2 solid is excluded.
-                                    ' Rows already written by the Select above stay in the file.
+                                    ' No row has been written for this link at this point.
                                     Continue For
                                 End If
                                 .getSurfacePointLocation(srfAr2, x2, y2, z2)
@@ -133,6 +135,12 @@ Partial Module GlbModel
                                 x2 = .X
                                 y2 = .Y
                                 z2 = .Z
+                            End With
+                        ElseIf ThisLink.AppReg2 = GlbLink.LnkAR2Enum.Block Then
+                            With ThisLink.Block2
+                                x2 = (.X1 + .X2) / 2
+                                y2 = (.Y1 + .Y2) / 2
+                                z2 = (.Z1 + .Z2) / 2
                             End With
                         End If
 
@@ -256,9 +264,9 @@ Partial Module GlbModel
 
             ' cnt numbers the rows from 1 and keeps counting across intervals.
             Dim cnt As Integer = 1
-            ' This loop reads lstTransPrmIvls directly, unlike the count above, which allows
+            ' Like the count above, this loop allows lstTransPrmIvls to be
             ' Nothing.
-            For x As Integer = 0 To CMod.lstTransPrmIvls.Count - 1
+            For x As Integer = 0 To If(CMod.lstTransPrmIvls Is Nothing, 0, CMod.lstTransPrmIvls.Count) - 1
                 Dim prmInt As TransPrmIvl = CMod.lstTransPrmIvls(x)
                 For tStep As Integer = 1 To prmInt.Steps
                     ' t_1 is the end of step tStep, not its start. With t1 = 0 and Dt = 0.5, step
