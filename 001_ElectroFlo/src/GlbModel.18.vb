@@ -100,6 +100,7 @@ Partial Module GlbModel
             ' FileMode.Create truncates an existing .msh file.
             mshstream = New FileStream(mshname, FileMode.Create)
             Dim fileio As New StreamWriter(mshstream, System.Text.Encoding.ASCII)
+            Try
 
             If CMod.ModelVars.swElect = True Then
                 fileio.WriteLine("<< Voltage Circuit Definition >>")
@@ -119,8 +120,10 @@ Partial Module GlbModel
                 Next
             End If
             fileio.Flush()
-            fileio.Close()
-            mshstream.Close()
+            Finally
+                fileio.Close()
+                mshstream.Close()
+            End Try
         End Sub
 
         Public Sub Input_Solid2DElementFile(ByVal inpName As String)
