@@ -242,10 +242,9 @@ Partial Module GlbModel
             'COPY .ses file
             Try
                 If System.IO.File.Exists(ff + ".ses") Then
-                    ' File.Copy is called without overwrite, so once a .bac.ses exists the copy
-                    ' throws and the empty Catch keeps the older backup; the first backup is never
-                    ' replaced here.
-                    System.IO.File.Copy(ff + ".ses", ff + ".bac.ses")    'create backup .ses file
+                    ' File.Copy overwrites any existing .bac.ses, so the backup holds the session
+                    ' file as it was at this open.
+                    System.IO.File.Copy(ff + ".ses", ff + ".bac.ses", True)    'create backup .ses file
                 End If
             Catch ex As Exception : End Try
 
