@@ -167,15 +167,15 @@ Partial Module GlbModel
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub ExcludeBadCurrVolts()
-            ' Any exception ends the method without a message. Lists already processed stay
+            ' Any exception is passed on to the caller. Lists already processed stay
             ' filtered and the rest do not.
             Try
                 'There is a problem with currents being in the input without a Voltage applied to them
                 'there is not a problem with Voltages without a current applied to them
                 If CMod.ModelVars.swElect Then
                     ' Only nonCondCurrs is tested for Nothing. If nonCondVolts is Nothing, the
-                    ' second loop throws after currents are removed, and the Catch ends the
-                    ' method.
+                    ' second loop throws after currents are removed, and the Catch passes the
+                    ' exception on.
                     If Not GlbFormDeclaration.frmCndPost Is Nothing AndAlso Not GlbFormDeclaration.frmCndPost.nonCondCurrs Is Nothing Then
                         'remove all non-conducting currents and their associated Voltages
                         'remove all voltages whose associated currents were removed (even if these volts are conducting)
@@ -250,6 +250,7 @@ Partial Module GlbModel
                     End If
                 End If
             Catch ex As Exception
+                Throw
             End Try
         End Sub
 
