@@ -184,6 +184,7 @@ Partial Module GlbModel
                                         Else
                                             eltGroups.Add(groups)
                                             Dim id As Integer = eltGroups.Count
+                                            dataSW = CMod.getInpSurfDir(S.Direction)
                                             Dim pRad As New inpRadiation(R, groups, Tambient, dataSW, id)
                                             lstRadiations2D.Add(pRad)
                                         End If
