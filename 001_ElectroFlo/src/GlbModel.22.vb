@@ -473,10 +473,10 @@ Partial Module GlbModel
             Public Sub New(ByVal ID_ As Integer, ByVal volt As BCVoltage.Voltage)
                 ID_Electrical = ID_
                 SwVoltage = 1
-                Voltage_NonSI = volt.ResistVar.Value
-                VoltDataSW = volt.ResistVar.DataSW
-                VoltFuncts = volt.ResistVar.Functs
-                VoltTables = volt.ResistVar.Tables
+                Voltage_NonSI = volt.ap
+                VoltDataSW = volt.DataSW
+                VoltFuncts = volt.Functs
+                VoltTables = volt.Tables
                 Temperature_NonSI = CMod.ModelVars.Temp
                 Fixed_Temperature = False
                 Mass_NonSI = 0.0F
