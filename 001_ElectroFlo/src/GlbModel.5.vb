@@ -252,15 +252,15 @@ Partial Module GlbModel
             PrintLine(2, "Power")
             ' The scale is Length Mult cubed over Power Mult, so the value is per cubic length.
             ' For example, Length Mult 0.01 gives 1e-6 / Power Mult.
-            PrintLine(2, -(OutputVars.Power + (OutputVars.TrPower * 2)), SPC(1), (LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult, SPC(1), ((PowerUnit.ConversionConst * PowerUnit.ConversionMult / (LengthUnit.ConversionMult ^ 3)) * -1), SPC(1), "'" & PowerUnit.Name & "/" & LengthUnit.Name & "^3'")
+            PrintLine(2, -(OutputVars.Power + (OutputVars.TrPower * 2)), SPC(1), (LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult, SPC(1), ((PowerUnit.ConversionConst * (LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult) * -1), SPC(1), "'" & PowerUnit.Name & "/" & LengthUnit.Name & "^3'")
 
             'Turbulent K
 
             PrintLine(2, "Turb.K")
-            PrintLine(2, KEt_Tring, SPC(1), 1 / CurrentUnit.ConversionMult, SPC(1), CurrentUnit.ConversionConst / CurrentUnit.ConversionMult, SPC(1), "'" & PowerUnit.Name & "'")
+            PrintLine(2, KEt_Tring, SPC(1), 1.0, SPC(1), 0.0, SPC(1), "'m^2/s^2'")
             'Turbulent E
             PrintLine(2, "Turb.Eps")
-            PrintLine(2, Trk_Tring, SPC(1), 1 / CurrentUnit.ConversionMult, SPC(1), CurrentUnit.ConversionConst / CurrentUnit.ConversionMult, SPC(1), "'" & PowerUnit.Name & "'")
+            PrintLine(2, Trk_Tring, SPC(1), 1.0, SPC(1), 0.0, SPC(1), "'m^2/s^3'")
             'Turbulent Viscosity
             PrintLine(2, "Turb.Mu")
 
