@@ -121,19 +121,18 @@ Partial Module GlbModelE
                         End Select
 
                         Dim In_BC As Integer
-                        ' The link is the row ID of the upstream exchanger. Every exchanger counts
-                        ' as one row, plus three more if it has blocks, so the link lands on the
-                        ' first of its four rows. Temperature is written as 0 because the inlet
+                        ' The link is the row ID of the upstream exchanger. Each earlier exchanger
+                        ' counts the rows it writes, so the link lands on the first of the
+                        ' upstream exchanger's rows. Temperature is written as 0 because the inlet
                         ' comes from that row.
                         If HeatEx.Inlet_FromOther Then
                             Dim iCnt As Integer = 0
                             For Each He As BCHeatExchanger.HeatExchanger In BCHeatExchangers.Values
-                                iCnt += 1
                                 If ReferenceEquals(He, HeatEx.From_HeatEx) Then
-                                    In_BC = iCnt
+                                    In_BC = iCnt + 1
                                     Exit For
                                 Else
-                                    If He.Blocks.Count > 0 Then iCnt += 3
+                                    iCnt += HeatExRowCount(He)
                                 End If
                             Next
                             T = 0.0
@@ -154,7 +153,10 @@ Partial Module GlbModelE
                                 Dim Blk As GlbBlk.Block = HeatEx.Blocks.Item(0)
                                 ' Matches the count above, which adds no rows for a block whose
                                 ' solid is excluded.
-                                If Blk.Solid.Include = False Then Continue For
+                                If Blk.Solid.Include = False Then
+                                    IDCntr -= 1
+                                    Continue For
+                                End If
                                 Dim dY As Double
                                 Dim dZ As Double
                                 Dim YperA As Double
@@ -225,6 +227,10 @@ Partial Module GlbModelE
                             Else
                                 ' Without blocks, the single surface is written as one row
                                 ' carrying the whole flow.
+                                If HeatEx.Surface Is Nothing OrElse HeatEx.Surface.Block.Solid.Include = False Then
+                                    IDCntr -= 1
+                                    Continue For
+                                End If
                                 X1 = HeatEx.Surface.X1
                                 Y1 = HeatEx.Surface.Y1
                                 Z1 = HeatEx.Surface.Z1
@@ -323,6 +329,17 @@ Partial Module GlbModelE
                 Next
             End If
         End Sub
+
+        Private Function HeatExRowCount(ByVal He As BCHeatExchanger.HeatExchanger) As Integer
+            If Not He.Include Then Return 0
+            If He.PlaneSW <> 0 Then Return 1
+            If He.Blocks.Count > 0 Then
+                If He.Blocks.Item(0).Solid.Include Then Return 4
+                Return 0
+            End If
+            If He.Surface IsNot Nothing AndAlso He.Surface.Block.Solid.Include Then Return 1
+            Return 0
+        End Function
 #End Region
 
 
