@@ -505,21 +505,21 @@ Partial Module GlbModelE
                         End If
                     End If
 
-                    strPt1X1 = Format(pt1X1, "#.00000000e+00")
-                    strPt1Y1 = Format(pt1Y1, "#.00000000e+00")
-                    strPt1Z1 = Format(pt1Z1, "#.00000000e+00")
+                    strPt1X1 = Utility.CSciStrInvariant(pt1X1, "#.00000000e+00")
+                    strPt1Y1 = Utility.CSciStrInvariant(pt1Y1, "#.00000000e+00")
+                    strPt1Z1 = Utility.CSciStrInvariant(pt1Z1, "#.00000000e+00")
 
-                    strPt2X1 = Format(pt2X1, "#.00000000e+00")
-                    strPt2Y1 = Format(pt2Y1, "#.00000000e+00")
-                    strPt2Z1 = Format(pt2Z1, "#.00000000e+00")
+                    strPt2X1 = Utility.CSciStrInvariant(pt2X1, "#.00000000e+00")
+                    strPt2Y1 = Utility.CSciStrInvariant(pt2Y1, "#.00000000e+00")
+                    strPt2Z1 = Utility.CSciStrInvariant(pt2Z1, "#.00000000e+00")
 
-                    strPt1X2 = Format(pt1X2, "#.00000000e+00")
-                    strPt1Y2 = Format(pt1Y2, "#.00000000e+00")
-                    strPt1Z2 = Format(pt1Z2, "#.00000000e+00")
+                    strPt1X2 = Utility.CSciStrInvariant(pt1X2, "#.00000000e+00")
+                    strPt1Y2 = Utility.CSciStrInvariant(pt1Y2, "#.00000000e+00")
+                    strPt1Z2 = Utility.CSciStrInvariant(pt1Z2, "#.00000000e+00")
 
-                    strPt2X2 = Format(pt2X2, "#.00000000e+00")
-                    strPt2Y2 = Format(pt2Y2, "#.00000000e+00")
-                    strPt2Z2 = Format(pt2Z2, "#.00000000e+00")
+                    strPt2X2 = Utility.CSciStrInvariant(pt2X2, "#.00000000e+00")
+                    strPt2Y2 = Utility.CSciStrInvariant(pt2Y2, "#.00000000e+00")
+                    strPt2Z2 = Utility.CSciStrInvariant(pt2Z2, "#.00000000e+00")
 
                     ' Heat1% goes before the first end's fields and Heat2% before the second
                     ' end's. The region comes just before MID.
