@@ -260,8 +260,9 @@ Partial Module GlbModelE
         End Sub
 
         ''' <summary>
-        ''' A Surface link counts 1 plus one per surface whose solid is included, so three included
-        ''' surfaces add 4. Every other included electrical link adds 1.
+        ''' A Surface or SurfaceCenters link counts one per surface whose solid is included, so three
+        ''' included surfaces add 3. Every other included electrical link adds 1. A link whose
+        ''' second-end surface belongs to an excluded solid adds 0.
         ''' </summary>
         Private Sub Input_Links_Electrical()
 
@@ -280,13 +281,15 @@ Partial Module GlbModelE
                 If l.Include AndAlso l.isElectrical Then
                     Dim counter As Integer = 1
 
-                    If l.AppReg1 = GlbLink.LnkAR1Enum.Surface Then
+                    If l.AppReg1 = GlbLink.LnkAR1Enum.Surface OrElse l.AppReg1 = GlbLink.LnkAR1Enum.SurfaceCenters Then
+                        counter = 0
                         For Each s As GlbSurface.Surface In l.Surfaces1
                             If s.Block.Solid.Include Then
                                 counter += 1
                             End If
                         Next
                     End If
+                    If l.AppReg2 = GlbLink.LnkAR2Enum.Surface AndAlso Not l.Surfaces2(0).Block.Solid.Include Then counter = 0
                     TotalElectricLinks += 1 * counter
                 End If
             Next
@@ -321,6 +324,7 @@ Partial Module GlbModelE
                                 GlbDefinition.User.Convert_Value_To_SI(Resist_, GlbUnitE.EnumUnitE.Electrical_Resistance)
                                 Input_Links_Electrical_43_helper(FixedVal_, Resist_, tx1, ty1, tz1, ThermElecSW_, l)
                             Next
+                            Continue For
                         ' These first-end types write nothing here. Their rows are written by the
                         ' block further down.
                         Case GlbLink.LnkAR1Enum.XYZ, GlbLink.LnkAR1Enum.Node, GlbLink.LnkAR1Enum.BlockSurfaces, GlbLink.LnkAR1Enum.Block
@@ -342,6 +346,12 @@ Partial Module GlbModelE
                             tx2 = .X
                             ty2 = .Y
                             tz2 = .Z
+                        End With
+                    ElseIf l.AppReg2 = GlbLink.LnkAR2Enum.Block Then
+                        With l.Block2
+                            tx2 = (.X1 + .X2) * 0.5
+                            ty2 = (.Y1 + .Y2) * 0.5
+                            tz2 = (.Z1 + .Z2) * 0.5
                         End With
                     End If
 
