@@ -76,7 +76,7 @@ Partial Module GlbModelE
 
                 Dim unDefinedTables As New List(Of GlbBC.VarTable)
                 Dim Counter As Integer = 1
-                For TPI As Integer = 0 To EMod.lstTransPrmIvls.Count - 1
+                For TPI As Integer = 0 To IntCnt - 1
 
                     For a As Integer = 1 To EMod.lstTransPrmIvls(TPI).Steps
 
@@ -204,6 +204,10 @@ Partial Module GlbModelE
                                         ' entry's IV1 to the last entry's IV1, unlike the step
                                         ' branch.
                                         Dim FPeriod As Double = tbl.TableProps(tbl.TableProps.Count - 1).IV1 - FIV1
+                                        If FPeriod <= 0 Then
+                                            val = CurProp.Value
+                                            Exit For
+                                        End If
                                         If TimeNow <= FPeriod Then
                                             Continue For
                                         End If
@@ -396,6 +400,7 @@ Partial Module GlbModelE
 
             Dim InpFS As New FileStream(mshname, FileMode.Create)
             Dim MshSW As New StreamWriter(InpFS, System.Text.Encoding.ASCII)
+            Try
 
             ' The file is created and closed even when swElect is off, and is then left empty.
             If EMod.ModelVars.swElect = True Then
@@ -420,8 +425,10 @@ Partial Module GlbModelE
             End If
 
             MshSW.Flush()
+            Finally
             MshSW.Close()
             InpFS.Close()
+            End Try
         End Sub
 
         ''' <summary>
@@ -438,6 +445,7 @@ Partial Module GlbModelE
                 ' FileMode.Create overwrites any existing file of the same name.
                 Dim solFS As New FileStream(solName, FileMode.Create)
                 Dim solSW As New StreamWriter(solFS, System.Text.Encoding.ASCII)
+                Try
 
                 solSW.WriteLine("<2DElement Definition File>")
 
@@ -517,8 +525,10 @@ Partial Module GlbModelE
                 Next
 
                 solSW.Flush()
+                Finally
                 solSW.Close()
                 solFS.Close()
+                End Try
 
             End If
         End Sub
