@@ -338,6 +338,7 @@ Partial Module GlbModelE
                                             ' The group ID is the 1-based index of the group just
                                             ' added to eltGroups.
                                             scID = eltGroups.Count
+                                            PlnDir = GlbModelE.EMod.getInpSurfDir(Surf.GetGlobalDirection())
                                             Dim InpRad2D As New inpRadiation(rad, scSurf, Temp, PlnDir, scID)
                                             lstRadiations2D.Add(InpRad2D)
                                         End If
