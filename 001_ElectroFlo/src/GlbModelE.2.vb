@@ -351,14 +351,20 @@ Partial Module GlbModelE
             If mdl.ModelVars.grav_mag = 0 Then swGravity = False
             ' Built from the values as they are before any change below, for the undo record
             ' written at the end.
-            Dim modelString As String = "model.modify_model(" + CStr(mdl.ModelVars.Sw3D) + ", " +
+            Dim modelString As String = "model.modify_model(" + CStr(mdl.ModelVars.Sw3D) + ", " + mdl.LengthUnit.ToString + ", " +
                                         CStr(mdl.ModelVars.swTransient) + ", " + CStr(mdl.ModelVars.swTurb) + ", " +
                                         CStr(mdl.ModelVars.Temp) + ", " + CStr(swGravity) + ", " +
                                         CStr(mdl.ModelVars.grav_mag) + ", " + CStr(mdl.ModelVars.grav_x) + ", " +
                                         CStr(mdl.ModelVars.grav_y) + ", " + CStr(mdl.ModelVars.grav_z) + ", " +
                                         CStr(mdl.ModelVars.swElect) + ", " + CStr(mdl.ModelVars.Voltage) + ", " +
                                         CStr(mdl.ModelVars.swRad) + ", " + CStr(mdl.RadMin) + ", " +
-                                        CStr(mdl.RadMax) + ")"
+                                        CStr(mdl.RadMax) + ", " + mdl.Tolerance + ")"
+
+            If swGravity_ AndAlso Not (Abs(VectorX) > 0 OrElse Abs(VectorY) > 0 OrElse Abs(VectorZ) > 0) Then
+                Dim junk0 As Object = "Data Input Error"
+                MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, junk0)
+                Exit Sub
+            End If
 
             ' Transient is forced off unless isAtLeastEval3 holds, whatever was passed. The logged
             ' command still shows the requested value.
@@ -390,8 +396,8 @@ Partial Module GlbModelE
                 If Abs(mdl.ModelVars.grav_x) > 0 Then x += 1
                 If Abs(mdl.ModelVars.grav_y) > 0 Then x += 1
                 If Abs(mdl.ModelVars.grav_z) > 0 Then x += 1
-                ' Returns after transient, turbulence, temperature, electrical and the gravity
-                ' values have already been stored. Nothing is logged and no undo entry is written.
+                ' The vector is already checked before any setting is changed, so this return is
+                ' not normally reached. Nothing is logged and no undo entry is written.
                 If x < 1 Then
                     Dim junk1 As Object = "Data Input Error"
                     MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, junk1)
