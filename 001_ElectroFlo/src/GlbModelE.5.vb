@@ -10,9 +10,8 @@ Partial Module GlbModelE
 
             Me.FileName = FileName_
 
-            ' The model is made current and added to GlbModels before any input is checked, so it
-            ' stays registered even if the gravity check below leaves early. Set_CMod comes before
-            ' every use of EMod in this method.
+            ' The model is made current and added to GlbModels before any input is checked. Set_CMod
+            ' comes before every use of EMod in this method.
             User.Set_CMod(Me, False, True)          'set as current model
             Set_MDI_Caption()
             User.TreeViewNeedsUpdate = True
@@ -79,11 +78,10 @@ Partial Module GlbModelE
                     End If
 
                     ' When gravity is on, at least one vector component must be nonzero. Otherwise
-                    ' the user is told and the rest of the setup below is not reached.
+                    ' the user is told, and the rest of the setup below still completes.
                     If NumNonZeros < 1 Then
                         response = "Data Input Error"
                         MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, response)
-                        Exit Sub
                     End If
 
 
@@ -401,13 +399,14 @@ Partial Module GlbModelE
 
                 ' The flag is reset and the progress form closed in Finally, so a failed
                 ' connection load cannot leave drawing switched off. The exception is reported and
-                ' not rethrown, so the error lists below are still read.
+                ' rethrown, so the run stops before the error lists below are read.
                 Try
                     ' Drawing is suppressed while the electrical connection is loading.
                     LoadingSoDontDraw = True
                     GlbFormDeclaration.frmCndPost.LoadElectricalConnection(False, True)
                 Catch ex As Exception
                     User.PrintErr(ex, False, "")
+                    Throw
                 Finally
                     LoadingSoDontDraw = False
                     LoadForm.Close()
