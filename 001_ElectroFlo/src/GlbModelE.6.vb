@@ -176,6 +176,7 @@ Partial Module GlbModelE
                             If EMod.NumKeyElts <> numKeyPoints Then
                                 If MsgBox("Geometry has changed since radiation viewfactors were calculated. Would you like to exit the run and recreate the radiation viewfactors?", MsgBoxStyle.YesNo, "Radiation Warning") = MsgBoxResult.Yes Then
                                     RadiationResetSurfsAndCalcViewFs("Please ""Reset Surfaces"" and ""Calculate Viewfactors"" again.")
+                                    Throw New Exception("Geometry has changed since radiation viewfactors were calculated: the run was exited and the viewfactors recreated.")
                                 End If
                             End If
                         End If
