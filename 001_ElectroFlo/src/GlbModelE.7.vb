@@ -273,6 +273,7 @@ Partial Module GlbModelE
             Catch
                 MsgBox("Directory: " & GlbFile.db_dir & ". Check Dir Name and Permissions.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Directory Specification Error")
                 FileClose(2)
+                Throw
             End Try
 
         End Sub
