@@ -182,7 +182,7 @@ Partial Module GlbModelE
 
             PrintLine(2, "Length")
             ' Length is always written with flag 1, with the inverse length factor as its scale.
-            PrintLine(2, 1, SPC(1), 1 / LengthUnit.ConversionMult, SPC(1), LengthUnit.ConversionConst, SPC(1), "'" & LengthUnit.Name & "'")
+            PrintLine(2, 1, SPC(1), CStrInvariant(1 / LengthUnit.ConversionMult), SPC(1), CStrInvariant(LengthUnit.ConversionConst), SPC(1), "'" & LengthUnit.Name & "'")
 
             ' Write the Temperature Unit Conversion Info
             PrintLine(2, "Temperature")
