@@ -31,14 +31,13 @@ Partial Module GlbModelE
                                                  SPC(2), "    X3VntR    ", SPC(2), "     C0       ", SPC(2), "      C1      ", SPC(2), " MID ", SPC(2), "Dir ", SPC(2), " EltGrpID ")
                 PrintLine(2, "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------",
                                                  SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "-----", SPC(2), "----", SPC(2), "----------")
-                Dim ct As Integer = 1
                 For Each curVent As clsInputE.inpVent In inpInfo.lstVents
                     ' Coordinates are written as x1, x2, y1, y2, z1, z2 to match the left/right
                     ' pairs per axis in the header.
                     PrintLine(2, CSciStrInvariant(curVent.x1, "#.00000000e+00"), SPC(2), CSciStrInvariant(curVent.x2, "#.00000000e+00"), SPC(2),
                                                         CSciStrInvariant(curVent.y1, "#.00000000e+00"), SPC(2), CSciStrInvariant(curVent.y2, "#.00000000e+00"), SPC(2),
                                                         CSciStrInvariant(curVent.z1, "#.00000000e+00"), SPC(2), CSciStrInvariant(curVent.z2, "#.00000000e+00"), SPC(2),
-                                                        CSciStrInvariant(curVent.vnt.OpenRatio, "#.00000e+00"), SPC(2), CSciStrInvariant(curVent.vnt.LossCoefficient, "#.00000e+00"), SPC(2), ct, SPC(2), curVent.dir, SPC(2), curVent.eltGrpID)
+                                                        CSciStrInvariant(curVent.vnt.OpenRatio, "#.00000e+00"), SPC(2), CSciStrInvariant(curVent.vnt.LossCoefficient, "#.00000e+00"), SPC(2), curVent.matID, SPC(2), curVent.dir, SPC(2), curVent.eltGrpID)
                 Next
             End If
         End Sub
