@@ -26,7 +26,7 @@ Partial Module GlbModelE
             PrintLine(2, matid + 1)
             PrintLine(2, "[SWorth]", SPC(2), "[SWTmp]", SPC(2), "[ Jmx ]", SPC(2), "[Name]")
             PrintLine(2, mat.SWorth, TAB(10), mat.SWTmp, TAB(20), mat.TempDepProps.Count, TAB(30), mat.Name)
-            PrintLine(2, "[Rho]") : PrintLine(2, Format(mat.Rho, "#.00000000e+00"))
+            PrintLine(2, "[Rho]") : PrintLine(2, Utility.CSciStrInvariant(mat.Rho, "#.00000000e+00"))
             PrintLine(2, "      T       ", SPC(2), "     Cp       ", SPC(2), "      Kx      ", SPC(2), "      Ky      ", SPC(2), "      Kz      ")
             PrintLine(2, "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------")
             ' With no temperature rows the user is asked whether to go on. If they continue, Jmx
@@ -59,15 +59,15 @@ Partial Module GlbModelE
                         Throw New System.Exception("Input File Terminated By User")
                     End If
                 End If
-                ' The values are formatted with Format, which follows the current culture.
-                ' Input_Materials uses the invariant-culture helper instead.
-                PrintLine(2, Format(prop.Temp + 273.15, "#.00000000e+00"), SPC(2), Format(prop.Cp, "#.00000000e+00"), SPC(2), Format(prop.Kx, "#.00000000e+00"), SPC(2), Format(prop.Ky, "#.00000000e+00"), SPC(2), Format(prop.Kz, "#.00000000e+00"))
+                ' The values are formatted with the invariant-culture helper.
+                ' Input_Materials uses the same helper.
+                PrintLine(2, Utility.CSciStrInvariant(prop.Temp + 273.15, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(prop.Cp, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(prop.Kx, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(prop.Ky, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(prop.Kz, "#.00000000e+00"))
             Next
             PrintLine(2, " ")
             PrintLine(2, "Electrical Properties")
             PrintLine(2, " Resistivity  ", SPC(2), "    Alpha     ", SPC(2), "     Tref     ")
             PrintLine(2, "--------------", SPC(2), "--------------", SPC(2), "--------------")
-            PrintLine(2, Format(mat.ElecRho, "#.00000000e+00"), SPC(2), Format(mat.Alpha, "#.00000000e+00"), SPC(2), Format(mat.Tref, "#.00000000e+00"))
+            PrintLine(2, Utility.CSciStrInvariant(mat.ElecRho, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(mat.Alpha, "#.00000000e+00"), SPC(2), Utility.CSciStrInvariant(mat.Tref, "#.00000000e+00"))
             PrintLine(2, "==========================================================")
 
         End Sub
@@ -94,9 +94,9 @@ Partial Module GlbModelE
                 PrintLine(2, "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------", SPC(2), "--------------")
                 If m.TempDepProps.Count = 0 Then
                     message = "Material Property Warning"
-                    If MsgBox("User Mat'l Properties Not Defined: " & m.Name & ".  Do You Wish To Continue Anyway?", MsgBoxStyle.Exclamation, message) = MsgBoxResult.No Then
+                    If MsgBox("User Mat'l Properties Not Defined: " & m.Name & ".  Do You Wish To Continue Anyway?", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, message) = MsgBoxResult.No Then
                         FileClose(2)
-                        Exit Sub
+                        Throw New System.Exception("Input File Terminated By User")
                     End If
                 End If
                 For Each prop As GlbMat.TempDepProp In m.TempDepProps
@@ -118,11 +118,10 @@ Partial Module GlbModelE
                             warning = ": Kz <= 0. "
                         End If
                         message = "Material Property Warning"
-                        ' Unlike Input_Material, answering No here closes file 2 and returns
-                        ' normally instead of throwing.
-                        If MsgBox("Invalid User Mat'l Property: " & m.Name & warning & "Do You Wish To Continue Anyway?", MsgBoxStyle.Exclamation, message) = MsgBoxResult.No Then
+                        ' As in Input_Material, answering No closes file 2 and stops the input file.
+                        If MsgBox("Invalid User Mat'l Property: " & m.Name & warning & "Do You Wish To Continue Anyway?", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, message) = MsgBoxResult.No Then
                             FileClose(2)
-                            Exit Sub
+                            Throw New System.Exception("Input File Terminated By User")
                         End If
                     End If
                     ' Temperatures are shifted by 273.15 from Celsius to Kelvin, so 25 is written
