@@ -254,7 +254,7 @@ Partial Module GlbModelE
                 ' before that slot is also an overwrite, which keeps all overwrites in one leading
                 ' run. For example, with [O, O, N, N], priority 2 inserts at 2, while priority 3
                 ' falls through to the search below and also lands at 2.
-                If priority > 0 AndAlso priority < GlbModelE.EMod.Solids.Count AndAlso GlbModelE.EMod.Solid_GetByIndex(priority - 1).Overwrite Then
+                If priority > 0 AndAlso priority < Solids_Ordered_.Count AndAlso Solid_GetByIndex(priority - 1).Overwrite Then
                     Solids_Ordered_.Insert(priority, sol)
                 ElseIf priority <= 0 Then
                     Solids_Ordered_.Insert(0, sol)
@@ -263,8 +263,8 @@ Partial Module GlbModelE
                     ' This places the overwrite just before the first non-overwrite, so it joins
                     ' the end of the overwrite run. It appends only when every solid is an
                     ' overwrite or the list is empty.
-                    For i As Integer = 0 To GlbModelE.EMod.Solids.Count - 1
-                        If Not GlbModelE.EMod.Solids(i).Overwrite Then
+                    For i As Integer = 0 To Solids_Ordered_.Count - 1
+                        If Not Solids_Ordered_(i).Overwrite Then
                             Solids_Ordered_.Insert(i, sol)
                             added = True
                             Exit For
@@ -279,12 +279,12 @@ Partial Module GlbModelE
                 ' last index append. Any other priority, including a negative one, is raised to
                 ' the length of the leading overwrite run. For example, with [O, O, N], priority 0
                 ' becomes 2.
-                If priority > GlbModelE.EMod.Solids_Ordered_.Count - 1 Then ' add it to the end
+                If priority > Solids_Ordered_.Count - 1 Then ' add it to the end
                     Solids_Ordered_.Add(sol)
                 Else
                     'find the first non overwrite in the list
                     Dim min_index As Integer = 0
-                    For Each solid As Solid In GlbModelE.EMod.Solids
+                    For Each solid As Solid In Solids_Ordered_
                         If Not solid.Overwrite Then
                             Exit For
                         End If
