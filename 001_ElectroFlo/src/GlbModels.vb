@@ -34,27 +34,7 @@ Partial Module GlbModel
             End If
             ' Built before any field is changed, so it holds the prior values and is what
             ' PrintUndoRedo records as the undo step.
-            Dim cmd As String = "model.modify_model(" & CMod.ModelVars.Sw3D & ", " & CMod.ModelVars.swTransient & ", " & CMod.ModelVars.swTurb & ", " & CMod.ModelVars.Temp & ", " & GravSW & ", " & CMod.ModelVars.grav_mag & ", " & CMod.ModelVars.grav_x & ", " & CMod.ModelVars.grav_y & ", " & CMod.ModelVars.grav_z & ", " & CMod.ModelVars.swElect & ", " & CMod.ModelVars.Voltage & ", " & CMod.ModelVars.swRad & ", " & CMod.RadMin & ", " & CMod.RadMax & ")"
-
-            'modify the  model
-
-            If GlbDefinition.User.isAtLeastEval3 Then
-                ' Transient mode is only kept for users at Eval3 level or above. For everyone else
-                ' it is forced off whatever was passed.
-                CMod.ModelVars.swTransient = swTransient_
-            Else
-                CMod.ModelVars.swTransient = False
-            End If
-            CMod.ModelVars.swTurb = swTurb_
-            CMod.ModelVars.Temp = Val(Temp_)
-
-            CMod.ModelVars.swElect = swElec_
-            If swElec_ = True Then
-                CMod.ModelVars.Voltage = Val(Voltage_)
-                MDI3D.ElectricalOn()
-            Else
-                MDI3D.ElectricalOff()
-            End If
+            Dim cmd As String = "model.modify_model(" & CMod.ModelVars.Sw3D & ", " & CMod.LengthUnit.ToString & ", " & CMod.ModelVars.swTransient & ", " & CMod.ModelVars.swTurb & ", " & CMod.ModelVars.Temp & ", " & GravSW & ", " & CMod.ModelVars.grav_mag & ", " & CMod.ModelVars.grav_x & ", " & CMod.ModelVars.grav_y & ", " & CMod.ModelVars.grav_z & ", " & CMod.ModelVars.swElect & ", " & CMod.ModelVars.Voltage & ", " & CMod.ModelVars.swRad & ", " & CMod.RadMin & ", " & CMod.RadMax & ", " & CMod.Tolerance & ")"
 
             'DATA CHECK 
             'check temp
@@ -97,27 +77,26 @@ Partial Module GlbModel
             End If
 
             ' set gravity and direction vector
-            CMod.ModelVars.GravSW = swGravity_
             If swGravity_ = True Then
-                CMod.ModelVars.grav_mag = Val(Gravity)
-                CMod.ModelVars.grav_x = Val(VectorX)
-                CMod.ModelVars.grav_y = Val(VectorY)
-                CMod.ModelVars.grav_z = Val(VectorZ)
                 'check that atleast 1 vector component is nonzero
                 i_ = 0
-                If Math.Abs(CMod.ModelVars.grav_x) > 0.0 Then
+                If Math.Abs(Val(VectorX)) > 0.0 Then
                     i_ = i_ + 1
                 End If
-                If Math.Abs(CMod.ModelVars.grav_y) > 0.0 Then
+                If Math.Abs(Val(VectorY)) > 0.0 Then
                     i_ = i_ + 1
                 End If
-                If Math.Abs(CMod.ModelVars.grav_z) > 0.0 Then
+                If Math.Abs(Val(VectorZ)) > 0.0 Then
                     i_ = i_ + 1
                 End If
                 If i_ < 1 Then
                     response = MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, "Data Input Error")
                     Exit Sub
                 End If
+                CMod.ModelVars.grav_mag = Val(Gravity)
+                CMod.ModelVars.grav_x = Val(VectorX)
+                CMod.ModelVars.grav_y = Val(VectorY)
+                CMod.ModelVars.grav_z = Val(VectorZ)
             ElseIf swGravity_ = False Then
                 ' Gravity off is stored as magnitude 0. The undo command above reads grav_mag = 0
                 ' back as gravity switched off.
@@ -127,6 +106,8 @@ Partial Module GlbModel
                 CMod.ModelVars.grav_y = Val(VectorY)
                 CMod.ModelVars.grav_z = Val(VectorZ)
             End If
+
+            CMod.ModelVars.GravSW = swGravity_
 
             CMod.ModelVars.swRad = swRad_
 
@@ -152,6 +133,26 @@ Partial Module GlbModel
                 CMod.RadMax = Val(RadMax_)
             End If
 
+
+            'modify the  model
+
+            If GlbDefinition.User.isAtLeastEval3 Then
+                ' Transient mode is only kept for users at Eval3 level or above. For everyone else
+                ' it is forced off whatever was passed.
+                CMod.ModelVars.swTransient = swTransient_
+            Else
+                CMod.ModelVars.swTransient = False
+            End If
+            CMod.ModelVars.swTurb = swTurb_
+            CMod.ModelVars.Temp = Val(Temp_)
+
+            CMod.ModelVars.swElect = swElec_
+            If swElec_ = True Then
+                CMod.ModelVars.Voltage = Val(Voltage_)
+                MDI3D.ElectricalOn()
+            Else
+                MDI3D.ElectricalOff()
+            End If
 
             ' The unit is looked up by name in LengthUnits. UnitChange then takes that unit's
             ' conversion multiplier.
@@ -516,12 +517,15 @@ Partial Module GlbModel
             GlbDefinition.User.incMultiFuncLevel()
             ' The nested call is bracketed by incMultiFuncLevel and decMultiFuncLevel so it runs
             ' as part of this command. Its last two parameters are passed as fixed values.
-            CMod.modify_solver_params(MaxFlow_, MaxOver_, MaxField_, Overall_, Flow_, Temp_, Velocity_, Pressure_, 0.25, 0.07)
-            ' The relaxation factors are not passed to modify_solver_params and are set directly
-            ' here. CDbl throws on a non-numeric string.
-            CMod.SolverVars.Flow_Relaxation = CDbl(FlowRelax_)
-            CMod.SolverVars.Thermal_Relaxation = CDbl(ThermRelax_)
-            GlbDefinition.User.decMultiFuncLevel()
+            Try
+                CMod.modify_solver_params(MaxFlow_, MaxOver_, MaxField_, Overall_, Flow_, Temp_, Velocity_, Pressure_, 0.25, 0.07)
+                ' The relaxation factors are not passed to modify_solver_params and are set directly
+                ' here. CDbl throws on a non-numeric string.
+                CMod.SolverVars.Flow_Relaxation = CDbl(FlowRelax_)
+                CMod.SolverVars.Thermal_Relaxation = CDbl(ThermRelax_)
+            Finally
+                GlbDefinition.User.decMultiFuncLevel()
+            End Try
             GlbDefinition.User.PrintCmd("model.modify_slv_params(" & MaxFlow_ & ", " & MaxOver_ & ", " & MaxField_ & ", " & Overall_ & ", " & Flow_ & ", " & Temp_ & ", " & Velocity_ & ", " & Pressure_ & ", " & ThermRelax_ & ", " & FlowRelax_ & ")", True)
 
             GlbDefinition.User.PrintComment("Model Solver Parameters modified successfully.", False)
