@@ -171,7 +171,7 @@ Partial Friend Module GlbMsh
                 Modified_Mesh = 0
             End With
             ' USER COMMAND LINE
-            GlbDefinition.User.PrintCmd("subm.Create_Mesh(" & Dxlo_ & ", " & Dxhi_ & ", " & Dxmx_ & ", " & Grade_ & ", " & Resolution & ")", True)
+            GlbDefinition.User.PrintCmd("subm.Modify_Mesh(" & Dxlo_ & ", " & Dxhi_ & ", " & Dxmx_ & ", " & Grade_ & ", " & Resolution & ")", True)
             GlbDefinition.User.PrintComment("Mesh Created Successfully - " & GlbDefinition.User.numMeshElts.ToString("n0") & " elements", False)
             ' ----------------------------------
         End Sub
@@ -524,13 +524,8 @@ Partial Friend Module GlbMsh
                 For Iky = 0 To KeyPntsX.Count - 1
                     If KeyPntsX(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).X1 Then
                         KeyPntsX(Iky).Dxr = Dxhi
-                        KeyPntsX(Iky).Dxl = Dxlo
                     ElseIf KeyPntsX(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).X2 Then
                         KeyPntsX(Iky).Dxl = Dxhi
-                        KeyPntsX(Iky).Dxr = Dxlo
-                    Else
-                        KeyPntsX(Iky).Dxl = Dxlo
-                        KeyPntsX(Iky).Dxr = Dxlo
                     End If
                     KeyPntsX(Iky).MshTp = 1
                 Next
@@ -538,13 +533,8 @@ Partial Friend Module GlbMsh
                 For Iky = 0 To KeyPntsY.Count - 1
                     If KeyPntsY(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Y1 Then
                         KeyPntsY(Iky).Dxr = Dxhi
-                        KeyPntsY(Iky).Dxl = Dxlo
                     ElseIf KeyPntsY(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Y2 Then
                         KeyPntsY(Iky).Dxl = Dxhi
-                        KeyPntsY(Iky).Dxr = Dxlo
-                    Else
-                        KeyPntsY(Iky).Dxl = Dxlo
-                        KeyPntsY(Iky).Dxr = Dxlo
                     End If
                     KeyPntsY(Iky).MshTp = 1
                 Next
@@ -552,13 +542,8 @@ Partial Friend Module GlbMsh
                 For Ikz = 0 To KeyPntsZ.Count - 1
                     If KeyPntsZ(Ikz).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Z1 Then
                         KeyPntsZ(Ikz).Dxr = Dxhi
-                        KeyPntsZ(Ikz).Dxl = Dxlo
                     ElseIf KeyPntsZ(Ikz).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Z2 Then
                         KeyPntsZ(Ikz).Dxl = Dxhi
-                        KeyPntsZ(Ikz).Dxr = Dxlo
-                    Else
-                        KeyPntsZ(Ikz).Dxl = Dxlo
-                        KeyPntsZ(Ikz).Dxr = Dxlo
                     End If
                     KeyPntsZ(Ikz).MshTp = 1
                 Next
@@ -592,6 +577,27 @@ Partial Friend Module GlbMsh
             Dim Imsh As Integer
             Dim Grdl_, Grdr_ As Double
             ' -------------------------------------------------------------------------------------------------------------------
+            For Each key In KeyPntsX
+                If Not key.Modified Then
+                    key.Dxl = Dxlo
+                    key.Dxr = Dxlo
+                    key.MshTp = 1
+                End If
+            Next
+            For Each key In KeyPntsY
+                If Not key.Modified Then
+                    key.Dxl = Dxlo
+                    key.Dxr = Dxlo
+                    key.MshTp = 1
+                End If
+            Next
+            For Each key In KeyPntsZ
+                If Not key.Modified Then
+                    key.Dxl = Dxlo
+                    key.Dxr = Dxlo
+                    key.MshTp = 1
+                End If
+            Next
             ' CHANGE MESH RESOLUTION FOR AREAS OF INTEREST
             ' mesh test: make element right of xL = dxhi and element left of xR = dxhi
             For Imsh = 0 To GlbModelE.EMod.Blk_Ordered.Count - 1
@@ -599,13 +605,8 @@ Partial Friend Module GlbMsh
                     If Not KeyPntsX(Iky).Modified Then
                         If KeyPntsX(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).X1 Then
                             KeyPntsX(Iky).Dxr = Dxhi
-                            KeyPntsX(Iky).Dxl = Dxlo
                         ElseIf KeyPntsX(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).X2 Then
                             KeyPntsX(Iky).Dxl = Dxhi
-                            KeyPntsX(Iky).Dxr = Dxlo
-                        Else
-                            KeyPntsX(Iky).Dxl = Dxlo
-                            KeyPntsX(Iky).Dxr = Dxlo
                         End If
                         KeyPntsX(Iky).MshTp = 1
                     End If
@@ -615,13 +616,8 @@ Partial Friend Module GlbMsh
                     If Not KeyPntsY(Iky).Modified Then
                         If KeyPntsY(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Y1 Then
                             KeyPntsY(Iky).Dxr = Dxhi
-                            KeyPntsY(Iky).Dxl = Dxlo
                         ElseIf KeyPntsY(Iky).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Y2 Then
                             KeyPntsY(Iky).Dxl = Dxhi
-                            KeyPntsY(Iky).Dxr = Dxlo
-                        Else
-                            KeyPntsY(Iky).Dxl = Dxlo
-                            KeyPntsY(Iky).Dxr = Dxlo
                         End If
                         KeyPntsY(Iky).MshTp = 1
                     End If
@@ -631,13 +627,8 @@ Partial Friend Module GlbMsh
                     If Not KeyPntsZ(Ikz).Modified Then
                         If KeyPntsZ(Ikz).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Z1 Then
                             KeyPntsZ(Ikz).Dxr = Dxhi
-                            KeyPntsZ(Ikz).Dxl = Dxlo
                         ElseIf KeyPntsZ(Ikz).XK = GlbModelE.EMod.Blk_Ordered(Imsh).Z2 Then
                             KeyPntsZ(Ikz).Dxl = Dxhi
-                            KeyPntsZ(Ikz).Dxr = Dxlo
-                        Else
-                            KeyPntsZ(Ikz).Dxl = Dxlo
-                            KeyPntsZ(Ikz).Dxr = Dxlo
                         End If
                         KeyPntsZ(Ikz).MshTp = 1
                     End If
@@ -1211,9 +1202,9 @@ Partial Friend Module GlbMsh
                             For elt1 = KeyPntsX(i).FirstMeshEltIndex To KeyPntsX(i + 1).FirstMeshEltIndex - 1
                                 For elt2 = KeyPntsY(j).FirstMeshEltIndex To KeyPntsY(j + 1).FirstMeshEltIndex - 1
                                     For elt3 = KeyPntsZ(k).FirstMeshEltIndex To KeyPntsZ(k + 1).FirstMeshEltIndex - 1
-                                        ' The first block in Blk_Ordered to reach a solid cell
-                                        ' sets its values.
-                                        If pid(elt1 + 1, elt2 + 1, elt3 + 1) = 0 AndAlso Not cutVisited(elt1, elt2, elt3) Then
+                                        ' The first non-cut-out block in Blk_Ordered to reach a
+                                        ' solid cell sets its values.
+                                        If pid(elt1 + 1, elt2 + 1, elt3 + 1) = 0 AndAlso Not block.CutOut AndAlso Not cutVisited(elt1, elt2, elt3) Then
                                             cutVisited(elt1, elt2, elt3) = True
                                             DcMT1(elt1 + 1, elt2 + 1, elt3 + 1) = kx
                                             DcMT2(elt1 + 1, elt2 + 1, elt3 + 1) = ky
