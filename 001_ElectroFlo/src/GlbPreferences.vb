@@ -53,7 +53,7 @@ Module GlbPreferences
                     Try
                         ' The line holds the enum's number as Save writes it (0, 1 or 2). Anything
                         ' unreadable falls back to Expert.
-                        GUImode = CType(lines(1), guiModeEnum)
+                        GUImode = CType(CInt(lines(1)), guiModeEnum)
                     Catch
                         GUImode = guiModeEnum.Expert
                     End Try
@@ -121,7 +121,7 @@ Module GlbPreferences
         Public Sub Save()
             Dim fileName As String = GetPrefsLocation()
             Dim sw As New IO.FileStream(fileName, FileMode.Create)
-            Dim swr As New StreamWriter(sw, System.Text.Encoding.ASCII)
+            Dim swr As New StreamWriter(sw, New System.Text.UTF8Encoding(False))
             swr.WriteLine("GUI Mode (0 = Expert, 1 = Standard, 2 = Wizard)")
             swr.WriteLine(CInt(GUImode))
             swr.WriteLine("Mouse Over Graphics Highlights (True, False)")
