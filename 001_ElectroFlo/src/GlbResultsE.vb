@@ -619,7 +619,7 @@ Module GlbResultsE
                 ' calls need the IO. prefix.
                 If Not IO.File.Exists(File) Then Throw New Exception(File & " does not exist")
 
-                filestream = New System.IO.FileStream(File, System.IO.FileMode.Open)
+                filestream = New System.IO.FileStream(File, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                 sr = New System.IO.StreamReader(filestream, System.Text.Encoding.ASCII)
                 Dim Buffer = sr.ReadLine()
 
@@ -1087,7 +1087,7 @@ Module GlbResultsE
                         Try
                             Velmax = CSng(splitBuffer(6))
                         Catch ex As Exception
-                            If GlbModelE.EMod.ModelVars.SwCFD Then GlbDefinition.User.PrintWarn("Velocity max format is incorrect < " & splitBuffer(6) & " >", MsgBoxStyle.Exclamation)
+                            If GlbModelE.EMod.ModelVars.SwCFD Then GlbDefinition.User.PrintWarn("Velocity max format is incorrect < " & velBuffer & " >", MsgBoxStyle.Exclamation)
                         End Try
 
                         VmagMax = 0.0
@@ -1108,7 +1108,8 @@ Module GlbResultsE
 
                                     If (mag < VmagMin) Then
                                         VmagMin = CSng(mag)
-                                    ElseIf (mag > VmagMax) Then
+                                    End If
+                                    If (mag > VmagMax) Then
                                         VmagMax = CSng(mag)
                                     End If
 
@@ -1733,6 +1734,7 @@ Module GlbResultsE
         ''' </summary>
         Public Function getTempColor(temp As Single) As Color
             Dim MaxValue As Single = eresult.Tmax - eresult.Tmin
+            If MaxValue = 0 Then Return GlbDrawE.lstSpectrumEColors(0)
             Dim tempValue As Single = temp - eresult.Tmin
             Dim intIndex As Integer = CInt(Math.Floor((1 - tempValue / (MaxValue)) * (GlbDrawE.lstSpectrumEColors.Count - 1)))
 
@@ -2220,9 +2222,9 @@ Module GlbResultsE
                                 newAirK = GlbDefinition.User.getMeshIJKOfLocation(b, airResult.zmsh, airResult.numZelts, True)
                                 newAirI = GlbDefinition.User.getMeshIJKOfLocation(iloc, airResult.xmsh, airResult.numXelts, True)
                         End Select
-                        If newAirI > ResultElts.GetUpperBound(0) Then newAirI = ResultElts.GetUpperBound(0)
-                        If newAirJ > ResultElts.GetUpperBound(1) Then newAirJ = ResultElts.GetUpperBound(1)
-                        If newAirK > ResultElts.GetUpperBound(2) Then newAirK = ResultElts.GetUpperBound(2)
+                        If newAirI > airResult.ResultElts.GetUpperBound(0) Then newAirI = airResult.ResultElts.GetUpperBound(0)
+                        If newAirJ > airResult.ResultElts.GetUpperBound(1) Then newAirJ = airResult.ResultElts.GetUpperBound(1)
+                        If newAirK > airResult.ResultElts.GetUpperBound(2) Then newAirK = airResult.ResultElts.GetUpperBound(2)
                         ' From here on Elt and all its properties read airResult's arrays.
                         ' currentResult is put back to eresult only after the label is drawn, so
                         ' nothing before that reset may expect eresult values through an
@@ -2329,8 +2331,8 @@ Module GlbResultsE
                 End If
 
                 ' Keys are distances from the point to neighbour centres, kept in ascending order,
-                ' so Values(0) is the nearest. Two candidates at exactly the same distance make
-                ' Add throw, which surfaces as the exception at the end.
+                ' so Values(0) is the nearest. Two candidates at exactly the same distance share
+                ' one key, and the later one is kept.
                 Dim sList As New SortedList(Of Double, Single)
                 ' These tests keep the ±1 lookups within 1..upper bound, so index 0 is never read
                 ' and nothing past the last element is reached.
@@ -2348,7 +2350,7 @@ Module GlbResultsE
                     Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi) - z)
 
                     Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                    sList.Add(dist, ResultElts(xi + 1, yi, zi).Temp)
+                    sList(dist) = ResultElts(xi + 1, yi, zi).Temp
                 End If
 
                 If NotOverYmax AndAlso ResultElts(xi, yi + 1, zi).blnSolid Then
@@ -2357,7 +2359,7 @@ Module GlbResultsE
                     Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi) - z)
 
                     Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                    sList.Add(dist, ResultElts(xi, yi + 1, zi).Temp)
+                    sList(dist) = ResultElts(xi, yi + 1, zi).Temp
                 End If
 
                 If NotOverZmax AndAlso ResultElts(xi, yi, zi + 1).blnSolid Then
@@ -2366,7 +2368,7 @@ Module GlbResultsE
                     Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi + 1) - z)
 
                     Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                    sList.Add(dist, ResultElts(xi, yi, zi + 1).Temp)
+                    sList(dist) = ResultElts(xi, yi, zi + 1).Temp
 
                 End If
 
@@ -2377,7 +2379,7 @@ Module GlbResultsE
                     Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi) - z)
 
                     Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                    sList.Add(dist, ResultElts(xi - 1, yi, zi).Temp)
+                    sList(dist) = ResultElts(xi - 1, yi, zi).Temp
 
                 End If
 
@@ -2387,7 +2389,7 @@ Module GlbResultsE
                     Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi) - z)
 
                     Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                    sList.Add(dist, ResultElts(xi, yi - 1, zi).Temp)
+                    sList(dist) = ResultElts(xi, yi - 1, zi).Temp
                 End If
 
                 If NotOverZmin AndAlso ResultElts(xi, yi, zi - 1).blnSolid Then
@@ -2396,7 +2398,7 @@ Module GlbResultsE
                     Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi - 1) - z)
 
                     Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                    sList.Add(dist, ResultElts(xi, yi, zi - 1).Temp)
+                    sList(dist) = ResultElts(xi, yi, zi - 1).Temp
 
                 End If
 
@@ -2408,7 +2410,7 @@ Module GlbResultsE
                             Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zi) - z)
 
                             Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-                            sList.Add(dist, ResultElts(xi + 1, yi + 1, zi).Temp)
+                            sList(dist) = ResultElts(xi + 1, yi + 1, zi).Temp
 
                         End If
 
@@ -2518,7 +2520,6 @@ Module GlbResultsE
                 If sList.Count = 0 Then
                     Return ""
                 Else
-                    If sList.Values(0) < 25 Then GlbDefinition.User.PrintWarn("temp = " & sList.Values(0), MsgBoxStyle.Exclamation)
                     Return CStr(sList.Values(0))
                 End If
 
@@ -2536,7 +2537,7 @@ Module GlbResultsE
             Dim ydist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x2pm(yInd) - y)
             Dim zdist As Double = Math.Abs(GlbModelE.EMod.MeshProperties.x3pm(zInd) - z)
             Dim dist As Double = GlbDefinition.User.dist(xdist, ydist, zdist)
-            lstElts.Add(dist, ResultElts(xInd, yInd, zInd).Temp)
+            lstElts(dist) = ResultElts(xInd, yInd, zInd).Temp
         End Sub
 
 #End Region
