@@ -247,7 +247,7 @@ Module GlbRun
                       & " " & single_quote & restart_file_name & single_quote _
                       & interface_string)
             Catch ex As Exception
-                MsgBox("Error Submitting Analysis: " & Solver_Location, MsgBoxStyle.Critical, "Run Analysis Error")
+                Throw New Exception("Error Submitting Analysis: " & Solver_Location & ": " & ex.Message, ex)
             End Try
 
         End Sub
