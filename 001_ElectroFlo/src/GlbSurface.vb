@@ -86,7 +86,7 @@ Module GlbSurface
                             z1dir = SurfDirEnum.Z2
                         Case "Z+"
                             y1dir = SurfDirEnum.Z1
-                            z1dir = SurfDirEnum.Y1
+                            z1dir = SurfDirEnum.Y2
                         Case "Z-"
                             y1dir = SurfDirEnum.Z2
                             z1dir = SurfDirEnum.Y1
