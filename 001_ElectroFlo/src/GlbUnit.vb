@@ -51,6 +51,10 @@ Module GlbUnit
             ' where non-zero means True. Any other text throws InvalidCastException here, before
             ' any list is touched.
             Dim isUsed As Boolean = CType(used_, Boolean)
+            ' Both conversion strings go through VB string-to-Double conversion here, so a
+            ' non-numeric string throws InvalidCastException before any list is touched.
+            Dim convMult As Double = CType(conversionMult_, Double)
+            Dim convConst As Double = CType(conversionConst_, Double)
             ' The type string matches case-insensitively. Each branch rejects a name already in
             ' that type's list, appends this unit, and makes it that type's default when isUsed is
             ' true. The same name may exist under different types because each type has its own
@@ -97,7 +101,7 @@ Module GlbUnit
                     CMod.LengthUnits.Add(Me)
                     If isUsed = True Then
                         CMod.LengthUnit = Me
-                        CMod.UnitChange = CMod.LengthUnit.ConversionMult
+                        CMod.UnitChange = convMult
                     End If
                 Case "resistance"
                     If User.ObjectExistsInList(name_, CMod.ResistanceUnits) = True Then
@@ -140,15 +144,15 @@ Module GlbUnit
                         CMod.ConductivityUnit = Me
                     End If
                 Case "electrical_resistivity"
-                    If User.ObjectExistsInList(name_, CMod.ElectricalResistivityUnits) = True Then
-                        Throw New Exception("Unit " & name_ & " already exists")
-                    End If
-                    ' After the duplicate check, an "ohm-cm" name (in any case) with multiplier
-                    ' "1" is stored as "ohm-m". The multiplier string is parsed only when the name
+                    ' Before the duplicate check, an "ohm-cm" name (in any case) with multiplier
+                    ' "1" is stored as "ohm-m". The multiplier is compared only when the name
                     ' matches. The log line then shows the new name, e.g. "unit.create_unit(ohm-m,
                     ' electrical_resistivity, 1)".
                     If name_.ToLower = "ohm-cm" AndAlso CType(conversionMult_, Double) = 1 Then
                         name_ = "ohm-m"
+                    End If
+                    If User.ObjectExistsInList(name_, CMod.ElectricalResistivityUnits) = True Then
+                        Throw New Exception("Unit " & name_ & " already exists")
                     End If
                     CMod.ElectricalResistivityUnits.Add(Me)
                     If isUsed = True Then
@@ -239,15 +243,16 @@ Module GlbUnit
                     If isUsed = True Then
                         CMod.MassUnit = Me
                     End If
+                Case Else
+                    Throw New Exception("Invalid unit type " & typeName_)
             End Select
             ' Fields are assigned only after the type branch, so a duplicate name throws before
             ' this unit gets any values.
             Name = name_
             Type = typeName_
-            ' Both conversion strings go through VB string-to-Double conversion; a non-numeric
-            ' string throws InvalidCastException.
-            ConversionMult = CType(conversionMult_, Double)
-            ConversionConst = CType(conversionConst_, Double)
+            ' Both conversion values were parsed at the start of the method.
+            ConversionMult = convMult
+            ConversionConst = convConst
             Comment = comment_
             ' The log records name, type and multiplier only; the constant and comment are not
             ' echoed.
@@ -415,9 +420,10 @@ Module GlbUnit
                 Case Else
                     Throw New Exception("Invalid unit type " & typeName)
             End Select
-            ' Name is always overwritten with newName, so a case-only rename takes effect.
-            unitFound.Name = newName
+            ' Name is overwritten with any non-empty newName, so a case-only rename takes effect.
+            If newName <> "" Then unitFound.Name = newName
             unitFound.ConversionMult = CType(conversionMult_, Double)
+            If unitFound Is CMod.LengthUnit Then CMod.UnitChange = unitFound.ConversionMult
             unitFound.ConversionConst = CType(conversionConst_, Double)
             unitFound.Comment = comment_
             ' The log shows old name, new name, type and multiplier, but not the constant or
