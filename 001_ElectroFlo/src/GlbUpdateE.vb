@@ -62,7 +62,7 @@ Module GlbUpdateE
         Dim pr_File As StreamReader = My.Computer.FileSystem.OpenTextFileReader(pNewVerInfoLctn)
         Try
             Dim line As String = pr_File.ReadLine
-            If (line IsNot Nothing) Then
+            If (line IsNot Nothing AndAlso line.Trim(" "c) <> "") Then
 
                 Dim newVersion As String = line.Split(New Char() {" "c}, System.StringSplitOptions.RemoveEmptyEntries)(0)
 
