@@ -112,6 +112,7 @@ Partial Module GlbUtility
             End If
 
             If (mymat Is Nothing) Then
+                User.decMultiFuncLevel()
                 Throw New Exception("No solid materials exist in the model. Please create geometry with solid materials")
             End If
 
@@ -185,6 +186,7 @@ Partial Module GlbUtility
             End If
 
             If (mymat Is Nothing) Then
+                User.decMultiFuncLevel()
                 Throw New Exception("No solid materials exist in the model. Please create geometry with solid materials")
             End If
 
