@@ -79,9 +79,11 @@ Partial Module GlbUtility
                     Dim nonGSurfs As New List(Of GlbSurface.Surface) '***List of surfaces that are not in a group
                     For Each objSurf As GlbSurface.Surface In objRes_.TSurfaces
                         ' Surfaces of the resistance that no group reached are collected here.
-                        ' With bytSol 0 they get one extra resistance of their own.
+                        ' With bytSol 0 they get one extra resistance of their own; otherwise they
+                        ' are split like one more group.
                         If Not bcSurfs.Contains(objSurf) Then nonGSurfs.Add(objSurf)
                     Next
+                    If bytSol <> 0 AndAlso nonGSurfs.Count > 0 Then gSurfs.Add(Guid.NewGuid().ToString(), nonGSurfs)
                     '***Create new surfaces
 
                     If bytSol = 0 Then
@@ -256,6 +258,7 @@ Partial Module GlbUtility
                 Else
                     '***Get dictionary of all surfaces associated with each solid
                     Dim sSurfs As New Dictionary(Of String, List(Of GlbSurface.Surface)) '***Dictionary of all surfaces associated with each solid
+                    Dim sAllSurfs As New List(Of GlbSurface.Surface) '***All surfaces already assigned to a solid
                     ' Surfaces are gathered per solid across CMod.Solids, whether or not the solid
                     ' is in a group. They are keyed by solid name.
                     For Each objSolid In CMod.Solids
@@ -264,7 +267,7 @@ Partial Module GlbUtility
                             ' group branch.
                             For i As Integer = 1 To 6
                                 Dim objSurf As GlbSurface.Surface = objBlk.BSurfaces_array(i)
-                                If objSurf.BCList.Contains(objRes_) Then
+                                If objSurf.BCList.Contains(objRes_) AndAlso Not sAllSurfs.Contains(objSurf) Then
                                     Dim sSurfs_ As List(Of GlbSurface.Surface)
                                     ' A list is created only when a solid's first matching surface
                                     ' is found, so every solid in sSurfs has at least one surface.
@@ -276,6 +279,7 @@ Partial Module GlbUtility
                                         sSurfs_ = blist
                                     End If
                                     sSurfs_.Add(objSurf)
+                                    sAllSurfs.Add(objSurf)
                                 End If
                             Next
                         Next
