@@ -95,7 +95,7 @@ Partial Module GlbUtility
                 ' In VB, CShort(True) is -1, so each negated flag adds 1. The FIELD count written
                 ' below must equal the number of arrays actually written after it, or readers
                 ' misparse the rest of the file.
-                NumFieldData = -CShort(CMod.ParaviewVars.Hidden) - CShort(CMod.ParaviewVars.Assemblies) - CShort(CMod.ParaviewVars.Materials) - CShort(CMod.ParaviewVars.Parts) - CShort(CMod.ParaviewVars.Solids) _
+                NumFieldData = 2 - CShort(CMod.ParaviewVars.Assemblies) - CShort(CMod.ParaviewVars.Materials) - CShort(CMod.ParaviewVars.Parts) _
                 + CMod.ParaviewVars.PartList.Count + CMod.ParaviewVars.AssemblyList.Count + CMod.ParaviewVars.GroupList.Count
                 ' This mirrors the condition on the Circuits block, so the array is counted only
                 ' when it is written.
@@ -103,8 +103,8 @@ Partial Module GlbUtility
 
                 StreamWriter.WriteLine("FIELD FieldData " & NumFieldData)
 
-                ' From here on, Hidden and Solids are always written and both flags stay True
-                ' after this call, even though the count above used their earlier values.
+                ' From here on, Hidden and Solids are always written, so the count above includes
+                ' both, and both flags stay True after this call.
                 CMod.ParaviewVars.Solids = True
                 CMod.ParaviewVars.Hidden = True
 
