@@ -519,7 +519,7 @@ nextBC:
                     End With
                 ElseIf TypeOf sld Is GlbGeom.Prism Then
                     With CType(sld, GlbGeom.Prism)
-                        .ExtDir = CType(CInt(.ExtDir * conversion), GlbGeom.Solid_Complex.ExtDirEnum)
+                        .ExtDist = .ExtDist * conversion
                         .L1 = .L1 * conversion
                         .L1Scale = .L1Scale * conversion
                         .L2 = .L2 * conversion
