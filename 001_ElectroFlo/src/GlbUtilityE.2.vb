@@ -292,7 +292,7 @@ Partial Module GlbUtilityE
 
                     Dim c_Prism As GlbGeom.Prism = CType(Sol, GlbGeom.Prism)
 
-                    c_Prism.ExtDir *= conversion
+                    c_Prism.ExtDist *= conversion
 
                     c_Prism.L1 *= conversion
                     c_Prism.L1Scale *= conversion
@@ -446,14 +446,14 @@ Partial Module GlbUtilityE
             Dim c_TempSol As GlbGeom.Solid_Imported = New GlbGeom.Solid_Imported()
             Dim c_Mat As GlbMat.MaterialE = Nothing
 
-            ' Index 0 is never chosen. The loop stops at the first non-fluid material, and if
-            ' every later entry is a fluid, the last one is kept. The exception below is raised
-            ' only when there are fewer than two materials.
+            ' Index 0 is never chosen. The loop stops at the first non-fluid material. The
+            ' exception below is raised when no later entry is a non-fluid material.
             If EMod.Materials_Model.Count > 1 Then
-                c_Mat = EMod.Materials_Model(1)
                 For i As Integer = 1 To EMod.Materials_Model.Count - 1
-                    c_Mat = EMod.Materials_Model(i)
-                    If GlbMat.MaterialE.isMaterialFluid(c_Mat) = False Then Exit For
+                    If GlbMat.MaterialE.isMaterialFluid(EMod.Materials_Model(i)) = False Then
+                        c_Mat = EMod.Materials_Model(i)
+                        Exit For
+                    End If
                 Next
             End If
 
@@ -534,12 +534,13 @@ Partial Module GlbUtilityE
             Dim c_Mat As GlbMat.MaterialE = Nothing
 
             ' The material choice works as in createexternalconvections. Index 0 is skipped, and
-            ' if every later entry is a fluid, the last material is used.
+            ' if every later entry is a fluid, the exception below is raised.
             If EMod.Materials_Model.Count > 1 Then
-                c_Mat = EMod.Materials_Model(1)
                 For i As Integer = 1 To EMod.Materials_Model.Count - 1
-                    c_Mat = EMod.Materials_Model(i)
-                    If GlbMat.MaterialE.isMaterialFluid(c_Mat) = False Then Exit For
+                    If GlbMat.MaterialE.isMaterialFluid(EMod.Materials_Model(i)) = False Then
+                        c_Mat = EMod.Materials_Model(i)
+                        Exit For
+                    End If
                 Next
             End If
 
