@@ -115,7 +115,11 @@ Partial Module GlbUtilityE
             bmp = New Bitmap(frmDraw3D.Width, frmDraw3D.Height)
             Dim bounds As New Rectangle(0, 0, frmDraw3D.Width, frmDraw3D.Height)
             frmDraw3D.OGLControl.DrawToBitmap(bmp, bounds)
-            bmp.Save(original & count & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            Try
+                bmp.Save(original & count & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            Finally
+                bmp.Dispose()
+            End Try
 
         End Sub
     End Class
