@@ -96,6 +96,8 @@ Partial Module GlbUtilityE
                                 Optional ByVal warnColorName As String = "Yellow", _
                                 Optional ByVal normalColorName As String = "Green")
 
+            If GlbModelE.EMod Is Nothing Then Exit Sub
+
             ' Each colour is looked up by name or ARGB; the defaults are red for critical, yellow
             ' for warning and green otherwise.
             Dim normalColor As Color = GlbDefinition.User.getColorFromNameOrARGB(normalColorName)
@@ -304,9 +306,10 @@ Partial Module GlbUtilityE
             kE = 0
             tE = 0
 
-            Do While fI < inputText.Length
+            Do While fI + 1 < inputText.Length
                 fI += 1
                 Dim matName As String = inputText(fI) 'Name
+                If matName.Trim() = "" Then Exit Do
                 ' The duplicate check below compares this adjusted name, not the raw line.
                 matName = User.forceValidName(matName)
 
@@ -422,7 +425,7 @@ Partial Module GlbUtilityE
             kE = 0
             tE = 0
 
-            Do While fI < inputText.Length
+            Do While fI + 1 < inputText.Length
                 fI += 1
                 Dim matName As String = inputText(fI) 'Name
 
@@ -432,10 +435,11 @@ Partial Module GlbUtilityE
                     ' from fI. Otherwise the rest of the file is treated as trailing and reading
                     ' stops.
                     If fI + 10 <= inputText.Length Then
-                        Do While (matName = "") And (fI < inputText.Length)
+                        Do While (matName = "") And (fI + 1 < inputText.Length)
                             fI += 1
                             matName = inputText(fI) 'Name
                         Loop
+                        If matName = "" Then Exit Do
                     Else
                         Exit Do
                     End If
