@@ -269,6 +269,7 @@ Partial Module GlbUtilityE
         Public Sub import_components_csv(filename As String, cmps_location As String)
 
             User.incMultiFuncLevel()
+            Try
 
             Dim lines As String() = System.IO.File.ReadAllLines(filename)
 
@@ -321,8 +322,15 @@ Partial Module GlbUtilityE
                         Dim TermBHgt_ As String = tmpStrT_(9)
 
                         If TermName_ <> "" AndAlso TermType_ <> "" AndAlso IsNumeric(TermXLoc_) AndAlso IsNumeric(TermYLoc_) AndAlso IsNumeric(TermZLoc_) AndAlso TermNorm_.Length = 1 Then
-                            ' Terminal coordinates are passed as read, without the $UNIT scaling
-                            ' that component lines receive.
+                            ' Terminal coordinates and numeric heights receive the same $UNIT
+                            ' scaling that component lines receive.
+                            If unit_len_scale_string <> "" Then
+                                TermXLoc_ = CDbl(TermXLoc_) * dimmS_
+                                TermYLoc_ = CDbl(TermYLoc_) * dimmS_
+                                TermZLoc_ = CDbl(TermZLoc_) * dimmS_
+                                If IsNumeric(TermTHgt_) Then TermTHgt_ = CDbl(TermTHgt_) * dimmS_
+                                If IsNumeric(TermBHgt_) Then TermBHgt_ = CDbl(TermBHgt_) * dimmS_
+                            End If
                             MakeTerminal(TermName_, TermType_, TermXLoc_, TermYLoc_, TermZLoc_, TermNorm_, TermHgtD_, TermTHgt_, TermBHgt_)
                         Else
                             User.PrintWarn("Error reading line " & line & ". Line was skipped")
@@ -401,10 +409,12 @@ Partial Module GlbUtilityE
             ' terminal cuboids built above.
             create_blocks_from_solid_def()
 
+            Finally
             ' This pairs with incMultiFuncLevel at the start and must come before the forced
             ' redraw.
             User.decMultiFuncLevel()
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Force_Draw, True, GlbDrawE.Draw2DWindow.All, True)
+            End Try
             GlbDefinition.User.PrintCmd("import_components_csv(" & filename & ", " & cmps_location & ")", True)
             GlbDefinition.User.PrintComment("Imported components of the file.", False)
         End Sub
