@@ -221,7 +221,7 @@ Partial Module GlbUtilityE
 
         Public Sub resultmemory()
             Dim c As Long = User.resultMemory
-            User.PrintComment("Number of MB for total solution: " & c.ToString("#.00"), False)
+            User.PrintComment("Number of MB for total solution: " & (c / (1024 * 1024)).ToString("#.00"), False)
             Return
         End Sub
 
@@ -314,9 +314,9 @@ Partial Module GlbUtilityE
                 Next
 
                 'if the result already have a values inserted into it before (it goes here) (void value is nothing)
-            ElseIf eresult.ResultElts.GetLength(0) <> maxI Or _
-               eresult.ResultElts.GetLength(1) <> maxJ Or _
-               eresult.ResultElts.GetLength(2) <> maxK Then
+            ElseIf eresult.ResultElts.GetLength(0) <> maxI + 1 Or _
+               eresult.ResultElts.GetLength(1) <> maxJ + 1 Or _
+               eresult.ResultElts.GetLength(2) <> maxK + 1 Then
 
                 'Create a new array - Which is needed for parallel processing
                 eresult.ResultElts = New GlbResultsE.Results.ElementResult(maxI, maxJ, maxK) {}
