@@ -80,6 +80,8 @@ Partial Module GlbUtilityE
                 ' Visual Basic, so subtracting a flag adds one array when the flag is set. Each
                 ' listed assembly, part and group adds one bit array. Circuits count only when
                 ' swElect is set, matching the condition that writes them.
+                GlbModelE.EMod.ParaviewVars.Solids = True
+                GlbModelE.EMod.ParaviewVars.Hidden = True
                 Dim PteCount As Integer = 0
                 PteCount -= CInt(GlbModelE.EMod.ParaviewVars.Hidden)
                 PteCount -= CInt(GlbModelE.EMod.ParaviewVars.Assemblies)
@@ -508,7 +510,9 @@ Partial Module GlbUtilityE
                     For k = 1 To GlbResultsE.eresult.numZelts
                         If GlbResultsE.eresult.ResultElts(i, j, k).blnOnSurf Then
                             Dim z = GlbModelE.EMod.MeshProperties.x3pm(k)
-                            sw.Write(CStr(x) & " " & CStr(y) & " " & CStr(z) & " ")
+                            sw.Write(System.Convert.ToString(x, Globalization.CultureInfo.InvariantCulture) & " " &
+                                     System.Convert.ToString(y, Globalization.CultureInfo.InvariantCulture) & " " &
+                                     System.Convert.ToString(z, Globalization.CultureInfo.InvariantCulture) & " ")
                         End If
                     Next
                 Next
@@ -522,7 +526,7 @@ Partial Module GlbUtilityE
                     For k = 1 To GlbResultsE.eresult.numZelts
                         Dim eltR = GlbResultsE.eresult.ResultElts(i, j, k)
                         If eltR.blnOnSurf Then
-                            sw.Write(CStr(eltR.Temp) & " ")
+                            sw.Write(System.Convert.ToString(eltR.Temp, Globalization.CultureInfo.InvariantCulture) & " ")
                         End If
                     Next
                 Next
