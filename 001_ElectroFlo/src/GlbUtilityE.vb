@@ -136,8 +136,7 @@ Partial Module GlbUtilityE
                 System.IO.File.Copy(oFile.FullName, sDestination & "\" & oFile.FullName.Substring(sOriginal.Length), True)
             Next
 
-            ' Any error while enumerating or copying subfolders ends the recursion at this level
-            ' without being reported.
+            ' Any error while enumerating or copying subfolders is passed on to the caller.
             Try
 
                 For Each oDITemp In oDIOriginal.GetDirectories
@@ -145,7 +144,7 @@ Partial Module GlbUtilityE
                 Next
 
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
         ''' <summary>
