@@ -525,6 +525,7 @@ Partial Public Module GlbXML
                 Dim tAmbient As Single = .tAmbient
                 Dim velocity As Single = .velocity
                 Dim charLength As Single = .charLength
+                Dim correlName As String = .correlName
 
                 If blnImport Then
                     ' A clashing region name gets an index suffix and the rename is recorded under
@@ -548,11 +549,15 @@ Partial Public Module GlbXML
                     tAmbient = (tAmbient + tmpCnvConst) * tmpCnvMult
                     velocity = (velocity + velCnvConst) * velCnvMult
                     ConvertImportedLength(charLength)
+                    Dim correl As String = GetType(Correlation).Name & " " & correlName
+                    If dicNames.ContainsKey(correl) Then
+                        correlName = dicNames(correl)
+                    End If
                 End If
                 region.create_convection_region( _
                                     name, x1, y1, z1, x2, y2, z2, _
                                     .xDir, .yDir, .zDir, .dataSW, tmpFtNames, .include, hValue, _
-                                    charLength, .correlName, .tAmbSW, tAmbient, .tNodeName, _
+                                    charLength, correlName, .tAmbSW, tAmbient, .tNodeName, _
                                     .corrSW, velocity, .tolerance, tmbFtNames)
 
             End With
