@@ -209,8 +209,12 @@ Partial Public Module GlbXML
     Function DeserializeGlobals(ByVal filename As String) As DBGlobals
         Dim xs As New XmlSerializer(GetType(DBGlobals))
         Dim reader As New StreamReader(filename)
-        Dim mdl As DBGlobals = DirectCast(xs.Deserialize(reader), DBGlobals)
-        reader.Close()
+        Dim mdl As DBGlobals
+        Try
+            mdl = DirectCast(xs.Deserialize(reader), DBGlobals)
+        Finally
+            reader.Close()
+        End Try
         Return mdl
     End Function
     Public Sub LoadGlobalsFromDB(ByVal dbMdl As DBGlobals)
