@@ -32,7 +32,6 @@ Partial Public Module GlbXML
         EMod.TurbVars.Sigma_K = dbTurbPrms.Sigma_K
         EMod.TurbVars.Type = dbTurbPrms.Type
         EMod.TurbVars.Viscosity_Ratio = dbTurbPrms.Viscosity_Ratio
-        EMod.TurbVars.Type = 0
 
     End Sub
 End Module
