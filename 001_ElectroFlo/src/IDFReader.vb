@@ -126,7 +126,7 @@ Module IDFReader
         ReDim fieldargs_1(n_EMN)
         ReDim fieldargs_EMP_single(n_placement_EMP_outlines)
 
-        Dim IDFFileReader_EMN As New System.IO.StreamReader(Filename & ".EMN")
+        Using IDFFileReader_EMN As New System.IO.StreamReader(Filename & ".EMN")
         Dim inputline As String
         inputline = "" 'initialize variable
         ' n runs one ahead of i, so the section markers hold 1-based line numbers while fieldargs
@@ -141,6 +141,7 @@ Module IDFReader
             n = n
             fieldargs(i) = inputline
             Dim fieldargs_single() As String = GetArgsFromString_AcctForQuotes(inputline)
+            If fieldargs_single.Length = 0 Then fieldargs_single = {""}
 
             '=====Determine indices for sections
             If fieldargs_single(0) = ".BOARD_OUTLINE" Then
@@ -167,7 +168,7 @@ Module IDFReader
             i = i + 1 'move to next
             inputline = IDFFileReader_EMN.ReadLine()
         Loop
-        IDFFileReader_EMN.Close()
+        End Using
 
         Dim IDFFileReader_EMP As New System.IO.StreamReader(Filename & ".EMP")
         Dim inputline_EMP As String
@@ -401,8 +402,10 @@ Module IDFReader
             ' The first .EMP line whose first token equals the outline name supplies the unit
             ' (token 2) and the height (token 3). The height is signed by zaxis, so 100 THOU on
             ' BOTTOM gives -0.00254 m.
+            x = -1
             For y = 0 To n_placement_EMP_outlines - 1
-                fieldargs_EMP_single = GetArgsFromString_AcctForQuotes(fieldargs_EMP(y))
+                fieldargs_EMP_single = GetArgsFromString_AcctForQuotes(If(fieldargs_EMP(y), ""))
+                If fieldargs_EMP_single.Length = 0 Then Continue For
                 x_str = fieldargs_EMP_single(0)
                 If y_str = x_str Then
                     thickness_z = fieldargs_EMP_single(3)
@@ -416,6 +419,10 @@ Module IDFReader
                     Exit For
                 End If
             Next y
+            If x = -1 Then
+                warning_lst.Add(y_str & " has no outline in the library file and was not created.") 'adds the warning to the warning list
+                Continue For
+            End If
 
             Dim addedline_forreffpoint As Integer = 0
             fieldargs_EMP_single = GetArgsFromString_AcctForQuotes(fieldargs_EMP(x + 1))
@@ -437,7 +444,7 @@ Module IDFReader
                 ' Exact quarter turns bypass Cos and Sin so their rounding leaves no tiny offsets;
                 ' for example, (100, 0) THOU at 90 gives (0, 0.00254) m. n1_str and n2_str are
                 ' strings, converted implicitly in the arithmetic.
-                If thicknesscheck = "THOU" Then 'converts to a common unit definition
+                If thicknesscheck_EMP = "THOU" Then 'converts to a common unit definition
                     If angle = 0 Then
                         v = n1_str / 39370.078
                         w = n2_str / 39370.078
@@ -466,7 +473,7 @@ Module IDFReader
                     End If
                 End If
 
-                If thicknesscheck = "MM" Then 'converts to a common unit definition
+                If thicknesscheck_EMP = "MM" Then 'converts to a common unit definition
                     If angle = 0 Then
                         v = n1_str / 1000
                         w = n2_str / 1000
