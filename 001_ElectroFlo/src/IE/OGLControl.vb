@@ -643,6 +643,8 @@ Public Class OGLControl
             g.DrawLine(myPen, myXmax, myYmin, myXmax, myYmax)
             g.DrawLine(myPen, myXmin, myYmax, myXmax, myYmax)
         End If
+        If myPen IsNot Nothing Then myPen.Dispose()
+        g.Dispose()
 
 
     End Sub
