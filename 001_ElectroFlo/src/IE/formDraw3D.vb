@@ -38,7 +38,7 @@ Partial Public Class formDraw3D
         End Try
 
         ' Each of these steps has its own Try, so a failure in one still lets the later ones run.
-        ' Errors here are swallowed without a message.
+        ' Errors adding or showing the control are swallowed; view initialisation errors are reported.
         Try
             Panel1.Controls.Add(Me.OGLControl)
         Catch ex As Exception
@@ -50,10 +50,12 @@ Partial Public Class formDraw3D
         Try
             Me.OGLControl.InitView()
         Catch ex As Exception
+            User.PrintWarn(ex.Message & ex.StackTrace)
         End Try
         Try
             Me.OGLControl.InitV3D()
         Catch ex As Exception
+            User.PrintWarn(ex.Message & ex.StackTrace)
         End Try
         ' From here on nothing is guarded, so an exception propagates to the caller.
         Me.OGLControl.Dock = DockStyle.Fill
@@ -210,8 +212,8 @@ Partial Public Class formDraw3D
                 HlrOff.Pushed = True
                 HlrOn.Pushed = False
             End If
-            ' ZoomWin is released whenever the mode is still WindowZooming at this point.
-            If Me.OGLControl.Mode = CurrentAction3d.CurAction3d_WindowZooming Then ZoomWin.Pushed = False
+            ' ZoomWin is released whenever the mode is no longer WindowZooming at this point.
+            If Me.OGLControl.Mode <> CurrentAction3d.CurAction3d_WindowZooming Then ZoomWin.Pushed = False
         End If
     End Sub
 
@@ -368,9 +370,8 @@ Partial Public Class formDraw3D
                     Dim e As List(Of GlbResultsE.Results.ElementResult) = eresult.getSurfaceElements(b)
                     For Each v As GlbResultsE.Results.ElementResult In e
                         Dim c As Color = eresult.getTempColor(v.Temp)
-                        ' Both x arguments are v.X1, so each element is drawn as a flat patch in
-                        ' the plane x = X1, spanning its y and z range.
-                        .makeSurface(v.X1, v.y1, v.z1, v.X1, v.y2, v.z2, c.R, c.G, c.B, True, False, True, b.ToString)
+                        ' Each element is drawn as the box of its cell, so it shows on any block face.
+                        .makebox(v.X1, v.y1, v.z1, v.X2, v.y2, v.z2, c.R, c.G, c.B, True, False, True, b.ToString)
                         nbpt += 1
                     Next
                 End If
@@ -389,7 +390,7 @@ Partial Public Class formDraw3D
         ' here.
         If EMod.Blk_Ordered(0).bResult Is Nothing Then
             For Each b As GlbBlk.Block In EMod.Blk_Ordered
-                If Not b.Solid.Hidden And b.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
+                If b.Solid.Include And Not b.Solid.Hidden And b.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                     With b
                         ' The sample point is X1 plus half of X2 on each axis. For example, X1 =
                         ' 10 and X2 = 4 samples x = 12.
