@@ -70,8 +70,9 @@ Partial Module GlbModel
             GlbFile.Output_File = Inp_FileName ' InputFile_Name
 
             Dim ErrMsg, Style, Title, Response
+            Dim db_dir As String = ""
             Try
-                Dim db_dir As String = GlbDefinition.User.getFilePathFromFileName(Inp_FileName)
+                db_dir = GlbDefinition.User.getFilePathFromFileName(Inp_FileName)
                 ' A failure to create the folder is swallowed. The open below then fails and shows
                 ' the message.
                 If Not System.IO.Directory.Exists(db_dir) Then
@@ -86,7 +87,7 @@ Partial Module GlbModel
             Catch
                 Style = MsgBoxStyle.Critical + MsgBoxStyle.OkOnly    ' Define buttons.
                 Title = "Directory Specification Error"   ' Define title.
-                ErrMsg = "Directory: " & GlbFile.db_dir & ". Check Dir Name and Permissions."    ' Define message.
+                ErrMsg = "Directory: " & db_dir & ". Check Dir Name and Permissions."    ' Define message.
                 Response = MsgBox(ErrMsg, Style, Title) ' Display message.
                 FileClose(2)
             End Try
