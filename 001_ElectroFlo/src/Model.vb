@@ -370,6 +370,7 @@ Partial Module GlbModel
 
             ' Paired with decMultiFuncLevel at the end of this method.
             User.incMultiFuncLevel()
+            Try
             CurrentGeometry.Clear()
 
             Dim bf As BinaryFormatter
@@ -435,9 +436,13 @@ Partial Module GlbModel
             Split_SetOuterRegion(CurrentModel, regX1, regX2, regY1, regY2, regZ1, regZ2, splitType, shadowRegionsList, newChildModel.Name)
 
             User.ModelSwitchChanges()
-            User.decMultiFuncLevel()
+            Finally
+                User.decMultiFuncLevel()
+            End Try
 
-            User.PrintCmd("model.split_model(" & parentFileName & ", " & childFileName & ")", True)
+            User.PrintCmd("model.split_model(" & parentFileName & ", " & childFileName & ", " & regX1_ & ", " _
+                          & regY1_ & ", " & regZ1_ & ", " & regX2_ & ", " & regY2_ & ", " & regZ2_ _
+                          & ", " & splitType_ & ")", True)
             User.PrintComment("Model split into " & parentFileName & " and " & childFileName & ")", False)
         End Sub
 
