@@ -187,6 +187,7 @@ Module BCPointSource
 
             ' Set plane
             Blocks.Clear()
+            Try
             If PlaneSW_ = 0 Then ' Blocks or Solids 
                 ' Blockstr is a bracketed, space-separated list of solidName.BlockID pairs. For
                 ' example, "[S1.0 S1.3]" gives two entries. Empty entries from doubled spaces are
@@ -230,6 +231,11 @@ Module BCPointSource
 
             ' Add to model
             EMod.BCPointSources.Add(Name, Me)
+            Catch ex As Exception
+                ClearBlockLinks()
+                ClearNodes()
+                Throw
+            End Try
 
             ' PrintUndoRedo
             User.PrintUndoRedo("pointsource.delete_PointSource(" & Name_ & ")")
@@ -304,7 +310,7 @@ Module BCPointSource
             pointsrce = EMod.BCPointSources(Name_)
 
             ' PrintUndoRedo
-            Dim undocmd As String = "pointsource.modify_PointSource_plane(" & pointsrce.Name & ", " & pointsrce.X1 & ", " & pointsrce.Y1 & ", " & pointsrce.Z1 & ", " & pointsrce.PlaneSW & ", " & pointsrce.getBlockList() & ")"
+            Dim undocmd As String = "pointsource.modify_PointSource_plane(" & pointsrce.Name & ", " & pointsrce.X1 & ", " & pointsrce.Y1 & ", " & pointsrce.Z1 & ", " & pointsrce.PlaneSW & ", " & pointsrce.getBlockList() & ", " & pointsrce.getNodeNames() & ")"
 
             ' Check Parameters
             Dim errorString As String = pointsrce.check_parameters(Name_, X1_, Y1_, Z1_, PlaneSW_, Blockstr, 0, "", "True", 0, 0)
@@ -413,7 +419,7 @@ Module BCPointSource
 
             ' Print Undo/Redo
             Dim undocmd As String = "pointsource.create_PointSource(" & pointsrce.Name & ", " & pointsrce.X1 & ", " & pointsrce.Y1 & ", " & pointsrce.Z1 & ", " & pointsrce.PlaneSW & ", " & pointsrce.getBlockList() & ", " & _
-                                    pointsrce.DataSW & ", " & pointsrce.getFunTabStr(pointsrce.PSrcVar_) & ", " & pointsrce.Include & ", " & pointsrce.am & ", " & pointsrce.SourceSW & ")"
+                                    pointsrce.DataSW & ", " & pointsrce.getFunTabStr(pointsrce.PSrcVar_) & ", " & pointsrce.Include & ", " & pointsrce.am & ", " & pointsrce.SourceSW & ", " & pointsrce.getNodeNames() & ")"
 
             Me.Delete(Name_, EMod.BCPointSources)
 
