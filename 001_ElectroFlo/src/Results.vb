@@ -215,6 +215,7 @@ Module GlbResults
             End If
             Dim sRead As New IO.FileStream(File, IO.FileMode.Open)
             Dim Reader As New IO.StreamReader(sRead, System.Text.Encoding.ASCII)
+            Try
             'work with the Log file
             Dim line As String = Reader.ReadLine
             ' Scans for the table header, which is the first line containing both "Power" and
@@ -270,8 +271,10 @@ Module GlbResults
                     End If
                 End If
             Next
-            sRead.Close()
-            Reader.Close()
+            Finally
+                sRead.Close()
+                Reader.Close()
+            End Try
         End Sub
 
         Public Sub ReadNodeResults(ByVal filename As String)
@@ -329,6 +332,7 @@ Module GlbResults
                     var_id = ""
                     line = nodres_lines(i)
                     line_array = line.Split(CType(" ", Char()), StringSplitOptions.RemoveEmptyEntries)
+                    var_id = line_array(3)
                     If var_id <> "" AndAlso GlbDefinition.User.ObjectExistsInList(var_id, GlbModel.CMod.Nodes) Then
                         Dim nd As GlbLink.Node = GlbDefinition.User.getObjectFromList(var_id, GlbModel.CMod.Nodes)
                         If nd.ndResult Is Nothing Then nd.ndResult = New NodeResult()
@@ -462,22 +466,22 @@ Module GlbResults
 
                 ' The three counts come from the fourth line read, not the fifth as the comments
                 ' above say. Its first three fields are the x, y and z element counts.
-                numXelts = resSplit(0)
-                numYelts = resSplit(1)
-                numZelts = resSplit(2)
                 result = False
-                If GlbModel.CMod.MeshProperties.imax <> numXelts Then
+                If GlbModel.CMod.MeshProperties.imax <> CInt(resSplit(0)) Then
                     result = True
-                ElseIf GlbModel.CMod.MeshProperties.jmax <> numYelts Then
+                ElseIf GlbModel.CMod.MeshProperties.jmax <> CInt(resSplit(1)) Then
                     result = True
-                ElseIf GlbModel.CMod.MeshProperties.kmax <> numZelts Then
+                ElseIf GlbModel.CMod.MeshProperties.kmax <> CInt(resSplit(2)) Then
                     result = True
                 End If
                 ' This throw is caught by the outer handler below, which reports it under "Initial
                 ' Section". The method then still draws, using the ResultElts that existed before.
                 If result Then
-                    Throw New Exception("Number of elements in model does not match result file. Current Model (" & GlbModel.CMod.MeshProperties.imax & ", " & GlbModel.CMod.MeshProperties.jmax & ", " & GlbModel.CMod.MeshProperties.kmax & "), Result Model (" & numXelts & ", " & numYelts & ", " & numZelts & ")")
+                    Throw New Exception("Number of elements in model does not match result file. Current Model (" & GlbModel.CMod.MeshProperties.imax & ", " & GlbModel.CMod.MeshProperties.jmax & ", " & GlbModel.CMod.MeshProperties.kmax & "), Result Model (" & resSplit(0) & ", " & resSplit(1) & ", " & resSplit(2) & ")")
                 End If
+                numXelts = resSplit(0)
+                numYelts = resSplit(1)
+                numZelts = resSplit(2)
                 ' The bounds are numXelts, numYelts and numZelts, and the loops use indices from
                 ' 1. Index 0 on each axis is allocated but never filled.
                 ReDim ResultElts(numXelts, numYelts, numZelts)
@@ -581,7 +585,9 @@ Module GlbResults
                             ' models.
                             Velmax = resSplit(6)
                         Catch ex As Exception
-                            If GlbModel.CMod.ModelVars.SwCFD Then GlbDefinition.User.PrintWarn("Velocity max format is incorrect < " & resSplit(6) & " >", MsgBoxStyle.Exclamation)
+                            Dim velField As String = ""
+                            If resSplit.Length > 6 Then velField = resSplit(6)
+                            If GlbModel.CMod.ModelVars.SwCFD Then GlbDefinition.User.PrintWarn("Velocity max format is incorrect < " & velField & " >", MsgBoxStyle.Exclamation)
                         End Try
                         VmagMax = 0
                         ' This is the start value for the minimum search, and it is large enough
@@ -608,7 +614,8 @@ Module GlbResults
                                     UMag(i, j, k) = Vmag
                                     If Vmag < VmagMin Then
                                         VmagMin = Vmag
-                                    ElseIf Vmag > VmagMax Then
+                                    End If
+                                    If Vmag > VmagMax Then
                                         VmagMax = Vmag
                                     End If
                                     response = SWT.ReadLine
@@ -1038,6 +1045,9 @@ Module GlbResults
             Dim ratioByRange As Single
             Dim factor As Integer
             Dim tempRange As Single = GlbResults.result.Tmax - GlbResults.result.Tmin
+            If tempRange = 0 Then
+                Return lstSpectrumColors(0)
+            End If
             Dim tempIncludingMin As Single = temp - GlbResults.result.Tmin
             ratioByRange = tempIncludingMin / tempRange
             Dim ratio As Single
@@ -1323,12 +1333,12 @@ Module GlbResults
             Else
                 ydir = (Math.Abs(reselt.VelZ) / Me.VmagMax)
             End If
-            ' An element whose component along either axis of the plane is exactly zero gets no
+            ' An element whose components along both axes of the plane are exactly zero gets no
             ' arrow at all.
-            If xdir = 0 Then
+            If xdir = 0 AndAlso ydir = 0 Then
                 Exit Sub
             Else
-                If ydir = 0 Then
+                If xdir = 0 AndAlso ydir = 0 Then
                     Exit Sub
                 Else
                     Dim x1, x2, y1, y2 As Double
@@ -1358,10 +1368,10 @@ Module GlbResults
             Else
                 ydir = (Math.Abs(reselt.VelY) / Me.VmagMax)
             End If
-            If xdir = 0 Then
+            If xdir = 0 AndAlso ydir = 0 Then
                 Exit Sub
             Else
-                If ydir = 0 Then
+                If xdir = 0 AndAlso ydir = 0 Then
                     Exit Sub
                 Else
                     Dim x1, x2, y1, y2 As Double
@@ -1391,10 +1401,10 @@ Module GlbResults
             Else
                 ydir = (Math.Abs(reselt.VelZ) / Me.VmagMax)
             End If
-            If xdir = 0 Then
+            If xdir = 0 AndAlso ydir = 0 Then
                 Exit Sub
             Else
-                If ydir = 0 Then
+                If xdir = 0 AndAlso ydir = 0 Then
                     Exit Sub
                 Else
                     Dim x1, x2, y1, y2 As Double
@@ -1583,8 +1593,8 @@ Module GlbResults
                         Return reselt.Temp
                     End If
                     ' Keyed by distance, so Values(0) is always the nearest solid element found.
-                    ' Two candidates at exactly the same distance make Add throw a duplicate-key
-                    ' error, which ends in the rethrow at the bottom of this method.
+                    ' Two candidates at exactly the same distance share one key, and the later one
+                    ' is kept.
                     Dim eltsFound As New SortedList(Of Double, Single)
                     Dim Dist As Double
                     Dim deltadiffX, deltadiffY, deltadiffZ As Double
@@ -1604,21 +1614,21 @@ Module GlbResults
                         deltadiffY = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j) - y)
                         deltadiffZ = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k) - z)
                         Dist = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-                        eltsFound.Add(Dist, Me.ResultElts(i + 1, j, k).Temp)
+                        eltsFound(Dist) = Me.ResultElts(i + 1, j, k).Temp
                     End If
                     If (y_p1 AndAlso Me.ResultElts(i, j + 1, k).blnSolid) Then
                         deltadiffX = Math.Abs(GlbModel.CMod.MeshProperties.x1pm(i) - x)
                         deltadiffY = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j + 1) - y)
                         deltadiffZ = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k) - z)
                         DistYp1 = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-                        eltsFound.Add(DistYp1, Me.ResultElts(i, j + 1, k).Temp)
+                        eltsFound(DistYp1) = Me.ResultElts(i, j + 1, k).Temp
                     End If
                     If (z_p1 AndAlso Me.ResultElts(i, j, k + 1).blnSolid) Then
                         deltadiffX = Math.Abs(GlbModel.CMod.MeshProperties.x1pm(i) - x)
                         deltadiffY = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j) - y)
                         deltadiffZ = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k + 1) - z)
                         DistZp1 = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-                        eltsFound.Add(DistZp1, Me.ResultElts(i, j, k + 1).Temp)
+                        eltsFound(DistZp1) = Me.ResultElts(i, j, k + 1).Temp
                     End If
                     'P1 Values End
 
@@ -1628,21 +1638,21 @@ Module GlbResults
                         deltadiffY = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j) - y)
                         deltadiffZ = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k) - z)
                         Dist = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-                        eltsFound.Add(Dist, Me.ResultElts(i - 1, j, k).Temp)
+                        eltsFound(Dist) = Me.ResultElts(i - 1, j, k).Temp
                     End If
                     If (y_m1 AndAlso Me.ResultElts(i, j - 1, k).blnSolid) Then
                         deltadiffX = Math.Abs(GlbModel.CMod.MeshProperties.x1pm(i) - x)
                         deltadiffY = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j - 1) - y)
                         deltadiffZ = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k) - z)
                         DistYm1 = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-                        eltsFound.Add(DistYm1, Me.ResultElts(i, j - 1, k).Temp)
+                        eltsFound(DistYm1) = Me.ResultElts(i, j - 1, k).Temp
                     End If
                     If (z_m1 AndAlso Me.ResultElts(i, j, k - 1).blnSolid) Then
                         deltadiffX = Math.Abs(GlbModel.CMod.MeshProperties.x1pm(i) - x)
                         deltadiffY = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j) - y)
                         deltadiffZ = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k - 1) - z)
                         DistZm1 = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-                        eltsFound.Add(DistZm1, Me.ResultElts(i, j, k - 1).Temp)
+                        eltsFound(DistZm1) = Me.ResultElts(i, j, k - 1).Temp
                     End If
                     ' The edge and corner neighbours are searched only when no face neighbour is
                     ' solid. All of them are collected in the same pass, so a corner can win over
@@ -1655,7 +1665,7 @@ Module GlbResults
                                     Dim deltaY As Double = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(j + 1) - y)
                                     Dim deltaZ As Double = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(k) - z)
                                     Dim DistQuadP1 As Double = GlbDefinition.User.dist(deltaX, deltaY, deltaZ)
-                                    eltsFound.Add(DistQuadP1, Me.ResultElts(i + 1, j + 1, k).Temp)
+                                    eltsFound(DistQuadP1) = Me.ResultElts(i + 1, j + 1, k).Temp
                                 End If
                             End If
                         End If
@@ -1842,7 +1852,7 @@ Module GlbResults
         ''' <summary>
         ''' Adds the temperature of element (xInd, yInd, zInd), keyed by its distance to the point.
         ''' The distance is measured to the x1pm, x2pm and x3pm positions of the mesh. A distance
-        ''' that is already in the list makes Add throw.
+        ''' that is already in the list keeps only the later value.
         ''' </summary>
         Private Sub CADMap_AddElt(ByRef lstElts As SortedList(Of Double, Single), ByVal xInd As Integer, ByVal yInd As Integer, ByVal zInd As Integer, ByVal x As Double, ByVal y As Double, ByVal z As Double)
             Dim Dist As Double
@@ -1850,7 +1860,7 @@ Module GlbResults
             Dim deltadiffY As Double = Math.Abs(GlbModel.CMod.MeshProperties.x2pm(yInd) - y)
             Dim deltadiffZ As Double = Math.Abs(GlbModel.CMod.MeshProperties.x3pm(zInd) - z)
             Dist = GlbDefinition.User.dist(deltadiffX, deltadiffY, deltadiffZ)
-            lstElts.Add(Dist, Me.ResultElts(xInd, yInd, zInd).Temp)
+            lstElts(Dist) = Me.ResultElts(xInd, yInd, zInd).Temp
         End Sub
 
         ''' <summary>
