@@ -800,7 +800,7 @@ Module Results3D
                 For k = z1Key.FirstMeshEltIndex + 1 To z2Key.FirstMeshEltIndex
                     Dim elt As Results.ElementResult = eresult.ResultElts(i, j, k)
                     Dim col As System.Drawing.Color = eresult.getEltColor(elt)
-                    key = elt.X1 & elt.X1 & elt.y1 & elt.y2 & elt.z1 & elt.z2
+                    key = elt.X2 & " " & elt.X2 & " " & elt.y1 & " " & elt.y2 & " " & elt.z1 & " " & elt.z2
 
                     If Not lstEltResFaces.ContainsKey(key) Then
                         Dim oneEltResFace As New Results.ResultEltFace(elt.X2, elt.X2, elt.y1, elt.y2, elt.z1, elt.z2, col, Results.ResultEltFace.NormalDirection.X2, False, elt, Nothing)
@@ -815,7 +815,7 @@ Module Results3D
                 For k = z1Key.FirstMeshEltIndex + 1 To z2Key.FirstMeshEltIndex
                     Dim elt As Results.ElementResult = eresult.ResultElts(i, j, k)
                     Dim col As System.Drawing.Color = eresult.getEltColor(elt)
-                    key = elt.X1 & elt.X1 & elt.y1 & elt.y2 & elt.z1 & elt.z2
+                    key = elt.X1 & " " & elt.X2 & " " & elt.y1 & " " & elt.y1 & " " & elt.z1 & " " & elt.z2
                     If Not lstEltResFaces.ContainsKey(key) Then
                         Dim oneEltResFace As New Results.ResultEltFace(elt.X1, elt.X2, elt.y1, elt.y1, elt.z1, elt.z2, col, Results.ResultEltFace.NormalDirection.Y1, False, elt, Nothing)
                         lstEltResFaces.Add(key, oneEltResFace)
@@ -829,7 +829,7 @@ Module Results3D
                 For k = z1Key.FirstMeshEltIndex + 1 To z2Key.FirstMeshEltIndex
                     Dim elt As Results.ElementResult = eresult.ResultElts(i, j, k)
                     Dim col As System.Drawing.Color = eresult.getEltColor(elt)
-                    key = elt.X1 & elt.X1 & elt.y1 & elt.y2 & elt.z1 & elt.z2
+                    key = elt.X1 & " " & elt.X2 & " " & elt.y2 & " " & elt.y2 & " " & elt.z1 & " " & elt.z2
                     If Not lstEltResFaces.ContainsKey(key) Then
                         Dim oneEltResFace As New Results.ResultEltFace(elt.X1, elt.X2, elt.y2, elt.y2, elt.z1, elt.z2, col, Results.ResultEltFace.NormalDirection.Y2, False, elt, Nothing)
                         lstEltResFaces.Add(key, oneEltResFace)
@@ -844,7 +844,7 @@ Module Results3D
                 For j = y1Key.FirstMeshEltIndex + 1 To y2Key.FirstMeshEltIndex
                     Dim elt As Results.ElementResult = eresult.ResultElts(i, j, k)
                     Dim col As System.Drawing.Color = eresult.getEltColor(elt)
-                    key = elt.X1 & elt.X1 & elt.y1 & elt.y2 & elt.z1 & elt.z2
+                    key = elt.X1 & " " & elt.X2 & " " & elt.y1 & " " & elt.y2 & " " & elt.z1 & " " & elt.z1
                     If Not lstEltResFaces.ContainsKey(key) Then
                         Dim oneEltResFace As New Results.ResultEltFace(elt.X1, elt.X2, elt.y1, elt.y2, elt.z1, elt.z1, col, Results.ResultEltFace.NormalDirection.Z1, False, elt, Nothing)
                         lstEltResFaces.Add(key, oneEltResFace)
@@ -858,7 +858,7 @@ Module Results3D
                 For j = y1Key.FirstMeshEltIndex + 1 To y2Key.FirstMeshEltIndex
                     Dim elt As Results.ElementResult = eresult.ResultElts(i, j, k)
                     Dim col As System.Drawing.Color = eresult.getEltColor(elt)
-                    key = elt.X1 & elt.X1 & elt.y1 & elt.y2 & elt.z1 & elt.z2
+                    key = elt.X1 & " " & elt.X2 & " " & elt.y1 & " " & elt.y2 & " " & elt.z2 & " " & elt.z2
                     If Not lstEltResFaces.ContainsKey(key) Then
                         Dim oneEltResFace As New Results.ResultEltFace(elt.X1, elt.X2, elt.y1, elt.y2, elt.z2, elt.z2, col, Results.ResultEltFace.NormalDirection.Z2, False, elt, Nothing)
                         lstEltResFaces.Add(key, oneEltResFace)
