@@ -183,7 +183,7 @@ Partial Module GlbGeom
         End Sub
         Public Sub delete_solids(ByVal NamesStr_ As String)
             User.incMultiFuncLevel()
-            Dim Names() As String = NamesStr_.Split(" ")
+            Dim Names() As String = NamesStr_.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
             For i As Integer = 0 To Names.Length - 1
                 EMod.Solid_GetByName(Names(i)).Delete()
@@ -238,7 +238,7 @@ Partial Module GlbGeom
                         ElseIf TypeOf (bc) Is GlbBC.BCwPtSurfBlk Then
                             remove_bc_surf_assoc(DirectCast(bc, GlbBC.BCwPtSurfBlk), surf)
                         Else
-                            User.PrintWarn("Solid Delete - case for " & GetType(GlbBC.BC).Name & " pointer removal not implemented.")
+                            User.PrintWarn("Solid Delete - case for " & bc.GetType().Name & " pointer removal not implemented.")
                         End If
                     Next
                 Next
