@@ -80,6 +80,7 @@ Partial Module GlbGeom
                                         "Global", "", BLK.direction2D, BLK.thickness, True)
                     If CopyBCs_ Then
                         CopyBlockAndSurfaceBCs(BLK, newBLK)
+                        newBLK.Mirror_Surfaces_Of_Block(newBLK, imirDirGlbl)
                     End If
                 Next
             End If
