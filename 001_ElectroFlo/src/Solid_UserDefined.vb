@@ -108,12 +108,14 @@ Partial Module GlbGeom
                     asmNm = PartPtr.AssemblyPtr.Name 'called from part code
                 End If
                 extV = ExtDir
+                Dim mirV0 As Double = mirV
                 For i = 1 To Copies
                     ' These are reset from this solid on every pass, so each copy mirrors the
                     ' original rather than the previous copy.
                     xo = X1
                     yo = Y1
                     zo = Z1
+                    mirV = mirV0
                     If Coord.ToLower <> Coord_.Name.ToLower Then
                         GlbBlk.Block.getGlobalValuesFromSolidCoordsAndCrdFrm(xo, yo, zo, User.getObjectFromList(Coord, GlbModelE.EMod.CoordFrames), xo, yo, zo) 'Solid coordinates back to global values
                         If Coord_.Name.ToLower <> "Global".ToLower Then
@@ -129,7 +131,7 @@ Partial Module GlbGeom
                         End If
                         GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(xo, yo, zo, User.getObjectFromList(Coord, GlbModelE.EMod.CoordFrames), xo, yo, zo) 'Convert back to solid coordinate frame
                     End If
-                    extV = getNewExtDir(idirect, extV) 'Extrude direction
+                    extV = getNewExtDir(idirect, ExtDir) 'Extrude direction
 
                     Newusrxy.Clear()
                     Newusrxy = getNewUserXYfromMirror(Coord_, mirV, idirect) 'Point list
@@ -148,8 +150,7 @@ Partial Module GlbGeom
                     End If
 
                     'the 3 coordinates are in terms of the coordinate frame
-                    'Convert back to original values
-                    Call GlbBlk.Block.getGlobalValuesFromSolidCoordsAndCrdFrm(xo, yo, zo, Coord_, xo, yo, zo)
+                    'xo, yo and zo are already back in the solid's own frame
 
                     outSh = New Solid_UserDefined
 
