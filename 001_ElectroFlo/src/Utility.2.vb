@@ -519,7 +519,7 @@ Partial Module GlbUtility
                 End If
             Next intVT
 
-            For intASSEM As Integer = 0 To GlbModel.CMod.Assemblies.Count - 1
+            For intASSEM As Integer = GlbModel.CMod.Assemblies.Count - 1 To 0 Step -1
                 Dim AssemOBJ As Assembly = GlbModel.CMod.Assemblies(intASSEM)
 
                 'delete unused and unprotected prts
