@@ -193,7 +193,9 @@ Partial Module GlbUtility
             pRTB.Text &= (vbNewLine & "--- Model Parameters ---" & vbNewLine)
 
             pRTB.Text &= "Electrical: "
+            Dim elecOnStart As Integer = -1
             If CMod.ModelVars.swElect Then
+                elecOnStart = pRTB.TextLength
                 pRTB.SelectionStart = pRTB.TextLength
                 pRTB.SelectedText = "On"
                 pRTB.SelectionColor = Color.Green
@@ -348,13 +350,18 @@ Partial Module GlbUtility
 
             pRTB.Text &= "Space Remaining on Disk After Run: " & mbremain.ToString("n0") & " MB" & vbNewLine
 
+            If elecOnStart >= 0 Then
+                pRTB.Select(elecOnStart, 2)
+                pRTB.SelectionColor = Color.DarkGreen
+            End If
+
             pForm.Show()
 
         End Sub
 
         Public Sub resultmemory()
             Dim mem As Long = User.resultMemory()
-            User.PrintComment("Number of MB for total solution: " & mem.ToString("#.00"), False)
+            User.PrintComment("Number of MB for total solution: " & (mem / 1048576.0).ToString("#.00"), False)
         End Sub
 
         ''' <summary>
@@ -436,9 +443,9 @@ Partial Module GlbUtility
                         Next
                     Next
                 ElseIf _
-                     result.ResultElts.GetLength(0) <> .np1 Or _
-                     result.ResultElts.GetLength(1) <> .np2 Or _
-                     result.ResultElts.GetLength(2) <> .np3 Then
+                     result.ResultElts.GetUpperBound(0) <> .np1 Or _
+                     result.ResultElts.GetUpperBound(1) <> .np2 Or _
+                     result.ResultElts.GetUpperBound(2) <> .np3 Then
 
                     'just redim the array if the bounds have changed
                     ReDim result.ResultElts(.np1, .np2, .np3)
