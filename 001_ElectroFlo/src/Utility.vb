@@ -116,7 +116,7 @@ Partial Friend Module GlbUtility
             ' Records are read at fixed offsets from the name line. With the first name at index 1
             ' and two property rows, the ID line is index 5, URef is 7, the rows are 10-11, the
             ' limits line is 16, and the next name is 20.
-            While countline < lines.Length
+            While countline + 1 < lines.Length
                 countline += 1
                 Dim matName As String = lines(countline)
                 matName = User.forceValidName(matName)
@@ -209,7 +209,7 @@ Partial Friend Module GlbUtility
             Dim matSatMax As Single = 0
             Dim matSatMin As Single = 0
 
-            While countline < lines.Length
+            While countline + 1 < lines.Length
                 countline += 1
                 Dim currLine As String = lines(countline)
                 ' Blank separator lines are skipped. Fewer than 10 remaining lines means no full
@@ -217,10 +217,11 @@ Partial Friend Module GlbUtility
                 If currLine = "" Then
                     'is there room for another material
                     If countline + 10 > lines.Length Then Exit While
-                    While currLine = "" And countline < lines.Length
+                    While currLine = "" And countline + 1 < lines.Length
                         countline += 1
                         currLine = lines(countline)
                     End While
+                    If currLine = "" Then Exit While
                 End If
                 Dim matName As String = currLine
                 matName = User.forceValidName(matName)
