@@ -246,6 +246,7 @@ Partial Module GlbModel
                                                         Tot_Sol_Vol += Tot_Blk_Vol
                                                 End Select
                                             Next bk
+                                            therm = 0
                                             If Tot_Sol_Vol > 0 Then
                                                 therm = hv.Heat / Tot_Sol_Vol
                                                 Dim ConvMult As Double = CMod.LengthUnit.ConversionMult * CMod.LengthUnit.ConversionMult
