@@ -381,6 +381,7 @@ Partial Module GlbModelE
                                                 End Select
                                             Next
 
+                                            heatVolVal = 0.0#
                                             If blkVol > 0.0# Then
                                                 heatVolVal = currHeatVol.Heat / blkVol
                                                 Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
