@@ -79,6 +79,6 @@ Public Class ctlCollapse
         e.Graphics.FillRectangle(topGrad, New Rectangle(1, 0, (DocumentCaption.Width) - 1, DocumentCaption.Height - 1))
         Dim outlinerect As New Rectangle(0, 0, (Me.Width) - 1, (Me.Height) - 1)
         e.Graphics.DrawRectangle(OutlinePen, outlinerect)
-        e.Dispose()
+        topGrad.Dispose()
     End Sub
 End Class
