@@ -23,11 +23,11 @@ Public Class ctlGeomSelect
             Dim strAddRemove As New List(Of String)
             Dim aryStrNewRegions As New List(Of String)
 
-            ' Entries are split on single spaces. Duplicates within the typed text are dropped
+            ' Entries are split on spaces and empty entries are discarded. Duplicates within the typed text are dropped
             ' here, but the list is not checked against names already in the Region box.
             For i = 0 To AddRemoveTextBox.Lines.Length - 1
                 If AddRemoveTextBox.Lines(i) <> "" Then
-                    Dim ary As String() = AddRemoveTextBox.Lines(i).Split(" ")
+                    Dim ary As String() = AddRemoveTextBox.Lines(i).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                     For Each str As String In ary
                         If Not strAddRemove.Contains(str) Then
                             strAddRemove.Add(str)
@@ -338,7 +338,7 @@ Public Class ctlGeomSelect
             If strKeepRegions.ContainsKey(blk.Solid.ToString) Then
                 strKeepRegions.Remove(blk.Solid.ToString)
                 For Each blkC As Block In blk.Solid.Components.Values
-                    If Not blkC.ID = blk.ID Then strKeepBlocks.Add(blkC.ToString, blkC)
+                    If Not blkC.ID = blk.ID AndAlso Not strKeepBlocks.ContainsKey(blkC.ToString) Then strKeepBlocks.Add(blkC.ToString, blkC)
                 Next
             End If
             If strKeepBlocks.ContainsKey(blk.ToString) Then
@@ -359,11 +359,11 @@ Public Class ctlGeomSelect
             If strKeepRegions.ContainsKey(srf.Block.Solid.ToString) Then
                 strKeepRegions.Remove(srf.Block.Solid.ToString)
                 For Each blkC As Block In srf.Block.Solid.Components.Values
-                    If Not blkC.ID = srf.Block.ID Then strKeepBlocks.Add(blkC.ToString, blkC)
+                    If Not blkC.ID = srf.Block.ID AndAlso Not strKeepBlocks.ContainsKey(blkC.ToString) Then strKeepBlocks.Add(blkC.ToString, blkC)
                 Next
                 For i = 1 To 6
                     Dim srfL As Surface = srf.Block.BSurfaces_array(i)
-                    If Not srfL.GetLocalDirection = srf.GetLocalDirection Then strKeepSurfaces.Add(srfL.ToString, srfL)
+                    If Not srfL.GetLocalDirection = srf.GetLocalDirection AndAlso Not strKeepSurfaces.ContainsKey(srfL.ToString) Then strKeepSurfaces.Add(srfL.ToString, srfL)
                 Next
             End If
             ' If the block is listed as a whole, it becomes its other five faces.
@@ -371,7 +371,7 @@ Public Class ctlGeomSelect
                 strKeepBlocks.Remove(srf.Block.ToString)
                 For i = 1 To 6
                     Dim srfL As Surface = srf.Block.BSurfaces_array(i)
-                    If Not srfL.GetLocalDirection = srf.GetLocalDirection Then strKeepSurfaces.Add(srfL.ToString, srfL)
+                    If Not srfL.GetLocalDirection = srf.GetLocalDirection AndAlso Not strKeepSurfaces.ContainsKey(srfL.ToString) Then strKeepSurfaces.Add(srfL.ToString, srfL)
                 Next
             End If
 
