@@ -59,7 +59,7 @@ Public Class ctrlTabFuns
 
          ' The table editor is added as a control, so a plain auto-sized form hosts it as a
          ' dialog.
-         Dim fc As Form = New Form
+         Using fc As Form = New Form
          fc.AutoSize = True
          ' Initializing stays true only while CreateMode runs, not while the dialog is open.
          MDI3D.Initializing = True
@@ -73,6 +73,7 @@ Public Class ctrlTabFuns
             ' The new table goes into both lists, so it is both available and active.
             TabFunListBox.Items.Add(nTable)
          End If
+         End Using
       Catch ex As Exception
          User.PrintErr(ex, False, "")
       Finally
@@ -87,7 +88,7 @@ Public Class ctrlTabFuns
       Try
 
          MDI3D.Initializing = True
-         Dim TF As New formFunctVar(False)
+         Using TF As New formFunctVar(False)
          TF.CreateMode()
          MDI3D.Initializing = False
          If TF.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -95,6 +96,7 @@ Public Class ctrlTabFuns
             cbofuntab.Items.Add(nFunct)
             TabFunListBox.Items.Add(nFunct)
          End If
+         End Using
       Catch ex As Exception
          User.PrintErr(ex, False, "")
       Finally
