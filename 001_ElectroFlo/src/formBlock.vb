@@ -187,6 +187,7 @@ Public Class formBlock
                     Draw_SolidBlocks(solid, New Pen(EMod.HighlightColor), True)
                     RefreshGraphics()
                 Else
+                    RefreshBlockListBox()
                     Draw_Model(DrawEnum.Clear_Highlights, True, Draw2DWindow.All, False)
                 End If
             End If
