@@ -145,7 +145,7 @@ Partial Public Class formCndPost
                 ' negative face of cell x is read at x - 1. Y and Z work the same way. A value of
                 ' 1 blocks the connection. Dir3D1 is the face of the cell that looks toward the 2D
                 ' element.
-                If ResXGrid(x - 1, y, z) = 1 Then Exit Sub
+                If x > 0 AndAlso ResXGrid(x - 1, y, z) = 1 Then Exit Sub
             Case PlnDirEnum.Xpos
                 If ResXGrid(x, y, z) = 1 Then Exit Sub
             Case PlnDirEnum.Yneg
@@ -164,7 +164,7 @@ Partial Public Class formCndPost
         If bln2ndDir3D Then
             Select Case Dir3D2
                 Case PlnDirEnum.Xneg
-                    If ResXGrid(x - 1, y, z) = 1 Then Exit Sub
+                    If x > 0 AndAlso ResXGrid(x - 1, y, z) = 1 Then Exit Sub
                 Case PlnDirEnum.Xpos
                     If ResXGrid(x, y, z) = 1 Then Exit Sub
                 Case PlnDirEnum.Yneg
