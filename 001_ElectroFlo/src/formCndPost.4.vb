@@ -853,8 +853,8 @@ Partial Public Class formCndPost
                     onBorder = True
                     Return mid_ - 1
                 ElseIf lst(mid_ - 1).XK > val - EMod.Tolerance / 2 AndAlso lst(mid_ - 1).XK < val + EMod.Tolerance / 2 Then
-                    onBorder = True
-                    Return mid_ - 2
+                    If mid_ > 1 Then onBorder = True
+                    Return Math.Max(mid_ - 2, 0)
                 ElseIf lst(mid_).XK > val And lst(mid_ - 1).XK < val Then
                     'is the condition that we want.  This criteria means that we have found a match
                     'where we don't have the index .XK equal to the value... both on the border
