@@ -190,7 +190,9 @@ Partial Public Class formCndPost
             Dim txt As String = "Cnd. " & (lstGrpNums.IndexOf(lstSelRegs(iC)) + 1).ToString
             Dim c As Color = SpectrumEColors(colorInterval * iC)
 
-            g.FillRectangle(New SolidBrush(c), 0, iC * lineHt, lineHt - 1, lineHt) 'draw one color square
+            Using br As New SolidBrush(c)
+                g.FillRectangle(br, 0, iC * lineHt, lineHt - 1, lineHt) 'draw one color square
+            End Using
             g.DrawString(txt, frmColorKey.Font, Brushes.White, lineHt, iC * lineHt) 'draw the text
 
             ' The width is estimated as the color square plus 6 pixels per character, so "Cnd. 12"
@@ -209,6 +211,7 @@ Partial Public Class formCndPost
 
         frmColorKey.Refresh()
 
+        g.Dispose()
         g = Nothing
 
     End Sub
