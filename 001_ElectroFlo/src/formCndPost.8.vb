@@ -175,7 +175,7 @@ Partial Public Class formCndPost
                 Dim condBCRNum = i + 1
                 Dim lstErrors As New List(Of String)
 
-                getCndRegErrs(condBCRNum, lstBCs, lstBCRegNum, lstNodes, lstNdRegNum, currentTotal, lstErrors)
+                lstErrors.AddRange(getCndRegErrs(condBCRNum, lstBCs, lstBCRegNum, lstNodes, lstNdRegNum, currentTotal, lstErrors))
 
                 Tbox.Text += " --------- Conductor Region " & condBCRNum & " ------------" & vbCrLf
 
@@ -214,6 +214,9 @@ Partial Public Class formCndPost
                 Next
 
                 Tbox.Text += "Current Total = " & currentTotal & vbCrLf
+                For Each errStr In lstErrors
+                    Tbox.Text += errStr & vbCrLf
+                Next
             Next
 
             Tbox.Text += "----------------------------------------------------" + vbCrLf
@@ -312,7 +315,10 @@ Partial Public Class formCndPost
             Next
 
             'Shows the form to allow user to choose which groups to add the selected items to
-            If AddGrpForm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Dim dlgRes = AddGrpForm.ShowDialog
+            Dim grpName As String = GrpsBx.Text
+            AddGrpForm.Dispose()
+            If dlgRes = Windows.Forms.DialogResult.OK Then
                 'Make sure there is at least one item added to group
                 If lstBlocks.Count = 0 And lstBCs.Count = 0 Then Throw New Exception("No objects selected to add to the group")
 
@@ -372,7 +378,7 @@ Partial Public Class formCndPost
                 Next
 
                 'Now add membership into new group
-                NewGrp.create_group(GrpsBx.Text, lstMem)
+                NewGrp.create_group(grpName, lstMem)
             End If
         Catch ex As Exception
             User.PrintErr(ex, False, "")
