@@ -45,6 +45,7 @@ Public Class formColorKey
         ElseIf Color_Type() = formColor.ColorByEnum.Assembly Then
             If EMod Is Nothing Then
                 ' With no model the picture has been cleared but the window keeps its old size.
+                g.Dispose()
                 Exit Sub
             Else
 
@@ -65,6 +66,10 @@ Public Class formColorKey
                 HideButton.Top = intLabelStart * (EMod.Assemblies.Count) + 1
                 Me.Height = intLabelStart * (EMod.Assemblies.Count) + sngVidHeight + HideButton.Height
             End If
+        ElseIf EMod Is Nothing AndAlso (Color_Type() = formColor.ColorByEnum.Material OrElse Color_Type() = formColor.ColorByEnum.Part) Then
+            ' With no model the picture has been cleared but the window keeps its old size.
+            g.Dispose()
+            Exit Sub
         ElseIf Color_Type() = formColor.ColorByEnum.Material Then
             For i = 0 To EMod.Materials_Model.Count - 1
 
@@ -99,9 +104,11 @@ Public Class formColorKey
             Me.Height = intLabelStart * (cnt) + sngVidHeight + HideButton.Height
 
         End If
-        Me.Width = intMaxLabel + intLetterSize
+        If Not User.isResultMode() Then
+            Me.Width = intMaxLabel + intLetterSize
+        End If
         Me.Refresh()
-        g = Nothing
+        g.Dispose()
 
     End Sub
 
@@ -121,7 +128,9 @@ Public Class formColorKey
         i = 0
         For Each M As KeyValuePair(Of String, Color) In Mats
 
-            g.FillRectangle(New SolidBrush(M.Value), 0, i * intLabelStart, intLabelStart - 1, intLabelStart)
+            Using br As New SolidBrush(M.Value)
+                g.FillRectangle(br, 0, i * intLabelStart, intLabelStart - 1, intLabelStart)
+            End Using
             g.DrawString(M.Key, Me.Font, Brushes.White, intLabelStart, i * intLabelStart)
             If ((M.Key.Length * intLetterSize) + intLabelStart) > intMaxLabel Then
                 intMaxLabel = (M.Key.Length * intLetterSize) + intLabelStart
@@ -136,7 +145,7 @@ Public Class formColorKey
         ' Places the key just right of the 3D drawing form's width.
         Me.Left = frmDraw3d_xy.Width
         Me.Refresh()
-        g = Nothing
+        g.Dispose()
 
     End Sub
 
@@ -292,7 +301,9 @@ Public Class formColorKey
             ' maximum goes at the top with the first colour.
             SpectrumColor = SpectrumEColors.Item(SpectrumEColors.Count - 1 - (intStepSize * i))
 
-            g.FillRectangle(New SolidBrush(SpectrumColor), 0, col, intLabelStart - 1, columnHeight)
+            Using br As New SolidBrush(SpectrumColor)
+                g.FillRectangle(br, 0, col, intLabelStart - 1, columnHeight)
+            End Using
             ' Only the first, the last and every increment-th band get text, so labels don't
             ' overlap bands shorter than a text line.
             If (i = 0 OrElse i = intNumLabels - 1 OrElse (i Mod increment) = 0) Then
@@ -328,7 +339,7 @@ Public Class formColorKey
         frmColorKey.Left = frmDraw3d_xy.Width
 
         frmColorKey.Refresh()
-        g = Nothing
+        g.Dispose()
     End Sub
 
 
