@@ -48,8 +48,10 @@ Public Class formColorMaterial
 
   Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
     Try
-      ' When the selection is cleared, SelectedItem is Nothing and the error goes to PrintErr.
-      color.BackColor = CType(ListBox1.SelectedItem, MaterialE).Color
+      ' When the selection is cleared, SelectedItem is Nothing and the swatch is left as it is.
+      If ListBox1.SelectedItem IsNot Nothing Then
+        color.BackColor = CType(ListBox1.SelectedItem, MaterialE).Color
+      End If
     Catch ex As Exception
       User.PrintErr(ex, False, "")
     End Try
