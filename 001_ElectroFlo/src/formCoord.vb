@@ -205,6 +205,7 @@ Public Class formCoord
             n = n.TrimEnd(" ")
             Dim c As New CoordFrame
             c.delete_coord_frames(n)
+            Draw_Model(DrawEnum.Non_Geom_Obj_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
