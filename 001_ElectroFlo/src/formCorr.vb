@@ -176,8 +176,8 @@ Public Class formCorr
     End Sub
 
     ''' <summary>
-    ''' This only sets visibility and position. NatPanel and ForPanel are re-enabled by the check
-    ''' box handlers.
+    ''' This sets visibility and position, and re-enables NatPanel and ForPanel, which the Natural
+    ''' and Forced radio buttons disable.
     ''' </summary>
     Private Sub GeneralRadioButton_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GeneralRadioButton.CheckedChanged
         Try
@@ -188,6 +188,8 @@ Public Class formCorr
 
                 NaturalCheckBox.Enabled = True
                 ForcedCheckBox.Enabled = True
+                NatPanel.Enabled = True
+                ForPanel.Enabled = True
 
                 If NaturalCheckBox.Checked And ForcedCheckBox.Checked Then
                     nPanel.Visible = True
@@ -258,6 +260,8 @@ Public Class formCorr
                     BottomPanel.Top = ConstantsPanel.Top + ConstantsPanel.Height + 3
                 Else
                     ForcedGroupBox.Top = 0
+                    ConstantsPanel.Top = EquatPanel.Top + EquatPanel.Height + 3
+                    BottomPanel.Top = ConstantsPanel.Top + ConstantsPanel.Height + 3
                 End If
             Else
                 nPanel.Visible = False
@@ -409,6 +413,7 @@ Public Class formCorr
             If CorrName = "" Then
 
                 NewCorrelSettings()
+                cbocorrel.Enabled = True
                 Me.Text = "Create Library Correlation"
 
             Else
@@ -470,7 +475,7 @@ Public Class formCorr
             Dim newCorrel As New GlbBC.Correlation
             newCorrel.create_correlation(sel.Name, sel.Type, sel.natC0, sel.natC1, sel.natC2, sel.natC3, sel.natC4, sel.natC5, sel.natC6, sel.forC0, sel.forC1, sel.forC2, sel.forC3, sel.forC4, sel.forC5, sel.forC6, sel.n)
         Catch ex As Exception
-            MsgBox(ex.StackTrace)
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class
