@@ -197,6 +197,7 @@ Public Class formDraw3d_xy
                 GraphicMap = Graphics.FromImage(frmDraw3d_xy.PicBox.Image)
                 GraphicMap.Clear(Color.Transparent)
                 GraphicMap.DrawRectangle(Pens.Red, x, y, width, height)
+                GraphicMap.Dispose()
 
                 Me.Refresh()
 
@@ -288,6 +289,7 @@ Public Class formDraw3d_xy
                 Ybottom -= (getXYyMod(e.Y) - getXYyMod(y1Trans))
 
                 Draw_Model(DrawEnum.View_Change, True, Draw2DWindow.All, False)
+                If MouseOver Then Timer1.Start()
 
             End If
 
@@ -312,8 +314,12 @@ Public Class formDraw3d_xy
         Try
             ' The bitmaps are rebuilt at the new size before the early exits, so they match the
             ' form even when nothing is drawn.
+            Dim oldImage As Image = PicBox.Image
+            Dim oldBackImage As Image = PicBox.BackgroundImage
             PicBox.Image = New Bitmap(Me.Width, Me.Height)
             PicBox.BackgroundImage = New Bitmap(Me.Width, Me.Height)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+            If oldBackImage IsNot Nothing Then oldBackImage.Dispose()
             If Not (User.ModelsToBeDrawn) Then Exit Sub
             If frmDraw3d_xy Is Nothing Then Exit Sub
 
