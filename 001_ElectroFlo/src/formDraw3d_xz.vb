@@ -186,6 +186,7 @@ Public Class formDraw3d_xz
                 ' one shows over the background image.
                 g.Clear(Color.Transparent)
                 g.DrawRectangle(Pens.Red, xmin2, zmin2, width, height)
+                g.Dispose()
                 Me.Refresh()
                 ' User pressed the middle mouse button
             ElseIf e.Button = Windows.Forms.MouseButtons.Middle Then
@@ -281,8 +282,12 @@ Public Class formDraw3d_xz
         Try
             ' The bitmaps are rebuilt before the model check, so the overlay always matches the
             ' new size even when nothing is drawn.
+            Dim oldImage As Image = PicBox.Image
+            Dim oldBackground As Image = PicBox.BackgroundImage
             PicBox.Image = New Bitmap(Me.Width, Me.Height)
             PicBox.BackgroundImage = New Bitmap(Me.Width, Me.Height)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+            If oldBackground IsNot Nothing Then oldBackground.Dispose()
             ' Do nothing in this procedue if no models are loaded
             If (Not User.ModelsToBeDrawn()) OrElse frmDraw3d_xz Is Nothing Then Exit Sub
             ' Without a zoom the view is fitted to the model. With a zoom, the saved model bounds
