@@ -31,7 +31,6 @@ Public Class formExternalWire
             Else
                 CtlGeomSelect1.RegionTextBox.Text = value.Text
             End If
-            CtlGeomSelect1.RegionTextBox.Text = value.Text
         End Set
     End Property
     Private Sub FoRMExternalWire_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -54,7 +53,7 @@ Public Class formExternalWire
                 ' returns "/").
                 Dim idparts() As String = files.Split("\/".ToCharArray)
                 If idparts.Length > 1 Then
-                    Me.WiresComboBox.Items.Add(idparts(idparts.Length - 1).TrimEnd(".dat".ToCharArray))
+                    Me.WiresComboBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(idparts(idparts.Length - 1)))
                 End If
             Next
         Catch ex As Exception
@@ -131,6 +130,7 @@ Public Class formExternalWire
             ' Nothing selected means there are no wires to change. This also covers the check
             ' being set in Create mode.
             If NameListBox.SelectedItems.Count = 0 Then Exit Sub
+            If isRefreshing Then Exit Sub
             Dim diffit As Boolean = False
             If ModifyRadioButton.Checked Then
                 Dim name_str As String = ""
@@ -453,8 +453,10 @@ Public Class formExternalWire
             End If
 
             CurrentTextBox.Text = CStr(ExternalWire.current)
+            isRefreshing = True
             HideCheckBox.Checked = ExternalWire.Hidden
             IncludeCheckBox.Checked = ExternalWire.Include
+            isRefreshing = False
             CheckBoxCurrent.Checked = ExternalWire.MakeCurrBC
             CheckBoxCrimp.Checked = ExternalWire.Crimp_flag
             ' Term_type 1 is the 280 terminal and 2 is the 800 terminal. Any other value is shown
@@ -697,6 +699,7 @@ Public Class formExternalWire
     Private Sub HideCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideCheckBox.CheckedChanged
         Try
             If NameListBox.Text = "" Then Exit Sub
+            If isRefreshing Then Exit Sub
 
             Dim name_str As String = ""
             For i As Integer = 0 To NameListBox.SelectedItems.Count - 1
