@@ -239,6 +239,8 @@ Public Class formFlowBars
             'pass in everything
             'clear out speadsheet
             dgvSegments.Rows.Clear()
+            lstSegments.Clear()
+            SS_Row_Clicked = 0
             oFlowBars.create_flowbar(NameTextBox.Text, strFlows, strSegs, EMod.CurrentPart.Name, EMod.CurrentPart.AssemblyPtr.Name, Me.Coord_CB.Text)
 
         Else 'modified version of flow bar
@@ -352,6 +354,7 @@ Public Class formFlowBars
                 dgvSegments.Rows.Clear()
                 ' One more row than there are segments leaves room for the new-row placeholder.
                 dgvSegments.RowCount = oFlowbar.lstFBSegments.Count + 1
+                SS_Row_Clicked = oFlowbar.lstFBSegments.Count
                 Dim i As Integer = 0
                 For Each oSegment As FBSegment In oFlowbar.lstFBSegments
                     ' Point columns store positions in oFlowbar.lstPts. lstPoints is refilled
@@ -521,10 +524,13 @@ Public Class formFlowBars
     End Sub
 
     Private Sub addSeg(ByVal seg As FBSegment)
-        lstSegments.Add(seg)
-        ' lstSegments always appends, while the grid row comes from SS_Row_Clicked.
-        ' dgvSegments_RowHeaderMouseClick looks segments up by grid row, which matches only while
-        ' rows are written in order.
+        If SS_Row_Clicked < lstSegments.Count Then
+            lstSegments(SS_Row_Clicked) = seg
+        Else
+            lstSegments.Add(seg)
+        End If
+        ' lstSegments follows the grid row chosen by SS_Row_Clicked, so
+        ' dgvSegments_RowHeaderMouseClick can look segments up by grid row.
         Me.SetDGVRow(SS_Row_Clicked, seg.ptStart, seg.ptEnd, CStr(seg.Width), CStr(seg.Height), CStr(seg.Roughness), CStr(CInt(seg.Shape)))
         SS_Row_Clicked += 1
 
@@ -588,6 +594,7 @@ Public Class formFlowBars
         Try
             Me.lstSegments.Clear()
             Me.dgvSegments.Rows.Clear()
+            SS_Row_Clicked = 0
         Catch ex As Exception
             User.PrintErr(ex, False, "")
         End Try
