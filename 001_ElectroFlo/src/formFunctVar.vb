@@ -154,6 +154,7 @@ Public Class formFunctVar
                 End If
                 Me.PeriodicFuncCheckBox.Enabled = False
             End If
+            If Not Me.TimeRadioButton.Checked Then Me.PeriodicFuncCheckBox.Checked = False
         Catch ex As Exception
             User.PrintErr(ex)
         End Try
@@ -195,6 +196,7 @@ Public Class formFunctVar
         Me.CreateButton.Text = "Modify Function"
         NewFunct = True
         Me.GroupBox1.Enabled = True
+        Me.chkThermOn.Checked = False
         ThermoOn = 0
         Return
     End Sub
