@@ -104,6 +104,7 @@ Partial Public Class formGeom
             UserDGroupBox.Visible = True
             RectGroupBox.Visible = False
             CircGroupBox.Visible = False
+            ComBox_Cross_SelectedIndexChanged(ComBox_Cross, System.EventArgs.Empty)
             Try
                 Me.Hide()
                 Me.Show()
