@@ -130,7 +130,7 @@ Partial Public Class formGeomMod
             Rotate2Panel.Visible = False
             Mirror2Panel.Visible = False
             Copies2TextBox.Text = 1
-            Copies2TextBox.Enabled = True
+            Copies2TextBox.Enabled = False
 
         End If
     End Sub
@@ -404,6 +404,7 @@ Partial Public Class formGeomMod
 
                 DimBox.Visible = True
                 GroupBoxLoc.Visible = False
+                GeomPanel.Visible = True
 
                 SetXYZValuesBasedOnSolidAndTYpe(ComboBox_Dimension.SelectedIndex)
 
