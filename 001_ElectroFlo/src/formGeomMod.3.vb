@@ -114,6 +114,7 @@ Partial Public Class formGeomMod
                     Dim blnIsEnclosure As Boolean = TypeOf SelectedItem Is GlbGeom.Enclosure
 
                     CtlCollapseDim1.Enabled = True
+                    CtlCollapseDim1.Expand()
 
                     ' Enclosures skip the 2D layout even when is2D is set, and fall through to the
                     ' dimType branches. Any other 2D basic solid must be a Cuboid, or the cast
@@ -309,6 +310,7 @@ Partial Public Class formGeomMod
             Next
 
             RefreshGraphics()
+            highlightPen.Dispose()
 
         End If
 
