@@ -84,7 +84,7 @@ Partial Public Class formGeomMod
                         'circle cross-sectional modifications
                         If CDbl(CircL1TextBox.Text) <> prism_solid.L1 Or _
                            CDbl(CircL2TextBox.Text) <> prism_solid.L2 Or _
-                           CDbl(CircL1ScaleTextBox.Text) <> prism_solid.L1Scale Or ExtrusionChanged(old_copy_solid) Then
+                           CDbl(CircL1ScaleTextBox.Text) <> prism_solid.L1Scale Or ExtrusionChanged(old_copy_solid) Or prism_solid.Tolerance <> CDbl(ToleranceTB.Text) Then
                             If GlbDefinition.User.PrintWarn("Are you sure you want to modify the coordinates? This will recreate all blocks and lose all boundary conditions associated to this solid", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 ' The cross type comes from the combo index, so the combo's item
                                 ' order must match the CrossType numbers 0 to 3.
@@ -96,7 +96,7 @@ Partial Public Class formGeomMod
                         'Oval cross-sectional modifications
                         If CDbl(OvalL1TextBox.Text) <> prism_solid.L1 Or _
                            CDbl(OvalL2TextBox.Text) <> prism_solid.L2 Or _
-                           CDbl(OvalL1ScaleTextBox.Text) <> prism_solid.L1Scale Or ExtrusionChanged(old_copy_solid) Then
+                           CDbl(OvalL1ScaleTextBox.Text) <> prism_solid.L1Scale Or ExtrusionChanged(old_copy_solid) Or prism_solid.Tolerance <> CDbl(ToleranceTB.Text) Then
                             If GlbDefinition.User.PrintWarn("Are you sure you want to modify the coordinates? This will recreate all blocks and lose all boundary conditions associated to this solid", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 prism_solid.modify_prism_data(prism_solid.Name, OvalL1TextBox.Text, OvalL1ScaleTextBox.Text, OvalL2TextBox.Text, OvalL1ScaleTextBox.Text, cboExtrAxis.SelectedIndex, ExtDistTextBox.Text, cboCrossType.SelectedIndex, ToleranceTB.Text)
 
@@ -109,7 +109,7 @@ Partial Public Class formGeomMod
                         If CDbl(RectL1TextBox.Text) <> prism_solid.L1 Or _
                            CDbl(RectL2TextBox.Text) <> prism_solid.L2 Or _
                            CDbl(RectL1ScaleTextBox.Text) <> prism_solid.L1Scale Or _
-                           CDbl(RectL2ScaleTextBox.Text) <> prism_solid.L2Scale Or ExtrusionChanged(old_copy_solid) Then
+                           CDbl(RectL2ScaleTextBox.Text) <> prism_solid.L2Scale Or ExtrusionChanged(old_copy_solid) Or prism_solid.Tolerance <> CDbl(ToleranceTB.Text) Then
                             If GlbDefinition.User.PrintWarn("Are you sure you want to modify the coordinates? This will recreate all blocks and lose all boundary conditions associated to this solid", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 prism_solid.modify_prism_data(prism_solid.Name, RectL1TextBox.Text, RectL1ScaleTextBox.Text, RectL2TextBox.Text, RectL2ScaleTextBox.Text, cboExtrAxis.SelectedIndex, ExtDistTextBox.Text, cboCrossType.SelectedIndex, ToleranceTB.Text)
 
@@ -119,7 +119,7 @@ Partial Public Class formGeomMod
                     ElseIf old_copy_solid.CrossType = 3 Then
                         'Triangle cross-sectional modifications
                         If CDbl(TriL1TextBox.Text) <> prism_solid.L1 Or CDbl(TriL2TextBox.Text) <> prism_solid.L2 Or CDbl(TriL1ScaleTextBox.Text) <> prism_solid.L1Scale Or _
-                           CDbl(TriL2ScaleTextBox.Text) <> prism_solid.L2Scale Or ExtrusionChanged(old_copy_solid) Then
+                           CDbl(TriL2ScaleTextBox.Text) <> prism_solid.L2Scale Or ExtrusionChanged(old_copy_solid) Or prism_solid.Tolerance <> CDbl(ToleranceTB.Text) Then
                             If GlbDefinition.User.PrintWarn("Are you sure you want to modify the coordinates? This will recreate all blocks and lose all boundary conditions associated to this solid", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 prism_solid.modify_prism_data(prism_solid.Name, TriL1TextBox.Text, TriL1ScaleTextBox.Text, TriL2TextBox.Text, TriL2ScaleTextBox.Text, cboExtrAxis.SelectedIndex, ExtDistTextBox.Text, cboCrossType.SelectedIndex, ToleranceTB.Text)
 
