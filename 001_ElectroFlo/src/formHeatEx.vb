@@ -15,6 +15,11 @@ Public Class formHeatEx
     ''' </summary>
     Private isRefreshing As Boolean = False
     ''' <summary>
+    ''' True while NameListBox_SelectedIndexChanged loads the hide and include boxes, so that their
+    ''' CheckedChanged handlers do not write back to the model.
+    ''' </summary>
+    Private isLoadingFields As Boolean = False
+    ''' <summary>
     ''' The exchanger built by the last Create. LoadOtherHeatExs preselects it in cboHeatEx while
     ''' its name is still in the model.
     ''' </summary>
@@ -133,9 +138,10 @@ Public Class formHeatEx
 
     Private Sub IncludeCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncludeCheckBox.CheckedChanged
         Try
-            ' Setting IncludeCheckBox.Checked while loading a selection also raises this event.
-            ' The Change test below sends an update only when a selected exchanger really differs
-            ' from the box.
+            ' Setting IncludeCheckBox.Checked while loading a selection also raises this event,
+            ' and that case is ignored. The Change test below sends an update only when a
+            ' selected exchanger really differs from the box.
+            If isLoadingFields Then Exit Sub
             If (NameListBox.SelectedItems.Count = 0) Then Exit Sub
             Dim Change As Boolean = False
 
@@ -438,8 +444,10 @@ Public Class formHeatEx
                 TempMyTextbox.Text = CStr(selected.Temperature)
             End If
 
+            isLoadingFields = True
             HideCheckBox.Checked = selected.Hidden
             IncludeCheckBox.Checked = selected.Include
+            isLoadingFields = False
             ' Highlights are cleared first so that earlier selections do not stay lit.
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
             For Each heatex As BCHeatExchanger.HeatExchanger In NameListBox.SelectedItems
@@ -586,6 +594,7 @@ Public Class formHeatEx
         Try
             ' A ListBox's Text is empty when no item is selected.
             If (NameListBox.Text = "") Then Exit Sub
+            If isLoadingFields Then Exit Sub
 
             Dim ListSelection As String = ""
             For i = 0 To NameListBox.SelectedItems.Count - 1
