@@ -687,10 +687,14 @@ Public Class formHst
         Try
             Dim Ent As New GlbBlk.SensorE
             Ent.delete_all_sensors()
-            ' Only the 1-D view is reloaded here. The 2-D and 3-D lists are rebuilt when their
-            ' mode or type is next selected.
+            ' The view of the current mode is reloaded here so its lists drop the deleted
+            ' sensors.
             If OneDRadioButton.Checked Then
                 Load1D()
+            ElseIf TwoDRadioButton.Checked Then
+                Load2D()
+            ElseIf ThreeDRadioButton.Checked Then
+                Load3D()
             End If
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -740,8 +744,10 @@ Public Class formHst
             ' when the selection is cleared, and then nothing is redrawn.
             If SelSurfCtrListBox.SelectedItem IsNot Nothing Then
                 Draw_Model(DrawEnum.Clear_Highlights, True, Draw2DWindow.All, False)
-                Draw_Surface(SelSurfCtrListBox.SelectedItem, New Pen(EMod.HighlightColor), True)
-                RefreshGraphics()
+                Using HighlightPen As New Pen(EMod.HighlightColor)
+                    Draw_Surface(SelSurfCtrListBox.SelectedItem, HighlightPen, True)
+                    RefreshGraphics()
+                End Using
             End If
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -753,8 +759,10 @@ Public Class formHst
             If BlockRadioButton.Checked Then
                 If Sel1DListBox.SelectedItem IsNot Nothing Then
                     Draw_Model(DrawEnum.Clear_Highlights, True, Draw2DWindow.All, False)
-                    Draw_Block(Sel1DListBox.SelectedItem, New Pen(EMod.HighlightColor), False, True)
-                    RefreshGraphics()
+                    Using HighlightPen As New Pen(EMod.HighlightColor)
+                        Draw_Block(Sel1DListBox.SelectedItem, HighlightPen, False, True)
+                        RefreshGraphics()
+                    End Using
                 End If
             End If
         Catch ex As Exception
