@@ -65,7 +65,11 @@ Public Class formHtRg
                 PerBlkSolRadioButton.Text = "per Region"
             Else
                 MDI3D.ObjectRadioButton.Checked = True
-                MDI3D.SolidRadioButton.Checked = True
+                If BlocksRadioButton.Checked Then
+                    MDI3D.BlockRadioButton.Checked = True
+                Else
+                    MDI3D.SolidRadioButton.Checked = True
+                End If
                 MDI3D.ObjectPanel.Hide()
                 If BlocksRadioButton.Checked Then 'ASSOC BLOCKS
                     PerBlkSolRadioButton.Text = "per Block"
@@ -404,7 +408,9 @@ Public Class formHtRg
                     PerBlkSolRadioButton.Checked = True
                 End If
             End If
+            isRefreshing = True
             HideCheckBox.Checked = HVol.Hidden
+            isRefreshing = False
             IncludeCheckBox.Checked = HVol.Include
             ' Old highlights are cleared first. CurrentGeometry is filled only for a single
             ' selection tied to geometry; every selected volume is then drawn highlighted.
@@ -542,6 +548,7 @@ Public Class formHtRg
         Try
             ' An empty Text means no item is selected.
             If NameListBox.Text = "" Then Exit Sub
+            If isRefreshing = True Then Exit Sub
             Dim names As String = ""
             For i As Int32 = 0 To NameListBox.SelectedItems.Count - 1
                 Dim bnd As HeatedVolume = CType(NameListBox.SelectedItems.Item(i), HeatedVolume)
