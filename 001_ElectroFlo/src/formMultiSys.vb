@@ -11,6 +11,7 @@ Public Class formMultiSys
     End Sub
     Private Sub MdlTreeButton_Click(sender As Object, e As EventArgs) Handles MdlTreeButton.Click
         'Calculate model tree
+        Dim storemodel = EMod
         Try
             If GlbModels.Count = 1 Then
                 Throw New Exception("Only one model is open. Please open the other models for the multi system solution.")
@@ -42,7 +43,7 @@ Public Class formMultiSys
 
 
             'create shadow blocks
-            Dim storemodel = EMod
+            storemodel = EMod
             ' Old shadow blocks are removed first so repeated clicks do not add a second set.
             For Each mdl In GlbModels
                 For Each ss In mdl.ShadowBlocks
@@ -69,6 +70,7 @@ Public Class formMultiSys
             CreateInterfaceButton.Enabled = True
 
         Catch ex As Exception
+            EMod = storemodel
             User.PrintErr(ex, False, "")
             Exit Sub
         End Try
@@ -259,6 +261,8 @@ Public Class formMultiSys
                         RunMultiSystemButton.Enabled = True
                         If System.IO.File.Exists(projE.ParentModel.FilePathAndName & ".inp") AndAlso System.IO.File.Exists(projE.ChildModel.FilePathAndName & ".inp") Then
                             RunMSwoInpButton.Enabled = True
+                        Else
+                            RunMSwoInpButton.Enabled = False
                         End If
                     Else
                         RunMultiSystemButton.Enabled = False
