@@ -555,11 +555,12 @@ Public Class formPlanarResults
                                         Dim tRes1 As Double = 1 / indCnd1
                                         Dim tRes2 As Double = 1 / indCnd2
 
+                                        eltSIArea = ar1
                                         thermRes3 = (tRes1 * l1 + tRes2 * l2) / (eltSIArea * 2)
 
                                         ' Positive when the second element is hotter, the same
                                         ' sign rule as the 3D pairs.
-                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes2 + thermRes3)
+                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes + thermRes2 + thermRes3)
 
                                         sumCndHeatFlux += cndHeatFlux
 
@@ -638,9 +639,10 @@ Public Class formPlanarResults
                                         Dim tRes1 As Double = 1 / indCnd1
                                         Dim tRes2 As Double = 1 / indCnd2
 
+                                        eltSIArea = ar1
                                         thermRes3 = (tRes1 * l1 + tRes2 * l2) / (eltSIArea * 2)
 
-                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes2 + thermRes3)
+                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes + thermRes2 + thermRes3)
 
                                         sumCndHeatFlux += cndHeatFlux
 
@@ -840,7 +842,7 @@ Public Class formPlanarResults
                                     ' Positive when vr2, the higher-index cell, is hotter, so a
                                     ' positive total means heat flowing toward lower index.
                                     ' Example: a 1 K difference over 1 K/W adds 1 W.
-                                    Dim cndHeatFlux As Double = (vr2.Temp - vr1.Temp) / (thermRes2 + thermRes3)
+                                    Dim cndHeatFlux As Double = (vr2.Temp - vr1.Temp) / (thermRes + thermRes2 + thermRes3)
 
                                     sumCndHeatFlux += cndHeatFlux
 
@@ -954,9 +956,10 @@ Public Class formPlanarResults
 
                                         Dim tRes1 As Double = 1 / indCnd1
                                         Dim tRes2 As Double = 1 / indCnd2
+                                        eltSIArea = ar1
                                         thermRes3 = (tRes1 * l1 + tRes2 * l2) / (eltSIArea * 2)
 
-                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes2 + thermRes3)
+                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes + thermRes2 + thermRes3)
                                         sumCndHeatFlux += cndHeatFlux
                                         If eresult.blnVolt Then
 
@@ -1023,15 +1026,16 @@ Public Class formPlanarResults
                                         Dim mat1 As GlbMat.MaterialE = s2d1.inpBlk.blk.Solid.mat
                                         Dim mat2 As GlbMat.MaterialE = s2d2.inpBlk.blk.Solid.mat
 
-                                        Dim indCnd1 As Double = mat1.ConductivityAtTemperature(s2d1.sResult.Temperature, PlnDirEnum.Xpos)
-                                        Dim indCnd2 As Double = mat2.ConductivityAtTemperature(s2d2.sResult.Temperature, PlnDirEnum.Xpos)
+                                        Dim indCnd1 As Double = mat1.ConductivityAtTemperature(s2d1.sResult.Temperature, PlnDirEnum.Ypos)
+                                        Dim indCnd2 As Double = mat2.ConductivityAtTemperature(s2d2.sResult.Temperature, PlnDirEnum.Ypos)
 
                                         Dim tRes1 As Double = 1 / indCnd1
                                         Dim tRes2 As Double = 1 / indCnd2
 
+                                        eltSIArea = ar1
                                         thermRes3 = (tRes1 * l1 + tRes2 * l2) / (eltSIArea * 2)
 
-                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes2 + thermRes3)
+                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes + thermRes2 + thermRes3)
 
                                         sumCndHeatFlux += cndHeatFlux
 
@@ -1189,7 +1193,7 @@ Public Class formPlanarResults
                                     ' Centre-to-face series resistance using the y conductivities
                                     ' and y widths.
                                     thermRes3 = (tRes1 * w1Comp + tRes2 * w2Comp) / (eltSIArea * 2)
-                                    Dim cndHeatFlux As Double = (vr2.Temp - vr1.Temp) / (thermRes2 + thermRes3)
+                                    Dim cndHeatFlux As Double = (vr2.Temp - vr1.Temp) / (thermRes + thermRes2 + thermRes3)
 
                                     sumCndHeatFlux += cndHeatFlux
 
@@ -1296,9 +1300,10 @@ Public Class formPlanarResults
                                         Dim tRes1 As Double = 1 / indCnd1
                                         Dim tRes2 As Double = 1 / indCnd2
 
+                                        eltSIArea = ar1
                                         thermRes3 = (tRes1 * l1 + tRes2 * l2) / (eltSIArea * 2)
 
-                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes2 + thermRes3)
+                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes + thermRes2 + thermRes3)
                                         sumCndHeatFlux += cndHeatFlux
                                         If eresult.blnVolt Then
 
@@ -1375,9 +1380,10 @@ Public Class formPlanarResults
                                         Dim tRes1 As Double = 1 / indCnd1
                                         Dim tRes2 As Double = 1 / indCnd2
 
+                                        eltSIArea = ar1
                                         thermRes3 = (tRes1 * l1 + tRes2 * l2) / (eltSIArea * 2)
 
-                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes2 + thermRes3)
+                                        Dim cndHeatFlux As Double = (s2d2.sResult.Temperature - s2d1.sResult.Temperature) / (thermRes + thermRes2 + thermRes3)
 
                                         sumCndHeatFlux += cndHeatFlux
 
@@ -1531,7 +1537,7 @@ Public Class formPlanarResults
                                     ' Centre-to-face series resistance using the z conductivities
                                     ' and z widths.
                                     thermRes3 = (tRes1 * w1Comp + tRes2 * w2Comp) / (eltSIArea * 2)
-                                    Dim cndHeatFlux As Double = (vr2.Temp - vr1.Temp) / (thermRes2 + thermRes3)
+                                    Dim cndHeatFlux As Double = (vr2.Temp - vr1.Temp) / (thermRes + thermRes2 + thermRes3)
 
                                     sumCndHeatFlux += cndHeatFlux
 
@@ -1986,7 +1992,7 @@ Public Class formPlanarResults
 
                     'cndHeatFlux
 
-                    If eresult.blnPress Then
+                    If eresult.blnVolt Then
                         dgvRegionResults.Rows.Add("Current", Utility.CleanDisplay(sumCurrent), "Amperes")
                     End If
                     dgvRegionResults.Rows.Add("Conduction Heat", Utility.CleanDisplay(sumCndHeatFlux), "Watts")
