@@ -41,8 +41,6 @@ Public Class formPlnRth
             Else
                 CtlGeomSelect1.RegionTextBox.Text = value.Text
             End If
-            ' RegionTextBox receives value.Text in both branches.
-            CtlGeomSelect1.RegionTextBox.Text = value.Text
         End Set
     End Property
 
