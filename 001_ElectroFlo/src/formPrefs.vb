@@ -35,6 +35,7 @@ Public Class formPrefs
                 AutoUpdate3DCheckBox.Checked = prefs.AutoUpdate3D
                 Dock3DCheckBox.Checked = prefs.Dock3D
                 DockListViewCheckBox.Checked = prefs.DockListView
+                PopUpMessagesCheckBox.Checked = prefs.PopUpMessages
                 ParaviewLoc_TB.Text = prefs.ParaviewLocation
             End If
         Catch ex As Exception
