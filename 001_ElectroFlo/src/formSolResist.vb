@@ -122,7 +122,7 @@ Public Class formSolResist
 
     Private Sub NameListBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NameListBox.SelectedIndexChanged
         Try
-            If isRefreshing Then
+            If isRefreshing OrElse Me.NameListBox.SelectedItem Is Nothing Then
                 Exit Sub
             End If
 
