@@ -16,7 +16,7 @@ Public Class formSolid2D
   End Sub
 
   Private Sub newName(ByRef name_ As String)
-    name_ = "Sol2D_" & User.getNextNameIndexDict("Sol2D_", CMod.BCSolidResistances)
+    name_ = "Sol2D_" & User.getNextNameIndex("Sol2D_", CMod.Solid2Ds)
   End Sub
 
   Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
@@ -168,7 +168,6 @@ Public Class formSolid2D
       Else
         Me.CtlGeomSelect1.RegionTextBox.Text = value.Text
       End If
-      Me.CtlGeomSelect1.RegionTextBox.Text = value.Text
     End Set
 
   End Property
