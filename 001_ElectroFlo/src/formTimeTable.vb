@@ -160,8 +160,15 @@ Public Class formTimeTable
             setColumnHeader(2, "Value")
 
         ElseIf TimeCheckBox.Checked Then
-            setColumnHeader(1, "Time")
-            setColumnHeader(2, "Value")
+            If StepRadio.Checked Then
+                setColumnHeader(1, "Time1")
+                setColumnHeader(2, "Time2")
+                setColumnHeader(3, "Value")
+            Else
+                setColumnHeader(1, "Time")
+                setColumnHeader(2, "Value")
+                setColumnHeader(3, "")
+            End If
         End If
 
 
@@ -367,6 +374,7 @@ Public Class formTimeTable
                 TimePanel.Visible = False
                 Me.BottomPanel.Top = IVGroupBox.Top + Me.IVGroupBox.Height + 3
                 'periodic table controls
+                PeriodicTableCheckBox.Checked = False
                 PeriodicTableCheckBox.Enabled = False
             End If
 
@@ -407,6 +415,7 @@ Public Class formTimeTable
             cbotable.Enabled = True
             DeleteButton.Enabled = True
             NewTable = 0
+            Me.ModifyMode()
             RemoveTab(TabFrmTimeTable)
 
         Catch ex As Exception
