@@ -33,7 +33,6 @@ Public Class formTmp
             Else
                 CtlGeomSelect1.RegionTextBox.Text = Value.Text
             End If
-            CtlGeomSelect1.RegionTextBox.Text = Value.Text
         End Set
     End Property
 
