@@ -92,6 +92,9 @@ Public Class formTransParam
                         Exit Sub
                 End Select
             Next i
+            If t2Prev <> -1 AndAlso t2Prev <> CDbl(TimeEndTextBox.Text) Then
+                Throw New Exception("Last Transient time step does not equal set End Time. Please ensure that these match. End time = " & TimeEndTextBox.Text & ", Last Interval Ends = " & t2Prev)
+            End If
             EMod.modify_transient_params(TimeStartTextBox.Text, TimeEndTextBox.Text, strTransPrmIvl)
             ' This check runs only after modify_transient_params has been called, and it reads the
             ' model's interval list rather than the grid.
@@ -150,9 +153,13 @@ Public Class formTransParam
         End If
         Dim iFirstRow As Int32 = dgvProps.SelectedRows(0).Index + 2
         Dim iLastRow As Int32 = dgvProps.SelectedRows(dgvProps.SelectedRows.Count - 1).Index + 2
+        For iSel As Int32 = 0 To dgvProps.SelectedRows.Count - 1
+            iFirstRow = Math.Min(iFirstRow, dgvProps.SelectedRows(iSel).Index + 2)
+            iLastRow = Math.Max(iLastRow, dgvProps.SelectedRows(iSel).Index + 2)
+        Next iSel
 
-        ' SelectedRows follows the order the rows were selected in, so its two ends may come
-        ' reversed. Only the ends are used, so every row between them is repeated.
+        ' SelectedRows follows the order the rows were selected in, so the lowest and highest
+        ' selected rows bound the block, and every row between them is repeated.
         If iFirstRow > iLastRow Then
             Dim iTemp As Int32 = iFirstRow
             iFirstRow = iLastRow
@@ -161,9 +168,8 @@ Public Class formTransParam
 
         Dim iNumRows As Int32 = iLastRow - iFirstRow + 1
         Dim iNumRepeats As Int32 = CInt(Me.txtNumRepeats.Value)
-        Dim iNewNumRows As Int32 = Me.dgvProps.RowCount + iNumRows * iNumRepeats
 
-        setNumRows(iNewNumRows)
+        dgvProps.Rows.Insert(iLastRow - 1, iNumRows * iNumRepeats)
         Dim iNewRow As Int32 = 0
         Dim t2Old As Single
         Dim dt As Single
@@ -171,8 +177,8 @@ Public Class formTransParam
 
         For iRep As Int32 = 1 To iNumRepeats
             For iOldRow As Int32 = iFirstRow To iLastRow
-                ' Copies are written from the row just after the block onward, over any rows
-                ' already there.
+                ' Copies are written into the rows inserted just after the block, so rows
+                ' already there move down.
                 iNewRow = iOldRow + iNumRows * iRep
 
                 'first set T1
