@@ -228,7 +228,7 @@ Public Class formUmat
             Else
                 Dim blFlagForReload As Boolean = False
                 ' Reload when the name changed, so the combo shows the renamed entry.
-                If Cbomat.Text.ToLower <> NameTextBox.Text Then blFlagForReload = True
+                If Cbomat.Text <> NameTextBox.Text Then blFlagForReload = True
                 var.modify_material(Cbomat.Text, NameTextBox.Text, strOrtho, strTemp, strDensity, ElecRhoTextBox.Text, AlphaTextBox.Text, _
                 TrefTextBox.Text, strDefault, strPermanent, strTempDepProp, User.getColorName(ColorPicBox.BackColor), EmissivityTextBox.Text)
                 If blFlagForReload Then LoadMaterials()
@@ -245,7 +245,7 @@ Public Class formUmat
             ' Skipped while the list is being reloaded on becoming visible, so the fields keep
             ' their values.
             If (isRefreshing) Then Return
-            If (Cbomat.SelectedIndex > EMod.Materials_Model.Count - 1) Then Return
+            If (Cbomat.SelectedIndex > Cbomat.Items.Count - 1) Then Return
             Dim var As MaterialE = CType(Cbomat.SelectedItem, MaterialE)
             Dim swIsSelectedMatAnUnchangedBoardLayerMat As Boolean = False
             ' Entries missing from Materials_Model are board-generated materials. The warning at
