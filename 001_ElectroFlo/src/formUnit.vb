@@ -13,7 +13,7 @@ Public Class formUnit
 
             ' Index 5 is "Temperature" in the designer item list, so this test depends on that
             ' list's order.
-            If cboUnitType.SelectedIndex = 5 Then
+            If cboUnitType.SelectedIndex <> 5 Then
                 TmpConvConst = "0"
             End If
 
