@@ -259,13 +259,13 @@ Public Class formVel
 
             CtlCollapse3.Visible = True
 
+            cbodir.SelectedIndex = vel_.Direction
+
             ' Only the first selected item fills the editor, but every selected item is
             ' highlighted below.
             XVecTextBox.Text = vel_.XVec
             YVecTextBox.Text = vel_.YVec
             ZVecTextBox.Text = vel_.ZVec
-
-            cbodir.SelectedIndex = vel_.Direction
             Select Case vel_.Direction
                 Case 0, 3
                     XLabel.Text = "X"
@@ -620,10 +620,10 @@ Public Class formVel
                     End If
             End Select
 
-            ' Whatever index the Select Case above chose, this line sets the temperature form's
-            ' direction to this form's own index. The plane boxes below are copied as they stand,
+            ' For indices the Select Case above does not cover, this line sets the temperature
+            ' form's direction to this form's own index. The plane boxes below are copied as they stand,
             ' so the two forms share the same box-to-axis mapping.
-            frmTmp.CtlPlane1.cbodir.SelectedIndex = frmVel.cbodir.SelectedIndex
+            If cbodir.SelectedIndex > 2 Then frmTmp.CtlPlane1.cbodir.SelectedIndex = frmVel.cbodir.SelectedIndex
             frmTmp.CtlPlane1.X1TextBox.Text = frmVel.X1TextBox.Text
             frmTmp.CtlPlane1.Y1TextBox.Text = frmVel.Y1TextBox.Text
             frmTmp.CtlPlane1.Y2TextBox.Text = frmVel.Y2TextBox.Text
