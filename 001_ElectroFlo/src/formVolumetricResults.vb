@@ -191,6 +191,7 @@ Public Class formVolumetricResults
                             End If
                         End If
                     Catch ex As Exception
+                        Throw
                     End Try
                 Next
             Next
