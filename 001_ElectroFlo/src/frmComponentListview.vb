@@ -60,9 +60,9 @@ Public Class frmComponentListview
         Try
             Table1.BeginUpdate()
             ' Create the Column Model
-            Dim col_Part As New TextColumn("Part", 100)
-            Dim col_Asm As New TextColumn("Assembly", 100)
-            Dim col_Color As New ColorColumn("Part Color", 110)
+            Dim col_Part As New TextColumn("Part", 100) : col_Part.Editable = False
+            Dim col_Asm As New TextColumn("Assembly", 100) : col_Asm.Editable = False
+            Dim col_Color As New ColorColumn("Part Color", 110) : col_Color.Editable = False
             Dim col_Vol As New NumberColumn("Volume", 80) : col_Vol.Editable = False
             Dim col_TempMax As New NumberColumn("Temp Max", 80) : col_TempMax.Editable = False
             Dim col_TempAvg As New NumberColumn("Temp Avg", 80) : col_TempAvg.Editable = False
@@ -446,9 +446,9 @@ Public Class frmComponentListview
         Next
 
         VarIDs.Clear()
-        ' Starts at 1, so a variable numbered 0 never gets a column, and VarIDs ends up in
+        ' Starts at 0, so a variable numbered 0 also gets a column, and VarIDs ends up in
         ' ascending order.
-        For i As Integer = 1 To VarsUsed.GetUpperBound(0)
+        For i As Integer = 0 To VarsUsed.GetUpperBound(0)
             If VarsUsed(i) Then VarIDs.Add(i)
         Next
 
