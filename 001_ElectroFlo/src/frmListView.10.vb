@@ -129,6 +129,7 @@ Partial Public Class FrmListView
         Dim sLinkType As String
         Dim oLink As Link
         Dim NewVia As Via
+        Try
         For Each Item As XPTable.Models.Row In Table1.SelectedItems
             sLinkName = "" : sLinkType = ""
             ' Column 1 holds the object name and column 4 its type name. The heat exchanger and
@@ -154,6 +155,10 @@ Partial Public Class FrmListView
             End Select
 
         Next
+            Load_ListViewCheckBoxes()
+        Catch ex As Exception
+            User.PrintErr(ex, False)
+        End Try
     End Sub
 
     Private Sub RefreshButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
