@@ -371,7 +371,7 @@ nextj1:
             ' This is a small dialog built on the fly. Only the Set button, or Enter through
             ' AcceptButton, returns OK. Closing with the control box returns Cancel, and nothing
             ' is changed.
-            Dim frm As New Form
+            Using frm As New Form
             Dim bt As New Button
             Dim txt As New TextBox
             frm.Controls.Add(txt)
@@ -399,6 +399,7 @@ nextj1:
                 ' Only this handler reloads the list after changing solids.
                 Load_ListViewCheckBoxes()
             End If
+            End Using
         Catch ex As Exception
             User.PrintErr(ex, False)
         End Try
