@@ -191,8 +191,7 @@ Partial Module GlbDataBase
 #Region "Turbulent"
 
         ''' <summary>
-        ''' Each row overwrites the turbulence fields, so the last row wins. Type is handled
-        ''' separately below.
+        ''' Each row overwrites the turbulence fields, so the last row wins.
         ''' </summary>
         Public Sub LoadTurbParamsFromDB()
             Dim tbl_strc_Turb As New dsEFloTableAdapters.Turbulent_ParametersTableAdapter
@@ -227,9 +226,6 @@ Partial Module GlbDataBase
                 CMod.TurbVars.Type = row_Turb.Type
                 CMod.TurbVars.Viscosity_Ratio = row_Turb.Viscosity_Ratio
             Next
-
-            ' Type is always 0 after loading, whatever value was stored.
-            CMod.TurbVars.Type = 0
         End Sub
 
 #End Region
