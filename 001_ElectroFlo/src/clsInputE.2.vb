@@ -565,7 +565,7 @@ Partial Module GlbModelE
         ''' <summary>
         ''' Removes the currents that the conduction post-processor found on non-conducting regions,
         ''' and the voltages it lists, from the heat flux/current, temperature/voltage and point
-        ''' source lists. Any exception ends the method silently.
+        ''' source lists. Any exception is passed on to the caller.
         ''' </summary>
         Public Sub ExcludeBadCurrVolts()
             Try
@@ -632,6 +632,7 @@ Partial Module GlbModelE
                     End If
                 End If
             Catch ex As Exception
+                Throw
             End Try
         End Sub
 
