@@ -248,8 +248,9 @@ Partial Module GlbModelE
                             End If
                         Else
                             ' Square fans write their box as it stands. HubX, Hl1, Hl2 and RadFan
-                            ' are not set in this branch.
+                            ' are set to zero in this branch.
                             blnCS = 1     '= 1 for Square Fan
+                            HubX = 0 : Hl1 = 0 : Hl2 = 0 : RadFan = 0
                             If fan.PlaneSW = 1 Then
                                 L1 = fan.X1
                                 L2 = fan.X2
