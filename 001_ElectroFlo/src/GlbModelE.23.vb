@@ -344,7 +344,7 @@ Partial Module GlbModelE
             Next
             ' In transient runs a time table needs one row per time step, so the row size is at
             ' least the total steps of all transient intervals.
-            If EMod.ModelVars.swTransient Then
+            If EMod.ModelVars.swTransient AndAlso EMod.lstTransPrmIvls IsNot Nothing Then
                 For Each t As GlbBC.VarTable In EMod.Tables
                     If t.IV1 = GlbBC.VarTable.TableEnum.Time Then
                         Dim nTabPTransient As Integer = 0
