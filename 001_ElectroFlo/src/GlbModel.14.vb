@@ -87,7 +87,7 @@ Partial Module GlbModel
             ' size becomes the larger of the biggest table and the total steps over all transient
             ' intervals. For example, intervals of 100 and 50 steps with a largest table of 20
             ' rows give 150.
-            If CMod.ModelVars.swTransient Then
+            If CMod.ModelVars.swTransient AndAlso CMod.lstTransPrmIvls IsNot Nothing Then
                 For Each t In CMod.Tables
                     If t.IV1 = VarTable.TableEnum.Time Then
                         Dim nTabPTransient As Integer = 0
