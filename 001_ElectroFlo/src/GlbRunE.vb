@@ -304,9 +304,7 @@ Module GlbRunE
                     System.Diagnostics.Process.Start(Solver_Location, Input)
                 End If
             Catch ex As Exception
-                Dim msg As Object = 16
-                Dim title As Object = "Run Analysis Error"
-                Dim res As Object = MsgBox("Error Submitting Analysis: " & Solver_Location, msg, title)
+                Throw New Exception("Error Submitting Analysis: " & Solver_Location & ": " & ex.Message, ex)
             End Try
 
         End Sub
