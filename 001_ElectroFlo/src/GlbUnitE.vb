@@ -128,15 +128,15 @@ Module GlbUnitE
                         Emod.ConductivityUnit = Me
                     End If
                 Case "electrical_resistivity"
-                    If User.ObjectExistsInList(name_, Emod.ElectricalResistivityUnits) Then
-                        Throw New Exception("Unit " & name_ & " already exists")
-                    End If
-                    ' The duplicate check above uses the name as given, so a unit passed as
-                    ' "ohm-cm" is checked under that name but stored as "ohm-m". The rename
+                    ' A unit passed as "ohm-cm" is stored as "ohm-m", and the duplicate check
+                    ' below uses the stored name. The rename
                     ' happens only when the multiplier parses to exactly 1.0, and the match
                     ' ignores case, so "OHM-CM" with "1" is renamed too.
                     If name_.ToLower = "ohm-cm" AndAlso CDbl(conversionMult_) = 1.0 Then
                         name_ = "ohm-m"
+                    End If
+                    If User.ObjectExistsInList(name_, Emod.ElectricalResistivityUnits) Then
+                        Throw New Exception("Unit " & name_ & " already exists")
                     End If
                     Emod.ElectricalResistivityUnits.Add(Me)
                     If used Then
@@ -235,10 +235,9 @@ Module GlbUnitE
                     If used Then
                         Emod.VolumetricFlowRateUnit = Me
                     End If
-                ' An unknown type name is not rejected here, unlike in modify_unit. The unit joins
-                ' no list and becomes no default, but its fields are still set and the creation is
-                ' still printed.
+                ' An unknown type name is rejected, as in modify_unit.
                 Case Else
+                    Throw New Exception("Invalid unit type " & typeName_)
             End Select
 
             ' The name, type and comment are filled only after the unit has been added to its list
@@ -373,14 +372,14 @@ Module GlbUnitE
                         If User.ObjectExistsInList(newName, Emod.VolumetricFlowRateUnits) Then Throw New Exception("Unit named < " & newName & " > already exists")
                     End If
                 Case Else
-                    ' Unlike create_unit, an unknown type here throws before any unit is touched.
+                    ' As in create_unit, an unknown type throws before any unit is touched.
                     Throw New Exception("Invalid unit type " & typeName)
             End Select
 
-            ' Emod.UnitChange is not reassigned on this path, even when the modified unit is the
-            ' default length unit. Only create_unit and the two default setters assign it.
-            unit.Name = newName
+            ' An empty new name keeps the current name. UnitChange follows the default length unit.
+            If newName <> "" Then unit.Name = newName
             unit.ConversionMult = CDbl(conversionMult_)
+            If unit Is Emod.LengthUnit Then Emod.UnitChange = unit.ConversionMult
             unit.ConversionConst = CDbl(conversionConst_)
             unit.Comment = comment_
 
