@@ -86,6 +86,10 @@ Public Class GeometryTests
                    Program.Cmd(String.Join(vbCrLf, words))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal(types, EMod.Solids.Select(Function(s) s.Name & ":" & s.GetType().Name).OrderBy(Function(s) s).ToList())
+                   ' convert scales a prism's extrusion length and keeps its extrusion direction.
+                   Dim dir = CType(Sol("Solid_4"), Prism).ExtDir
+                   Program.Cmd("convert(2)")
+                   Assert.Equal({10.0, CDbl(dir)}, {CType(Sol("Solid_4"), Prism).ExtDist, CDbl(CType(Sol("Solid_4"), Prism).ExtDir)})
                End Sub)
     End Sub
 

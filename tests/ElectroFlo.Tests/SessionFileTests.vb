@@ -356,6 +356,10 @@ Public Class SessionFileTests
                    Replying("Yes", Sub() GlbFormDeclaration.frmUnits.SetUnitsButton.PerformClick())
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal("mil", EMod.LengthUnit.Name)
+                   ' Changing the default unit's multiplier with no new name keeps the name and moves UnitChange.
+                   Program.Cmd("unit.modify_unit(mil, , Length, 0.0000508, 0, )")
+                   Assert.Equal("mil", EMod.LengthUnit.Name)
+                   Assert.Equal(0.0000508, EMod.UnitChange, 10)
                End Sub)
     End Sub
 
