@@ -53,6 +53,7 @@ Partial Module GlbDataBase
                 Tamb = CnvRgnRow.Tambient
                 CnvV = CnvRgnRow.Velocity
                 CharLength = CnvRgnRow.CharLength
+                Dim correlName As String = CnvRgnRow.CorrelName
 
                 If blnImport Then
                     If GlbModel.CMod.BCConvectionRegions.ContainsKey(name) Then
@@ -76,11 +77,13 @@ Partial Module GlbDataBase
                     ' The characteristic length uses the length conversion, not a multiplier and
                     ' offset pair.
                     ConvertImportedLength(CharLength)
+                    Dim str As String = GetType(GlbBC.Correlation).Name & " " & correlName
+                    If dicNames.ContainsKey(str) Then correlName = dicNames(str)
 
                 End If
 
                 CnvRegion.create_convection_region(name, x1, y1, z1, x2, y2, z2, CnvRgnRow.XDir, CnvRgnRow.YDir, CnvRgnRow.ZDir, _
-                                                    CnvRgnRow.DataSW, BCFunStrCnvMult, CnvRgnRow.Include, Hvalue, CharLength, CnvRgnRow.CorrelName, _
+                                                    CnvRgnRow.DataSW, BCFunStrCnvMult, CnvRgnRow.Include, Hvalue, CharLength, correlName, _
                                                     CnvRgnRow.TambSW, Tamb, CnvRgnRow.TNodeName, CnvRgnRow.CorrSW, CnvV, CnvRgnRow.Tolerance, BCFunStrTemp)
 
             Next
