@@ -142,6 +142,13 @@ Public Class ImportExportTests
                    Assert.Equal({0.02, 0.01, 0.0016, 0.0036}, {part.X1, part.Y1, part.Z1, part.Z2}.Select(Function(v) Math.Round(v, 6)))
                    Assert.Equal(0.03, part.X2, 3)
                    Assert.Contains(EMod.Solids, Function(s) s.Name.StartsWith("Board_") AndAlso s.Components.Values.Single().Z2 = 0.0016)
+                   ' A library in THOU under a board in MM: the outline takes the library's unit (10 mm wide again).
+                   IO.File.Copy(idf & ".EMN", idf & "2.EMN")
+                   IO.File.WriteAllLines(idf & "2.EMP", {".ELECTRICAL", "U1_PKG ""PN1"" THOU 78.74", "0 0 0 0", "0 393.7008 0 0", "0 393.7008 196.8504 0", "0 0 196.8504 0", "0 0 0 0", ".END_ELECTRICAL"})
+                   Dialogs.AnswerFileDialog(idf & "2.EMN")
+                   main.ImportIDFToolStripMenuItem.PerformClick()
+                   Dim part2 = EMod.Solids.Single(Function(s) s.Name.StartsWith("U1_PKG_")).Components.Values.Single()
+                   Assert.Equal(0.01, part2.X2 - part2.X1, 3)
                End Sub)
     End Sub
 
@@ -164,6 +171,7 @@ Public Class ImportExportTests
                    mark = Program.ConsoleLines().Count
                    main.ParaviewToolStripMenuItem.PerformClick()
                    frmParaview.FileTextBox.Text = vtk
+                   EMod.ParaviewVars.Hidden = False ' as in a model made by create_model: the FIELD count must still include it
                    frmParaview.ExportButton.PerformClick()
 
                    Dim data = IO.File.ReadAllBytes(vtk), pos = 0
@@ -231,6 +239,12 @@ Public Class ImportExportTests
                    Dim temps = lines(9).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
                    Assert.Equal(count, temps.Length)
                    Assert.Equal("131", temps(0))
+                   ' A second run, under a decimal-comma culture, writes the same file.
+                   Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+                   Program.Cmd("vtk_surfelts(" & file & ")")
+                   Threading.Thread.CurrentThread.CurrentCulture = culture
+                   Assert.Equal(lines, IO.File.ReadAllLines(file))
                End Sub)
     End Sub
 
