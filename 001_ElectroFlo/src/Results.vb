@@ -213,7 +213,7 @@ Module GlbResults
             If Not IO.File.Exists(File) Then
                 Throw New Exception(File & " does not exist")
             End If
-            Dim sRead As New IO.FileStream(File, IO.FileMode.Open)
+            Dim sRead As New IO.FileStream(File, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
             Dim Reader As New IO.StreamReader(sRead, System.Text.Encoding.ASCII)
             Try
             'work with the Log file
@@ -1476,16 +1476,16 @@ Module GlbResults
                             kmax = User.getMeshIJKOfLocation(b, airResult.zmsh, airResult.numZelts, True)
                             imax = User.getMeshIJKOfLocation(X, airResult.xmsh, airResult.numXelts, True)
                     End Select
-                    ' The indices are limited by the bounds of this instance's ResultElts,
-                    ' although they are then used to index airResult.ResultElts.
-                    If imax > Me.ResultElts.GetUpperBound(0) Then
-                        imax = Me.ResultElts.GetUpperBound(0)
+                    ' The indices are limited by the bounds of airResult.ResultElts, which
+                    ' they then index.
+                    If imax > airResult.ResultElts.GetUpperBound(0) Then
+                        imax = airResult.ResultElts.GetUpperBound(0)
                     End If
-                    If jmax > Me.ResultElts.GetUpperBound(1) Then
-                        jmax = Me.ResultElts.GetUpperBound(1)
+                    If jmax > airResult.ResultElts.GetUpperBound(1) Then
+                        jmax = airResult.ResultElts.GetUpperBound(1)
                     End If
-                    If kmax > Me.ResultElts.GetUpperBound(2) Then
-                        kmax = Me.ResultElts.GetUpperBound(2)
+                    If kmax > airResult.ResultElts.GetUpperBound(2) Then
+                        kmax = airResult.ResultElts.GetUpperBound(2)
                     End If
                     ' Makes ElementResult properties read the air arrays for the element looked up
                     ' next. The current result is set back to result at the end of this method.
@@ -1838,9 +1838,6 @@ Module GlbResults
                     ' "" tells the caller that no value was found for this point.
                     If eltsFound.Count = 0 Then
                         Return ""
-                    End If
-                    If eltsFound.Values(0) < 25 Then
-                        GlbDefinition.User.PrintWarn("temp = " & eltsFound.Values(0), MsgBoxStyle.Exclamation)
                     End If
                     ' The Single is returned as text, and the caller converts it back with CType.
                     Return eltsFound.Values(0)
