@@ -819,6 +819,7 @@ Module GlbResultsE
                     Dim nomInput As String = ""
 
                     Dim splitBuffer As String() = allLines(Idx).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                    nomInput = splitBuffer(3)
 
                     If Not nomInput = "" Then
                         If GlbDefinition.User.ObjectExistsInList(nomInput, GlbModelE.EMod.Nodes) Then
@@ -974,23 +975,23 @@ Module GlbResultsE
                 ' model mesh, or the read stops with the mismatch message.
                 Dim c As Char() = " "
                 Dim [cstr] = buffer.Split(c, StringSplitOptions.RemoveEmptyEntries)
-                numXelts = CInt([cstr](0))
-                numYelts = CInt([cstr](1))
-                numZelts = CInt([cstr](2))
 
                 'Added 7/26/2013. This mesh check will throw a catch in read results and set 
                 'a module level boolean so we don't get multiple catches
                 Dim diffMesh As Boolean = False
-                If GlbModelE.EMod.MeshProperties.imax <> numXelts Then
+                If GlbModelE.EMod.MeshProperties.imax <> CInt([cstr](0)) Then
                     diffMesh = True
-                ElseIf GlbModelE.EMod.MeshProperties.jmax <> numYelts Then
+                ElseIf GlbModelE.EMod.MeshProperties.jmax <> CInt([cstr](1)) Then
                     diffMesh = True
-                ElseIf GlbModelE.EMod.MeshProperties.kmax <> numZelts Then
+                ElseIf GlbModelE.EMod.MeshProperties.kmax <> CInt([cstr](2)) Then
                     diffMesh = True
                 End If
                 ' Thrown inside the Try, so it is reported through PrintErr with the section name
-                ' and does not reach the caller.
-                If diffMesh Then Throw New Exception("Number of elements in model does not match result file. Current Model (" & CStr(GlbModelE.EMod.MeshProperties.imax) & ", " & CStr(GlbModelE.EMod.MeshProperties.jmax) & ", " & CStr(GlbModelE.EMod.MeshProperties.kmax) & "), Result Model (" & CStr(numXelts) & ", " & CStr(numYelts) & ", " & CStr(numZelts) & ")")
+                ' and does not reach the caller. The counts are kept only after the check passes.
+                If diffMesh Then Throw New Exception("Number of elements in model does not match result file. Current Model (" & CStr(GlbModelE.EMod.MeshProperties.imax) & ", " & CStr(GlbModelE.EMod.MeshProperties.jmax) & ", " & CStr(GlbModelE.EMod.MeshProperties.kmax) & "), Result Model (" & [cstr](0) & ", " & [cstr](1) & ", " & [cstr](2) & ")")
+                numXelts = CInt([cstr](0))
+                numYelts = CInt([cstr](1))
+                numZelts = CInt([cstr](2))
 
                 'Array Sizing
                 ReDim ResultElts(numXelts, numYelts, numZelts)
