@@ -87,6 +87,9 @@ Public Class ResultsTests
                    Assert.Equal(131.0F, EMod.Solid_GetByName("Board").Components.Values.Single().bResult.Temp_Min)
                    Assert.Contains(TabFrmResults, main.TabControl.TabPages.Cast(Of TabPage))
                    Assert.True(main.PlanePlotToolStripMenuItem.Enabled)
+                   ' A uniform temperature field (Tmax = Tmin) paints the solids in the first colour.
+                   eresult.Tmax = eresult.Tmin
+                   Assert.Equal(GlbDrawE.lstSpectrumEColors(0), eresult.getTempColor(eresult.Tmin))
                End Sub)
     End Sub
 
