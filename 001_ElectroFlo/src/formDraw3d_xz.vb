@@ -268,6 +268,7 @@ Public Class formDraw3d_xz
                 Ztop -= (getXZzMod(e.Y) - getXZzMod(z1Trans))
                 Zbottom -= (getXZzMod(e.Y) - getXZzMod(z1Trans))
                 Draw_Model(DrawEnum.View_Change, True, Draw2DWindow.XZ, False)
+                If MouseOver Then Timer1.Start()
             End If
         Catch ex As Exception
             User.PrintErr(ex, False, "")
