@@ -186,6 +186,7 @@ Public Class formDraw3d_yz
                 ' one shows over the background image.
                 g.Clear(Color.Transparent)
                 g.DrawRectangle(Pens.Red, ymin2, zmin2, width, height)
+                g.Dispose()
                 Me.Refresh()
                 ' User pressed the middle mouse button
             ElseIf e.Button = Windows.Forms.MouseButtons.Middle Then
@@ -267,6 +268,7 @@ Public Class formDraw3d_yz
                 Ztop -= (getYZzMod(e.Y) - getYZzMod(z1Trans))
                 Zbottom -= (getYZzMod(e.Y) - getYZzMod(z1Trans))
                 Draw_Model(DrawEnum.View_Change, True, Draw2DWindow.YZ, False)
+                If MouseOver Then Timer1.Start()
             End If
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -281,8 +283,12 @@ Public Class formDraw3d_yz
         Try
             ' The bitmaps are rebuilt before the model check, so the overlay always matches the
             ' new size even when nothing is drawn.
+            Dim oldImage As Image = PicBox.Image
+            Dim oldBackground As Image = PicBox.BackgroundImage
             PicBox.Image = New Bitmap(Me.Width, Me.Height)
             PicBox.BackgroundImage = New Bitmap(Me.Width, Me.Height)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+            If oldBackground IsNot Nothing Then oldBackground.Dispose()
             ' Do nothing in this procedue if no models are loaded
             If (Not User.ModelsToBeDrawn()) OrElse frmDraw3d_yz Is Nothing Then Exit Sub
             ' Without a zoom the view is fitted to the model. With a zoom, the saved model bounds
