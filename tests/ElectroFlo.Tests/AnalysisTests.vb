@@ -131,6 +131,14 @@ Public Class AnalysisTests
                    Dim hidden = strip()
                    Program.Cmd("draw.AllMesh()")
                    Assert.NotEqual(hidden, strip())
+                   ' Every block's faces take Dxhi, not only the last block's: the board's at x = 0, the chip's at x = 0.04.
+                   frmMsh.DxloTextBox.Text = "0.004" : frmMsh.DxhiTextBox.Text = "0.001"
+                   frmMsh.CreateButton.PerformClick()
+                   Dim fm = EMod.MeshProperties.x1fm
+                   For Each x In {0.0, 0.04}
+                       Dim i = Array.FindIndex(fm, Function(f) Math.Abs(f - x) < 0.000001)
+                       Assert.Equal(0.001, fm(i + 1) - fm(i), 6)
+                   Next
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
