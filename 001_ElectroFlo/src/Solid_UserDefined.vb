@@ -189,6 +189,7 @@ Partial Module GlbGeom
 
                         If CopyBCs_ = True Then
                             CopyBlockAndSurfaceBCs(blk, newBlk)
+                            newBlk.Mirror_Surfaces_Of_Block(newBlk, iDirect2D_n)
                         End If
                     Next
                 Next
