@@ -118,6 +118,7 @@ Partial Module GlbGeom
                         NewBlock.create_block(NewEncl.Name, Encl_Comp.ID, X1_Comp, Y1_Comp, Z1_Comp, X2_Comp, Y2_Comp, Z2_Comp, Encl_Comp.CutOut, "Global", "", Encl_Comp.direction2D, Encl_Comp.thickness, True)
                         If CopyBCs_ Then
                             CopyBlockAndSurfaceBCs(Encl_Comp, NewBlock)
+                            NewBlock.Mirror_Surfaces_Of_Block(NewBlock, idirect)
                         End If
                     Next Encl_Comp
                 End With
