@@ -154,6 +154,10 @@ Public Class GeometryTests
                    Assert.Equal("-1 0 1 3 0 1", Box(Sol("A2_4")))    ' 90 degrees about Z
                    Assert.Equal("2 6 0 2 0 2", Box(Sol("A2_5")))     ' scaled by 2
                    Assert.False(EMod.Solid_Exists("A2_1") OrElse EMod.Solid_Exists("A2"))
+                   ' A doubled space in the name list deletes both solids.
+                   Program.Cmd("solid.delete_solids(A2_4  A2_5)")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.False(EMod.Solid_Exists("A2_4") OrElse EMod.Solid_Exists("A2_5"))
                End Sub)
     End Sub
 
