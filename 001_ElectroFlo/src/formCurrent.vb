@@ -35,13 +35,11 @@ Public Class formCurrent
         End Get
         Set(ByVal value As TextBox)
             ' Only the Text of value is copied, so a null value raises an exception here.
-            ' RegionTextBox receives the text in both cases.
             If (CtlGeomSelect1.pnlExtraSelect.Visible = True) Then
                 CtlGeomSelect1.AddRemoveTextBox.Text = value.Text
             Else
                 CtlGeomSelect1.RegionTextBox.Text = value.Text
             End If
-            CtlGeomSelect1.RegionTextBox.Text = value.Text
         End Set
     End Property
 
