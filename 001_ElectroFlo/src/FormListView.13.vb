@@ -210,6 +210,7 @@ Partial Public Class FormListView
 
     Private Sub Links2ViasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Links2ViasToolStripMenuItem.Click
         Dim rows As XPTable.Models.Row() = Table1.SelectedItems
+        Try
         For Each row As XPTable.Models.Row In rows
             Dim strName As String = ""
             ' Column 1 holds the name and column 7 the type name, matching the column list at the
@@ -228,6 +229,10 @@ Partial Public Class FormListView
                 flow_link.delete_link(strName)
             End If
         Next
+            Load_ListViewCheckBoxes()
+        Catch ex As Exception
+            User.PrintErr(ex, False, "")
+        End Try
     End Sub
 
     Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshButton.Click
