@@ -71,9 +71,6 @@ Public Class formVolt
             Else
                 Me.CtlGeomSelect1.RegionTextBox.Text = value.Text
             End If
-            ' Runs in both cases, so when the extra panel is visible both boxes end up with the
-            ' same text.
-            Me.CtlGeomSelect1.RegionTextBox.Text = value.Text
         End Set
     End Property
 
