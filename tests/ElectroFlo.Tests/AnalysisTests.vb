@@ -233,6 +233,13 @@ Public Class AnalysisTests
                    frmTransParam.ApplyButton.PerformClick()
                    Assert.Equal(60.0, EMod.time_end)
                    Assert.Equal({1.0, 2.0}, EMod.lstTransPrmIvls.Select(Function(t) t.Dt).ToArray())
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   ' An end time the intervals do not reach is refused before the model changes.
+                   frmTransParam.TimeEndTextBox.Text = "70"
+                   frmTransParam.ApplyButton.PerformClick()
+                   Assert.Equal(60.0, EMod.time_end)
+                   Assert.Contains("does not equal set End Time", Program.ErrorsAfter(mark))
+                   mark = Program.ConsoleLines().Count
 
                    main.TurbulenceParametersToolStripMenuItem.PerformClick()
                    frmTrbPar.CmuTextBox.Text = "0.1"

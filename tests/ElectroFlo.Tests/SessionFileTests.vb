@@ -351,6 +351,11 @@ Public Class SessionFileTests
                    unit.ConvMultTextBox.Text = "0.0000254"
                    unit.ApplyButton.PerformClick()
                    Assert.Equal(0.0000254, EMod.LengthUnits.Single(Function(u) u.Name = "mil").ConversionMult, 10)
+                   ' A temperature unit keeps the constant typed in its own panel.
+                   unit.cboUnitType.SelectedIndex = GlbUnitE.EnumUnitE.Temperature
+                   unit.UnitNameTextBox.Text = "tq" : unit.ConvMultTextBox.Text = "2" : unit.ConvConstTextBox.Text = "100"
+                   unit.ApplyButton.PerformClick()
+                   Assert.Equal(100.0, EMod.TemperatureUnits.Single(Function(u) u.Name = "tq").ConversionConst)
                    main.UnitsToolStripMenuItem.PerformClick()
                    GlbFormDeclaration.frmUnits.LengthComboBox.SelectedItem = EMod.LengthUnits.Single(Function(u) u.Name = "mil")
                    Replying("Yes", Sub() GlbFormDeclaration.frmUnits.SetUnitsButton.PerformClick())
