@@ -245,10 +245,9 @@ Partial Module GlbModelE
             'Exception can be ignored in that case
             Try
                 If File.Exists(FilePathAndName + ".ses") Then
-                    ' Without overwrite, File.Copy throws if .bac.ses already exists. The empty
-                    ' Catch ignores that and any other copy failure, so an existing backup is
-                    ' kept.
-                    System.IO.File.Copy(FilePathAndName + ".ses", FilePathAndName + ".bac.ses") 'Make a backup of the actual Commands file!
+                    ' File.Copy overwrites any existing .bac.ses, so the backup holds the session
+                    ' file as it was at this open.
+                    System.IO.File.Copy(FilePathAndName + ".ses", FilePathAndName + ".bac.ses", True) 'Make a backup of the actual Commands file!
                 End If
             Catch ex
             End Try
