@@ -271,7 +271,7 @@ Partial Module GlbModelE
                 FileOpen(2, GlbFile.Output_File, OpenMode.Output)
 
             Catch
-                MsgBox("Directory: " & GlbFile.db_dir & ". Check Dir Name and Permissions.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Directory Specification Error")
+                MsgBox("Directory: " & User.getFilePathFromFileName(Inp_FileName) & ". Check Dir Name and Permissions.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Directory Specification Error")
                 FileClose(2)
                 Throw
             End Try
