@@ -209,13 +209,13 @@ Partial Module GlbModelE
             PrintLine(2, "Power")
             ' Power is written per volume, so the scale is length mult cubed over power mult.
             ' Length mult 0.001 with power mult 1 gives a scale of 1e-9.
-            PrintLine(2, PowByte, SPC(1), CStrInvariant((LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult), SPC(1), CStrInvariant((-PowerUnit.ConversionConst * PowerUnit.ConversionMult / (LengthUnit.ConversionMult ^ 3))), SPC(1), "'" & PowerUnit.Name & "/" & LengthUnit.Name & "^3'")
+            PrintLine(2, PowByte, SPC(1), CStrInvariant((LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult), SPC(1), CStrInvariant((-PowerUnit.ConversionConst * (LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult)), SPC(1), "'" & PowerUnit.Name & "/" & LengthUnit.Name & "^3'")
 
             PrintLine(2, "Turb.K")
-            PrintLine(2, KoldByte, SPC(1), CStrInvariant(1 / CurrentUnit.ConversionMult), SPC(1), CStrInvariant((CurrentUnit.ConversionConst / CurrentUnit.ConversionMult)), SPC(1), "'" & PowerUnit.Name & "'")
+            PrintLine(2, KoldByte, SPC(1), "1", SPC(1), "0", SPC(1), "'m^2/s^2'")
 
             PrintLine(2, "Turb.Eps")
-            PrintLine(2, EpsByte, SPC(1), CStrInvariant(1 / CurrentUnit.ConversionMult), SPC(1), CStrInvariant((CurrentUnit.ConversionConst / CurrentUnit.ConversionMult)), SPC(1), "'" & PowerUnit.Name & "'")
+            PrintLine(2, EpsByte, SPC(1), "1", SPC(1), "0", SPC(1), "'m^2/s^3'")
 
             ' Write the Turbulent Viscosity Unit Conversion Info
             PrintLine(2, "Turb.Mu")
