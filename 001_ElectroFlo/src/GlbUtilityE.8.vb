@@ -63,9 +63,11 @@ Partial Module GlbUtilityE
             'Model parameters
             rich.Text += vbCrLf & "--- Model Parameters ---" & vbCrLf
             rich.Text += "Electrical: "
+            Dim elecOnStart As Integer = -1
             If GlbModelE.EMod.ModelVars.swElect Then
                 ' "On" is inserted at the end through the selection so it can be coloured. Find
                 ' then locates the first "On" anywhere in the text.
+                elecOnStart = rich.TextLength
                 rich.SelectionStart = rich.TextLength
                 rich.SelectedText = "On"
                 rich.SelectionColor = Color.Green
@@ -213,6 +215,11 @@ Partial Module GlbUtilityE
             rich.Text += "Space Remaining on Disk After Run: " _
                 & remainingMemAfterRun.ToString("n0") _
                 & " MB" & vbCrLf
+
+            If elecOnStart >= 0 Then
+                rich.Select(elecOnStart, 2)
+                rich.SelectionColor = Color.DarkGreen
+            End If
 
             ' Show is not modal, so this method returns while the summary window stays open.
             form.Show()
