@@ -63,9 +63,11 @@ Partial Module GlbUtilityE
             'Model parameters
             rich.Text += vbCrLf & "--- Model Parameters ---" & vbCrLf
             rich.Text += "Electrical: "
+            Dim elecOnStart As Integer = -1
             If GlbModelE.EMod.ModelVars.swElect Then
                 ' "On" is inserted at the end through the selection so it can be coloured. Find
                 ' then locates the first "On" anywhere in the text.
+                elecOnStart = rich.TextLength
                 rich.SelectionStart = rich.TextLength
                 rich.SelectedText = "On"
                 rich.SelectionColor = Color.Green
@@ -214,6 +216,11 @@ Partial Module GlbUtilityE
                 & remainingMemAfterRun.ToString("n0") _
                 & " MB" & vbCrLf
 
+            If elecOnStart >= 0 Then
+                rich.Select(elecOnStart, 2)
+                rich.SelectionColor = Color.DarkGreen
+            End If
+
             ' Show is not modal, so this method returns while the summary window stays open.
             form.Show()
 
@@ -221,7 +228,7 @@ Partial Module GlbUtilityE
 
         Public Sub resultmemory()
             Dim c As Long = User.resultMemory
-            User.PrintComment("Number of MB for total solution: " & c.ToString("#.00"), False)
+            User.PrintComment("Number of MB for total solution: " & (c / (1024 * 1024)).ToString("#.00"), False)
             Return
         End Sub
 
@@ -314,9 +321,9 @@ Partial Module GlbUtilityE
                 Next
 
                 'if the result already have a values inserted into it before (it goes here) (void value is nothing)
-            ElseIf eresult.ResultElts.GetLength(0) <> maxI Or _
-               eresult.ResultElts.GetLength(1) <> maxJ Or _
-               eresult.ResultElts.GetLength(2) <> maxK Then
+            ElseIf eresult.ResultElts.GetLength(0) <> maxI + 1 Or _
+               eresult.ResultElts.GetLength(1) <> maxJ + 1 Or _
+               eresult.ResultElts.GetLength(2) <> maxK + 1 Then
 
                 'Create a new array - Which is needed for parallel processing
                 eresult.ResultElts = New GlbResultsE.Results.ElementResult(maxI, maxJ, maxK) {}
