@@ -577,26 +577,14 @@ Partial Friend Module GlbMsh
             Dim Imsh As Integer
             Dim Grdl_, Grdr_ As Double
             ' -------------------------------------------------------------------------------------------------------------------
-            For Each key In KeyPntsX
-                If Not key.Modified Then
-                    key.Dxl = Dxlo
-                    key.Dxr = Dxlo
-                    key.MshTp = 1
-                End If
-            Next
-            For Each key In KeyPntsY
-                If Not key.Modified Then
-                    key.Dxl = Dxlo
-                    key.Dxr = Dxlo
-                    key.MshTp = 1
-                End If
-            Next
-            For Each key In KeyPntsZ
-                If Not key.Modified Then
-                    key.Dxl = Dxlo
-                    key.Dxr = Dxlo
-                    key.MshTp = 1
-                End If
+            For Each keys In {KeyPntsX, KeyPntsY, KeyPntsZ}
+                For Each key In keys
+                    If Not key.Modified Then
+                        key.Dxl = Dxlo
+                        key.Dxr = Dxlo
+                        key.MshTp = 1
+                    End If
+                Next
             Next
             ' CHANGE MESH RESOLUTION FOR AREAS OF INTEREST
             ' mesh test: make element right of xL = dxhi and element left of xR = dxhi
