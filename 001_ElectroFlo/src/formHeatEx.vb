@@ -11,14 +11,10 @@ Public Class formHeatEx
 
     ''' <summary>
     ''' True while VisibleChanged refreshes the list, so that NameListBox_SelectedIndexChanged only
-    ''' enables or disables panels and does not reload the fields.
+    ''' enables or disables panels and does not reload the fields, and while that handler loads the
+    ''' hide and include boxes, so that their CheckedChanged handlers do not write back to the model.
     ''' </summary>
     Private isRefreshing As Boolean = False
-    ''' <summary>
-    ''' True while NameListBox_SelectedIndexChanged loads the hide and include boxes, so that their
-    ''' CheckedChanged handlers do not write back to the model.
-    ''' </summary>
-    Private isLoadingFields As Boolean = False
     ''' <summary>
     ''' The exchanger built by the last Create. LoadOtherHeatExs preselects it in cboHeatEx while
     ''' its name is still in the model.
@@ -141,7 +137,7 @@ Public Class formHeatEx
             ' Setting IncludeCheckBox.Checked while loading a selection also raises this event,
             ' and that case is ignored. The Change test below sends an update only when a
             ' selected exchanger really differs from the box.
-            If isLoadingFields Then Exit Sub
+            If isRefreshing Then Exit Sub
             If (NameListBox.SelectedItems.Count = 0) Then Exit Sub
             Dim Change As Boolean = False
 
@@ -444,10 +440,10 @@ Public Class formHeatEx
                 TempMyTextbox.Text = CStr(selected.Temperature)
             End If
 
-            isLoadingFields = True
+            isRefreshing = True
             HideCheckBox.Checked = selected.Hidden
             IncludeCheckBox.Checked = selected.Include
-            isLoadingFields = False
+            isRefreshing = False
             ' Highlights are cleared first so that earlier selections do not stay lit.
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Clear_Highlights, True, GlbDrawE.Draw2DWindow.All, False)
             For Each heatex As BCHeatExchanger.HeatExchanger In NameListBox.SelectedItems
@@ -594,7 +590,7 @@ Public Class formHeatEx
         Try
             ' A ListBox's Text is empty when no item is selected.
             If (NameListBox.Text = "") Then Exit Sub
-            If isLoadingFields Then Exit Sub
+            If isRefreshing Then Exit Sub
 
             Dim ListSelection As String = ""
             For i = 0 To NameListBox.SelectedItems.Count - 1
