@@ -19,7 +19,7 @@ Public Class GeometryTests
 
 
     <Fact>
-    Public Sub J13_GeometryPanelAddsEachSolidTypeAndTheLoggedWordsReplay()
+    Public Sub GeometryPanelAddsEachSolidTypeAndTheLoggedWordsReplay()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j13")
@@ -94,7 +94,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J13_GeometryPanelRejectsA2DCuboidOfZeroThickness()
+    Public Sub GeometryPanelRejectsA2DCuboidOfZeroThickness()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j13err")
@@ -115,7 +115,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J14_ModifyGeometryPanelAndSolidWordsMoveCopyMirrorRotateScaleRenameDelete()
+    Public Sub ModifyGeometryPanelAndSolidWordsMoveCopyMirrorRotateScaleRenameDelete()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j14")
@@ -162,7 +162,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J15_BlocksPanelAndBlockWordsEditTheBlocksOfASolid()
+    Public Sub BlocksPanelAndBlockWordsEditTheBlocksOfASolid()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j15")
@@ -202,7 +202,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J16_ListViewConverts3DSolidsTo2DAndBack()
+    Public Sub ListViewConverts3DSolidsTo2DAndBack()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j16")
@@ -238,7 +238,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J17_AssembliesPartsAndGroupsMoveAsAUnit()
+    Public Sub AssembliesPartsAndGroupsMoveAsAUnit()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j17")
@@ -277,7 +277,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J18_CoordinateFramePanelPlacesSolidsAndCopiesFrames()
+    Public Sub CoordinateFramePanelPlacesSolidsAndCopiesFrames()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j18")
@@ -315,7 +315,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J19_BoardLayersAndViasPanels()
+    Public Sub BoardLayersAndViasPanels()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j19")
@@ -377,7 +377,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J20_ListViewShowsSolidsAndItsEditsChangeTheModel()
+    Public Sub ListViewShowsSolidsAndItsEditsChangeTheModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j20")
@@ -414,7 +414,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J21_ColourPanelsColourTheBlocksByMaterialAndAssembly()
+    Public Sub ColourPanelsColourTheBlocksByMaterialAndAssembly()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j21")
@@ -449,7 +449,7 @@ Public Class GeometryTests
     End Sub
 
     <Fact>
-    Public Sub J22_CleanUpWordsAndModelSummary()
+    Public Sub CleanUpWordsAndModelSummary()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j22")

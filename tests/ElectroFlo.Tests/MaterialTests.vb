@@ -10,7 +10,7 @@ Public Class MaterialTests
     ' for model and library (perm 2) lands in globals.xml until the panel deletes it, and the
     ' emissivity panel changes the model material.
     <Fact>
-    Public Sub J23_LibraryPanelAddsToModelCommandAddsToLibraryAndEmissivityPanelApplies()
+    Public Sub LibraryPanelAddsToModelCommandAddsToLibraryAndEmissivityPanelApplies()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j23")
@@ -45,7 +45,7 @@ Public Class MaterialTests
     ' J24: the Fluid panel makes a user fluid the model's own (kept out of the library), then picks
     ' Air back from the library; the fluid words create and delete a library fluid.
     <Fact>
-    Public Sub J24_FluidPanelSetsUserAndLibraryFluidsAndFluidWordsCreateAndDelete()
+    Public Sub FluidPanelSetsUserAndLibraryFluidsAndFluidWordsCreateAndDelete()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j24")

@@ -10,7 +10,7 @@ Public Class SessionFileTests
     Private Const Box1 As String = "cuboid.create_cuboid(box1, Global, Air, 0, 0, 1, 0, 2, 0, 3, False, False, 0, , , , True, False, 0, 0)"
 
     <Fact>
-    Public Sub J01_StartLandsOnTheStartPageListingRecentModels()
+    Public Sub StartLandsOnTheStartPageListingRecentModels()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j01")
@@ -27,7 +27,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J02_StartPageOpensAnExampleAndThenTheRecentModel()
+    Public Sub StartPageOpensAnExampleAndThenTheRecentModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    main.CheckOpenedModel()
@@ -53,7 +53,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J03_TypedCommandChangesTheModelAndIsLoggedToTheSessionFile()
+    Public Sub TypedCommandChangesTheModelAndIsLoggedToTheSessionFile()
         Ui.Run(Sub()
                    Dim file = Program.NewModel("j03")
                    ' The model's windows lie within the MDI area, so no scroll bar shows there to lie over the console's command line.
@@ -79,7 +79,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J04_PlaySessionMenuReplaysTheFile()
+    Public Sub PlaySessionMenuReplaysTheFile()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j04")
@@ -94,7 +94,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J05_UndoAndRedoButtonsStepThroughTheSnapshots()
+    Public Sub UndoAndRedoButtonsStepThroughTheSnapshots()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j05")
@@ -131,7 +131,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J06_FileNewCreatesAnEmptyModelWithItsSessionFile()
+    Public Sub FileNewCreatesAnEmptyModelWithItsSessionFile()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    ' Cancelling the dialog (closed unanswered) leaves the open model as it was.
@@ -152,7 +152,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J07_FileOpenReadsTheSavedModelAndItsHistory()
+    Public Sub FileOpenReadsTheSavedModelAndItsHistory()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j07")
@@ -167,7 +167,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J07_OpenReadsALegacyTextDeckIntoANewModel()
+    Public Sub OpenReadsALegacyTextDeckIntoANewModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim deck = Path.Combine(Path.GetDirectoryName(Program.NewModel("j07efl")), "old.efl")
@@ -189,7 +189,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J07_OpenReportsALegacyAccessModelTheConverterCannotReadInsteadOfHanging()
+    Public Sub OpenReportsALegacyAccessModelTheConverterCannotReadInsteadOfHanging()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim access = Path.Combine(Path.GetDirectoryName(Program.NewModel("j07mdb")), "old.eflo")
@@ -204,7 +204,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J08_FileSaveWritesTheModelAndTheHistory()
+    Public Sub FileSaveWritesTheModelAndTheHistory()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j08")
@@ -221,7 +221,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J09_SaveAsMovesTheModelAndSaveBackupCopiesIt()
+    Public Sub SaveAsMovesTheModelAndSaveBackupCopiesIt()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j09")
@@ -241,7 +241,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J10_FileCloseReturnsToTheNoModelState()
+    Public Sub FileCloseReturnsToTheNoModelState()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j10")
@@ -256,7 +256,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J11_ImportCommandMergesAnotherModelWithAnOffset()
+    Public Sub ImportCommandMergesAnotherModelWithAnOffset()
         Ui.Run(Sub()
                    Dim other = Program.NewModel("j11src")
                    Program.Cmd(Box1)
@@ -301,7 +301,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub Issue7_ASessionFileOfTheLoggedCommandsReplaysToTheSameModel()
+    Public Sub ASessionFileOfTheLoggedCommandsReplaysToTheSameModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim first = Program.NewModel("i7a")
@@ -333,7 +333,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J59_UnitsPanelCreatesAUnitAndMakesItTheDefault()
+    Public Sub UnitsPanelCreatesAUnitAndMakesItTheDefault()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j59")
@@ -369,7 +369,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J60_PreferencesAreSavedAndWizardModeStepsThroughTheWizard()
+    Public Sub PreferencesAreSavedAndWizardModeStepsThroughTheWizard()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j60")
@@ -410,7 +410,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J61_ToolbarZoomsAndResetsTheViewsAndDisplayAndPickControlsApply()
+    Public Sub ToolbarZoomsAndResetsTheViewsAndDisplayAndPickControlsApply()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Program.NewModel("j61")
@@ -450,7 +450,7 @@ Public Class SessionFileTests
     End Sub
 
     <Fact>
-    Public Sub J62_DemoModeTagsTheCaptionAndBlocksCommandsSessionsUndoAndRuns()
+    Public Sub DemoModeTagsTheCaptionAndBlocksCommandsSessionsUndoAndRuns()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim file = Program.NewModel("j62")
