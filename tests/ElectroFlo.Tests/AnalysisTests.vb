@@ -2,7 +2,7 @@ Imports ElectroFlo.GlbModelE
 Imports ElectroFlo.GlbFormDeclaration
 
 ''' <summary>
-''' Mesh and analysis jobs (jobs.md §5 F and G): key planes, the mesh, super elements, the model
+''' Mesh and analysis jobs: key planes, the mesh, super elements, the model
 ''' switches and parameters, the input deck, the run through the solver stand-in, stopping a run,
 ''' multi-system runs and splitting a model.
 ''' </summary>

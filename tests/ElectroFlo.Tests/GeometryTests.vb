@@ -3,7 +3,7 @@ Imports ElectroFlo.GlbFormDeclaration
 Imports ElectroFlo.GlbGeom
 
 ''' <summary>
-''' Section C of the jobs (J13-J22): solids, their blocks, frames, boards, the list view, colours and
+''' Solids, their blocks, frames, boards, the list view, colours and
 ''' the clean-up tools, driven through the program's panels, menus and console words.
 ''' </summary>
 Public Class GeometryTests

@@ -22,7 +22,7 @@ Public Class ImportExportTests
         Return sb.Append("endsolid " & name & vbLf).ToString()
     End Function
 
-    ''' <summary>J54: an STL box converted by the import panel through STL2BLK becomes an imported solid whose blocks fill
+    ''' <summary>An STL box converted by the import panel through STL2BLK becomes an imported solid whose blocks fill
     ''' the box.</summary>
     <Fact>
     Public Sub StlImportPanelConvertsTheBoxToBlocks()
@@ -49,7 +49,7 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>J54: an STL the converter cannot turn into blocks is reported and leaves no solid; after a good
+    ''' <summary>An STL the converter cannot turn into blocks is reported and leaves no solid; after a good
     ''' conversion Retry converts again under the same name and Discard removes the imported solid.</summary>
     <Fact>
     Public Sub StlImportReportsAFailedConversionAndRetryAndDiscardReplaceTheSolid()
@@ -79,7 +79,7 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>J55: without a CAD kernel, a STEP file picked for import is reported as unreadable (no crash, no hang,
+    ''' <summary>Without a CAD kernel, a STEP file picked for import is reported as unreadable (no crash, no hang,
     ''' no solid), and the Import panel's CAD conversion asks for solids picked in the 3D view.</summary>
     <Fact>
     Public Sub CadImportWithoutAKernelTellsTheUser()
@@ -100,7 +100,7 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>J56: PCB data made in the test: a Gerber layer (two traces of a 0.5 mm aperture, in mm; CR LF lines, as
+    ''' <summary>PCB data made in the test: a Gerber layer (two traces of a 0.5 mm aperture, in mm; CR LF lines, as
     ''' the reader splits them), a layer-stack text file (a net on the top copper and a via) and an IDF 3.0 board with one
     ''' placed part (LF lines, as Unix tools write them).</summary>
     <Fact>
@@ -152,7 +152,7 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>J57: the ParaView panel writes the read results as a legacy binary VTK rectilinear grid (big-endian
+    ''' <summary>The ParaView panel writes the read results as a legacy binary VTK rectilinear grid (big-endian
     ''' coordinates, FIELD arrays as many as declared, bit arrays packed eight cells a byte), and the MuSES panel builds
     ''' the multi-system mesh.</summary>
     <Fact>
@@ -218,7 +218,7 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>J57: the vtk_surfelts word writes every cell on the surface of the included blocks once (the board's
+    ''' <summary>The vtk_surfelts word writes every cell on the surface of the included blocks once (the board's
     ''' shell and the one-cell-thick chip), with its temperature, in i, j, k order.</summary>
     <Fact>
     Public Sub VtkSurfaceCellsWordWritesEachSurfaceCellOnce()
@@ -248,7 +248,7 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>J58: Save Image writes each 2D view as the next numbered JPEG beside the model, the size of the view;
+    ''' <summary>Save Image writes each 2D view as the next numbered JPEG beside the model, the size of the view;
     ''' the print3d word does the same for the 3D window.</summary>
     <Fact>
     Public Sub SaveImageWritesNumberedPicturesOfTheViews()

@@ -2,11 +2,11 @@ Imports ElectroFlo.GlbModelE
 Imports ElectroFlo.GlbFormDeclaration
 
 ''' <summary>
-''' Jobs J23 (materials and the material library) and J24 (fluids and the model's fluid).
+''' Materials and the material library, and fluids and the model's fluid.
 ''' </summary>
 Public Class MaterialTests
 
-    ' J23: a library material goes into the model from the Material Library panel, a material made
+    ' A library material goes into the model from the Material Library panel, a material made
     ' for model and library (perm 2) lands in globals.xml until the panel deletes it, and the
     ' emissivity panel changes the model material.
     <Fact>
@@ -42,7 +42,7 @@ Public Class MaterialTests
                End Sub)
     End Sub
 
-    ' J24: the Fluid panel makes a user fluid the model's own (kept out of the library), then picks
+    ' The Fluid panel makes a user fluid the model's own (kept out of the library), then picks
     ' Air back from the library; the fluid words create and delete a library fluid.
     <Fact>
     Public Sub FluidPanelSetsUserAndLibraryFluidsAndFluidWordsCreateAndDelete()

@@ -65,7 +65,7 @@ Public Class ResultsTests
         Return eresult.ResultElts(find(eresult.x1fm, x), find(eresult.x2fm, y), find(eresult.x3fm, z))
     End Function
 
-    ''' <summary>J49: a result file read through the main window fills the cell values, the block summaries of the .log
+    ''' <summary>A result file read through the main window fills the cell values, the block summaries of the .log
     ''' and opens the Results tab.</summary>
     <Fact>
     Public Sub ReadResultsFillsCellTemperaturesAndBlockSummaries()
@@ -93,7 +93,7 @@ Public Class ResultsTests
                End Sub)
     End Sub
 
-    ''' <summary>J49: a numbered step of a transient run takes its time from the .transient.pvd and its block summaries
+    ''' <summary>A numbered step of a transient run takes its time from the .transient.pvd and its block summaries
     ''' from that time's table in the .log, not the first one.</summary>
     <Fact>
     Public Sub ReadResultsOfATransientStepTakesThatTimesBlockTable()
@@ -117,7 +117,7 @@ Public Class ResultsTests
                End Sub)
     End Sub
 
-    ''' <summary>J50: the Results tab moves a section plane to the coldest layer and paints its cells in the view.</summary>
+    ''' <summary>The Results tab moves a section plane to the coldest layer and paints its cells in the view.</summary>
     <Fact>
     Public Sub ResultsTabDrawsTheChosenSectionPlane()
         Ui.Run(Sub()
@@ -137,7 +137,7 @@ Public Class ResultsTests
                End Sub)
     End Sub
 
-    ''' <summary>J51: the 3D Results tab and the results3d word draw blocks, solids and surface elements from the read
+    ''' <summary>The 3D Results tab and the results3d word draw blocks, solids and surface elements from the read
     ''' results; with the .log read, the blocks are drawn from their summaries, not by sampling.</summary>
     <Fact>
     Public Sub Results3DTabDrawsBlocksFromTheirSummaries()
@@ -155,7 +155,7 @@ Public Class ResultsTests
                End Sub)
     End Sub
 
-    ''' <summary>J52: planar, volumetric and box region statistics over the read results.</summary>
+    ''' <summary>Planar, volumetric and box region statistics over the read results.</summary>
     <Fact>
     Public Sub RegionStatisticsOverThePlanesAndVolumes()
         Ui.Run(Sub()
@@ -193,7 +193,7 @@ Public Class ResultsTests
                End Sub)
     End Sub
 
-    ''' <summary>J52: on planes through the air and the chip, the air cells count as fluid area only (the solid area is
+    ''' <summary>On planes through the air and the chip, the air cells count as fluid area only (the solid area is
     ''' the chip's section) and carry the air velocity times their area as flow.</summary>
     <Fact>
     Public Sub PlanarResultsSplitFluidAndSolidAreas()
@@ -226,7 +226,7 @@ Public Class ResultsTests
                End Sub)
     End Sub
 
-    ''' <summary>J53: limits set on the solids selected in the list view, then Draw Critical colours each block red or
+    ''' <summary>Limits set on the solids selected in the list view, then Draw Critical colours each block red or
     ''' yellow by its result maximum (Chip 700 over the critical 690, Board 629 over the warning 600).</summary>
     <Fact>
     Public Sub CriticalTemperaturesColourTheBlocks()
