@@ -111,13 +111,13 @@ Public Class SessionFileTests
                    Dim commands = Function(lines As IEnumerable(Of String)) lines.Where(Function(l) l.StartsWith("cuboid."))
                    Assert.Equal({Box1}, commands(Program.ConsoleLines()))
                    Assert.Equal({Box1}, commands(SessionText(file).Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)))
-                   Dim again = Program.NewModel("j05b")
+                   Dim replayed = Program.NewModel("j05b")
                    Answering(main.OpenFileDialog1, Path.ChangeExtension(file, ".ses"), Sub() main.PlaySessionToolStripMenuItem.PerformClick())
                    Assert.Equal({"box1"}, EMod.Solids.Select(Function(s) s.Name))
                    ' Reopened, the model starts its undo history afresh: the earlier opening's snapshots are gone.
                    GlbFile.SaveDatabase(EMod.FileName)
                    main.CheckOpenedModel()
-                   Answering(main.OpenFileDialog1, again, Sub() main.OpenToolStripMenuItem.PerformClick())
+                   Answering(main.OpenFileDialog1, replayed, Sub() main.OpenToolStripMenuItem.PerformClick())
                    Dim shown = Ui.Messages.Count
                    main.UndoButton.PerformClick()
                    Assert.Equal({"Error: Nothing to undo"}, Ui.Messages.Skip(shown))
