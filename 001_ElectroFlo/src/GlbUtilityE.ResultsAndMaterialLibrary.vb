@@ -16,7 +16,7 @@ Partial Module GlbUtilityE
         Public Function delete0thickblks() As Integer
             Dim blks As List(Of GlbBlk.Block)
             Dim blksNames As String = ""
-            Dim rtRn As Integer = 0
+            Dim numDeleted As Integer = 0
 
             If GlbModelE.EMod IsNot Nothing Then
 
@@ -38,7 +38,7 @@ Partial Module GlbUtilityE
 
                 ' Deletion waits until the scan is done, so no Components collection is modified
                 ' while it is being enumerated.
-                rtRn = blks.Count
+                numDeleted = blks.Count
 
 
                 ' Walking backwards lists the names last-found first in the message.
@@ -58,7 +58,7 @@ Partial Module GlbUtilityE
                 GlbDefinition.User.PrintComment("No 0 thickness blocks were found.", False)
             End If
 
-            Return rtRn
+            Return numDeleted
 
         End Function
 
