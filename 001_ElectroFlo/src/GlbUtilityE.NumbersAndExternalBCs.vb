@@ -144,11 +144,11 @@ Partial Module GlbUtilityE
 
             str = ConditionNumberForForeignMachines(str)
 
-            Dim snlSngValue As Single
+            Dim sngValue As Single
             ' Under Option Strict Off this implicit conversion follows the current culture's
             ' decimal separator and throws InvalidCastException on non-numeric text.
-            snlSngValue = str
-            Return snlSngValue
+            sngValue = str
+            Return sngValue
 
         End Function
 
