@@ -147,8 +147,8 @@ Public Class formExternalWire
                 ' wire into the form sets this box, which raises this event, so without the test
                 ' every selection would issue a modify with unchanged values.
                 If diffit Then
-                    Dim OBji As BCExternalWire.ExternalWire = New BCExternalWire.ExternalWire
-                    OBji.modify_BCs_include(name_str, IncludeCheckBox.Checked)
+                    Dim bcobj As BCExternalWire.ExternalWire = New BCExternalWire.ExternalWire
+                    bcobj.modify_BCs_include(name_str, IncludeCheckBox.Checked)
                 End If
 
             End If
@@ -706,8 +706,8 @@ Public Class formExternalWire
                 Dim ExternalWire As BCExternalWire.ExternalWire = NameListBox.SelectedItems.Item(i)
                 name_str = name_str & "[ExternalWire " & ExternalWire.Name & "]"
             Next
-            Dim OBji As BCExternalWire.ExternalWire = New BCExternalWire.ExternalWire
-            OBji.modify_BCs_hidden(name_str, HideCheckBox.Checked)
+            Dim bcobj As BCExternalWire.ExternalWire = New BCExternalWire.ExternalWire
+            bcobj.modify_BCs_hidden(name_str, HideCheckBox.Checked)
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             GlbDefinition.User.PrintErr(ex, False, "")
@@ -719,8 +719,8 @@ Public Class formExternalWire
             For Each bcc As BCExternalWire.ExternalWire In EMod.BCExternalWires.Values
                 name_str = name_str & "[ExternalWire " & bcc.Name & "]"
             Next
-            Dim OBji As BCExternalWire.ExternalWire = New BCExternalWire.ExternalWire
-            OBji.modify_BCs_hidden(name_str, HideAllCheckBox.Checked)
+            Dim bcobj As BCExternalWire.ExternalWire = New BCExternalWire.ExternalWire
+            bcobj.modify_BCs_hidden(name_str, HideAllCheckBox.Checked)
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             GlbDefinition.User.PrintErr(ex, False, "")
