@@ -668,16 +668,16 @@ Public Class formExternalWire
                 name = name & "[" & BC.GetType.Name & " " & BC.Name & "]"
             Next
 
-            Dim BC_Conv As New BCExternalWire.ExternalWire
+            Dim bcobj As New BCExternalWire.ExternalWire
             ' The number of copies comes from the up-down control. The list is refreshed only
             ' after a copy; after a move only the drawing is updated.
             If CtlCopyMove1.CopyCheckBox.Checked = True Then
                 ' The copy and move calls get the same "[Type Name]" string as delete, built in
                 ' list order.
-                BC_Conv.copy_BCs(name, Me.CtlCopyMove1.dXTextBox.Text, Me.CtlCopyMove1.dYTextBox.Text, Me.CtlCopyMove1.dZTextBox.Text, Me.CtlCopyMove1.CopiesNumericUpDown.Value)
+                bcobj.copy_BCs(name, Me.CtlCopyMove1.dXTextBox.Text, Me.CtlCopyMove1.dYTextBox.Text, Me.CtlCopyMove1.dZTextBox.Text, Me.CtlCopyMove1.CopiesNumericUpDown.Value)
                 RefreshListBox()
             Else
-                BC_Conv.move_BCs(name, Me.CtlCopyMove1.dXTextBox.Text, Me.CtlCopyMove1.dYTextBox.Text, Me.CtlCopyMove1.dZTextBox.Text)
+                bcobj.move_BCs(name, Me.CtlCopyMove1.dXTextBox.Text, Me.CtlCopyMove1.dYTextBox.Text, Me.CtlCopyMove1.dZTextBox.Text)
             End If
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
