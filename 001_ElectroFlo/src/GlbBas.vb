@@ -19,7 +19,7 @@ Module GlbBas
         Dim i As Short
         Dim k As Short
         Dim temp() As Double
-        Dim oper_Renamed() As Short
+        Dim oper() As Short
         Dim temp_d As Double
 
         ' Str_Temp is rewritten in place. It is trimmed if numeric, or replaced by the result
@@ -85,11 +85,11 @@ Module GlbBas
                 'Sixth. Sort All Numbers
                 true_str_i = str_i
                 len_integer = 0
-                ' oper_Renamed(n) holds the operator that joins term n to the one before it: 1
+                ' oper(n) holds the operator that joins term n to the one before it: 1
                 ' is +, 2 is -, 3 is *, 4 is /. Both arrays are used from index 1.
                 ReDim temp(len_i + 1)
-                ReDim oper_Renamed(len_i + 1)
-                oper_Renamed(1) = CShort(type_i)
+                ReDim oper(len_i + 1)
+                oper(1) = CShort(type_i)
                 While true_str_i <> ""
                     len_integer = len_integer + 1
                     For i = 1 To CShort(Len(true_str_i))
@@ -98,20 +98,20 @@ Module GlbBas
                             ' so it does not split the term.
                             If i > 1 And ((Mid(true_str_i, i - 1, 1) = "e") Or (Mid(true_str_i, i - 1, 1) = "E")) Then
                             Else
-                                oper_Renamed(len_integer + 1) = 1
+                                oper(len_integer + 1) = 1
                                 Exit For
                             End If
                         ElseIf Mid(true_str_i, i, 1) = "-" Then
                             If i > 1 And ((Mid(true_str_i, i - 1, 1) = "e") Or (Mid(true_str_i, i - 1, 1) = "E")) Then
                             Else
-                                oper_Renamed(len_integer + 1) = 2
+                                oper(len_integer + 1) = 2
                                 Exit For
                             End If
                         ElseIf Mid(true_str_i, i, 1) = "*" Then
-                            oper_Renamed(len_integer + 1) = 3
+                            oper(len_integer + 1) = 3
                             Exit For
                         ElseIf Mid(true_str_i, i, 1) = "/" Then
-                            oper_Renamed(len_integer + 1) = 4
+                            oper(len_integer + 1) = 4
                             Exit For
                         End If
                     Next i
@@ -146,18 +146,18 @@ label01:
                 ' with 1,1, and the sum is 14.
                 If len_integer > 1 Then
                     For i = 1 To len_integer
-                        ' oper_Renamed(1) is never 3 or 4, because a leading * or / is
+                        ' oper(1) is never 3 or 4, because a leading * or / is
                         ' rejected, so temp(i - 1) always refers to a real term.
-                        If oper_Renamed(i) = 3 Or oper_Renamed(i) = 4 Then
-                            If oper_Renamed(i) = 3 Then
+                        If oper(i) = 3 Or oper(i) = 4 Then
+                            If oper(i) = 3 Then
                                 temp(i - 1) = temp(i - 1) * temp(i)
-                            ElseIf oper_Renamed(i) = 4 Then
+                            ElseIf oper(i) = 4 Then
                                 ' Dividing a Double by zero raises no exception, so the result
                                 ' becomes Infinity or NaN and is written out as text.
                                 temp(i - 1) = temp(i - 1) / temp(i)
                             End If
                             For k = i To len_integer - 1
-                                oper_Renamed(k) = oper_Renamed(k + 1)
+                                oper(k) = oper(k + 1)
                                 temp(k) = temp(k + 1)
                             Next k
                             len_integer = len_integer - 1
@@ -170,15 +170,15 @@ label01:
                 ' Only + and - remain at this point, so each term is added to or subtracted
                 ' from zero in order.
                 For i = 1 To len_integer
-                    If oper_Renamed(i) = 1 Then
+                    If oper(i) = 1 Then
                         temp_d = temp_d + temp(i)
-                    ElseIf oper_Renamed(i) = 2 Then
+                    ElseIf oper(i) = 2 Then
                         temp_d = temp_d - temp(i)
                     End If
                 Next i
                 Str_Temp = CStr(temp_d)
                 Erase temp
-                Erase oper_Renamed
+                Erase oper
             End If
         Catch ex As Exception
             MsgBox("Input Format Is Invalid. Please Correct It!", MsgBoxStyle.OkOnly, Nothing)
