@@ -188,7 +188,7 @@ Partial Module GlbDrawE
         'In the graph above, line BA is supposedly the line directed
         'from point B, B=(X1,Y1), to A, A=(x2,y2)
         ',of length sqrt((X2-X1)^2 + (Y2-Y1)^2)
-        'Let modHBstring1 be that length, and the angle CBZs bethe angle of the
+        'Let lineLength be that length, and the angle CBZs bethe angle of the
         ' angel that line BA makes with the X-axis, CBZ=Atn(Sqr(-(X-AX!^2)+1)/X!)
         '
         'Also, let line BC be parallel to line AA1
@@ -204,16 +204,16 @@ Partial Module GlbDrawE
         Const Radians As Double = 3.141592654 '180 degrees will always equal Pi radians
 
         'find angle of line BA with respect to the X axis
-        Dim modHBstring1, CBZ1, X1_1, X5_1, Y5_1 As Double
+        Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
         Dim ACdistanceOver3Times As Double
         Dim X4, Y4, HeadX1, HeadY1 As Single
 
         'tangent is undefined, so get angle from other relationship
-        modHBstring1 = Math.Sqrt((X2 - X1) ^ 2 + (Y2 - Y1) ^ 2)
+        lineLength = Math.Sqrt((X2 - X1) ^ 2 + (Y2 - Y1) ^ 2)
         ' A zero-length arrow has no direction and would divide by zero below. It draws nothing at
         ' all, not even a point.
-        If modHBstring1 <> 0 Then
-            X1_1 = Math.Abs(X2 - X1) / modHBstring1
+        If lineLength <> 0 Then
+            X1_1 = Math.Abs(X2 - X1) / lineLength
             ' For a horizontal line X1_1 is 1, and the denominator below would be zero. The band
             ' of 0.00001 also catches values rounded just above 1, where the square root would be
             ' taken of a negative number.
@@ -235,7 +235,7 @@ Partial Module GlbDrawE
 
             ' Each head stroke is a fixed fraction of the arrow length, so short arrows get small
             ' heads. A 70-pixel arrow gets 20-pixel strokes.
-            ACdistanceOver3Times = modHBstring1 / (3.5)
+            ACdistanceOver3Times = lineLength / (3.5)
 
             ' Abs drops the sign of the sine when CBZ1 is under 20 degrees. The X5_1 < 0 branches
             ' put it back by adding HeadX1 instead of subtracting it. So within each quadrant the
@@ -335,7 +335,7 @@ Partial Module GlbDrawE
         'In the graph above, line BA is supposedly the line directed
         'from point B, B=(X1,Y1), to A, A=(x2,y2)
         ',of length sqrt((X2-X1)^2 + (Y2-Y1)^2)
-        'Let modHBstring1 be that length, and the angle CBZs be the angle of the
+        'Let lineLength be that length, and the angle CBZs be the angle of the
         ' angel that line BA makes with the X-axis, CBZ=Atn(Sqr(-(X-AX!^2)+1)/X!)
         '
         'Also, let line BC be parallel to line AA1
@@ -351,14 +351,14 @@ Partial Module GlbDrawE
         Const Radians As Double = 3.141592654 '180 degrees will always equal Pi radians
 
         'find angle of line BA with respect to the X axis
-        Dim modHBstring1, CBZ1, X1_1, X5_1, Y5_1 As Double
+        Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
         Dim ACdistanceOver3Times As Double
         Dim X4, Y4, HeadX1, HeadY1 As Single
 
         'tangent is undefined, so get angle from other relationship
-        modHBstring1 = Math.Sqrt((X2 - X1) ^ 2 + (Y2 - Y1) ^ 2)
-        If modHBstring1 <> 0 Then
-            X1_1 = Math.Abs(X2 - X1) / modHBstring1
+        lineLength = Math.Sqrt((X2 - X1) ^ 2 + (Y2 - Y1) ^ 2)
+        If lineLength <> 0 Then
+            X1_1 = Math.Abs(X2 - X1) / lineLength
             If (X1_1 < 1.00001 And X1_1 > 0.99999) Then
                 CBZ1 = 90
             Else
@@ -368,7 +368,7 @@ Partial Module GlbDrawE
             X5_1 = CBZ1 - 20
             Y5_1 = CBZ1 + 20
 
-            ACdistanceOver3Times = modHBstring1 / (3.5)
+            ACdistanceOver3Times = lineLength / (3.5)
 
             HeadX1 = Math.Abs((ACdistanceOver3Times) * (Math.Sin(((X5_1 * Radians) / 180))))
             HeadY1 = (ACdistanceOver3Times) * (Math.Cos(((X5_1 * Radians) / 180)))
@@ -459,7 +459,7 @@ Partial Module GlbDrawE
         'In the graph above, line BA is supposedly the line directed
         'from point B, B=(X1,Y1), to A, A=(x2,y2)
         ',of length sqrt((X2-X1)^2 + (Y2-Y1)^2)
-        'Let modHBstring1 be that length, and the angle CBZs bethe angle of the
+        'Let lineLength be that length, and the angle CBZs bethe angle of the
         ' angel that line BA makes with the X-axis, CBZ=Atn(Sqr(-(X-AX!^2)+1)/X!)
         '
         'Also, let line BC be parallel to line AA1
@@ -475,14 +475,14 @@ Partial Module GlbDrawE
         Const Radians As Double = 3.141592654 '180 degrees will always equal Pi radians
 
         'find angle of line BA with respect to the X axis
-        Dim modHBstring1, CBZ1, X1_1, X5_1, Y5_1 As Double
+        Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
         Dim ACdistanceOver3Times As Double
         Dim X4, Y4, HeadX1, HeadY1 As Single
 
         'tangent is undefined, so get angle from other relationship
-        modHBstring1 = Math.Sqrt((X2 - X1) ^ 2 + (Y2 - Y1) ^ 2)
-        If modHBstring1 <> 0 Then
-            X1_1 = Math.Abs(X2 - X1) / modHBstring1
+        lineLength = Math.Sqrt((X2 - X1) ^ 2 + (Y2 - Y1) ^ 2)
+        If lineLength <> 0 Then
+            X1_1 = Math.Abs(X2 - X1) / lineLength
             If (X1_1 < 1.00001 And X1_1 > 0.99999) Then
                 CBZ1 = 90
             Else
@@ -492,7 +492,7 @@ Partial Module GlbDrawE
             X5_1 = CBZ1 - 20
             Y5_1 = CBZ1 + 20
 
-            ACdistanceOver3Times = modHBstring1 / (3.5)
+            ACdistanceOver3Times = lineLength / (3.5)
 
             HeadX1 = Math.Abs((ACdistanceOver3Times) * (Math.Sin(((X5_1 * Radians) / 180))))
             HeadY1 = (ACdistanceOver3Times) * (Math.Cos(((X5_1 * Radians) / 180)))
