@@ -205,7 +205,7 @@ Partial Module GlbDrawE
 
         'find angle of line BA with respect to the X axis
         Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
-        Dim ACdistanceOver3Times As Double
+        Dim headStrokeLength As Double
         Dim X4, Y4, HeadX1, HeadY1 As Single
 
         'tangent is undefined, so get angle from other relationship
@@ -235,18 +235,18 @@ Partial Module GlbDrawE
 
             ' Each head stroke is a fixed fraction of the arrow length, so short arrows get small
             ' heads. A 70-pixel arrow gets 20-pixel strokes.
-            ACdistanceOver3Times = lineLength / (3.5)
+            headStrokeLength = lineLength / (3.5)
 
             ' Abs drops the sign of the sine when CBZ1 is under 20 degrees. The X5_1 < 0 branches
             ' put it back by adding HeadX1 instead of subtracting it. So within each quadrant the
             ' x offset of this stroke is the same signed length·sin(CBZ1-20).
-            HeadX1 = Math.Abs((ACdistanceOver3Times) * (Math.Sin(((X5_1 * Radians) / 180))))
-            HeadY1 = (ACdistanceOver3Times) * (Math.Cos(((X5_1 * Radians) / 180)))
+            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Radians) / 180))))
+            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Radians) / 180)))
             Math.Pow(HeadX1, 2)
             Math.Pow(HeadY1, 2)
 
-            X4 = (ACdistanceOver3Times) * (Math.Sin(((Y5_1 * Radians) / 180)))
-            Y4 = (ACdistanceOver3Times) * (Math.Cos(((Y5_1 * Radians) / 180)))
+            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Radians) / 180)))
+            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Radians) / 180)))
             Math.Pow(X4, 2)
             Math.Pow(Y4, 2)
 
@@ -352,7 +352,7 @@ Partial Module GlbDrawE
 
         'find angle of line BA with respect to the X axis
         Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
-        Dim ACdistanceOver3Times As Double
+        Dim headStrokeLength As Double
         Dim X4, Y4, HeadX1, HeadY1 As Single
 
         'tangent is undefined, so get angle from other relationship
@@ -368,15 +368,15 @@ Partial Module GlbDrawE
             X5_1 = CBZ1 - 20
             Y5_1 = CBZ1 + 20
 
-            ACdistanceOver3Times = lineLength / (3.5)
+            headStrokeLength = lineLength / (3.5)
 
-            HeadX1 = Math.Abs((ACdistanceOver3Times) * (Math.Sin(((X5_1 * Radians) / 180))))
-            HeadY1 = (ACdistanceOver3Times) * (Math.Cos(((X5_1 * Radians) / 180)))
+            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Radians) / 180))))
+            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Radians) / 180)))
             Math.Pow(HeadX1, 2)
             Math.Pow(HeadY1, 2)
 
-            X4 = (ACdistanceOver3Times) * (Math.Sin(((Y5_1 * Radians) / 180)))
-            Y4 = (ACdistanceOver3Times) * (Math.Cos(((Y5_1 * Radians) / 180)))
+            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Radians) / 180)))
+            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Radians) / 180)))
             Math.Pow(X4, 2)
             Math.Pow(Y4, 2)
 
@@ -476,7 +476,7 @@ Partial Module GlbDrawE
 
         'find angle of line BA with respect to the X axis
         Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
-        Dim ACdistanceOver3Times As Double
+        Dim headStrokeLength As Double
         Dim X4, Y4, HeadX1, HeadY1 As Single
 
         'tangent is undefined, so get angle from other relationship
@@ -492,15 +492,15 @@ Partial Module GlbDrawE
             X5_1 = CBZ1 - 20
             Y5_1 = CBZ1 + 20
 
-            ACdistanceOver3Times = lineLength / (3.5)
+            headStrokeLength = lineLength / (3.5)
 
-            HeadX1 = Math.Abs((ACdistanceOver3Times) * (Math.Sin(((X5_1 * Radians) / 180))))
-            HeadY1 = (ACdistanceOver3Times) * (Math.Cos(((X5_1 * Radians) / 180)))
+            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Radians) / 180))))
+            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Radians) / 180)))
             Math.Pow(HeadX1, 2)
             Math.Pow(HeadY1, 2)
 
-            X4 = (ACdistanceOver3Times) * (Math.Sin(((Y5_1 * Radians) / 180)))
-            Y4 = (ACdistanceOver3Times) * (Math.Cos(((Y5_1 * Radians) / 180)))
+            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Radians) / 180)))
+            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Radians) / 180)))
             Math.Pow(X4, 2)
             Math.Pow(Y4, 2)
 
