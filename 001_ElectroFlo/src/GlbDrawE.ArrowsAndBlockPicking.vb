@@ -201,7 +201,7 @@ Partial Module GlbDrawE
         'Since tangent angle CBZ as the angle of the line with respect to
         'the x axis, then angle X is simply 90 degrees less angle CBZ...
 
-        Const Radians As Double = 3.141592654 '180 degrees will always equal Pi radians
+        Const Pi As Double = 3.141592654 '180 degrees will always equal Pi radians
 
         'find angle of line BA with respect to the X axis
         Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
@@ -224,7 +224,7 @@ Partial Module GlbDrawE
                 ' cotangent of that angle, and CBZ1 is the angle from the vertical axis, in
                 ' degrees from 0 to 90. Example: dx=3 and dy=4 give X1_1=0.6 and CBZ1≈36.87. A
                 ' vertical line gives 0.
-                CBZ1 = Math.Atan(X1_1 / Math.Sqrt(-(X1_1 ^ 2) + 1)) * 180 / Radians
+                CBZ1 = Math.Atan(X1_1 / Math.Sqrt(-(X1_1 ^ 2) + 1)) * 180 / Pi
             End If
 
             ' The two head strokes lie 20 degrees either side of the line's angle from the
@@ -240,13 +240,13 @@ Partial Module GlbDrawE
             ' Abs drops the sign of the sine when CBZ1 is under 20 degrees. The X5_1 < 0 branches
             ' put it back by adding HeadX1 instead of subtracting it. So within each quadrant the
             ' x offset of this stroke is the same signed length·sin(CBZ1-20).
-            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Radians) / 180))))
-            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Radians) / 180)))
+            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Pi) / 180))))
+            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Pi) / 180)))
             Math.Pow(HeadX1, 2)
             Math.Pow(HeadY1, 2)
 
-            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Radians) / 180)))
-            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Radians) / 180)))
+            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Pi) / 180)))
+            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Pi) / 180)))
             Math.Pow(X4, 2)
             Math.Pow(Y4, 2)
 
@@ -348,7 +348,7 @@ Partial Module GlbDrawE
         'Since tangent angle CBZ as the angle of the line with respect to
         'the x axis, then angle X is simply 90 degrees less angle CBZ...
 
-        Const Radians As Double = 3.141592654 '180 degrees will always equal Pi radians
+        Const Pi As Double = 3.141592654 '180 degrees will always equal Pi radians
 
         'find angle of line BA with respect to the X axis
         Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
@@ -362,7 +362,7 @@ Partial Module GlbDrawE
             If (X1_1 < 1.00001 And X1_1 > 0.99999) Then
                 CBZ1 = 90
             Else
-                CBZ1 = Math.Atan(X1_1 / Math.Sqrt(-(X1_1 ^ 2) + 1)) * 180 / Radians
+                CBZ1 = Math.Atan(X1_1 / Math.Sqrt(-(X1_1 ^ 2) + 1)) * 180 / Pi
             End If
 
             X5_1 = CBZ1 - 20
@@ -370,13 +370,13 @@ Partial Module GlbDrawE
 
             headStrokeLength = lineLength / (3.5)
 
-            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Radians) / 180))))
-            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Radians) / 180)))
+            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Pi) / 180))))
+            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Pi) / 180)))
             Math.Pow(HeadX1, 2)
             Math.Pow(HeadY1, 2)
 
-            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Radians) / 180)))
-            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Radians) / 180)))
+            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Pi) / 180)))
+            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Pi) / 180)))
             Math.Pow(X4, 2)
             Math.Pow(Y4, 2)
 
@@ -472,7 +472,7 @@ Partial Module GlbDrawE
         'Since tangent angle CBZ as the angle of the line with respect to
         'the x axis, then angle X is simply 90 degrees less angle CBZ...
 
-        Const Radians As Double = 3.141592654 '180 degrees will always equal Pi radians
+        Const Pi As Double = 3.141592654 '180 degrees will always equal Pi radians
 
         'find angle of line BA with respect to the X axis
         Dim lineLength, CBZ1, X1_1, X5_1, Y5_1 As Double
@@ -486,7 +486,7 @@ Partial Module GlbDrawE
             If (X1_1 < 1.00001 And X1_1 > 0.99999) Then
                 CBZ1 = 90
             Else
-                CBZ1 = Math.Atan(X1_1 / Math.Sqrt(-(X1_1 ^ 2) + 1)) * 180 / Radians
+                CBZ1 = Math.Atan(X1_1 / Math.Sqrt(-(X1_1 ^ 2) + 1)) * 180 / Pi
             End If
 
             X5_1 = CBZ1 - 20
@@ -494,13 +494,13 @@ Partial Module GlbDrawE
 
             headStrokeLength = lineLength / (3.5)
 
-            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Radians) / 180))))
-            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Radians) / 180)))
+            HeadX1 = Math.Abs((headStrokeLength) * (Math.Sin(((X5_1 * Pi) / 180))))
+            HeadY1 = (headStrokeLength) * (Math.Cos(((X5_1 * Pi) / 180)))
             Math.Pow(HeadX1, 2)
             Math.Pow(HeadY1, 2)
 
-            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Radians) / 180)))
-            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Radians) / 180)))
+            X4 = (headStrokeLength) * (Math.Sin(((Y5_1 * Pi) / 180)))
+            Y4 = (headStrokeLength) * (Math.Cos(((Y5_1 * Pi) / 180)))
             Math.Pow(X4, 2)
             Math.Pow(Y4, 2)
 
