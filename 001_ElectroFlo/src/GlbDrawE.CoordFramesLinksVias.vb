@@ -144,15 +144,15 @@ Partial Module GlbDrawE
             twidth = 10 'text width
             theigth = 14 'text height
 
-            Dim EMidCFrm As GlbBlk.CoordFrame
+            Dim crdFrm As GlbBlk.CoordFrame
             For coframecount As Integer = 0 To EMod.CoordFrames.Count - 1 Step 1
-                EMidCFrm = CType(EMod.CoordFrames(coframecount), GlbBlk.CoordFrame)
+                crdFrm = CType(EMod.CoordFrames(coframecount), GlbBlk.CoordFrame)
                 ' Hidden frames are skipped in every window.
-                If EMidCFrm.Hidden = False Then
+                If crdFrm.Hidden = False Then
 
                     '*** sort out the xy plane ***
-                    crdfrmXYpt.X = getXYx(EMidCFrm.X)
-                    crdfrmXYpt.Y = getXYy(EMidCFrm.Y)
+                    crdfrmXYpt.X = getXYx(crdFrm.X)
+                    crdfrmXYpt.Y = getXYy(crdFrm.Y)
                     xyXpt.Y = crdfrmXYpt.Y
                     xyYpt.X = crdfrmXYpt.X
                     ' Labels on vertical arrows are centred horizontally on the shaft, and labels
@@ -162,16 +162,16 @@ Partial Module GlbDrawE
                     xyXlabPt.Y = crdfrmXYpt.Y - theigth / 2
 
                     '*** sort out the xz plane ***
-                    crdfrmXZpt.X = getXZx(EMidCFrm.X)
-                    crdfrmXZpt.Y = getXZz(EMidCFrm.Z)
+                    crdfrmXZpt.X = getXZx(crdFrm.X)
+                    crdfrmXZpt.Y = getXZz(crdFrm.Z)
                     xzXpt.Y = crdfrmXZpt.Y
                     xzZpt.X = crdfrmXZpt.X
                     xzZlabPt.X = crdfrmXZpt.X - twidth / 2
                     xzXlabPt.Y = crdfrmXZpt.Y - theigth / 2
 
                     '*** get coordinate frame in yz plane ***
-                    crdfrmYZpt.X = getYZy(EMidCFrm.Y)
-                    crdfrmYZpt.Y = getYZz(EMidCFrm.Z)
+                    crdfrmYZpt.X = getYZy(crdFrm.Y)
+                    crdfrmYZpt.Y = getYZz(crdFrm.Z)
                     yzYpt.Y = crdfrmYZpt.Y
                     yzZpt.X = crdfrmYZpt.X
                     yzZlabPt.X = crdfrmYZpt.X - twidth / 2
@@ -203,14 +203,14 @@ Partial Module GlbDrawE
                     ' direction follows from Xdir and Ydir by the right-hand rule. Every arrow
                     ' pointing the negative way is flipped with xneg, yneg or zneg, whether that
                     ' comes from Xdir, Ydir or the derived Z.
-                    If EMidCFrm.Xdir = "X+" Then
+                    If crdFrm.Xdir = "X+" Then
                         'X is plotted so assign it's label
                         crdfrmXlab = "X"
-                        If EMidCFrm.Ydir = "Y+" Then
+                        If crdFrm.Ydir = "Y+" Then
                             'Y is plotted so assign it's label
                             crdfrmYlab = "Y"
                             crdfrmZlab = "Z"
-                        ElseIf EMidCFrm.Ydir = "Y-" Then
+                        ElseIf crdFrm.Ydir = "Y-" Then
                             crdfrmYlab = "Y"
                             crdfrmZlab = "Z"
                             'arrowheads point in a negative direction need to 
@@ -218,21 +218,21 @@ Partial Module GlbDrawE
                             'negative direction are at the arrowhead point)
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
-                        ElseIf EMidCFrm.Ydir = "Z+" Then
+                        ElseIf crdFrm.Ydir = "Z+" Then
                             crdfrmZlab = "Y"
                             crdfrmYlab = "Z"
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
-                        ElseIf EMidCFrm.Ydir = "Z-" Then
+                        ElseIf crdFrm.Ydir = "Z-" Then
                             crdfrmZlab = "Y"
                             crdfrmYlab = "Z"
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
                         End If
 
-                    ElseIf EMidCFrm.Xdir = "X-" Then
+                    ElseIf crdFrm.Xdir = "X-" Then
 
                         'X is plotted so assign it's label
                         crdfrmXlab = "X"
-                        If EMidCFrm.Ydir = "Y+" Then
+                        If crdFrm.Ydir = "Y+" Then
                             'Y is plotted so assign it's label
                             crdfrmYlab = "Y"
                             crdfrmZlab = "Z"
@@ -243,19 +243,19 @@ Partial Module GlbDrawE
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
 
 
-                        ElseIf EMidCFrm.Ydir = "Y-" Then
+                        ElseIf crdFrm.Ydir = "Y-" Then
                             'Y is plotted so assign it's label
                             crdfrmYlab = "Y"
                             crdfrmZlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
-                        ElseIf EMidCFrm.Ydir = "Z+" Then
+                        ElseIf crdFrm.Ydir = "Z+" Then
                             crdfrmZlab = "Y"
                             crdfrmYlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
 
 
-                        ElseIf EMidCFrm.Ydir = "Z-" Then
+                        ElseIf crdFrm.Ydir = "Z-" Then
                             crdfrmZlab = "Y"
                             crdfrmYlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
@@ -264,22 +264,22 @@ Partial Module GlbDrawE
                         End If
 
 
-                    ElseIf EMidCFrm.Xdir = "Y+" Then
+                    ElseIf crdFrm.Xdir = "Y+" Then
                         crdfrmYlab = "X"
-                        If EMidCFrm.Ydir = "X+" Then
+                        If crdFrm.Ydir = "X+" Then
                             crdfrmXlab = "Y"
                             crdfrmZlab = "Z"
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
-                        ElseIf EMidCFrm.Ydir = "X-" Then
+                        ElseIf crdFrm.Ydir = "X-" Then
                             crdfrmXlab = "Y"
                             crdfrmZlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
 
-                        ElseIf EMidCFrm.Ydir = "Z+" Then
+                        ElseIf crdFrm.Ydir = "Z+" Then
                             crdfrmZlab = "Y"
                             crdfrmXlab = "Z"
 
-                        ElseIf EMidCFrm.Ydir = "Z-" Then
+                        ElseIf crdFrm.Ydir = "Z-" Then
                             crdfrmZlab = "Y"
                             crdfrmXlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
@@ -287,9 +287,9 @@ Partial Module GlbDrawE
                         End If
 
 
-                    ElseIf EMidCFrm.Xdir = "Y-" Then
+                    ElseIf crdFrm.Xdir = "Y-" Then
                         crdfrmYlab = "X"
-                        If EMidCFrm.Ydir = "X+" Then
+                        If crdFrm.Ydir = "X+" Then
                             crdfrmXlab = "Y"
                             crdfrmZlab = "Z"
                             'arrowheads point in a negative direction need to 
@@ -298,66 +298,66 @@ Partial Module GlbDrawE
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
 
 
-                        ElseIf EMidCFrm.Ydir = "X-" Then
+                        ElseIf crdFrm.Ydir = "X-" Then
                             crdfrmXlab = "Y"
                             crdfrmZlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
 
-                        ElseIf EMidCFrm.Ydir = "Z+" Then
+                        ElseIf crdFrm.Ydir = "Z+" Then
                             crdfrmZlab = "Y"
                             crdfrmXlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
 
 
-                        ElseIf EMidCFrm.Ydir = "Z-" Then
+                        ElseIf crdFrm.Ydir = "Z-" Then
                             crdfrmZlab = "Y"
                             crdfrmXlab = "Z"
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
                         End If
-                    ElseIf EMidCFrm.Xdir = "Z+" Then
+                    ElseIf crdFrm.Xdir = "Z+" Then
                         crdfrmZlab = "X"
-                        If EMidCFrm.Ydir = "X+" Then
+                        If crdFrm.Ydir = "X+" Then
                             crdfrmXlab = "Y"
                             crdfrmYlab = "Z"
-                        ElseIf EMidCFrm.Ydir = "X-" Then
+                        ElseIf crdFrm.Ydir = "X-" Then
                             crdfrmXlab = "Y"
                             crdfrmYlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
 
-                        ElseIf EMidCFrm.Ydir = "Y+" Then
+                        ElseIf crdFrm.Ydir = "Y+" Then
                             crdfrmYlab = "Y"
                             crdfrmXlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
 
-                        ElseIf EMidCFrm.Ydir = "Y-" Then
+                        ElseIf crdFrm.Ydir = "Y-" Then
                             crdfrmYlab = "Y"
                             crdfrmXlab = "Z"
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
                         End If
-                    ElseIf EMidCFrm.Xdir = "Z-" Then
+                    ElseIf crdFrm.Xdir = "Z-" Then
                         crdfrmZlab = "X"
-                        If EMidCFrm.Ydir = "X+" Then
+                        If crdFrm.Ydir = "X+" Then
                             crdfrmXlab = "Y"
                             crdfrmYlab = "Z"
                             yneg(xyYpt, yzYpt, xyYlabPt, yzYlabPt)
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
-                        ElseIf EMidCFrm.Ydir = "X-" Then
+                        ElseIf crdFrm.Ydir = "X-" Then
                             crdfrmXlab = "Y"
                             crdfrmYlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
 
-                        ElseIf EMidCFrm.Ydir = "Y+" Then
+                        ElseIf crdFrm.Ydir = "Y+" Then
                             crdfrmYlab = "Y"
                             crdfrmXlab = "Z"
                             zneg(xzZpt, yzZpt, xzZlabPt, yzZlabPt)
 
-                        ElseIf EMidCFrm.Ydir = "Y-" Then
+                        ElseIf crdFrm.Ydir = "Y-" Then
                             crdfrmYlab = "Y"
                             crdfrmXlab = "Z"
                             xneg(xyXpt, xzXpt, xyXlabPt, xzXlabPt)
