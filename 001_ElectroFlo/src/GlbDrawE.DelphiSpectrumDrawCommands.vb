@@ -524,23 +524,23 @@ Partial Module GlbDrawE
         ''' num "2" with "[A|B]".
         ''' </summary>
         Public Sub KeyPlanes(ByVal num As String, ByVal namestr As String)
-            Dim Narry() As String
+            Dim fileNames() As String
             Dim tempA As String
 
             ' TrimStart and TrimEnd strip every leading "[" and trailing "]", not just one of
             ' each; brackets elsewhere in the string stay part of the names.
             tempA = namestr.TrimStart(CChar("[")).TrimEnd(CChar("]"))
-            Narry = tempA.Split(CChar("|"))
+            fileNames = tempA.Split(CChar("|"))
 
             ' The selection is replaced, not added to; num "0" leaves it empty.
             KeyModelsDrawn.Clear()
             ' num goes through CDbl then CInt, so "2" gives I = 0 to 1; num must not be larger
-            ' than the number of names after the split, or Narry(I) is out of range.
+            ' than the number of names after the split, or fileNames(I) is out of range.
             For I = 0 To CInt(CDbl(num) - 1)
                 For J = 0 To GlbModels.Count - 1
                     ' Matching ignores case; every model whose FileName matches is added, and a
                     ' name given twice adds its models twice.
-                    If GlbModels(J).FileName.ToLower = Narry(I).ToLower Then
+                    If GlbModels(J).FileName.ToLower = fileNames(I).ToLower Then
                         KeyModelsDrawn.Add(GlbModels(J))
                     End If
                 Next
@@ -585,17 +585,17 @@ Partial Module GlbDrawE
         ''' MeshModelsDrawn.
         ''' </summary>
         Public Sub Mesh(ByVal num As String, ByVal namestr As String)
-            Dim Narry() As String
+            Dim fileNames() As String
             Dim tempA As String
 
             tempA = namestr.TrimStart(CChar("[")).TrimEnd(CChar("]"))
-            Narry = tempA.Split(CChar("|"))
+            fileNames = tempA.Split(CChar("|"))
 
             MeshModelsDrawn.Clear()
             ' As in KeyPlanes, num must not exceed the number of split names.
             For i = 0 To CInt(CDbl(num) - 1)
                 For J = 0 To GlbModels.Count - 1
-                    If GlbModels(J).FileName.ToLower = Narry(i).ToLower Then
+                    If GlbModels(J).FileName.ToLower = fileNames(i).ToLower Then
                         MeshModelsDrawn.Add(GlbModels(J))
                     End If
                 Next
