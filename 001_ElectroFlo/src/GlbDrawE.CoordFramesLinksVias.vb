@@ -146,7 +146,7 @@ Partial Module GlbDrawE
 
             Dim crdFrm As GlbBlk.CoordFrame
             For coframecount As Integer = 0 To EMod.CoordFrames.Count - 1 Step 1
-                crdFrm = CType(EMod.CoordFrames(coframecount), GlbBlk.CoordFrame)
+                crdFrm = EMod.CoordFrames(coframecount)
                 ' Hidden frames are skipped in every window.
                 If crdFrm.Hidden = False Then
 
