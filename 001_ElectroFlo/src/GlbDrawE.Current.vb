@@ -171,15 +171,15 @@ Partial Module GlbDrawE
                 If sfc1.Block.Solid.Include Then
                     ' The face is chosen by the global direction of the surface. X2, Y2 and Z2 use
                     ' the block's upper coordinate, and X1, Y1 and Z1 use the lower one.
-                    Dim tdr1 As GlbGeom.SurfDirEnum = sfc1.GetGlobalDirection()
+                    Dim surfDir As GlbGeom.SurfDirEnum = sfc1.GetGlobalDirection()
                     ' The outline always gets False as its last argument, while the arrows below
                     ' follow temp.
                     Draw_Surface(sfc1, pen1, False)
-                    Select Case tdr1
+                    Select Case surfDir
                         Case GlbGeom.SurfDirEnum.X1, GlbGeom.SurfDirEnum.X2
                             ' On the X2 face, arrows start at X2 + WidC. On the X1 face, they
                             ' start at X1 - WidC. Both end on the face.
-                            If tdr1 = SurfDirEnum.X2 Then
+                            If surfDir = SurfDirEnum.X2 Then
                                 ' This uses the same row pattern as the plane case: one arrow
                                 ' every DivC units, then a closing arrow on the far edge.
                                 For loop3 = 0 To (getXYy(sfc1.Block.Y1) - getXYy(sfc1.Block.Y2)) Step DivC
@@ -206,7 +206,7 @@ Partial Module GlbDrawE
 
                             ' On the Y2 face, XY arrows start WidC above in screen y and YZ arrows
                             ' start at y + WidC. The Y1 face reverses both offsets.
-                            If tdr1 = SurfDirEnum.Y2 Then
+                            If surfDir = SurfDirEnum.Y2 Then
                                 For loop3 = 0 To (getXYx(sfc1.Block.X2) - getXYx(sfc1.Block.X1)) Step DivC
                                     Arr_xy(getXYx(sfc1.Block.X1) + loop3, getXYy(sfc1.Block.Y2) - WidC, getXYx(sfc1.Block.X1) + loop3, getXYy(sfc1.Block.Y2), Tcolor2, temp)
                                 Next
@@ -231,7 +231,7 @@ Partial Module GlbDrawE
 
                             ' On the Z2 face, arrows in both views start at z - WidC. The Z1 face
                             ' starts them at z + WidC.
-                            If tdr1 = SurfDirEnum.Z2 Then
+                            If surfDir = SurfDirEnum.Z2 Then
                                 For loop3 = 0 To (getXZx(sfc1.Block.X2) - getXZx(sfc1.Block.X1)) Step DivC
                                     Arr_xz(getXZx(sfc1.Block.X1) + loop3, getXZz(sfc1.Block.Z2) - WidC, getXZx(sfc1.Block.X1) + loop3, getXZz(sfc1.Block.Z2), Tcolor2, temp)
                                 Next
