@@ -47,15 +47,15 @@ Module GlbGroup
                 ' Collects solid names into one space-separated string so that delete_solids is
                 ' called once. Solids A, B, C give "C B A ", and TrimEnd drops the trailing space
                 ' to give "C B A".
-                Dim soldString As String = ""
+                Dim solidNames As String = ""
                 For i As Integer = Solids.Count - 1 To 0 Step -1
-                    soldString &= Solids(i).Name & " "
+                    solidNames &= Solids(i).Name & " "
                 Next
-                soldString = soldString.TrimEnd(" ")
+                solidNames = solidNames.TrimEnd(" ")
                 ' This Solid instance exists only to call delete_solids; it is never added to the
                 ' model.
                 Dim sld As New GlbGeom.Solid
-                sld.delete_solids(soldString)
+                sld.delete_solids(solidNames)
                 ' The keys are copied first because a Dictionary cannot be changed while it is
                 ' being enumerated. This lets delete_link alter Links without breaking the loop.
                 Dim lkNames As New List(Of String)
