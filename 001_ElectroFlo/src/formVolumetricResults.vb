@@ -204,14 +204,14 @@ Public Class formVolumetricResults
                 Dim dx As Double = elm.X2 - elm.X1
                 Dim dy As Double = elm.y2 - elm.y1
                 Dim dz As Double = elm.z2 - elm.z1
-                Dim vol As Double = CDbl(dx)
+                Dim vol As Double = dx
                 vol *= dy
                 vol *= dz
 
                 GlbDefinition.User.Convert_Value_To_SI(dx, GlbUnitE.EnumUnitE.Length)
                 GlbDefinition.User.Convert_Value_To_SI(dy, GlbUnitE.EnumUnitE.Length)
                 GlbDefinition.User.Convert_Value_To_SI(dz, GlbUnitE.EnumUnitE.Length)
-                Dim volSI As Double = CDbl(dx)
+                Dim volSI As Double = dx
                 volSI *= dy
                 volSI *= dz
 
@@ -242,14 +242,14 @@ Public Class formVolumetricResults
                 Dim dx As Double = elm.X2 - elm.X1
                 Dim dy As Double = elm.y2 - elm.y1
                 Dim dz As Double = elm.z2 - elm.z1
-                Dim vol As Double = CDbl(dx)
+                Dim vol As Double = dx
                 vol *= dy
                 vol *= dz
 
                 GlbDefinition.User.Convert_Value_To_SI(dx, GlbUnitE.EnumUnitE.Length)
                 GlbDefinition.User.Convert_Value_To_SI(dy, GlbUnitE.EnumUnitE.Length)
                 GlbDefinition.User.Convert_Value_To_SI(dz, GlbUnitE.EnumUnitE.Length)
-                Dim volSI As Double = CDbl(dx)
+                Dim volSI As Double = dx
                 volSI *= dy
                 volSI *= dz
 
