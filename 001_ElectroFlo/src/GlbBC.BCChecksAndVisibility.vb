@@ -215,7 +215,7 @@ Partial Module GlbBC
                         ' When TambSW is 2, the convection also refers to a node, and that back
                         ' reference is removed as well.
                         If .TambSW = 2 Then
-                            .TNode.BCs.Remove(CType(item, BC))
+                            .TNode.BCs.Remove(item)
                             .TNode = Nothing
                         End If
                     End With
