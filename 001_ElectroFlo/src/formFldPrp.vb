@@ -27,16 +27,12 @@ Public Class formFldPrp
         User.setCellValueOfDGV(dgvProps, rowInd - 2, colInd - 1, val)
     End Sub
     Public Function getCellVal(ByVal rowInd As Integer, ByVal colInd As Integer) As String
-        Dim val As String
         ' Same offsets as setCell. All three accessors must keep them in step, or reads and writes
         ' land on different cells.
-        val = User.getCellValueFromDGV(dgvProps, rowInd - 2, colInd - 1)
-        Return val
+        Return User.getCellValueFromDGV(dgvProps, rowInd - 2, colInd - 1)
     End Function
     Public Function isCellBlank(ByVal rowInd As Integer, ByVal colInd As Integer) As Boolean
-        Dim blnk As Boolean
-        blnk = User.isDGVCellValueBlank(dgvProps, rowInd - 2, colInd - 1)
-        Return blnk
+        Return User.isDGVCellValueBlank(dgvProps, rowInd - 2, colInd - 1)
     End Function
     Public Sub ClearCells()
         dgvProps.Rows.Clear()
