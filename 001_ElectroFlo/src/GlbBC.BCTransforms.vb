@@ -43,7 +43,7 @@ Partial Module GlbBC
         Public Sub Copy(ByVal X1_ As Double, ByVal X2_ As Double, ByVal Y1_ As Double, ByVal Y2_ As Double, ByVal Z1_ As Double, ByVal Z2_ As Double)
             If TypeOf Me Is BCConvection.Convection Then
                 Dim conv As BCConvection.Convection = CType(Me, BCConvection.Convection)
-                If conv.PlaneSW = 1 Then
+                If conv.PlaneSW = EFType.Point Then
                     ' An empty name is passed when no node or correlation is attached, so a
                     ' missing TNode or Correl does not stop the copy.
                     Dim tnodeName As String = ""
@@ -63,7 +63,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCCurrent.Current Then
                 Dim curr As BCCurrent.Current = CType(Me, BCCurrent.Current)
-                If curr.PlaneSW = 1 Then
+                If curr.PlaneSW = EFType.Point Then
                     Dim newCurr As New BCCurrent.Current
                     newCurr.create_Current(curr.Name & "_" & CStr(User.getNextNameIndexDict(curr.Name & "_", EMod.BCCurrents)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(curr.PlaneSW), "", CStr(curr.DataSW), curr.getFunTabStr(curr.CurrVar_), CStr(curr.Include), CStr(curr.al), CStr(curr.Direction), CStr(curr.GeomType))
                 Else
@@ -71,7 +71,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCHeatedVolume.HeatedVolume Then
                 Dim heatVol As BCHeatedVolume.HeatedVolume = CType(Me, BCHeatedVolume.HeatedVolume)
-                If heatVol.PlaneSW = 1 Then
+                If heatVol.PlaneSW = EFType.Point Then
                     Dim newHeatVol As New BCHeatedVolume.HeatedVolume
                     newHeatVol.create_HeatedVolume(heatVol.Name & "_" & CStr(User.getNextNameIndexDict(heatVol.Name & "_", EMod.BCHeatedVolumes)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(heatVol.PlaneSW), "", CStr(heatVol.DataSW), heatVol.getFunTabStr(heatVol.HeatVar_), CStr(heatVol.Include), CStr(heatVol.Heat), CStr(heatVol.TotVolSW), "False", "False")
                 Else
@@ -79,7 +79,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCHeatFlux.HeatFlux Then
                 Dim hflux As BCHeatFlux.HeatFlux = CType(Me, BCHeatFlux.HeatFlux)
-                If hflux.PlaneSW = 1 Then
+                If hflux.PlaneSW = EFType.Point Then
                     Dim newHFlux As New BCHeatFlux.HeatFlux
                     newHFlux.create_heatflux(hflux.Name & "_" & CStr(User.getNextNameIndexDict(hflux.Name & "_", EMod.BCHeatFluxes)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(hflux.PlaneSW), "", CStr(hflux.DataSW), hflux.getFunTabStr(hflux.HFluxVar_), CStr(hflux.Include), CStr(hflux.HFlux), CStr(hflux.Direction))
                 Else
@@ -87,7 +87,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCPointSource.PointSource Then
                 Dim psrc As BCPointSource.PointSource = CType(Me, BCPointSource.PointSource)
-                If psrc.PlaneSW = 1 Then
+                If psrc.PlaneSW = EFType.Point Then
                     Dim newPSrc As New BCPointSource.PointSource
                     ' A point source has one corner, so only X1_, Y1_ and Z1_ are passed.
                     newPSrc.create_PointSource(psrc.Name & "_" & CStr(User.getNextNameIndexDict(psrc.Name & "_", EMod.BCPointSources)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(psrc.PlaneSW), "", CStr(psrc.DataSW), psrc.getFunTabStr(psrc.PSrcVar_), CStr(psrc.Include), CStr(psrc.am), CStr(psrc.SourceSW), "")
@@ -100,7 +100,7 @@ Partial Module GlbBC
                 Throw New Exception(Me.GetType().Name & " case not implemented in copy_BCs()")
             ElseIf TypeOf Me Is BCRadiation.Radiation Then
                 Dim rad As BCRadiation.Radiation = CType(Me, BCRadiation.Radiation)
-                If rad.PlaneSW = 1 Then
+                If rad.PlaneSW = EFType.Point Then
                     Dim newRad As New BCRadiation.Radiation
                     newRad.create_radiation(rad.Name & "_" & CStr(User.getNextNameIndexDict(rad.Name & "_", EMod.BCRadiations)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(rad.PlaneSW), "", CStr(rad.DataSW), rad.getFunTabStr(rad.TambVar_), CStr(rad.Include), CStr(rad.Emissivity), CStr(rad.Direction), CStr(rad.Tambient), CStr(rad.ViewFactor), CStr(rad.DataVFSW), User.getFunTabStr(rad.VFuncts, rad.VTables))
                 Else
@@ -108,7 +108,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCResist.Resistance Then
                 Dim res As BCResist.Resistance = CType(Me, BCResist.Resistance)
-                If res.PlaneSW = 1 Then
+                If res.PlaneSW = EFType.Point Then
                     Dim newRes As New BCResist.Resistance
                     newRes.create_resistance(res.Name & "_" & CStr(User.getNextNameIndexDict(res.Name & "_", EMod.BCResistances)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(res.PlaneSW), "", CStr(res.DataSW), res.getFunTabStr(res.ResVar_), CStr(res.Include), CStr(res.Resist), CStr(res.Direction), CStr(res.ThermElecSW))
                 Else
@@ -116,7 +116,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCTemp.Temperature Then
                 Dim temp As BCTemp.Temperature = CType(Me, BCTemp.Temperature)
-                If temp.PlaneSW = 1 Then
+                If temp.PlaneSW = EFType.Point Then
                     Dim newTemp As New BCTemp.Temperature
                     newTemp.create_temperature(temp.Name & "_" & CStr(User.getNextNameIndexDict(temp.Name & "_", EMod.BCTemperatures)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(temp.PlaneSW), "", CStr(temp.DataSW), temp.getFunTabStr(temp.TempVar_), CStr(temp.Include), CStr(temp.an), CStr(temp.Direction), CStr(temp.CondSW), CStr(temp.GeomType), CStr(temp.ThermCoef.DataSW), CStr(temp.ThermCoef.Value), temp.getFunTabStr(temp.ThermCoef))
                 Else
@@ -124,7 +124,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCVelocity.Velocity Then
                 Dim vel As BCVelocity.Velocity = CType(Me, BCVelocity.Velocity)
-                If vel.PlaneSW = 1 Then
+                If vel.PlaneSW = EFType.Point Then
                     Dim newVel As New BCVelocity.Velocity
                     newVel.create_Velocity(vel.Name & "_" & CStr(User.getNextNameIndexDict(vel.Name & "_", EMod.BCVelocities)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(vel.DataSW), vel.getFunTabStr(vel.VelVar_), CStr(vel.Include), CStr(vel.ao), CStr(vel.Direction), CStr(vel.XVec), CStr(vel.YVec), CStr(vel.ZVec))
                 Else
@@ -132,7 +132,7 @@ Partial Module GlbBC
                 End If
             ElseIf TypeOf Me Is BCVoltage.Voltage Then
                 Dim volt As BCVoltage.Voltage = CType(Me, BCVoltage.Voltage)
-                If volt.PlaneSW = 1 Then
+                If volt.PlaneSW = EFType.Point Then
                     Dim newVolt As New BCVoltage.Voltage
                     newVolt.create_Voltage(volt.Name & "_" & CStr(User.getNextNameIndexDict(volt.Name & "_", EMod.BCVoltages)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(volt.PlaneSW), "", CStr(volt.DataSW), volt.getFunTabStr(volt.VoltVar_), CStr(volt.Include), CStr(volt.ap), CStr(volt.Direction), CStr(volt.GeomType), CStr(volt.ResistVar.Value), CStr(volt.ResistVar.DataSW), volt.getFunTabStr(volt.ResistVar))
                 Else
@@ -145,7 +145,7 @@ Partial Module GlbBC
 
         Public Sub Move(ByVal crdfrm As CoordFrame, ByVal copies As Integer, ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double)
             ' A BC tied to geometry is skipped silently here, with no warning.
-            If PlaneSW <> 1 Then Exit Sub
+            If PlaneSW <> EFType.Point Then Exit Sub
 
             Dim tmpblk As New Block
 
@@ -179,7 +179,7 @@ Partial Module GlbBC
 
         End Sub
         Public Sub Rotate(ByVal crdfrm As CoordFrame, ByVal copies As Integer, ByVal idirect As Byte, ByVal origX As Double, ByVal origY As Double, ByVal origZ As Double, ByVal Rotangle As Integer)
-            If PlaneSW <> 1 Then Exit Sub
+            If PlaneSW <> EFType.Point Then Exit Sub
 
             ' Converts the axis choice to a global axis using the coordinate frame.
             Dim direct As Byte = User.getGlobalRotationOrMirrorDirection(idirect, crdfrm)
@@ -285,7 +285,7 @@ Partial Module GlbBC
 
         End Sub
         Public Sub Mirror(ByVal crdfrm As CoordFrame, ByVal copies As Integer, ByVal idirect As Byte, ByVal mirV As Double)
-            If PlaneSW <> 1 Then Exit Sub
+            If PlaneSW <> EFType.Point Then Exit Sub
 
             Dim tmpblk As New Block
 
@@ -336,7 +336,7 @@ Partial Module GlbBC
 
         End Sub
         Public Sub Scale(ByVal crdfrm As CoordFrame, ByVal copies As Integer, ByVal XYZFactor As Single)
-            If PlaneSW <> 1 Then Exit Sub
+            If PlaneSW <> EFType.Point Then Exit Sub
 
             Dim X1 As Double
             Dim Y1 As Double
