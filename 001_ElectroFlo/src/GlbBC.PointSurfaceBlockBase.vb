@@ -57,7 +57,7 @@ Partial Module GlbBC
             GListstr = GListstr.TrimStart("[")
             GListstr = GListstr.TrimEnd("]")
             ClearPtSrfBlkLinks()
-            If Me.PlaneSW = 0 Then
+            If Me.PlaneSW = PlaneSwEnum.No Then
                 If X1Key IsNot Nothing Then ClearKeyPlanes()
                 For Each tok As String In GListstr.Split(" ")
                     If tok = "" Then Continue For
@@ -155,7 +155,7 @@ Partial Module GlbBC
         ''' </summary>
         Public Function getAllPoints(Optional ByVal blnMeshPoint As Boolean = False) As List(Of Point_XYZ)
             Dim lst As New List(Of Point_XYZ)
-            If Me.PlaneSW = 1 Then
+            If Me.PlaneSW = PlaneSwEnum.Yes Then
                 lst.Add(New Point_XYZ(Me.X1, Me.Y1, Me.Z1))
                 Return lst
             End If
