@@ -191,8 +191,8 @@ Partial Module GlbBC
                         If y + 1 <= EndY Then
                             If MaterialE.isMaterialFluid(MatGrid(x, y + 1, z)) Then
                                 If PossibleWallPlanesinYplane.ContainsKey(y + 1) = False Then
-                                    Dim WinX1(EndX, EndZ) As MatNum
-                                    PossibleWallPlanesinYplane.Add(y + 1, WinX1)
+                                    Dim WinY1(EndX, EndZ) As MatNum
+                                    PossibleWallPlanesinYplane.Add(y + 1, WinY1)
                                 End If
                                 Dim mat2 As New MatNum
                                 mat2.mat = mat1.mat
@@ -202,8 +202,8 @@ Partial Module GlbBC
                             End If
                         Else
                             If PossibleWallPlanesinYplane.ContainsKey(y + 1) = False Then
-                                Dim WinX1(EndX, EndZ) As MatNum
-                                PossibleWallPlanesinYplane.Add(y + 1, WinX1)
+                                Dim WinY1(EndX, EndZ) As MatNum
+                                PossibleWallPlanesinYplane.Add(y + 1, WinY1)
                             End If
                             Dim mat2 As New MatNum
                             mat2.mat = mat1.mat
@@ -250,8 +250,8 @@ Partial Module GlbBC
                         If z + 1 <= EndZ Then
                             If MaterialE.isMaterialFluid(MatGrid(x, y, z + 1)) Then
                                 If PossibleWallPlanesinZplane.ContainsKey(z + 1) = False Then
-                                    Dim WinX1(EndX, EndY) As MatNum
-                                    PossibleWallPlanesinZplane.Add(z + 1, WinX1)
+                                    Dim WinZ1(EndX, EndY) As MatNum
+                                    PossibleWallPlanesinZplane.Add(z + 1, WinZ1)
                                 End If
                                 Dim mat2 As New MatNum
                                 mat2.mat = mat1.mat
@@ -261,8 +261,8 @@ Partial Module GlbBC
                             End If
                         Else
                             If PossibleWallPlanesinZplane.ContainsKey(z + 1) = False Then
-                                Dim WinX1(EndX, EndY) As MatNum
-                                PossibleWallPlanesinZplane.Add(z + 1, WinX1)
+                                Dim WinZ1(EndX, EndY) As MatNum
+                                PossibleWallPlanesinZplane.Add(z + 1, WinZ1)
                             End If
                             Dim mat2 As New MatNum
                             mat2.mat = mat1.mat
