@@ -145,8 +145,8 @@ Partial Public Class FormListView
                     If node.Text = EMod.Name Then
                         For Each child As TreeNode In node.Nodes
                             If child.Text = "By Group" Then
-                                For Each grandgchild As TreeNode In child.Nodes
-                                    If grandgchild.Text.ToLower = combo.Text.ToLower Then
+                                For Each grandchild As TreeNode In child.Nodes
+                                    If grandchild.Text.ToLower = combo.Text.ToLower Then
                                         Exit Sub
                                     End If
                                 Next
@@ -194,9 +194,9 @@ Partial Public Class FormListView
             EMod = User.getObjectFromList(node.Text, GlbModels)
             For Each child As TreeNode In node.Nodes
                 If child.Text = "By Group" Then
-                    For Each grandgchild As TreeNode In child.Nodes
-                        If grandgchild.Checked = True Then
-                            groupstr += grandgchild.Text & " "
+                    For Each grandchild As TreeNode In child.Nodes
+                        If grandchild.Checked = True Then
+                            groupstr += grandchild.Text & " "
                         End If
                     Next
                 End If
