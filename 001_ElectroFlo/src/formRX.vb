@@ -54,7 +54,7 @@ Public Class formRX
 
 #Region "Radiation Form Functions"
 
-    Private Sub FoRMHFL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formRX_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             AssocPanel.Visible = True
             RegionPanel.Visible = False
@@ -209,14 +209,14 @@ Public Class formRX
 
 #End Region
 
-#Region "FoRMHFL_VisibleChanged"
+#Region "formRX_VisibleChanged"
 
     ''' <summary>
     ''' While True, the selection events raised by RefreshListBox only enable the panels and do not
     ''' load a condition into the fields. The Finally clause resets it even when the refresh throws.
     ''' </summary>
     Private isRefreshing As Boolean = False
-    Private Sub FoRMHFL_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub formRX_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Try
             If Me.Visible = True Then
                 isRefreshing = True
