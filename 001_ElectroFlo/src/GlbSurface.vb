@@ -1513,8 +1513,7 @@ Module GlbSurface
         End If
 
         'if it exists get it and return
-        Dim dic2 = dic1(z)
-        Return dic2
+        Return dic1(z)
     End Function
 
     ''' <summary>
