@@ -390,7 +390,7 @@ Partial Module GlbBC
 
             ' Only PlaneSW 1 creates key points. Point sources are excluded, and fans are handled
             ' below.
-            If PlaneSW = 1 AndAlso Not TypeOf Me Is BCPointSource.PointSource AndAlso Not TypeOf Me Is BCFan.Fan Then
+            If PlaneSW = EFType.Point AndAlso Not TypeOf Me Is BCPointSource.PointSource AndAlso Not TypeOf Me Is BCFan.Fan Then
                 'create keypts
                 Dim X1_ As Double = X1user
                 Dim X2_ As Double = X2user
@@ -410,7 +410,7 @@ Partial Module GlbBC
                 setKeyLocation(EMod.MeshProperties.KeyPntsZ, Z1Key, Z1_)
                 setKeyLocation(EMod.MeshProperties.KeyPntsZ, Z2Key, Z2_)
 
-            ElseIf TypeOf Me Is BCFan.Fan AndAlso PlaneSW = 1 Then
+            ElseIf TypeOf Me Is BCFan.Fan AndAlso PlaneSW = EFType.Point Then
                 'create keypts
                 Dim X1_ As Double = X1user
                 Dim X2_ As Double = X2user
@@ -446,7 +446,7 @@ Partial Module GlbBC
         Public Sub unincludeBC()
             If TypeOf Me Is BCResistSolid.SolidResistance Then Exit Sub
 
-            If PlaneSW = 1 AndAlso Not TypeOf Me Is BCPointSource.PointSource AndAlso Not TypeOf Me Is BCFan.Fan Then
+            If PlaneSW = EFType.Point AndAlso Not TypeOf Me Is BCPointSource.PointSource AndAlso Not TypeOf Me Is BCFan.Fan Then
                 'create key packets
                 Dim X1_ As GlbKey.Key = New GlbKey.Key() : X1_.XK = X1Key.XK
                 remove_keypt(X1Key, EMod.MeshProperties.KeyPntsX) : X1Key = X1_
