@@ -54,7 +54,7 @@ Partial Module GlbBC
 
             ' PlaneSW 0 links the condition to named geometry and any other value uses a
             ' coordinate region. PlaneSW must be set by setBCRegValues before this runs.
-            If Me.PlaneSW = 0 Then
+            If Me.PlaneSW = EFType.Geometry Then
                 Dim MyStrArray() As String = Sliststr.Split(CType(" ", Char()))
                 For i As Integer = 0 To MyStrArray.Length - 1
                     If MyStrArray(i) <> "" Then
@@ -257,7 +257,7 @@ Partial Module GlbBC
             ClearBlockLinks()
 
             ' create arrays for looping thru string to decompose all entities used
-            If Me.PlaneSW = 0 Then
+            If Me.PlaneSW = EFType.Geometry Then
                 ' clear all key nodes key rank values
                 If Not X1Key Is Nothing Then ClearKeyPlanes()
                 Dim MyStrArray() As String = Bliststr.Split(CType(" ", Char()))
@@ -401,7 +401,7 @@ Partial Module GlbBC
             ClearBlkSolLinks()
 
             ' create arrays for looping thru string to decompose all entities used
-            If Me.PlaneSW = 0 Then
+            If Me.PlaneSW = EFType.Geometry Then
                 ' clear all key nodes key rank values
                 If Not X1Key Is Nothing Then ClearKeyPlanes()
                 ' In region mode blnBlocks keeps its earlier value.
