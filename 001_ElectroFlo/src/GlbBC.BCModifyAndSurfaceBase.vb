@@ -417,7 +417,7 @@ Partial Module GlbBC
             ' Old links are dropped on both sides first, so the new list replaces the old one
             ' instead of adding to it. Switching to a planar region leaves no surface links.
             ClearSurfaceLinks()
-            If PlaneSW = 0 Then
+            If PlaneSW = EFType.Geometry Then
                 If X1Key IsNot Nothing Then ClearKeyPlanes()
                 Dim slist() As String
                 ' Entries are separated by spaces, and blanks from repeated spaces are skipped.
