@@ -45,7 +45,7 @@ Public Class formSolverParam
                 FlowRelaxationTextBox.Text = EMod.SolverVars.Flow_Relaxation
 
                 Dim ReadOnlyMode As Boolean = False
-                If GlbPreferences.prefs.GUImode = 0 Then
+                If GlbPreferences.prefs.GUImode = GlbPreferences.Preferences.guiModeEnum.Expert Then
                     ReadOnlyMode = True
                 End If
                 ' Groups are enabled only when GUImode is 0; the relaxation boxes sit outside the
