@@ -44,15 +44,15 @@ Public Class formSolverParam
                 ThermalRelaxationTextBox.Text = EMod.SolverVars.Thermal_Relaxation
                 FlowRelaxationTextBox.Text = EMod.SolverVars.Flow_Relaxation
 
-                Dim ReadOnlyMode As Boolean = False
+                Dim ExpertMode As Boolean = False
                 If GlbPreferences.prefs.GUImode = GlbPreferences.Preferences.guiModeEnum.Expert Then
-                    ReadOnlyMode = True
+                    ExpertMode = True
                 End If
                 ' Groups are enabled only when GUImode is 0; the relaxation boxes sit outside the
                 ' groups and stay editable in every mode.
-                ExtentGroupBox.Enabled = ReadOnlyMode
-                ConvergenceCtlsGroupBox.Enabled = ReadOnlyMode
-                TolerancesGroupBox.Enabled = ReadOnlyMode
+                ExtentGroupBox.Enabled = ExpertMode
+                ConvergenceCtlsGroupBox.Enabled = ExpertMode
+                TolerancesGroupBox.Enabled = ExpertMode
             End If
         Catch ex As Exception
             User.PrintErr(ex, False)
