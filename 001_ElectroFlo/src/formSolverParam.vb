@@ -2,12 +2,10 @@ Public Class formSolverParam
 
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         Try
-            Dim str As String
-            str = MaxOverTextBox.Text
             ' Arguments go in the order the call takes them, not screen order: max flow, then max
             ' overall, then max field solver. Text is passed unparsed.
             Call EMod.modify_slv_params(MaxFlowTextBox.Text, _
-                                        str, _
+                                        MaxOverTextBox.Text, _
                                         MaxFieldTextBox.Text, _
                                         OverallTextBox.Text, _
                                         FlowTextBox.Text, _
