@@ -715,14 +715,14 @@ Public Class formPlanarResults
 
                                 ' eltArea stays in model length units for the Cur sums. eltSIArea
                                 ' is the SI area used for every weighted sum.
-                                Dim ble1 As Double = vr.y2 - vr.y1
-                                Dim ble2 As Double = vr.z2 - vr.z1
+                                Dim edge1 As Double = vr.y2 - vr.y1
+                                Dim edge2 As Double = vr.z2 - vr.z1
 
-                                eltArea = ble1 * ble2
+                                eltArea = edge1 * edge2
 
-                                User.Convert_Value_To_SI(ble1, EnumUnitE.Length)
-                                User.Convert_Value_To_SI(ble2, EnumUnitE.Length)
-                                eltSIArea = ble1 * ble2
+                                User.Convert_Value_To_SI(edge1, EnumUnitE.Length)
+                                User.Convert_Value_To_SI(edge2, EnumUnitE.Length)
+                                eltSIArea = edge1 * edge2
 
                                 sumAreaFluidCur += eltArea
 
@@ -811,12 +811,12 @@ Public Class formPlanarResults
 
                                     User.Convert_Value_To_SI(w1Comp, EnumUnitE.Length)
                                     User.Convert_Value_To_SI(w2Comp, EnumUnitE.Length)
-                                    Dim ble1 As Double = vr.y2 - vr.y1
-                                    Dim ble2 As Double = vr.z2 - vr.z1
+                                    Dim edge1 As Double = vr.y2 - vr.y1
+                                    Dim edge2 As Double = vr.z2 - vr.z1
 
-                                    User.Convert_Value_To_SI(ble1, EnumUnitE.Length)
-                                    User.Convert_Value_To_SI(ble2, EnumUnitE.Length)
-                                    eltSIArea = ble1 * ble2
+                                    User.Convert_Value_To_SI(edge1, EnumUnitE.Length)
+                                    User.Convert_Value_To_SI(edge2, EnumUnitE.Length)
+                                    eltSIArea = edge1 * edge2
 
                                     Dim elecRes As Double = 0.0
                                     Dim thermRes As Double = 0.0
@@ -1096,14 +1096,14 @@ Public Class formPlanarResults
 
                             If isSolid1 = False AndAlso isSolid2 = False Then
 
-                                Dim ble1 As Double = vr.X2 - vr.X1
-                                Dim ble2 As Double = vr.z2 - vr.z1
+                                Dim edge1 As Double = vr.X2 - vr.X1
+                                Dim edge2 As Double = vr.z2 - vr.z1
 
-                                eltArea = ble1 * ble2
+                                eltArea = edge1 * edge2
 
-                                User.Convert_Value_To_SI(ble1, EnumUnitE.Length)
-                                User.Convert_Value_To_SI(ble2, EnumUnitE.Length)
-                                eltSIArea = ble1 * ble2
+                                User.Convert_Value_To_SI(edge1, EnumUnitE.Length)
+                                User.Convert_Value_To_SI(edge2, EnumUnitE.Length)
+                                eltSIArea = edge1 * edge2
 
                                 sumAreaFluidCur += eltArea
 
@@ -1170,12 +1170,12 @@ Public Class formPlanarResults
 
                                     User.Convert_Value_To_SI(w1Comp, EnumUnitE.Length)
                                     User.Convert_Value_To_SI(w2Comp, EnumUnitE.Length)
-                                    Dim ble1 As Double = vr.X2 - vr.X1
-                                    Dim ble2 As Double = vr.z2 - vr.z1
+                                    Dim edge1 As Double = vr.X2 - vr.X1
+                                    Dim edge2 As Double = vr.z2 - vr.z1
 
-                                    User.Convert_Value_To_SI(ble1, EnumUnitE.Length)
-                                    User.Convert_Value_To_SI(ble2, EnumUnitE.Length)
-                                    eltSIArea = ble1 * ble2
+                                    User.Convert_Value_To_SI(edge1, EnumUnitE.Length)
+                                    User.Convert_Value_To_SI(edge2, EnumUnitE.Length)
+                                    eltSIArea = edge1 * edge2
 
                                     Dim elecRes As Double = 0.0
                                     Dim thermRes As Double = 0.0
@@ -1440,14 +1440,14 @@ Public Class formPlanarResults
 
                             If isSolid1 = False AndAlso isSolid2 = False Then
 
-                                Dim ble1 As Double = vr.X2 - vr.X1
-                                Dim ble2 As Double = vr.y2 - vr.y1
+                                Dim edge1 As Double = vr.X2 - vr.X1
+                                Dim edge2 As Double = vr.y2 - vr.y1
 
-                                eltArea = ble1 * ble2
+                                eltArea = edge1 * edge2
 
-                                User.Convert_Value_To_SI(ble1, EnumUnitE.Length)
-                                User.Convert_Value_To_SI(ble2, EnumUnitE.Length)
-                                eltSIArea = ble1 * ble2
+                                User.Convert_Value_To_SI(edge1, EnumUnitE.Length)
+                                User.Convert_Value_To_SI(edge2, EnumUnitE.Length)
+                                eltSIArea = edge1 * edge2
 
                                 sumAreaFluidCur += eltArea
 
@@ -1515,12 +1515,12 @@ Public Class formPlanarResults
                                     User.Convert_Value_To_SI(w2Comp, EnumUnitE.Length)
                                     ' The face area for a z plane is the y width times the x
                                     ' width.
-                                    Dim ble1 As Double = vr.y2 - vr.y1
-                                    Dim ble2 As Double = vr.X2 - vr.X1
+                                    Dim edge1 As Double = vr.y2 - vr.y1
+                                    Dim edge2 As Double = vr.X2 - vr.X1
 
-                                    User.Convert_Value_To_SI(ble1, EnumUnitE.Length)
-                                    User.Convert_Value_To_SI(ble2, EnumUnitE.Length)
-                                    eltSIArea = ble1 * ble2
+                                    User.Convert_Value_To_SI(edge1, EnumUnitE.Length)
+                                    User.Convert_Value_To_SI(edge2, EnumUnitE.Length)
+                                    eltSIArea = edge1 * edge2
 
                                     Dim elecRes As Double = 0.0
                                     Dim thermRes As Double = 0.0
