@@ -775,8 +775,8 @@ Public Class formPlanarResults
                                     ' temperature. Example: 0.5 m/s over 1e-4 m^2 gives 5e-5
                                     ' m^3/s, which at density 1000 is 0.05 kg/s, and with specific
                                     ' heat 4180 that is 209 W of enthalpy flow.
-                                    Dim dot As Double = VFR * den
-                                    Dim enthalpyFlowRate As Double = dot * cSpec
+                                    Dim MFR As Double = VFR * den
+                                    Dim enthalpyFlowRate As Double = MFR * cSpec
 
                                     sumEnthalpy += enthalpyFlowRate
 
@@ -784,7 +784,7 @@ Public Class formPlanarResults
                                     ' Signed flows: cells with opposite velocity partly cancel in
                                     ' these sums.
                                     sumVFR += VFR
-                                    sumMFR += dot
+                                    sumMFR += MFR
 
 
                                     If magnitude > VelMax Then VelMax = magnitude
@@ -1142,11 +1142,11 @@ Public Class formPlanarResults
                                     'VFLow * den
                                     Dim den As Double = EMod.Fluid_Current.DensityAtTemperature(vr.Temp)
                                     Dim cSpec As Double = EMod.Fluid_Current.SpecificHeatAtTemperature(vr.Temp)
-                                    Dim dot As Double = VFR * den
-                                    Dim enthalpyFlowRate As Double = dot * cSpec
+                                    Dim MFR As Double = VFR * den
+                                    Dim enthalpyFlowRate As Double = MFR * cSpec
 
                                     sumEnthalpy += enthalpyFlowRate
-                                    sumMFR += dot
+                                    sumMFR += MFR
 
 
                                     If magnitude > VelMax Then VelMax = magnitude
@@ -1486,11 +1486,11 @@ Public Class formPlanarResults
                                     'VFLow * den
                                     Dim den As Double = EMod.Fluid_Current.DensityAtTemperature(vr.Temp)
                                     Dim cSpec As Double = EMod.Fluid_Current.SpecificHeatAtTemperature(vr.Temp)
-                                    Dim dot As Double = VFR * den
-                                    Dim enthalpyFlowRate As Double = dot * cSpec
+                                    Dim MFR As Double = VFR * den
+                                    Dim enthalpyFlowRate As Double = MFR * cSpec
 
                                     sumEnthalpy += enthalpyFlowRate
-                                    sumMFR += dot
+                                    sumMFR += MFR
 
                                     If magnitude > VelMax Then VelMax = magnitude
                                     If magnitude < VelMin Then VelMin = magnitude
@@ -1849,13 +1849,13 @@ Public Class formPlanarResults
 
                             Dim rho As Double = EMod.Fluid_Current.DensityAtTemperature(temp)
                             Dim cSpec As Double = EMod.Fluid_Current.SpecificHeatAtTemperature(temp)
-                            Dim dot As Double = VFR * rho
-                            Dim enthalpyFlowRate As Double = dot * cSpec
+                            Dim MFR As Double = VFR * rho
+                            Dim enthalpyFlowRate As Double = MFR * cSpec
 
                             sumEnthalpy += enthalpyFlowRate
 
 
-                            sumMFR += dot
+                            sumMFR += MFR
 
                             If eresult.blnPress Then
 
