@@ -464,14 +464,14 @@ Public Class formPlanarResults
 
         ' Contact electrical resistances are looked up only when the plane value equals a key
         ' point exactly. Thermal plane resistances are looked up at every solid pair regardless.
-        Dim lf As Boolean = IsMeshPlaneKeyPlane(plnDir, plnVal)
+        Dim isKeyPlane As Boolean = IsMeshPlaneKeyPlane(plnDir, plnVal)
 
         Dim eltArea As Double
         Dim eltSIArea As Double
 
         Dim vr As ElementResult
         Dim hasElecResistance As Boolean = False
-        If lf Then
+        If isKeyPlane Then
             hasElecResistance = ModelHasElecResistance()
         End If
 
