@@ -394,8 +394,8 @@ Partial Public Class formDraw3D
                     With b
                         ' The sample point is X1 plus half of X2 on each axis. For example, X1 =
                         ' 10 and X2 = 4 samples x = 12.
-                        Dim current As Single = eresult.getTempAtPoint(.X1 + (.X2 / 2), .Y1 + (.Y2 / 2), .Z1 + (.Z2 / 2))
-                        Dim col As Color = eresult.getTempColor(current)
+                        Dim resultValue As Single = eresult.getTempAtPoint(.X1 + (.X2 / 2), .Y1 + (.Y2 / 2), .Z1 + (.Z2 / 2))
+                        Dim col As Color = eresult.getTempColor(resultValue)
                         Me.OGLControl.makebox(.X1, .Y1, .Z1, .X2, .Y2, .Z2, col.R, col.G, col.B, True, False, True, .ToString)
                         nbpt += 1
                     End With
@@ -410,23 +410,23 @@ Partial Public Class formDraw3D
                 If (b.Solid.Include = True) And (b.Solid.Hidden = False) And (b.direction2D = GlbGeom.Direction2DEnum.ThreeD) Then
 
                     With b
-                        Dim current As Single
-                        ' White and a current of 0 stay in place for any result type not listed
+                        Dim resultValue As Single
+                        ' White and a resultValue of 0 stay in place for any result type not listed
                         ' below, so such blocks are drawn white.
                         Dim col As Color = Color.White
                         Select Case resType
                             Case formResults3D.ResTypeEnum.Power_Total
-                                current = b.bResult.Power
-                                col = eresult.getResultColor(current, GlbResultsE.Results.ResultType.Power_Total)
+                                resultValue = b.bResult.Power
+                                col = eresult.getResultColor(resultValue, GlbResultsE.Results.ResultType.Power_Total)
                             Case formResults3D.ResTypeEnum.TempAvg
-                                current = b.bResult.Temp_Avg
-                                col = eresult.getTempColor(current)
+                                resultValue = b.bResult.Temp_Avg
+                                col = eresult.getTempColor(resultValue)
                             Case formResults3D.ResTypeEnum.TempMax
-                                current = b.bResult.Temp_Max
-                                col = eresult.getTempColor(current)
+                                resultValue = b.bResult.Temp_Max
+                                col = eresult.getTempColor(resultValue)
                             Case formResults3D.ResTypeEnum.TempMin
-                                current = b.bResult.Temp_Min
-                                col = eresult.getTempColor(current)
+                                resultValue = b.bResult.Temp_Min
+                                col = eresult.getTempColor(resultValue)
                         End Select
                         ' Results are always drawn shaded, opaque and visible, ignoring the
                         ' block's own wireframe, transparent and hidden settings.
