@@ -601,7 +601,7 @@ Public Class formTimeTable
             ' the check box handlers have run.
             setColumnHeader(2, "Value")
             setColumnHeader(3, "")
-            If CInt(tab.IV1) = 0 Then
+            If tab.IV1 = 0 Then
                 setColumnHeader(1, "X")
                 XCheckBox.Checked = True
                 If tab.IV2 = 1 Then
