@@ -601,10 +601,10 @@ Public Class formTimeTable
             ' the check box handlers have run.
             setColumnHeader(2, "Value")
             setColumnHeader(3, "")
-            If tab.IV1 = 0 Then
+            If tab.IV1 = GlbBC.VarTable.TableEnum.X Then
                 setColumnHeader(1, "X")
                 XCheckBox.Checked = True
-                If tab.IV2 = 1 Then
+                If tab.IV2 = GlbBC.VarTable.TableEnum.Y Then
                     YCheckBox.Checked = True
                     setColumnHeader(2, "Y")
                     setColumnHeader(3, "Value")
@@ -613,7 +613,7 @@ Public Class formTimeTable
                         setCell((j + 2), 2, tab.TableProps(j).IV2)
                         setCell((j + 2), 3, tab.TableProps(j).Value)
                     Next
-                ElseIf tab.IV2 = 2 Then
+                ElseIf tab.IV2 = GlbBC.VarTable.TableEnum.Z Then
                     ZCheckBox.Checked = True
                     setColumnHeader(2, "Z")
                     setColumnHeader(3, "Value")
