@@ -455,23 +455,23 @@ Public Class formTimeTable
                 ' Variable codes are X 0, Y 1, Z 2, Time 3, Temp 4. An iv2 of 0 means no second
                 ' variable, since X can never be second.
                 If XCheckBox.Checked Then
-                    IV1 = 0
+                    IV1 = GlbBC.VarTable.TableEnum.X
                     If YCheckBox.Checked Then
-                        iv2 = 1
+                        iv2 = GlbBC.VarTable.TableEnum.Y
                     ElseIf ZCheckBox.Checked Then
-                        iv2 = 2
+                        iv2 = GlbBC.VarTable.TableEnum.Z
                     End If
                 ElseIf YCheckBox.Checked Then
-                    IV1 = 1
+                    IV1 = GlbBC.VarTable.TableEnum.Y
                     If ZCheckBox.Checked Then
-                        iv2 = 2
+                        iv2 = GlbBC.VarTable.TableEnum.Z
                     End If
                 ElseIf ZCheckBox.Checked Then
-                    IV1 = 2
+                    IV1 = GlbBC.VarTable.TableEnum.Z
                 ElseIf TimeCheckBox.Checked Then
-                    IV1 = 3
+                    IV1 = GlbBC.VarTable.TableEnum.Time
                 ElseIf TempCheckBox.Checked Then
-                    IV1 = 4
+                    IV1 = GlbBC.VarTable.TableEnum.Temp
 
                 End If
                 ' RowCount includes every grid row, so the loop bound numcells + 2 visits grid
@@ -483,7 +483,7 @@ Public Class formTimeTable
                 Dim i As Integer = 2
                 ' Two columns are read for one variable, unless it is a step function on time. Two
                 ' variables, or a time step, take three columns.
-                If iv2 = 0 And (IV1 <> 3 Or Not bfStepFunction) Then
+                If iv2 = 0 And (IV1 <> GlbBC.VarTable.TableEnum.Time Or Not bfStepFunction) Then
 
                     Do While i < numcells + 2
                         ' Rows that are fully blank are skipped.
