@@ -128,36 +128,36 @@ Public Class formSolResist
 
             ' With several items selected, SelectedItem is the first of them, so the fields show
             ' that item's values.
-            Dim newSolRes As BCResistSolid.SolidResistance = DirectCast(Me.NameListBox.SelectedItem, BCResistSolid.SolidResistance)
-            Me.NameTextBox.Text = newSolRes.Name
-            Me.txtMainSolid.Text = newSolRes.solidMain.Name
-            Me.HideCheckBox.Checked = newSolRes.Hidden
-            Me.IncludeCheckBox.Checked = newSolRes.Include
+            Dim selSolRes As BCResistSolid.SolidResistance = DirectCast(Me.NameListBox.SelectedItem, BCResistSolid.SolidResistance)
+            Me.NameTextBox.Text = selSolRes.Name
+            Me.txtMainSolid.Text = selSolRes.solidMain.Name
+            Me.HideCheckBox.Checked = selSolRes.Hidden
+            Me.IncludeCheckBox.Checked = selSolRes.Include
 
-            Me.cbomat.Text = newSolRes.mat.Name
-            Me.txtThickness.Text = newSolRes.thickness
+            Me.cbomat.Text = selSolRes.mat.Name
+            Me.txtThickness.Text = selSolRes.thickness
 
-            Me.chkResistToFluid.Checked = newSolRes.includeResToFluid
-            Me.chkResistToAllSolids.Checked = newSolRes.resistanceToAllSolids
+            Me.chkResistToFluid.Checked = selSolRes.includeResToFluid
+            Me.chkResistToAllSolids.Checked = selSolRes.resistanceToAllSolids
 
             ' Direction boxes are only loaded in all-solids mode. Otherwise txtSolids is filled
             ' instead, and each mode keeps the other's controls as they were.
-            If newSolRes.resistanceToAllSolids Then
+            If selSolRes.resistanceToAllSolids Then
                 'Resist to all solids
-                chkXneg.Checked = newSolRes.resistXNeg
-                chkXPos.Checked = newSolRes.resistXPos
-                chkYneg.Checked = newSolRes.resistYNeg
-                chkYPos.Checked = newSolRes.resistYPos
-                chkZNeg.Checked = newSolRes.resistZNeg
-                chkZPos.Checked = newSolRes.resistZPos
+                chkXneg.Checked = selSolRes.resistXNeg
+                chkXPos.Checked = selSolRes.resistXPos
+                chkYneg.Checked = selSolRes.resistYNeg
+                chkYPos.Checked = selSolRes.resistYPos
+                chkZNeg.Checked = selSolRes.resistZNeg
+                chkZPos.Checked = selSolRes.resistZPos
 
                 ' The drawn selection is cleared first so it holds only this resistance's solids.
                 GlbDrawE.CurrentGeometry.Clear()
-                GlbDrawE.CurrentGeometry.Add(newSolRes.solidMain)
+                GlbDrawE.CurrentGeometry.Add(selSolRes.solidMain)
             Else
                 'Resist to listed solids
                 GlbDrawE.CurrentGeometry.Clear()
-                For Each sol As GlbGeom.Solid In newSolRes.solids
+                For Each sol As GlbGeom.Solid In selSolRes.solids
                     GlbDrawE.CurrentGeometry.Add(sol)
                 Next
                 ' This reads CurrentGeometry, so it must run after the loop has filled it.
@@ -187,13 +187,13 @@ Public Class formSolResist
             If ModifyRadioButton.Checked Then
                 Dim nameString As String = ""
                 For i As Integer = 0 To NameListBox.SelectedItems.Count - 1
-                    Dim newSolRes As BCResistSolid.SolidResistance = NameListBox.SelectedItems(i)
-                    If newSolRes.Include <> IncludeCheckBox.Checked Then
+                    Dim selSolRes As BCResistSolid.SolidResistance = NameListBox.SelectedItems(i)
+                    If selSolRes.Include <> IncludeCheckBox.Checked Then
                         change = True
                     End If
                     ' Names are joined as "[SolidResistance A][SolidResistance B]" for the modify
                     ' call.
-                    nameString &= "[SolidResistance " & newSolRes.Name & "]"
+                    nameString &= "[SolidResistance " & selSolRes.Name & "]"
                 Next
                 If change Then
                     Dim newSolRes As New BCResistSolid.SolidResistance
@@ -211,8 +211,8 @@ Public Class formSolResist
             If NameListBox.Text = "" Then Exit Sub
             Dim nameString As String = ""
             For i As Integer = 0 To NameListBox.SelectedItems.Count - 1
-                Dim newSolRes As BCResistSolid.SolidResistance = NameListBox.SelectedItems(i)
-                nameString &= "[SolidResistance " & newSolRes.Name & "]"
+                Dim selSolRes As BCResistSolid.SolidResistance = NameListBox.SelectedItems(i)
+                nameString &= "[SolidResistance " & selSolRes.Name & "]"
             Next
 
             Dim newSolRes1 As New BCResistSolid.SolidResistance
