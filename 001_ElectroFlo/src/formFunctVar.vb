@@ -246,7 +246,7 @@ Public Class formFunctVar
 
             Dim type1 As Byte = 0
             ' Temp (4) stays the independent variable if no radio is checked.
-            Dim indvar1 As Byte = 4
+            Dim indvar1 As Byte = VarFunct.FuncEnum.Temp
             Dim periodic1 As Byte = 0
             Dim Inverse1 As Byte = 0
             Dim x1 As Single = 0
@@ -268,15 +268,15 @@ Public Class formFunctVar
             End If
 
             If Me.XRadioButton.Checked = True Then
-                indvar1 = 0
+                indvar1 = VarFunct.FuncEnum.X
             ElseIf Me.YRadioButton.Checked = True Then
-                indvar1 = 1
+                indvar1 = VarFunct.FuncEnum.Y
             ElseIf Me.ZRadioButton.Checked = True Then
-                indvar1 = 2
+                indvar1 = VarFunct.FuncEnum.Z
             ElseIf Me.TimeRadioButton.Checked = True Then
-                indvar1 = 3
+                indvar1 = VarFunct.FuncEnum.Time
             ElseIf Me.TempRadioButton.Checked = True Then
-                indvar1 = 4
+                indvar1 = VarFunct.FuncEnum.Temp
             End If
 
             If Me.PeriodicFuncCheckBox.Checked = True Then
