@@ -1670,7 +1670,7 @@ l2:
                 POSI = POSI + 3
                 Dim BCGNamestr As String, pipeDiam As String, BCmulti As String, astrBCX1 As String
                 Dim astrBCY1 As String, astrBCZ1 As String, mulbc As String, watrT As String, massflo As String
-                Dim wksHurray As BCPointSource.PSrcTypeEnum
+                Dim pntSrcType As BCPointSource.PSrcTypeEnum
                 Dim swAd As Boolean
                 Dim BCPointSrcNum As Integer = CInt(S(POSI))
                 If BCPointSrcNum > 0 Then
@@ -1692,15 +1692,15 @@ l2:
                         ' watrT gives Temperature when massflo = 0 and Voltage otherwise.
                         If CInt(watrT) = 1 Then
                             If CInt(massflo) = 0 Then
-                                wksHurray = BCPointSource.PSrcTypeEnum.Heat
+                                pntSrcType = BCPointSource.PSrcTypeEnum.Heat
                             Else
-                                wksHurray = BCPointSource.PSrcTypeEnum.Current
+                                pntSrcType = BCPointSource.PSrcTypeEnum.Current
                             End If
                         Else
                             If CInt(massflo) = 0 Then
-                                wksHurray = BCPointSource.PSrcTypeEnum.Temperature
+                                pntSrcType = BCPointSource.PSrcTypeEnum.Temperature
                             Else
-                                wksHurray = BCPointSource.PSrcTypeEnum.Voltage
+                                pntSrcType = BCPointSource.PSrcTypeEnum.Voltage
                             End If
                         End If
 
@@ -1739,7 +1739,7 @@ l3:
 
                         bcDef = "1"
                         ' name, X, Y, Z, type, current, circuit, fnctName, includeDNP, portNum, useThisPort, Diameter
-                        Select Case wksHurray
+                        Select Case pntSrcType
                             Case BCPointSource.PSrcTypeEnum.Current
                                 Dim current As New BCCurrent.Current
                                 current.create_Current(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, funamore, swAd, pipeDiam, "0", CStr(0))
@@ -1748,7 +1748,7 @@ l3:
                                 ' created.
                                 User.PrintWarn("Heat Point Source is no longer available.", MsgBoxStyle.Information)
                                 Dim POI As New BCPointSource.PointSource
-                                POI.create_PointSource(BCGNamestr, astrBCX1, astrBCY1, astrBCZ1, bcDef, "", BCmulti, funamore, swAd, pipeDiam, CStr(wksHurray), "")
+                                POI.create_PointSource(BCGNamestr, astrBCX1, astrBCY1, astrBCZ1, bcDef, "", BCmulti, funamore, swAd, pipeDiam, CStr(pntSrcType), "")
                             Case BCPointSource.PSrcTypeEnum.Temperature
                                 Dim punct As New BCTemp.Temperature
                                 punct.create_temperature(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, funamore, swAd, pipeDiam, "0", "0", CStr(0), "0", "0", "")
