@@ -1711,7 +1711,7 @@ l2:
                             swAd = False
                         End If
                         POSI = POSI + 2
-                        Dim funamore As String = ""
+                        Dim varNames As String = ""
                         Dim bcDef As String
                         If 0 < CInt(mulbc) Then
                             POSI = POSI + 3
@@ -1721,13 +1721,13 @@ l2:
                                 nwVrStrng = User.forceValidName(nwVrStrng)
                                 For Each Ft As GlbBC.VarFunct In EMod.Functions
                                     If Ft.Name = nwVrStrng Then
-                                        funamore = funamore & Ft.Name & " "
+                                        varNames = varNames & Ft.Name & " "
                                         GoTo l3
                                     End If
                                 Next
                                 For Each tl As GlbBC.VarTable In EMod.Tables
                                     If tl.Name = nwVrStrng Then
-                                        funamore = funamore & tl.Name & " "
+                                        varNames = varNames & tl.Name & " "
                                         GoTo l3
                                     End If
                                 Next
@@ -1735,26 +1735,26 @@ l3:
                                 POSI = POSI + 1
                             Next
                         End If
-                        User.TrimBlankSpaceFromEnd(funamore)
+                        User.TrimBlankSpaceFromEnd(varNames)
 
                         bcDef = "1"
                         ' name, X, Y, Z, type, current, circuit, fnctName, includeDNP, portNum, useThisPort, Diameter
                         Select Case pntSrcType
                             Case BCPointSource.PSrcTypeEnum.Current
                                 Dim current As New BCCurrent.Current
-                                current.create_Current(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, funamore, swAd, pipeDiam, "0", CStr(0))
+                                current.create_Current(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", CStr(0))
                             Case BCPointSource.PSrcTypeEnum.Heat
                                 ' The warning is shown, but the heat point source is still
                                 ' created.
                                 User.PrintWarn("Heat Point Source is no longer available.", MsgBoxStyle.Information)
                                 Dim POI As New BCPointSource.PointSource
-                                POI.create_PointSource(BCGNamestr, astrBCX1, astrBCY1, astrBCZ1, bcDef, "", BCmulti, funamore, swAd, pipeDiam, CStr(pntSrcType), "")
+                                POI.create_PointSource(BCGNamestr, astrBCX1, astrBCY1, astrBCZ1, bcDef, "", BCmulti, varNames, swAd, pipeDiam, CStr(pntSrcType), "")
                             Case BCPointSource.PSrcTypeEnum.Temperature
                                 Dim punct As New BCTemp.Temperature
-                                punct.create_temperature(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, funamore, swAd, pipeDiam, "0", "0", CStr(0), "0", "0", "")
+                                punct.create_temperature(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", "0", CStr(0), "0", "0", "")
                             Case BCPointSource.PSrcTypeEnum.Voltage
                                 Dim punct2 As New BCVoltage.Voltage
-                                punct2.create_Voltage(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, funamore, swAd, pipeDiam, "0", CStr(0), "0", "0", "")
+                                punct2.create_Voltage(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", CStr(0), "0", "0", "")
                         End Select
 
                     Next
