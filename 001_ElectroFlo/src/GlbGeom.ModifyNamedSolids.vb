@@ -252,8 +252,8 @@ Partial Class Solid
         For i = 0 To Name.Length - 1
             ' This new Solid serves only as a handle for the call. The solid that changes is the
             ' one named by Name(i).
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_material(Name(i), matName_)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_material(Name(i), matName_)
         Next
 
         User.decMultiFuncLevel()
@@ -267,8 +267,8 @@ Partial Class Solid
         Dim Name() As String = nameStr.Split(delimit, StringSplitOptions.RemoveEmptyEntries)
         Dim i As Integer
         For i = 0 To Name.Length - 1
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_color(Name(i), colorName_)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_color(Name(i), colorName_)
         Next
 
         User.decMultiFuncLevel()
@@ -282,8 +282,8 @@ Partial Class Solid
         Dim Name() As String = nameStr.Split(delimit, StringSplitOptions.RemoveEmptyEntries)
         Dim i As Integer
         For i = 0 To Name.Length - 1
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_coordframe(Name(i), Coord_, False)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_coordframe(Name(i), Coord_, False)
         Next
 
         User.decMultiFuncLevel()
@@ -297,8 +297,8 @@ Partial Class Solid
         Dim Name() As String = nameStr.Split(delimit, StringSplitOptions.RemoveEmptyEntries)
         Dim i As Integer
         For i = 0 To Name.Length - 1
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_part(Name(i), prtName_, asmName_)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_part(Name(i), prtName_, asmName_)
         Next
 
         User.decMultiFuncLevel()
@@ -312,8 +312,8 @@ Partial Class Solid
         Dim Name() As String = nameStr.Split(delimit, StringSplitOptions.RemoveEmptyEntries)
         Dim i As Integer
         For i = 0 To Name.Length - 1
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_hidden(Name(i), hidden_)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_hidden(Name(i), hidden_)
         Next
 
         User.decMultiFuncLevel()
@@ -327,8 +327,8 @@ Partial Class Solid
         Dim Name() As String = nameStr.Split(delimit, StringSplitOptions.RemoveEmptyEntries)
         Dim i As Integer
         For i = 0 To Name.Length - 1
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_include(Name(i), include_)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_include(Name(i), include_)
         Next
 
         User.decMultiFuncLevel()
@@ -548,8 +548,8 @@ Partial Class Solid
         Dim Name() As String = nameStr.Split(delimit, StringSplitOptions.RemoveEmptyEntries)
         Dim i As Integer
         For i = 0 To Name.Length - 1
-            Dim malShape As New GlbGeom.Solid  'potentially any solid shape
-            malShape.modify_solid_temperature(Name(i), tempStr_)
+            Dim anySolid As New GlbGeom.Solid  'potentially any solid shape
+            anySolid.modify_solid_temperature(Name(i), tempStr_)
         Next
 
         User.decMultiFuncLevel()
