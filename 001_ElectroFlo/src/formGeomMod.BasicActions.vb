@@ -217,7 +217,7 @@ Partial Public Class formGeomMod
             Dim XCoordinate, YCoordinate, ZCoordinate As Double
             Dim myAxis As Integer
             Dim AngleVal As Integer
-            Dim MvalVal As Double
+            Dim mirrorValue As Double
             Dim SfactorX As Double
             Dim SfactorY As Double
             Dim SfactorZ As Double
@@ -294,14 +294,14 @@ Partial Public Class formGeomMod
                     myAxis = 3
                 End If
                 ' This is the coordinate of the mirror plane along the chosen axis.
-                MvalVal = MirrorValueTextBox.Text
+                mirrorValue = MirrorValueTextBox.Text
                 Dim Names As String = ""
                 For Each SUSolid As Solid In NameListBox.SelectedItems
                     Names = Names + SUSolid.Name + " "
                 Next
                 Names = Names.TrimEnd(" ")
                 Dim Temp As New Solid
-                Temp.mirror_solids(Names, MvalVal, myAxis, copyNumber, CoordDefSU.Name, OverWrite_CB.Checked, CopyBCsCheckBox.Checked)
+                Temp.mirror_solids(Names, mirrorValue, myAxis, copyNumber, CoordDefSU.Name, OverWrite_CB.Checked, CopyBCsCheckBox.Checked)
             ElseIf ActionBasicComboBox.Text = "Scale" Then
                 If Copy1CheckBox.Checked = True Then
                     copyNumber = CopiesTextBox.Text
