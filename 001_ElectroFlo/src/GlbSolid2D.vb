@@ -345,15 +345,15 @@ Module GlbSolid2D
                     Case Direction2DEnum.TwoDX
                         For Each elt As Solid2dElt In sld.elts
                             If Not Me.Elm2DMshX(elt.i, elt.j, elt.k) Is Nothing Then
-                                Dim deletE As Solid2dElt = Me.Elm2DMshX(elt.i, elt.j, elt.k)
+                                Dim eltToDelete As Solid2dElt = Me.Elm2DMshX(elt.i, elt.j, elt.k)
                                 ' The occupant always comes from a block placed earlier in this
                                 ' reverse loop, so it is removed from that block's list and not
                                 ' from the one being enumerated. sol2dID - 1 is its position in
                                 ' lst2dSolids only because the BIDs are still 1..Count in list
                                 ' order at this point. Empty blocks are dropped and renumbered
                                 ' only after this loop.
-                                lst2dSolids(deletE.sol2dID - 1).elts.Remove(deletE)
-                                Me.Sol2dsElts.Remove(deletE)
+                                lst2dSolids(eltToDelete.sol2dID - 1).elts.Remove(eltToDelete)
+                                Me.Sol2dsElts.Remove(eltToDelete)
 
                             End If
                             If isFluid Then
@@ -367,9 +367,9 @@ Module GlbSolid2D
                     Case Direction2DEnum.TwoDY
                         For Each elt As Solid2dElt In sld.elts
                             If Not Me.Elm2DMshY(elt.i, elt.j, elt.k) Is Nothing Then
-                                Dim deletE As Solid2dElt = Me.Elm2DMshY(elt.i, elt.j, elt.k)
-                                lst2dSolids(deletE.sol2dID - 1).elts.Remove(deletE)
-                                Me.Sol2dsElts.Remove(deletE)
+                                Dim eltToDelete As Solid2dElt = Me.Elm2DMshY(elt.i, elt.j, elt.k)
+                                lst2dSolids(eltToDelete.sol2dID - 1).elts.Remove(eltToDelete)
+                                Me.Sol2dsElts.Remove(eltToDelete)
                             End If
 
 
@@ -385,9 +385,9 @@ Module GlbSolid2D
                     Case Direction2DEnum.TwoDZ
                         For Each elt As Solid2dElt In sld.elts
                             If Not Me.Elm2DMshZ(elt.i, elt.j, elt.k) Is Nothing Then
-                                Dim deletE As Solid2dElt = Me.Elm2DMshZ(elt.i, elt.j, elt.k)
-                                lst2dSolids(deletE.sol2dID - 1).elts.Remove(deletE)
-                                Me.Sol2dsElts.Remove(deletE)
+                                Dim eltToDelete As Solid2dElt = Me.Elm2DMshZ(elt.i, elt.j, elt.k)
+                                lst2dSolids(eltToDelete.sol2dID - 1).elts.Remove(eltToDelete)
+                                Me.Sol2dsElts.Remove(eltToDelete)
                             End If
 
                             If isFluid Then
