@@ -577,7 +577,7 @@ Partial Module GlbFile
                             Dim srvNum, lnkAr1, coalDens, lnkAr2 As Integer
                             Dim wallTemp As Single = CSng(tabVar(9))
                             srvNum = CInt(tabVar(10))
-                            Dim coalDt As Single = CSng(tabVar(11))
+                            Dim heatValue As Single = CSng(tabVar(11))
                             X = CInt(tabVar(12))
                             Y = CInt(tabVar(13))
                             Z = CInt(tabVar(14))
@@ -628,7 +628,7 @@ Partial Module GlbFile
 
                             ' A heated volume named "<solid>_Power" is added when the wall has a
                             ' function list, a positive heat value, or both.
-                            If lnkAr1 = 1 Or coalDt > 0 Then
+                            If lnkAr1 = 1 Or heatValue > 0 Then
                                 Dim coalName As String = cuboid.Name + "_Power"
                                 Dim fast As String = "0"
                                 Dim coal As String = ""
@@ -657,7 +657,7 @@ Partial Module GlbFile
                                 End If
                                 Dim hvol As BCHeatedVolume.HeatedVolume
                                 hvol = New BCHeatedVolume.HeatedVolume
-                                hvol.create_HeatedVolume(coalName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, coalDt, coalDens, "False", "False")
+                                hvol.create_HeatedVolume(coalName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
                             End If
 
                             ' A wall gets its own temperature only when it differs from the model
@@ -706,7 +706,7 @@ Partial Module GlbFile
                                 WallName = "" : MtrStrName = ""
                                 Dim cuboid As New GlbGeom.Cuboid
                                 Dim lnkAr1, coalDens As Integer
-                                Dim coalDt As Single
+                                Dim heatValue As Single
                                 If i Mod 100 = 0 Then
                                     Dim ldng As String = ""
                                     If blnAutoMod AndAlso lupConsistentAllPCB = False Then
@@ -754,7 +754,7 @@ Partial Module GlbFile
                                     End If
                                     wallTemp = CSng(tabVar(9))
                                     srvNum = CInt(tabVar(10))
-                                    coalDt = CSng(tabVar(11))
+                                    heatValue = CSng(tabVar(11))
                                     X = CInt(tabVar(12))
                                     Y = CInt(tabVar(13))
                                     Z = CInt(tabVar(14))
@@ -778,7 +778,7 @@ Partial Module GlbFile
                                     ' value. A wall with lnkAr1 = 1 is followed by extra lines,
                                     ' and those must be stepped over so POSI lands on the next
                                     ' wall.
-                                    coalDt = CSng(tabVar(11))
+                                    heatValue = CSng(tabVar(11))
                                     lnkAr1 = CInt(tabVar(16))
                                 End If
                                 POSI = POSI + 2
@@ -803,7 +803,7 @@ Partial Module GlbFile
                                     End Try
                                     lstPCBValues.Add(WallName)
                                 End If
-                                If lnkAr1 = 1 Or coalDt > 0 Then
+                                If lnkAr1 = 1 Or heatValue > 0 Then
                                     Dim coalName As String = cuboid.Name + "_Power"
                                     Dim fast As String = "0"
                                     Dim coal As String = ""
@@ -835,7 +835,7 @@ Partial Module GlbFile
                                     If Not NotPCBfirst Then
                                         Dim hvol As BCHeatedVolume.HeatedVolume
                                         hvol = New BCHeatedVolume.HeatedVolume
-                                        hvol.create_HeatedVolume(coalName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, coalDt, coalDens, "False", "False")
+                                        hvol.create_HeatedVolume(coalName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
                                     End If
                                 End If
 
