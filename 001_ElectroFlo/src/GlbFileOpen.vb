@@ -629,7 +629,7 @@ Partial Module GlbFile
                             ' A heated volume named "<solid>_Power" is added when the wall has a
                             ' function list, a positive heat value, or both.
                             If lnkAr1 = 1 Or heatValue > 0 Then
-                                Dim coalName As String = cuboid.Name + "_Power"
+                                Dim powerVolName As String = cuboid.Name + "_Power"
                                 Dim fast As String = "0"
                                 Dim coal As String = ""
                                 Dim coaltempVar As New BCHeatedVolume.HeatedVolume
@@ -657,7 +657,7 @@ Partial Module GlbFile
                                 End If
                                 Dim hvol As BCHeatedVolume.HeatedVolume
                                 hvol = New BCHeatedVolume.HeatedVolume
-                                hvol.create_HeatedVolume(coalName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
+                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
                             End If
 
                             ' A wall gets its own temperature only when it differs from the model
@@ -804,7 +804,7 @@ Partial Module GlbFile
                                     lstPCBValues.Add(WallName)
                                 End If
                                 If lnkAr1 = 1 Or heatValue > 0 Then
-                                    Dim coalName As String = cuboid.Name + "_Power"
+                                    Dim powerVolName As String = cuboid.Name + "_Power"
                                     Dim fast As String = "0"
                                     Dim coal As String = ""
                                     Dim coaltempVar As New BCHeatedVolume.HeatedVolume
@@ -835,7 +835,7 @@ Partial Module GlbFile
                                     If Not NotPCBfirst Then
                                         Dim hvol As BCHeatedVolume.HeatedVolume
                                         hvol = New BCHeatedVolume.HeatedVolume
-                                        hvol.create_HeatedVolume(coalName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
+                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
                                     End If
                                 End If
 
