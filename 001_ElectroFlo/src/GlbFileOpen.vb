@@ -631,7 +631,7 @@ Partial Module GlbFile
                             If lnkAr1 = 1 Or heatValue > 0 Then
                                 Dim powerVolName As String = cuboid.Name + "_Power"
                                 Dim fast As String = "0"
-                                Dim coal As String = ""
+                                Dim heatFnctNames As String = ""
                                 Dim coaltempVar As New BCHeatedVolume.HeatedVolume
                                 fast = "0"
                                 If lnkAr1 = 1 Then
@@ -649,15 +649,15 @@ Partial Module GlbFile
                                         Dim fut As String = S(POSI)
                                         fut = fut.Trim
                                         fut = User.forceValidName(fut)
-                                        coal += fut & " "
+                                        heatFnctNames += fut & " "
                                     Next
-                                    User.TrimBlankSpaceFromEnd(coal)
+                                    User.TrimBlankSpaceFromEnd(heatFnctNames)
                                 Else
                                     coalDens = 0
                                 End If
                                 Dim hvol As BCHeatedVolume.HeatedVolume
                                 hvol = New BCHeatedVolume.HeatedVolume
-                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
+                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, coalDens, "False", "False")
                             End If
 
                             ' A wall gets its own temperature only when it differs from the model
@@ -806,7 +806,7 @@ Partial Module GlbFile
                                 If lnkAr1 = 1 Or heatValue > 0 Then
                                     Dim powerVolName As String = cuboid.Name + "_Power"
                                     Dim fast As String = "0"
-                                    Dim coal As String = ""
+                                    Dim heatFnctNames As String = ""
                                     Dim coaltempVar As New BCHeatedVolume.HeatedVolume
                                     fast = "0"
                                     ' The extra lines are consumed whether or not the wall was
@@ -823,9 +823,9 @@ Partial Module GlbFile
                                             Dim fut As String = S(POSI)
                                             fut = fut.Trim
                                             fut = User.forceValidName(fut)
-                                            coal += fut & " "
+                                            heatFnctNames += fut & " "
                                         Next
-                                        User.TrimBlankSpaceFromEnd(coal)
+                                        User.TrimBlankSpaceFromEnd(heatFnctNames)
                                     Else
                                         coalDens = 0
                                     End If
@@ -835,7 +835,7 @@ Partial Module GlbFile
                                     If Not NotPCBfirst Then
                                         Dim hvol As BCHeatedVolume.HeatedVolume
                                         hvol = New BCHeatedVolume.HeatedVolume
-                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, coal, incVar, heatValue, coalDens, "False", "False")
+                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, coalDens, "False", "False")
                                     End If
                                 End If
 
