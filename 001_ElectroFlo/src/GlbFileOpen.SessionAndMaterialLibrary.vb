@@ -166,7 +166,7 @@ L1:
     End Sub
 
     Public Sub CloseSession()
-        FileClose(10)
+        FileClose(FileNumber.Session)
     End Sub
     Public Sub SaveAsFile()
 
