@@ -2780,11 +2780,11 @@ l3:
 
                         Else
                             Dim bcs As GlbBC.BCwSurfs = bc
-                            Dim vlotaTyp As Boolean = False
+                            Dim blnVoltage As Boolean = False
                             If TypeOf (bc) Is BCVoltage.Voltage Then
-                                vlotaTyp = True
+                                blnVoltage = True
                             End If
-                            bcs.Direction = User.getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, vlotaTyp)
+                            bcs.Direction = User.getDirectionOfSolidOnPlane_new(bcs.X1, bcs.Y1, bcs.Z1, bcs.X2, bcs.Y2, bcs.Z2, blnVoltage)
                         End If
                     ElseIf TypeOf (bc) Is GlbBC.BCwPtSurfBlk Then
                         If TypeOf (bc) Is BCCurrent.Current Then
