@@ -2486,10 +2486,10 @@ l3:
                 Temp = "Additional Key-Planes Section (005)."
                 POSI += 2
                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
-                Dim KYne As Integer = CInt(tabVar(0))
-                If KYne > 0 Then
+                Dim numUserKeys As Integer = CInt(tabVar(0))
+                If numUserKeys > 0 Then
                     POSI += 3
-                    For i As Integer = 1 To KYne
+                    For i As Integer = 1 To numUserKeys
                         Dim stgKY As New GlbKey.UserKey
                         tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                         POSI = POSI + 1
