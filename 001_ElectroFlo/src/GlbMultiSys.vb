@@ -1615,12 +1615,12 @@ nextj:
             Else
                 cMdl.MeshProperties.mesh()
             End If
-            Dim lofb As List(Of GlbGeom.Region)
+            Dim shadowRegions As List(Of GlbGeom.Region)
 
             If blnIntAir Then
-                lofb = New List(Of GlbGeom.Region)
+                shadowRegions = New List(Of GlbGeom.Region)
                 ' The blocks are taken while cMdl is current, with internal air included.
-                lofb = getShadowBlocksFromModel(blnIntAir, False)
+                shadowRegions = getShadowBlocksFromModel(blnIntAir, False)
                 Dim solid As GlbGeom.Solid_Imported = New GlbGeom.Solid_Imported()
                 Dim mat As MaterialE = Nothing
                 ' Index 0 is never considered. The first material from index 1 that is not a fluid
@@ -1645,7 +1645,7 @@ nextj:
                 Dim regCnt As Integer = 0
                 ' Each shadow block becomes a block of the temporary solid, so the blocks are part
                 ' of cMdl when SubBry2 recomputes its grids.
-                For Each reg As Region In lofb
+                For Each reg As Region In shadowRegions
                     Dim bk As Block = New Block
                     bk.create_block(acfile, regCnt, reg.X1, reg.Y1, reg.Z1, reg.X2, reg.Y2, reg.Z2, "False", "Global", "", "0", "0", True)
                     regCnt += 1
