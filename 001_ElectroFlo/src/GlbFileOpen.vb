@@ -1686,7 +1686,7 @@ l2:
                         BCmulti = tabVar(6)
                         mulbc = tabVar(7)
                         massflo = tabVar(8)
-                        Dim NthrMatNms As String = tabVar(9)
+                        Dim excludeFlag As String = tabVar(9)
 
                         ' watrT = 1 gives Heat when massflo = 0 and Current otherwise. Any other
                         ' watrT gives Temperature when massflo = 0 and Voltage otherwise.
@@ -1705,7 +1705,7 @@ l2:
                         End If
 
                         ' 0 in this column means include.
-                        If CInt(NthrMatNms) = 0 Then
+                        If CInt(excludeFlag) = 0 Then
                             swAd = True
                         Else
                             swAd = False
