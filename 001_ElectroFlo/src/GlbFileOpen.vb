@@ -2345,8 +2345,8 @@ l3:
                             Else
                                 ypl = GlbGeom.PlnDirEnum.Zneg
                             End If
-                            Dim Vtyo As New BCVelocity.Velocity
-                            Vtyo.create_Velocity(velName, CStr(xminN), CStr(yminN), CStr(zminN), CStr(xmaxN), CStr(ymaxN), CStr(zmaxN), CStr(0), CStr(0), CStr(allP), CStr(1), CStr(ypl), CStr(uvVrbs), CStr(vvVrbs), CStr(wvVrbs))
+                            Dim velBC As New BCVelocity.Velocity
+                            velBC.create_Velocity(velName, CStr(xminN), CStr(yminN), CStr(zminN), CStr(xmaxN), CStr(ymaxN), CStr(zmaxN), CStr(0), CStr(0), CStr(allP), CStr(1), CStr(ypl), CStr(uvVrbs), CStr(vvVrbs), CStr(wvVrbs))
                         Next
                     End If
                 End If
