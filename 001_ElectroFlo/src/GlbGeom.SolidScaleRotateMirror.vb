@@ -255,15 +255,15 @@ Partial Module GlbGeom
             If TypeOf Me Is GlbGeom.Cuboid Then
                 ' Mirror takes the copy count first, then the direction and the mirror value, with
                 ' the frame after Overwrite. This order differs from Rotate.
-                DirectCast(Me, GlbGeom.Cuboid).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
+                DirectCast(Me, GlbGeom.Cuboid).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
             ElseIf TypeOf Me Is GlbGeom.Enclosure Then
-                DirectCast(Me, GlbGeom.Enclosure).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
+                DirectCast(Me, GlbGeom.Enclosure).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
             ElseIf TypeOf Me Is GlbGeom.Prism Then
                 Throw New Exception("mirror_solids not implemented for Prism solids")
             ElseIf TypeOf Me Is GlbGeom.Solid_UserDefined Then
-                DirectCast(Me, GlbGeom.Solid_UserDefined).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
+                DirectCast(Me, GlbGeom.Solid_UserDefined).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
             ElseIf TypeOf Me Is GlbGeom.Solid_Imported Then
-                DirectCast(Me, GlbGeom.Solid_Imported).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
+                DirectCast(Me, GlbGeom.Solid_Imported).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CopyBCs_, newPrtName, newAsmName)
             End If
         End Sub
 
@@ -287,17 +287,17 @@ Partial Module GlbGeom
                 solid_ = EMod.Solid_GetByName(sName)
 
                 If TypeOf solid_ Is GlbGeom.Cuboid Then
-                    DirectCast(solid_, GlbGeom.Cuboid).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
+                    DirectCast(solid_, GlbGeom.Cuboid).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
                 ElseIf TypeOf solid_ Is GlbGeom.Enclosure Then
-                    DirectCast(solid_, GlbGeom.Enclosure).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
+                    DirectCast(solid_, GlbGeom.Enclosure).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
                 ElseIf TypeOf solid_ Is GlbGeom.Prism Then
                     ' As with rotate_solids, this aborts the rest of the batch. Earlier solids
                     ' stay mirrored, and nothing is redrawn or logged.
                     Throw New Exception("mirror_solids not implemented for Prism solids")
                 ElseIf TypeOf solid_ Is GlbGeom.Solid_UserDefined Then
-                    DirectCast(solid_, GlbGeom.Solid_UserDefined).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
+                    DirectCast(solid_, GlbGeom.Solid_UserDefined).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
                 ElseIf TypeOf solid_ Is GlbGeom.Solid_Imported Then
-                    DirectCast(solid_, GlbGeom.Solid_Imported).Mirror(CInt(Copies), CByte(iDirect), CDbl(mirV), CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
+                    DirectCast(solid_, GlbGeom.Solid_Imported).Mirror(CInt(Copies), CByte(iDirect), mirV, CBool(Overwrite_), crdfrm, CBool(CopyBCs_))
                 End If
             Next
             Finally
