@@ -476,10 +476,10 @@ Partial Module GlbFile
             POSI = Array.IndexOf(S, " Section: 042     << Assemblies >>")
             Temp = "Assemblies Section (042)."
             POSI = POSI + 3
-            Dim Asembs As Integer = CInt(S(POSI))
+            Dim numAssemblies As Integer = CInt(S(POSI))
             POSI = POSI + 3
             Dim ModAssembly As GlbAssembly.Assembly = User.getObjectFromList("Model", EMod.Assemblies)
-            For i As Integer = 1 To Asembs
+            For i As Integer = 1 To numAssemblies
                 Dim AddPart As New GlbAssembly.PaRtE
                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                 Dim PaRtName As String = ""
