@@ -1293,8 +1293,8 @@ Continue1:
                                     Dim distT As String = S(POSI)
                                 Next
                                 POSI += 4
-                                Dim mntnc As Integer = CInt(S(POSI))
-                                If mntnc > 0 Then
+                                Dim numImportedBlks As Integer = CInt(S(POSI))
+                                If numImportedBlks > 0 Then
                                     Dim tmppos As Integer = POSI
                                     tmppos += 3
                                     ' The material id is token 6 of the line three below the block
@@ -1309,7 +1309,7 @@ Continue1:
                                         psr += 1
                                     End If
                                     POSI += 2
-                                    For blkIdx As Integer = 1 To mntnc
+                                    For blkIdx As Integer = 1 To numImportedBlks
                                         POSI += 1
                                         Dim tbv As String() = S(POSI).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                                         ' Block rows list X1 X2 Y1 Y2 Z1 Z2, unlike walls, which
