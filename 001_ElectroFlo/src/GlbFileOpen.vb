@@ -2393,7 +2393,7 @@ l3:
                             Dim ncirl As Boolean = False
 
                             Dim lnkval As String
-                            Dim wrkassl As String = "Default"
+                            Dim linkPartName As String = "Default"
                             Dim lnkar2_axis As GlbLink.LnkAR2Enum = GlbLink.LnkAR2Enum.XYZ
                             Dim lnkar1_corsys As GlbLink.LnkAR1Enum = GlbLink.LnkAR1Enum.XYZ
                             ' The first token is 1 for a stick and 2 for a node.
@@ -2431,7 +2431,7 @@ l3:
                             ' end keeps "Default".
                             Dim longVar As Short = CShort(tabVar(11))
                             If longVar < EMod.Assemblies(0).PaRts.Count Then
-                                wrkassl = EMod.Assemblies(0).PaRts(longVar).Name
+                                linkPartName = EMod.Assemblies(0).PaRts(longVar).Name
                             End If
 
                             lnkval = ""
@@ -2450,11 +2450,11 @@ l3:
                                 nodename.create_node(NdNm, CStr(Lix), CStr(Liy), CStr(Liz), "False", "Global", "False", "False", "0", "0", "0", "", "Model", "Default", "True", CStr(resistorVar), "0", "0", "", "0", "", "False", "False", "0", "0", "", "0", "0", "", "False")
 
                                 Try
-                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 Catch ex As ArgumentException
                                     User.PrintWarn("Link " + lnkval + " appears twice in the model")
                                     lnkval = lnkval & "_" & CStr(User.getNextNameIndexDict(lnkval & "_", EMod.Links))
-                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 End Try
 
                                 ' lstLnkNams keeps final link names in file order for Groups at
@@ -2462,11 +2462,11 @@ l3:
                                 lstLnkNams.Add(lnkval)
                             Else
                                 Try
-                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 Catch ex As ArgumentException
                                     User.PrintWarn("Link " + lnkval + " appears twice in the model")
                                     lnkval = lnkval & "_" & CStr(User.getNextNameIndexDict(lnkval & "_", EMod.Links))
-                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", wrkassl, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(resl), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 End Try
 
                                 lstLnkNams.Add(lnkval)
