@@ -1468,8 +1468,8 @@ Continue1:
                                     CorCl.create_correlation(CorCl.Name, CorCl.Type, CorCl.natC0, CorCl.natC1, CorCl.natC2, CorCl.natC3, CorCl.natC4, CorCl.natC5, CorCl.natC6, CorCl.forC0, CorCl.forC1, CorCl.forC2, CorCl.forC3, CorCl.forC4, CorCl.forC5, CorCl.forC6, CorCl.n)
                                 End If
 
-                                Dim stYm As New BCConvection.Convection
-                                stYm.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, STemv, stam, tempVar4, cmb, tempVar1, stfm, fnctNames, EnAm, BcTyp, "")
+                                Dim convBC As New BCConvection.Convection
+                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, STemv, stam, tempVar4, cmb, tempVar1, stfm, fnctNames, EnAm, BcTyp, "")
 
 
                             Catch ex As Exception
