@@ -1753,8 +1753,8 @@ l3:
                                 Dim punct As New BCTemp.Temperature
                                 punct.create_temperature(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", "0", CStr(0), "0", "0", "")
                             Case BCPointSource.PSrcTypeEnum.Voltage
-                                Dim punct2 As New BCVoltage.Voltage
-                                punct2.create_Voltage(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", CStr(0), "0", "0", "")
+                                Dim pntVolt As New BCVoltage.Voltage
+                                pntVolt.create_Voltage(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", CStr(0), "0", "0", "")
                         End Select
 
                     Next
