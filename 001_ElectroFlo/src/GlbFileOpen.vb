@@ -1750,8 +1750,8 @@ l3:
                                 Dim POI As New BCPointSource.PointSource
                                 POI.create_PointSource(BCGNamestr, astrBCX1, astrBCY1, astrBCZ1, bcDef, "", BCmulti, varNames, swAd, pipeDiam, CStr(pntSrcType), "")
                             Case BCPointSource.PSrcTypeEnum.Temperature
-                                Dim punct As New BCTemp.Temperature
-                                punct.create_temperature(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", "0", CStr(0), "0", "0", "")
+                                Dim pntTemp As New BCTemp.Temperature
+                                pntTemp.create_temperature(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", "0", CStr(0), "0", "0", "")
                             Case BCPointSource.PSrcTypeEnum.Voltage
                                 Dim pntVolt As New BCVoltage.Voltage
                                 pntVolt.create_Voltage(BCGNamestr & "_Pnt", astrBCX1, astrBCY1, astrBCZ1, "0", "0", "0", bcDef, "", BCmulti, varNames, swAd, pipeDiam, "0", CStr(0), "0", "0", "")
