@@ -646,10 +646,10 @@ Partial Module GlbFile
                                     POSI = POSI + 2
                                     For f As Integer = 1 To fcount
                                         POSI += 1
-                                        Dim fut As String = S(POSI)
-                                        fut = fut.Trim
-                                        fut = User.forceValidName(fut)
-                                        heatFnctNames += fut & " "
+                                        Dim heatFnctName As String = S(POSI)
+                                        heatFnctName = heatFnctName.Trim
+                                        heatFnctName = User.forceValidName(heatFnctName)
+                                        heatFnctNames += heatFnctName & " "
                                     Next
                                     User.TrimBlankSpaceFromEnd(heatFnctNames)
                                 Else
@@ -820,10 +820,10 @@ Partial Module GlbFile
                                         POSI = POSI + 2
                                         For f As Integer = 1 To fcount
                                             POSI += 1
-                                            Dim fut As String = S(POSI)
-                                            fut = fut.Trim
-                                            fut = User.forceValidName(fut)
-                                            heatFnctNames += fut & " "
+                                            Dim heatFnctName As String = S(POSI)
+                                            heatFnctName = heatFnctName.Trim
+                                            heatFnctName = User.forceValidName(heatFnctName)
+                                            heatFnctNames += heatFnctName & " "
                                         Next
                                         User.TrimBlankSpaceFromEnd(heatFnctNames)
                                     Else
