@@ -1371,7 +1371,7 @@ Continue1:
                                 Dim tempVar4 As String = ""
                                 Dim cmb, tempVar1, stfm As String
                                 Dim fnctNames As String = ""
-                                Dim EnAm, BcTyp As String
+                                Dim corrSW, BcTyp As String
                                 Dim swAdd As Boolean = False
                                 Dim ddx As Integer
                                 Dim CorCl As GlbBC.Correlation = Nothing
@@ -1395,23 +1395,23 @@ Continue1:
                                 For w As Integer = 2 To tabVar.Length - 1
                                     CorNm = CorNm + " " + tabVar(w)
                                 Next
-                                ' "Constant" sets EnAm to 0. A name in the global list sets 1, and
+                                ' "Constant" sets corrSW to 0. A name in the global list sets 1, and
                                 ' a name in the model list sets 2. An unknown name creates a model
                                 ' correlation from the two coefficient lines and also sets 2.
                                 If CorNm = "Constant" Then
-                                    EnAm = "0"
+                                    corrSW = "0"
                                 ElseIf User.ObjectExistsInList(CorNm, GlbCorrels) Then
                                     tempVar4 = CorNm
-                                    EnAm = "1"
+                                    corrSW = "1"
                                 ElseIf EMod.BCCorrels_Model.ContainsKey(CorNm) Then
                                     tempVar4 = CorNm
-                                    EnAm = "2"
+                                    corrSW = "2"
                                 Else
                                     CorCl = New GlbBC.Correlation
                                     CorCl.Name = CorNm
                                     tempVar4 = CorNm
                                     swAdd = True
-                                    EnAm = "2"
+                                    corrSW = "2"
                                 End If
 
                                 nam = S(POSI)
@@ -1469,7 +1469,7 @@ Continue1:
                                 End If
 
                                 Dim convBC As New BCConvection.Convection
-                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, STemv, stam, tempVar4, cmb, tempVar1, stfm, fnctNames, EnAm, BcTyp, "")
+                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, STemv, stam, tempVar4, cmb, tempVar1, stfm, fnctNames, corrSW, BcTyp, "")
 
 
                             Catch ex As Exception
