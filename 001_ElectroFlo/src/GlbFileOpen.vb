@@ -1212,7 +1212,7 @@ Continue1:
                 POSI = POSI + 3
                 Try
                     Dim lupblocks As Integer = CInt(S(POSI))
-                    Dim psr As Integer
+                    Dim solPriority As Integer
                     Dim swAdd As Boolean = False
                     ' When these flags are set, axisymmetric solids take priorities that start
                     ' after the solids already created. Otherwise they start at 0.
@@ -1222,9 +1222,9 @@ Continue1:
                         swAdd = False
                     End If
                     If swAdd Then
-                        psr = EMod.Solids.Count
+                        solPriority = EMod.Solids.Count
                     Else
-                        psr = 0
+                        solPriority = 0
                     End If
 
                     POSI += 1
@@ -1301,12 +1301,12 @@ Continue1:
                                     ' count.
                                     Dim mtrName As String = getMatNameFrom31id(CInt(S(tmppos).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(6)))
                                     Dim blk As New GlbGeom.Solid_Imported
-                                    blk.Create_solid_helper(origName, EMod.CoordFrames(0).Name, mtrName, EMod.Assemblies(0).PaRts(0).Name, "", EMod.Assemblies(0).Name, swInc, "False", "0", "0", "0", cplan, psr, "", False)
+                                    blk.Create_solid_helper(origName, EMod.CoordFrames(0).Name, mtrName, EMod.Assemblies(0).PaRts(0).Name, "", EMod.Assemblies(0).Name, swInc, "False", "0", "0", "0", cplan, solPriority, "", False)
                                     ' Priority moves up by one per solid only when InsBak = 0.
                                     ' With InsBak = 1, every axisymmetric solid shares one
                                     ' priority.
                                     If TransVal.InsBak = 0 Then
-                                        psr += 1
+                                        solPriority += 1
                                     End If
                                     POSI += 2
                                     For blkIdx As Integer = 1 To numImportedBlks
