@@ -1232,7 +1232,7 @@ Continue1:
                         POSI += 1
                         For j As Integer = 1 To lupblocks
                             POSI += 1
-                            Dim swInc As Boolean = True, cplan As Boolean = False
+                            Dim swInc As Boolean = True, overwriteSolid As Boolean = False
                             Dim blocktype As Integer = CInt(S(POSI))
                             POSI += 3
                             ' Only block type 1 is read here.
@@ -1251,9 +1251,9 @@ Continue1:
 
                                 POSI += 2
                                 If CInt(S(POSI)) = 1 Then
-                                    cplan = True
+                                    overwriteSolid = True
                                 Else
-                                    cplan = False
+                                    overwriteSolid = False
                                 End If
                                 POSI += 2
                                 ' The file stores 0 for an included solid.
@@ -1301,7 +1301,7 @@ Continue1:
                                     ' count.
                                     Dim mtrName As String = getMatNameFrom31id(CInt(S(tmppos).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(6)))
                                     Dim blk As New GlbGeom.Solid_Imported
-                                    blk.Create_solid_helper(origName, EMod.CoordFrames(0).Name, mtrName, EMod.Assemblies(0).PaRts(0).Name, "", EMod.Assemblies(0).Name, swInc, "False", "0", "0", "0", cplan, solPriority, "", False)
+                                    blk.Create_solid_helper(origName, EMod.CoordFrames(0).Name, mtrName, EMod.Assemblies(0).PaRts(0).Name, "", EMod.Assemblies(0).Name, swInc, "False", "0", "0", "0", overwriteSolid, solPriority, "", False)
                                     ' Priority moves up by one per solid only when InsBak = 0.
                                     ' With InsBak = 1, every axisymmetric solid shares one
                                     ' priority.
