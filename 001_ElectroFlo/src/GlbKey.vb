@@ -807,7 +807,7 @@ Module GlbKey
         Optional AlreadyLocatedKeys As Boolean = False, Optional allowCmpColpse As Boolean = False) As Integer
 
             Dim Ukeys As List(Of UserKey)
-            Dim SnameCnts As New Dictionary(Of String, Solid)
+            Dim listedSolids As New Dictionary(Of String, Solid)
             Dim Sols As New List(Of Solid)
 
             ' Listing the same name twice makes Dictionary.Add throw, since both entries resolve
@@ -817,14 +817,14 @@ Module GlbKey
             For i As Integer = 0 To solStrs.Length - 1
                 Dim sname As String = solStrs(i)
                 Dim thisSol As Solid = EMod.Solid_GetByName(sname)
-                SnameCnts.Add(thisSol.Name, thisSol)
+                listedSolids.Add(thisSol.Name, thisSol)
             Next
 
             ' Every solid not in the list gets user keys on all its planes. Those planes then
             ' cannot shift, and pairs where both keys are pinned are skipped, so only planes free
             ' of other solids' user keys move.
             For Each S As Solid In EMod.Solids
-                If Not SnameCnts.ContainsKey(S.Name) Then
+                If Not listedSolids.ContainsKey(S.Name) Then
                     Sols.Add(S)
                 End If
             Next
