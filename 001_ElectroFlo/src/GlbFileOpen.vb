@@ -2490,7 +2490,7 @@ l3:
                 If numUserKeys > 0 Then
                     POSI += 3
                     For i As Integer = 1 To numUserKeys
-                        Dim stgKY As New GlbKey.UserKey
+                        Dim newUserKey As New GlbKey.UserKey
                         tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                         POSI = POSI + 1
                         Dim Dirn As String = "x"
@@ -2502,7 +2502,7 @@ l3:
                         Else
                             Dirn = "z"
                         End If
-                        stgKY.create_userkey(Dirn, tabVar(1), "", "")
+                        newUserKey.create_userkey(Dirn, tabVar(1), "", "")
                     Next
                 End If
 #End Region
