@@ -52,7 +52,7 @@ Partial Public Class formGeomMod
             End If
 
             'modify cross-section parameters
-            If old_copy_solid.CrossType = 4 Then
+            If old_copy_solid.CrossType = GlbGeom.Solid_Complex.CTEnum.User_Defined Then
                 ' CrossType 4 is the user-defined section, so the selected item must be a
                 ' Solid_UserDefined. Every other type is cast to Prism below.
                 Dim userdef_solid = DirectCast(NameListBox.SelectedItem, GlbGeom.Solid_UserDefined)
@@ -70,7 +70,7 @@ Partial Public Class formGeomMod
 
             Else
                 Dim prism_solid = DirectCast(NameListBox.SelectedItem, GlbGeom.Prism)
-                If old_copy_solid.CrossType = 5 Then
+                If old_copy_solid.CrossType = GlbGeom.Solid_Complex.CTEnum.Cylinder Then
                     'cylinder modification
                     If CDbl(txtCylinderRadius.Text) <> prism_solid.L1 OrElse ExtrusionChanged(old_copy_solid) OrElse prism_solid.Tolerance <> CDbl(ToleranceTB.Text) Then
                         If GlbDefinition.User.PrintWarn("Are you sure you want to modify the coordinates? This will recreate all blocks and lose all boundary conditions associated to this solid", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -80,7 +80,7 @@ Partial Public Class formGeomMod
                         End If
                     End If
                 Else
-                    If old_copy_solid.CrossType = 1 Then
+                    If old_copy_solid.CrossType = GlbGeom.Solid_Complex.CTEnum.Circular Then
                         'circle cross-sectional modifications
                         If CDbl(CircL1TextBox.Text) <> prism_solid.L1 Or _
                            CDbl(CircL2TextBox.Text) <> prism_solid.L2 Or _
@@ -92,7 +92,7 @@ Partial Public Class formGeomMod
                             End If
                         End If
 
-                    ElseIf old_copy_solid.CrossType = 2 Then
+                    ElseIf old_copy_solid.CrossType = GlbGeom.Solid_Complex.CTEnum.Ovular Then
                         'Oval cross-sectional modifications
                         If CDbl(OvalL1TextBox.Text) <> prism_solid.L1 Or _
                            CDbl(OvalL2TextBox.Text) <> prism_solid.L2 Or _
@@ -104,7 +104,7 @@ Partial Public Class formGeomMod
                         End If
 
 
-                    ElseIf old_copy_solid.CrossType = 0 Then
+                    ElseIf old_copy_solid.CrossType = GlbGeom.Solid_Complex.CTEnum.Rectangular Then
                         'rectangular cross-sectional modifications
                         If CDbl(RectL1TextBox.Text) <> prism_solid.L1 Or _
                            CDbl(RectL2TextBox.Text) <> prism_solid.L2 Or _
@@ -116,7 +116,7 @@ Partial Public Class formGeomMod
                             End If
                         End If
 
-                    ElseIf old_copy_solid.CrossType = 3 Then
+                    ElseIf old_copy_solid.CrossType = GlbGeom.Solid_Complex.CTEnum.Triangular Then
                         'Triangle cross-sectional modifications
                         If CDbl(TriL1TextBox.Text) <> prism_solid.L1 Or CDbl(TriL2TextBox.Text) <> prism_solid.L2 Or CDbl(TriL1ScaleTextBox.Text) <> prism_solid.L1Scale Or _
                            CDbl(TriL2ScaleTextBox.Text) <> prism_solid.L2Scale Or ExtrusionChanged(old_copy_solid) Or prism_solid.Tolerance <> CDbl(ToleranceTB.Text) Then
