@@ -214,14 +214,14 @@ Partial Module GlbModelE
             ' Deletions are collected first because removing from lstELinks inside its own For
             ' Each would throw.
             Dim lstELinksDel As New List(Of inpLink)
-            For Each ObjFUND In lstELinks
-                If ObjFUND.ElectricalUsed = False Then
-                    lstELinksDel.Add(ObjFUND)
+            For Each ilnk In lstELinks
+                If ilnk.ElectricalUsed = False Then
+                    lstELinksDel.Add(ilnk)
                 End If
             Next
-            For Each ObjFUND In lstELinksDel
-                lstELinks.Remove(ObjFUND)
-                strDel += ObjFUND.Name & ", "
+            For Each ilnk In lstELinksDel
+                lstELinks.Remove(ilnk)
+                strDel += ilnk.Name & ", "
             Next
             If strDel <> "" Then
                 User.PrintWarn("The following links are not associated to electrical conductors have been ignored as electrical links: " & strDel, MsgBoxStyle.Exclamation)
@@ -232,17 +232,17 @@ Partial Module GlbModelE
             ' Walking backwards keeps the indices of unvisited entries valid while entries are
             ' removed.
             For i As Int32 = lstTLinks.Count - 1 To 0 Step -1
-                Dim ObjFUND As inpLink = lstTLinks(i)
-                If AreBothEndsOfTheLinkNonFluid(ObjFUND) = False Then
-                    strDelT += ObjFUND.Name & ", "
-                    lstTLinks.Remove(ObjFUND)
+                Dim ilnk As inpLink = lstTLinks(i)
+                If AreBothEndsOfTheLinkNonFluid(ilnk) = False Then
+                    strDelT += ilnk.Name & ", "
+                    lstTLinks.Remove(ilnk)
                 End If
             Next
             For i As Int32 = lstELinks.Count - 1 To 0 Step -1
-                Dim ObjFUND As inpLink = lstELinks(i)
-                If AreBothEndsOfTheLinkNonFluid(ObjFUND) = False Then
-                    strDelT += ObjFUND.Name & ", "
-                    lstELinks.Remove(ObjFUND)
+                Dim ilnk As inpLink = lstELinks(i)
+                If AreBothEndsOfTheLinkNonFluid(ilnk) = False Then
+                    strDelT += ilnk.Name & ", "
+                    lstELinks.Remove(ilnk)
                 End If
             Next
             If strDelT <> "" Then
