@@ -92,7 +92,7 @@ Module GlbCAD
                 Next
             Else
                 Dim importFileName As String = stlFileName
-                Dim SingleBNF() As String = {" ", ","}
+                Dim separators() As String = {" ", ","}
                 Dim pieces() As String
                 Dim SolImp As New Solid_Imported
                 Dim newSolName As String = SolidName
@@ -129,7 +129,7 @@ Module GlbCAD
                     If blkFile(j) = "" Then Continue For
                     ' Each data line must hold exactly six numbers in the order x1 x2 y1 y2 z1 z2,
                     ' separated by spaces or commas. Blank and malformed lines are skipped.
-                    pieces = blkFile(j).Split(SingleBNF, StringSplitOptions.RemoveEmptyEntries)
+                    pieces = blkFile(j).Split(separators, StringSplitOptions.RemoveEmptyEntries)
                     If pieces.Length <> 6 Then Continue For
                     Dim x1, x2, y1, y2, z1, z2 As Double
                     ' For example, UnitChange 1 and ScaleFactor 4 give a divisor of 4000, so a raw
@@ -184,7 +184,7 @@ Module GlbCAD
         Public Sub ReadFromBlockFileSingleSolid(ByVal blkFileName As String, ByRef SolidName As String, ByVal matName As String, ByVal stlFileName As String, Optional ByVal precision As Integer = 1, Optional ByVal blnReConvert As Boolean = False)
             Dim blkFile() As String = IO.File.ReadAllLines(blkFileName)
             Dim importFileName As String = stlFileName
-            Dim SingleBNF() As String = {" ", ","}
+            Dim separators() As String = {" ", ","}
             Dim pieces() As String
             Dim SolImp As New Solid_Imported
             Dim newSolName As String = SolidName
@@ -213,7 +213,7 @@ Module GlbCAD
 
             For j As Integer = 3 To blkFile.Length - 1
                 If blkFile(j) = "" Then Continue For
-                pieces = blkFile(j).Split(SingleBNF, StringSplitOptions.RemoveEmptyEntries)
+                pieces = blkFile(j).Split(separators, StringSplitOptions.RemoveEmptyEntries)
                 If pieces.Length <> 6 Then Continue For
                 Dim x1, x2, y1, y2, z1, z2 As Double
                 ' For example, precision 1 and UnitChange 1 give 1000, so a raw value of 2500
