@@ -436,7 +436,7 @@ NextLine:
             t.create_part("VIA", "PCB", Color.DarkRed.Name)
         End If
 
-        Dim delimTheR() As Char = " "
+        Dim delimiter() As Char = " "
         If MDI3D.OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim each_this_unit As String = ""
 
@@ -447,7 +447,7 @@ NextLine:
             ' Get the units and grid from the file
             For Each line As String In lines
                 If line.StartsWith("UNITS") Then
-                    Dim temp As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim temp As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     Select Case temp(1).ToUpper
                         Case "INCH" : conversion = 0.0254
                         Case "MM" : conversion = 0.001
@@ -457,7 +457,7 @@ NextLine:
                     ' other than INCH or MM leaves the factor at 1 before this division.
                     conversion = conversion / GlbModelE.EMod.LengthUnit.ConversionMult
                 ElseIf line.StartsWith("GRID") Then
-                    Dim temp As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim temp As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     ' Coordinates in the file are integers on this grid. With GRID 1000 a value of
                     ' 12500 becomes 12.5 file units.
                     MULT = temp(1)
@@ -480,7 +480,7 @@ NextLine:
                 ElseIf line.StartsWith("E_LAYERS") Then
                     bool_layers = False
                 ElseIf bool_layers Then
-                    Dim chopped_line() As String = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim chopped_line() As String = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     ' The running total is stored before this layer's thickness is added, so entry
                     ' i is the Z of the bottom of layer i. Thicknesses 0.035 and 1.6 mm read into
                     ' a millimetre model give entries 0 and 0.035.
@@ -497,7 +497,7 @@ NextLine:
                 ElseIf padstack_shape_num = 0 Then
                     ' If not currently processing padstack geometry, determine if time to start
                     If bool_padstack Then
-                        Dim temp1 As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                        Dim temp1 As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                         If temp1.Length > 0 Then
                             If IsNumeric(temp1(0)) Then
                                 padstack_shape_num = CInt(temp1(0))
@@ -511,7 +511,7 @@ NextLine:
                     ' skip
                 Else
                     ' In padstack geometry. Check if it's the shape of interest
-                    Dim temp1 As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim temp1 As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     ' Widths are stored in file order, so thick(n - 1) belongs to the n-th such
                     ' line and is read by a VIA with number n. The value stays in file units;
                     ' conversion is applied with the via position.
@@ -580,7 +580,7 @@ NextLine:
                     End If
                 ElseIf line.StartsWith("BOUNDARY") Then
                     length_num = 1
-                    Dim j As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim j As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     ' BOUNDARY layer numbers start at one. num_chosen is kept until ENDSTR, so a
                     ' structure's solid uses the layer of its last boundary.
                     num_chosen = CInt(j(1) - 1)
@@ -602,7 +602,7 @@ NextLine:
 
                 ElseIf line.StartsWith("VIA") Then
                     via_flag = 1
-                    Dim j As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim j As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     layer_upp = CInt(j(1) - 1) ' layer numbers start at one
                     layer_low = CInt(j(2) - 1)
                     via_num = CInt(j(4))
@@ -626,13 +626,13 @@ NextLine:
                 ElseIf length_num = 1 Then
                     ' Keyword lines are tested first, so only lines that match none of them are
                     ' read as points of the open boundary.
-                    Dim j As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim j As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     Dim pointXY As New Point_XY
                     pointXY.X = CDbl(j(0)) / MULT
                     pointXY.Y = CDbl(j(1)) / MULT
                     c.Add(pointXY)
                 ElseIf via_flag = 1 Then
-                    Dim j As String() = line.Split(delimTheR, StringSplitOptions.RemoveEmptyEntries)
+                    Dim j As String() = line.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
                     Dim pointXY As New Point_XY
                     ' The last coordinate line before ENDEL sets the via position.
                     X_loc = CDbl(j(0)) / MULT
