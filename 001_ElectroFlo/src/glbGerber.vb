@@ -416,13 +416,13 @@ NextLine:
         Dim conversion As Single = 1.0
         Dim after_net As String = ""
         MDI3D.OpenFileDialog1.Filter = unitmult + "|All Files (*.*)|*.*"
-        Dim pcb_assembly_exists As Boolean = True
+        Dim pcb_assembly_missing As Boolean = True
         Dim pcb_assembly As New Assembly
         Dim thick As New List(Of Single)
 
         For Each temp_ass As Assembly In GlbModelE.EMod.Assemblies
             If temp_ass.Name = "PCB" Then
-                pcb_assembly_exists = False
+                pcb_assembly_missing = False
                 pcb_assembly = temp_ass
                 Exit For
             End If
@@ -430,7 +430,7 @@ NextLine:
 
         ' True only when no assembly named PCB exists. The assembly and its VIA part are created
         ' before the file dialog, so they remain if the dialog is cancelled.
-        If (pcb_assembly_exists) Then
+        If (pcb_assembly_missing) Then
             pcb_assembly.create_assembly("PCB", "")
             Dim t As New PaRtE
             t.create_part("VIA", "PCB", Color.DarkRed.Name)
