@@ -411,11 +411,11 @@ NextLine:
     ''' lines.
     ''' </summary>
     Sub ODBImport()
-        Dim unitmult As String = "Import File (*.txt)|*.txt"
+        Dim fileFilter As String = "Import File (*.txt)|*.txt"
         Dim MULT As Integer ' Grid resolution of the coordinates
         Dim conversion As Single = 1.0
         Dim after_net As String = ""
-        MDI3D.OpenFileDialog1.Filter = unitmult + "|All Files (*.*)|*.*"
+        MDI3D.OpenFileDialog1.Filter = fileFilter + "|All Files (*.*)|*.*"
         Dim pcb_assembly_missing As Boolean = True
         Dim pcb_assembly As New Assembly
         Dim thick As New List(Of Single)
