@@ -360,8 +360,7 @@ Partial Module GlbModelE
                                         CStr(mdl.RadMax) + ", " + mdl.Tolerance + ")"
 
             If swGravity_ AndAlso Not (Abs(VectorX) > 0 OrElse Abs(VectorY) > 0 OrElse Abs(VectorZ) > 0) Then
-                Dim junk0 As Object = "Data Input Error"
-                MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, junk0)
+                MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, "Data Input Error")
                 Exit Sub
             End If
 
@@ -398,8 +397,7 @@ Partial Module GlbModelE
                 ' The vector is already checked before any setting is changed, so this return is
                 ' not normally reached. Nothing is logged and no undo entry is written.
                 If x < 1 Then
-                    Dim junk1 As Object = "Data Input Error"
-                    MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, junk1)
+                    MsgBox("At Least 1 Gravity Vector Component Must Be NonZero! Correct Before Continuing.", MsgBoxStyle.Critical, "Data Input Error")
                     Exit Sub
                 End If
             ElseIf swGravity_ = False Then
