@@ -152,7 +152,7 @@ Partial Module GlbModelE
             PrintLine(2, 12) '12: Number of variables read in from file 
 
             'Start outputing all output variables 
-            Dim VOldByte As Byte = 0
+            Dim VoltByte As Byte = 0
             Dim VmuTByte As Byte = 0
             Dim KoldByte As Byte = 0
             Dim EpsByte As Byte = 0
@@ -166,7 +166,7 @@ Partial Module GlbModelE
                 VelByte = GetOutVarByte(OutputVars.Velocity, OutputVars.TrVelocity)
             End If
             If EMod.ModelVars.swElect Then
-                VOldByte = GetOutVarByte(OutputVars.Voltage, OutputVars.TrVoltage)
+                VoltByte = GetOutVarByte(OutputVars.Voltage, OutputVars.TrVoltage)
                 Dim Cur As Byte = GetOutVarByte(OutputVars.Current, OutputVars.TrCurrent)
             End If
             If EMod.ModelVars.swTurb Then
@@ -203,7 +203,7 @@ Partial Module GlbModelE
 
             ' Write the Voltage Unit Conversion Info
             PrintLine(2, "Voltage")
-            PrintLine(2, VOldByte, SPC(1), CStrInvariant(1 / VoltageUnit.ConversionMult), SPC(1), CStrInvariant(-VoltageUnit.ConversionConst / VoltageUnit.ConversionMult), SPC(1), "'" & VoltageUnit.Name & "'")
+            PrintLine(2, VoltByte, SPC(1), CStrInvariant(1 / VoltageUnit.ConversionMult), SPC(1), CStrInvariant(-VoltageUnit.ConversionConst / VoltageUnit.ConversionMult), SPC(1), "'" & VoltageUnit.Name & "'")
 
             ' Write the Power Unit Conversion Info
             PrintLine(2, "Power")
