@@ -154,7 +154,7 @@ Partial Module GlbModelE
             'Start outputing all output variables 
             Dim VoltByte As Byte = 0
             Dim VmuTByte As Byte = 0
-            Dim KoldByte As Byte = 0
+            Dim KTurbByte As Byte = 0
             Dim EpsByte As Byte = 0
             Dim VelByte As Byte = 0
             Dim PreByte As Byte = 0
@@ -171,7 +171,7 @@ Partial Module GlbModelE
             End If
             If EMod.ModelVars.swTurb Then
                 VmuTByte = GetOutVarByte(OutputVars.Mu_Turb, OutputVars.TrMu_Turb)
-                KoldByte = GetOutVarByte(OutputVars.K_Turb, OutputVars.TrK_Turb)
+                KTurbByte = GetOutVarByte(OutputVars.K_Turb, OutputVars.TrK_Turb)
                 EpsByte = GetOutVarByte(OutputVars.Eps_Turb, OutputVars.TrEps_Turb)
             End If
             PreByte = GetOutVarByte(OutputVars.Pressure, OutputVars.TrPressure)
@@ -212,7 +212,7 @@ Partial Module GlbModelE
             PrintLine(2, PowByte, SPC(1), CStrInvariant((LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult), SPC(1), CStrInvariant((-PowerUnit.ConversionConst * (LengthUnit.ConversionMult ^ 3) / PowerUnit.ConversionMult)), SPC(1), "'" & PowerUnit.Name & "/" & LengthUnit.Name & "^3'")
 
             PrintLine(2, "Turb.K")
-            PrintLine(2, KoldByte, SPC(1), "1", SPC(1), "0", SPC(1), "'m^2/s^2'")
+            PrintLine(2, KTurbByte, SPC(1), "1", SPC(1), "0", SPC(1), "'m^2/s^2'")
 
             PrintLine(2, "Turb.Eps")
             PrintLine(2, EpsByte, SPC(1), "1", SPC(1), "0", SPC(1), "'m^2/s^3'")
