@@ -114,8 +114,8 @@ Partial Module GlbModelE
             User.incMultiFuncLevel()
             ' This command always sets Time_Step to 0.25 and Flow_Time_Step to 0.07, replacing
             ' earlier values; only the two relaxation factors come from the caller. The
-            ' literals reach string parameters by implicit conversion.
-            EMod.modify_solver_params(MaxFlow_, MaxOver_, MaxField_, Overall_, Flow_, Temp_, Velocity_, Pressure_, 0.25, 0.07)
+            ' constants reach string parameters by implicit conversion.
+            EMod.modify_solver_params(MaxFlow_, MaxOver_, MaxField_, Overall_, Flow_, Temp_, Velocity_, Pressure_, SolverVar.DEF_THERMAL_RELAX, SolverVar.DEF_FLOW_RELAX)
 
             ' The relaxation factors are written only after the nested call returns, so a
             ' failure there leaves them unchanged.
