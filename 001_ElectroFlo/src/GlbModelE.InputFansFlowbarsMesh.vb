@@ -49,7 +49,7 @@ Partial Module GlbModelE
                 PrintLine(2, "    X1FanL          X1FanR          X2FanL          X2FanR          X3FanL          X3FanR         Cir_OrgX        Cir_Orgy        Cir_Orgz        Rad_Fan      Radh_Fan     Hub%   CS   Dir  NPt  swSwirl  SwrlTp    RPM" & vbTab & "  Slip   SwrlMg   HPower  flowType   Flow    flowRateType  ClckWiseTp")
                 PrintLine(2, "--------------  --------------  --------------  --------------  --------------  --------------  --------------  --------------  --------------  --------------  ---------    -----  ---  ---  ---  ------    -----     ---- ----   ------   -----    -------   ----     -------      --------")  ' RPM/Slip is = 8 digit wide
                 Dim blnCS As Byte = 1
-                Dim blnDir As Short = 3    'flow is in z direction
+                Dim dirIndex As Short = 3    'flow is in z direction
                 Dim blnNoTDat As Integer = 0
                 Dim Radh_Fan As Single = 0.0!, hubSizePctg As Single = 0.0!
                 Dim blnSwirl As Byte = 0
@@ -71,17 +71,17 @@ Partial Module GlbModelE
                         'Dir Index
                         Select Case fan.Direction
                             Case GlbGeom.PlnDirEnum.Xneg
-                                blnDir = -1
+                                dirIndex = -1
                             Case GlbGeom.PlnDirEnum.Yneg
-                                blnDir = -2
+                                dirIndex = -2
                             Case GlbGeom.PlnDirEnum.Zneg
-                                blnDir = -3
+                                dirIndex = -3
                             Case GlbGeom.PlnDirEnum.Xpos
-                                blnDir = 1
+                                dirIndex = 1
                             Case GlbGeom.PlnDirEnum.Ypos
-                                blnDir = 2
+                                dirIndex = 2
                             Case GlbGeom.PlnDirEnum.Zpos
-                                blnDir = 3
+                                dirIndex = 3
                         End Select
                         ' Only one of the two hub sizes is non-zero. Circular fans give a hub
                         ' radius, for example a diameter of 30 gives 15. Other fans give a
@@ -298,7 +298,7 @@ Partial Module GlbModelE
                         End If
                         ' The field order must follow the header at 54, since values are separated
                         ' only by SPC(2).
-                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), blnCS, SPC(2), blnDir, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), blnSwrlTp, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
+                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), blnCS, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), blnSwrlTp, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
                         'Only if variable
                         If fan.flowType = BCFan.Fan.FanFlowTypeEnum.FanCurve Then
                             PrintLine(2, SPC(7), "    Fan DP          Fan Q     ")
