@@ -28,9 +28,9 @@ Partial Module GlbModelE
             For i As Integer = 0 To GlbGeom.BlockGrid.GetUpperBound(0)
                 For j As Integer = 0 To GlbGeom.BlockGrid.GetUpperBound(1)
                     For k As Integer = 0 To GlbGeom.BlockGrid.GetUpperBound(2)
-                        Dim Bnew As GlbBlk.Block = GlbGeom.BlockGrid(i, j, k)
-                        If Bnew IsNot Nothing Then
-                            Dim sol As GlbGeom.Solid = Bnew.Solid
+                        Dim blk As GlbBlk.Block = GlbGeom.BlockGrid(i, j, k)
+                        If blk IsNot Nothing Then
+                            Dim sol As GlbGeom.Solid = blk.Solid
                             If dict.ContainsKey(sol.Name) Then
                                 dict.Remove(sol.Name)
                             End If
@@ -47,9 +47,9 @@ Partial Module GlbModelE
                         For k As Integer = 0 To inpInfo.solid2Dinfo.Elm2DMshX.GetUpperBound(2)
                             Dim ElX As GlbSolid2D.Solid2dElt = inpInfo.solid2Dinfo.Elm2DMshX(i, j, k)
                             If ElX IsNot Nothing Then
-                                Dim Bnew As GlbBlk.Block = ElX.inpBlk.blk
-                                If Bnew IsNot Nothing Then
-                                    Dim sol As GlbGeom.Solid = Bnew.Solid
+                                Dim blk As GlbBlk.Block = ElX.inpBlk.blk
+                                If blk IsNot Nothing Then
+                                    Dim sol As GlbGeom.Solid = blk.Solid
                                     If dict.ContainsKey(sol.Name) Then
                                         dict.Remove(sol.Name)
                                     End If
@@ -63,9 +63,9 @@ Partial Module GlbModelE
                         For k As Integer = 0 To inpInfo.solid2Dinfo.Elm2DMshY.GetUpperBound(2)
                             Dim ElY As GlbSolid2D.Solid2dElt = inpInfo.solid2Dinfo.Elm2DMshY(i, j, k)
                             If ElY IsNot Nothing Then
-                                Dim Bnew As GlbBlk.Block = ElY.inpBlk.blk
-                                If Bnew IsNot Nothing Then
-                                    Dim sol As GlbGeom.Solid = Bnew.Solid
+                                Dim blk As GlbBlk.Block = ElY.inpBlk.blk
+                                If blk IsNot Nothing Then
+                                    Dim sol As GlbGeom.Solid = blk.Solid
                                     If dict.ContainsKey(sol.Name) Then
                                         dict.Remove(sol.Name)
                                     End If
@@ -79,9 +79,9 @@ Partial Module GlbModelE
                         For k As Integer = 0 To inpInfo.solid2Dinfo.Elm2DMshZ.GetUpperBound(2)
                             Dim ElZ As GlbSolid2D.Solid2dElt = inpInfo.solid2Dinfo.Elm2DMshZ(i, j, k)
                             If ElZ IsNot Nothing Then
-                                Dim Bnew As GlbBlk.Block = ElZ.inpBlk.blk
-                                If Bnew IsNot Nothing Then
-                                    Dim sol As GlbGeom.Solid = Bnew.Solid
+                                Dim blk As GlbBlk.Block = ElZ.inpBlk.blk
+                                If blk IsNot Nothing Then
+                                    Dim sol As GlbGeom.Solid = blk.Solid
                                     If dict.ContainsKey(sol.Name) Then
                                         dict.Remove(sol.Name)
                                     End If
