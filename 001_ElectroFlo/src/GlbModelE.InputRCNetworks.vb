@@ -314,10 +314,10 @@ Partial Module GlbModelE
                         ' A node with a network node takes its region through nodeCondReg and
                         ' GrpAssocs. If its name is not a key, the region stays 0.
                         If frmCndPost.nodeCondReg.ContainsKey(inpENode.nd.Name) Then
-                            Dim theorecticalReg = frmCndPost.GrpAssocs(frmCndPost.nodeCondReg(inpENode.nd.Name))
+                            Dim theoreticalReg = frmCndPost.GrpAssocs(frmCndPost.nodeCondReg(inpENode.nd.Name))
                             ' Adding 1 gives a 1-based position in lstRegsWithBCs. If the region
                             ' is not in that list, IndexOf returns -1 and the value written is 0.
-                            lngRegID = inpInfo.lstRegsWithBCs.IndexOf(theorecticalReg) + 1
+                            lngRegID = inpInfo.lstRegsWithBCs.IndexOf(theoreticalReg) + 1
                         End If
                     Else
                         ' A vCndGrp of 0 means there is no group, and the region stays 0.
@@ -455,10 +455,10 @@ Partial Module GlbModelE
                     ' A link-backed region is found through lnkCondReg. A link whose name is not a
                     ' key there falls through to vCndGrp, the same as a row with no link.
                     If (inpLnk.lnk IsNot Nothing) AndAlso frmCndPost.lnkCondReg.ContainsKey(inpLnk.lnk.Name) Then
-                        Dim theorecticalReg = frmCndPost.GrpAssocs(frmCndPost.lnkCondReg(inpLnk.lnk.Name))
+                        Dim theoreticalReg = frmCndPost.GrpAssocs(frmCndPost.lnkCondReg(inpLnk.lnk.Name))
                         ' The region is a 1-based position in lstRegsWithBCs, and 0 when it is not
                         ' found.
-                        intreg = inpInfo.lstRegsWithBCs.IndexOf(theorecticalReg) + 1
+                        intreg = inpInfo.lstRegsWithBCs.IndexOf(theoreticalReg) + 1
                     Else
                         If (inpLnk.vCndGrp <> 0) Then
                             intreg = inpInfo.lstRegsWithBCs.IndexOf(inpLnk.vCndGrp) + 1
