@@ -50,15 +50,15 @@ Partial Module GlbModelE
             If System.IO.File.Exists(EMod.FilePathAndName & ".VIEWF.out") = False Then
                 RadiationResetSurfsAndCalcViewFs("Radiation is included: Please ""Reset Surfaces"" and ""Calculate Viewfactors"" from the radiation network form. If you would like to use the existing VIEW.DAT file in the folder of the model uncheck ""Check Viewfactor"" in the Analysis menu.")
             Else
-                Dim tempFileVar As String() = System.IO.File.ReadAllLines(EMod.FilePathAndName & ".VIEWF.out")
-                If tempFileVar.Length < 2 Then
+                Dim viewFLines As String() = System.IO.File.ReadAllLines(EMod.FilePathAndName & ".VIEWF.out")
+                If viewFLines.Length < 2 Then
                     RadiationResetSurfsAndCalcViewFs("Radiation is included: The radiation network viewfactors were not successfully calculated. Please attempt to fix this or run without radiation.")
                 Else
                     ' Both lines of the view-factor output are read. The second line needs at
                     ' least six fields, and the first field of the first line must be numeric, or
                     ' this step throws.
-                    Dim words_2 As String() = tempFileVar(1).Split(GlbDefinition.User.sepCommaSpace, StringSplitOptions.RemoveEmptyEntries)
-                    Dim words_1 = tempFileVar(0).Split(GlbDefinition.User.sepCommaSpace, StringSplitOptions.RemoveEmptyEntries)
+                    Dim words_2 As String() = viewFLines(1).Split(GlbDefinition.User.sepCommaSpace, StringSplitOptions.RemoveEmptyEntries)
+                    Dim words_1 = viewFLines(0).Split(GlbDefinition.User.sepCommaSpace, StringSplitOptions.RemoveEmptyEntries)
 
                     Dim numKeyPoints As Long = CLng(words_1(0))
                     ' By default the surface count is the sixth field of the second line. A second
