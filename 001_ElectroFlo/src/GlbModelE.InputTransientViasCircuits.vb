@@ -358,8 +358,8 @@ Partial Module GlbModelE
                         ' For an enum, comparing with Nothing tests the default value 0. Surface
                         ' vias with more than one point throw instead of being written.
                         If vi.AppReg1 = Nothing OrElse vi.Points.Count <= 1 Then
-                            Dim VXa As Double = 0.0, VXB As Double = 0.0, VXC As Double = 0.0
-                            vi.getXYZ(VXa, VXB, VXC)
+                            Dim viaX As Double = 0.0, VXB As Double = 0.0, VXC As Double = 0.0
+                            vi.getXYZ(viaX, VXB, VXC)
 
                             Dim AMeshIndex As Integer
                             Dim BMeshIndex As Integer
@@ -370,10 +370,10 @@ Partial Module GlbModelE
                                     AMeshIndex = User.getMeshIJKOfLocation(VXB, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True)
                                     BMeshIndex = User.getMeshIJKOfLocation(VXC, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
                                 Case GlbVia.XYZDirEnum.Y '(XZ Plane)
-                                    AMeshIndex = User.getMeshIJKOfLocation(VXa, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
+                                    AMeshIndex = User.getMeshIJKOfLocation(viaX, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
                                     BMeshIndex = User.getMeshIJKOfLocation(VXC, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
                                 Case GlbVia.XYZDirEnum.Z '(XY Plane)
-                                    AMeshIndex = User.getMeshIJKOfLocation(VXa, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
+                                    AMeshIndex = User.getMeshIJKOfLocation(viaX, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
                                     BMeshIndex = User.getMeshIJKOfLocation(VXB, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True)
                             End Select
 
