@@ -358,8 +358,8 @@ Partial Module GlbModelE
                         ' For an enum, comparing with Nothing tests the default value 0. Surface
                         ' vias with more than one point throw instead of being written.
                         If vi.AppReg1 = Nothing OrElse vi.Points.Count <= 1 Then
-                            Dim viaX As Double = 0.0, viaY As Double = 0.0, VXC As Double = 0.0
-                            vi.getXYZ(viaX, viaY, VXC)
+                            Dim viaX As Double = 0.0, viaY As Double = 0.0, viaZ As Double = 0.0
+                            vi.getXYZ(viaX, viaY, viaZ)
 
                             Dim AMeshIndex As Integer
                             Dim BMeshIndex As Integer
@@ -368,10 +368,10 @@ Partial Module GlbModelE
                                 ' other coordinates.
                                 Case GlbVia.XYZDirEnum.X '(YZ Plane)
                                     AMeshIndex = User.getMeshIJKOfLocation(viaY, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True)
-                                    BMeshIndex = User.getMeshIJKOfLocation(VXC, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
+                                    BMeshIndex = User.getMeshIJKOfLocation(viaZ, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
                                 Case GlbVia.XYZDirEnum.Y '(XZ Plane)
                                     AMeshIndex = User.getMeshIJKOfLocation(viaX, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
-                                    BMeshIndex = User.getMeshIJKOfLocation(VXC, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
+                                    BMeshIndex = User.getMeshIJKOfLocation(viaZ, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
                                 Case GlbVia.XYZDirEnum.Z '(XY Plane)
                                     AMeshIndex = User.getMeshIJKOfLocation(viaX, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
                                     BMeshIndex = User.getMeshIJKOfLocation(viaY, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True)
