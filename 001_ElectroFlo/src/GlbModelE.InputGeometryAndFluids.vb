@@ -285,7 +285,7 @@ Partial Module GlbModelE
         ''' <remarks></remarks>
         Private Sub Input_Fluids()
             Dim HdrTitle As Object 'added to fix "Number of Arguments" bug
-            Dim Rnt As String = "" 'added to fix "possibly uninitialized bug"
+            Dim invalidProp As String = "" 'added to fix "possibly uninitialized bug"
             PrintLine(2, "==========================================================")
             PrintLine(2, "<< Fluid Properties >>")
             PrintLine(2)
@@ -322,18 +322,18 @@ Partial Module GlbModelE
                 If ((ModelVars.swTransient = True) And ((Fl.Rho <= 0) Or (Fl.Cp <= 0))) Or
                     (Fl.K <= 0) Or (Fl.Mu <= 0) Or (Fl.Beta <= 0) Then
                     If ((ModelVars.swTransient = True) And (Fl.Rho <= 0)) Then
-                        Rnt = " Rho <= 0. "
+                        invalidProp = " Rho <= 0. "
                     ElseIf ((ModelVars.swTransient = True) And (Fl.Cp <= 0)) Then
-                        Rnt = " Cp <= 0. "
+                        invalidProp = " Cp <= 0. "
                     ElseIf (Fl.K <= 0) Then
-                        Rnt = " K <= 0. "
+                        invalidProp = " K <= 0. "
                     ElseIf (Fl.Mu <= 0) Then
-                        Rnt = " Mu <= 0. "
+                        invalidProp = " Mu <= 0. "
                     ElseIf (Fl.Beta <= 0) Then
-                        Rnt = " Beta <= 0. "
+                        invalidProp = " Beta <= 0. "
                     End If
                     HdrTitle = "Fluid Mat'l Property Warning"
-                    If MsgBox("Invalid Fluid Property: " & Fluid_Current.Name & Rnt & "Do You Wish To Continue Anyway?",
+                    If MsgBox("Invalid Fluid Property: " & Fluid_Current.Name & invalidProp & "Do You Wish To Continue Anyway?",
                             MsgBoxStyle.Exclamation, HdrTitle) = vbNo Then
                         FileClose(2)
                         Exit Sub
