@@ -62,9 +62,9 @@ Partial Module GlbModelE
                             ' divided by ConversionMult cubed: for example, a ConversionMult of 2
                             ' gives a divisor of 8, so 16 becomes 2. The Double quotient is
                             ' narrowed to Single when it is assigned to heatVolVal.
-                            Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
-                            diviser = diviser * EMod.LengthUnit.ConversionMult
-                            heatVolVal = heatVolVal / diviser
+                            Dim divisor As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
+                            divisor = divisor * EMod.LengthUnit.ConversionMult
+                            heatVolVal = heatVolVal / divisor
                         End If
                         ' The density is converted to SI with the Power unit after the division.
                         User.Convert_Value_To_SI(heatVolVal, EnumUnitE.Power)
@@ -85,9 +85,9 @@ Partial Module GlbModelE
                             If currHeatVol.TotVolSW = 1 Then
 
                                 heatVolVal = currHeatVol.Heat
-                                Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
-                                diviser = diviser * EMod.LengthUnit.ConversionMult
-                                heatVolVal = heatVolVal / diviser
+                                Dim divisor As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
+                                divisor = divisor * EMod.LengthUnit.ConversionMult
+                                heatVolVal = heatVolVal / divisor
                                 User.Convert_Value_To_SI(heatVolVal, EnumUnitE.Power)
 
                                 For Each currBlk As GlbBlk.Block In currHeatVol.Blocks
@@ -243,9 +243,9 @@ Partial Module GlbModelE
                                     ' records below are still written with that value.
                                     If totVol > 0.0# Then
                                         heatVolVal = currHeatVol.Heat / totVol
-                                        Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
-                                        diviser = diviser * EMod.LengthUnit.ConversionMult
-                                        heatVolVal = heatVolVal / diviser
+                                        Dim divisor As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
+                                        divisor = divisor * EMod.LengthUnit.ConversionMult
+                                        heatVolVal = heatVolVal / divisor
                                         User.Convert_Value_To_SI(heatVolVal, EnumUnitE.Power)
                                     End If
 
@@ -303,9 +303,9 @@ Partial Module GlbModelE
                             If currHeatVol.TotVolSW = 1 Then
 
                                 heatVolVal = currHeatVol.Heat
-                                Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
-                                diviser = diviser * EMod.LengthUnit.ConversionMult
-                                heatVolVal = heatVolVal / diviser
+                                Dim divisor As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
+                                divisor = divisor * EMod.LengthUnit.ConversionMult
+                                heatVolVal = heatVolVal / divisor
                                 User.Convert_Value_To_SI(heatVolVal, EnumUnitE.Power)
 
                                 For Each currSolid As GlbGeom.Solid In currHeatVol.Solids
@@ -384,9 +384,9 @@ Partial Module GlbModelE
                                             heatVolVal = 0.0#
                                             If blkVol > 0.0# Then
                                                 heatVolVal = currHeatVol.Heat / blkVol
-                                                Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
-                                                diviser = diviser * EMod.LengthUnit.ConversionMult
-                                                heatVolVal = heatVolVal / diviser
+                                                Dim divisor As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
+                                                divisor = divisor * EMod.LengthUnit.ConversionMult
+                                                heatVolVal = heatVolVal / divisor
                                                 User.Convert_Value_To_SI(heatVolVal, EnumUnitE.Power)
                                             End If
 
@@ -461,9 +461,9 @@ Partial Module GlbModelE
 
                                     If totVol > 0.0# Then
                                         heatVolVal = currHeatVol.Heat / totVol
-                                        Dim diviser As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
-                                        diviser = diviser * EMod.LengthUnit.ConversionMult
-                                        heatVolVal = heatVolVal / diviser
+                                        Dim divisor As Double = EMod.LengthUnit.ConversionMult * EMod.LengthUnit.ConversionMult
+                                        divisor = divisor * EMod.LengthUnit.ConversionMult
+                                        heatVolVal = heatVolVal / divisor
                                         User.Convert_Value_To_SI(heatVolVal, EnumUnitE.Power)
                                     End If
 
