@@ -34,7 +34,7 @@ Partial Module GlbModelE
             'No of Fan's
             For Each fan In EMod.BCFans.Values
                 If fan.Include Then
-                    If fan.PlaneSW = 0 Then
+                    If fan.PlaneSW = BCFan.Fan.PlaneSelection.Block Then
                         If (fan.Blk.Solid.Include) Then
                             nFan = nFan + 1
                         End If
@@ -66,7 +66,7 @@ Partial Module GlbModelE
                 For Each fan In Me.BCFans.Values
                     ' Same filter as the count above. Change both together or the count line will
                     ' not match the rows.
-                    If fan.Include AndAlso (fan.PlaneSW = 1 OrElse fan.Blk.Solid.Include) Then
+                    If fan.Include AndAlso (fan.PlaneSW = BCFan.Fan.PlaneSelection.Region OrElse fan.Blk.Solid.Include) Then
                         Dir = fan.Direction
                         'Dir Index
                         Select Case fan.Direction
@@ -140,7 +140,7 @@ Partial Module GlbModelE
                             ' Z order with the flow axis left out. The cross-plane box is centre
                             ' plus or minus the radius. For example, Coff1 = 50 with radius 20
                             ' gives 30 to 70.
-                            If fan.PlaneSW = 1 Then     ' if is Surface Fans
+                            If fan.PlaneSW = BCFan.Fan.PlaneSelection.Region Then     ' if is Surface Fans
                                 Select Case fan.Direction
                                     Case GlbGeom.PlnDirEnum.Xneg, GlbGeom.PlnDirEnum.Xpos
                                         L1 = fan.Width1
@@ -251,7 +251,7 @@ Partial Module GlbModelE
                             ' are set to zero in this branch.
                             blnCS = 1     '= 1 for Square Fan
                             HubX = 0 : Hl1 = 0 : Hl2 = 0 : RadFan = 0
-                            If fan.PlaneSW = 1 Then
+                            If fan.PlaneSW = BCFan.Fan.PlaneSelection.Region Then
                                 L1 = fan.X1
                                 L2 = fan.X2
                                 WL1 = fan.Y1
