@@ -37,7 +37,7 @@ Partial Module GlbModelE
                     ' PlaneSW = 0 on a block expands into four rows, one per side face parallel to
                     ' the flow. Each other included exchanger is one row. Exchangers whose solid
                     ' is excluded add nothing.
-                    If HeatEx.PlaneSW = 0 Then
+                    If HeatEx.PlaneSW = BCHeatExchanger.HeatExchanger.PlaneSelection.Block Then
                         If HeatEx.Blocks.Count > 0 AndAlso HeatEx.Blocks.Item(0).Solid.Include Then
                             iHeatExBCs += 4
                         ElseIf HeatEx.Surface IsNot Nothing AndAlso HeatEx.Surface.Block.Solid.Include Then
@@ -147,7 +147,7 @@ Partial Module GlbModelE
                         ' gets 3/10 of the flow and each Z face gets 2/10. The four shares add up
                         ' to 1. A block with zero extent across the flow gives 0/0, which is NaN
                         ' in Double.
-                        If HeatEx.PlaneSW = 0 Then  'user wanted to use same data for all outer surfaces of block
+                        If HeatEx.PlaneSW = BCHeatExchanger.HeatExchanger.PlaneSelection.Block Then  'user wanted to use same data for all outer surfaces of block
 
                             If HeatEx.Blocks.Count > 0 Then
                                 Dim Blk As GlbBlk.Block = HeatEx.Blocks.Item(0)
@@ -332,7 +332,7 @@ Partial Module GlbModelE
 
         Private Function HeatExRowCount(ByVal He As BCHeatExchanger.HeatExchanger) As Integer
             If Not He.Include Then Return 0
-            If He.PlaneSW <> 0 Then Return 1
+            If He.PlaneSW <> BCHeatExchanger.HeatExchanger.PlaneSelection.Block Then Return 1
             If He.Blocks.Count > 0 Then
                 If He.Blocks.Item(0).Solid.Include Then Return 4
                 Return 0
