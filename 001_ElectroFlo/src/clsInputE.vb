@@ -659,7 +659,7 @@ Partial Module GlbModelE
                     ' With PlaneSW = 0, the extent comes from the vent's block and honours its
                     ' solid's Include flag. Otherwise the vent's own coordinates are used with no
                     ' Include check.
-                    If currVent.PlaneSW = 0 Then
+                    If currVent.PlaneSW = BCVent.Vent.PlaneSelection.Block Then
 
                         If currVent.Blk.Solid.Include Then
                             Select Case currVent.Blk.direction2D
