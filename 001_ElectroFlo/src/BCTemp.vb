@@ -223,7 +223,7 @@ Public Class Temperature
                     Dim solidObj As Solid = GlbModelE.EMod.Solid_GetByName(strArr(0))
                     ' A solid matches every block of another BC whose Solid is that object.
                     For Each PtSurfBlkBC As Temperature In GlbModelE.EMod.BCTemperatures.Values
-                        If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = 0) Then
+                        If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = PlaneSwEnum.No) Then
                             For Each blk As Block In PtSurfBlkBC.Blocks
                                 If (blk.Solid Is solidObj) Then
                                     areBCsOverlapped = True
@@ -238,7 +238,7 @@ Public Class Temperature
                 ElseIf (strArr.Length = 2) Then ' Block
                     Dim blk As Block = User.getBlockFromName(splitStr(i))
                     For Each PtSurfBlkBC As Temperature In GlbModelE.EMod.BCTemperatures.Values
-                        If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = 0) Then
+                        If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = PlaneSwEnum.No) Then
                             For Each pblk As Block In PtSurfBlkBC.Blocks
                                 If (blk Is pblk) Then
                                     areBCsOverlapped = True
@@ -252,7 +252,7 @@ Public Class Temperature
                     Dim surf As Surface = User.getSurfFromName(splitStr(i))
 
                     For Each PtSurfBlkBC As Temperature In GlbModelE.EMod.BCTemperatures.Values
-                        If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = 0) Then
+                        If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = PlaneSwEnum.No) Then
                             For Each psurf As Surface In PtSurfBlkBC.Surfaces
                                 If (surf Is psurf) Then
                                     areBCsOverlapped = True
@@ -276,7 +276,7 @@ Public Class Temperature
             ' Yes removes each conflicted surface from every included non-plane BC that holds it.
             If (res = DialogResult.Yes) Then
                 For Each PtSurfBlkBC As Temperature In GlbModelE.EMod.BCTemperatures.Values
-                    If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = 0) Then
+                    If (PtSurfBlkBC.Include = True And PtSurfBlkBC.PlaneSW = PlaneSwEnum.No) Then
                         For Each surf As Surface In conflictedSurfaces
                             If (PtSurfBlkBC.Surfaces.Contains(surf) = True) Then
                                 PtSurfBlkBC.RemoveSurface(surf)
@@ -333,7 +333,7 @@ Public Class Temperature
             If (GeomType <> PtSrfBlkTypeEnum.Region_3D) Then
                 Return True
             Else
-                If (TempVar_.DataSW = 0 AndAlso PlaneSW = 0) Then
+                If (TempVar_.DataSW = 0 AndAlso PlaneSW = PlaneSwEnum.No) Then
                     Return True
                 End If
             End If
