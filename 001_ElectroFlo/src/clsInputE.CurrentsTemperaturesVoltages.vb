@@ -28,7 +28,7 @@ Partial Module GlbModelE
                         z2 = 0
                         ' With PlaneSW = 1 the stored X1..Z2 values are used directly. Otherwise
                         ' every point or surface of the BC gets its own record.
-                        If curr.PlaneSW = 1 Then
+                        If curr.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.Yes Then
                             If curr.GeomType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point Then
                                 Dim ipt, jpt, kpt As Integer
                                 ipt = User.getMeshIJKOfLocation(curr.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
@@ -117,7 +117,7 @@ Partial Module GlbModelE
                         z2 = 0
                         ' External wires carry no functions or tables: DataSW is 0. Point sources
                         ' get empty lists (their NFT counts them); flux records get Nothing.
-                        If extWire.PlaneSW = 1 Then
+                        If extWire.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.Yes Then
                             If extWire.GeomType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point Then
                                 Dim ipt, jpt, kpt As Integer
                                 ipt = User.getMeshIJKOfLocation(extWire.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
@@ -305,7 +305,7 @@ Partial Module GlbModelE
                 tSVal = Utility.CSciStrInvariant(tVal, "#.00000000e+00")
 
                 t1 = 0 : t2 = 0 : t3 = 0 : t4 = 0 : t5 = 0 : t6 = 0
-                If temp.PlaneSW = 1 Then
+                If temp.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.Yes Then
                     If temp.canUseNonLinkNodeInInput Then
                         Select Case temp.GeomType
                             Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point
@@ -416,7 +416,7 @@ Partial Module GlbModelE
                 User.Convert_Value_From_SI(nodeTemp, GlbUnitE.EnumUnitE.Temperature)
 
                 ' Every node made for one wire is named "ExW-" & the wire name.
-                If wire.PlaneSW = 1 Then
+                If wire.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.Yes Then
                     Dim tNode As New inpNode(nextNodeID, nodeTemp, "ExW-" & wire.Name)
                     lstNodes.Add(tNode)
                     nextNodeID = nextNodeID + 1
@@ -476,7 +476,7 @@ Partial Module GlbModelE
                         Dim Z1 As Double = 0.0R
                         Dim Z2 As Double = 0.0R
                         If v.canUseNonLinkNodeInInput() Then
-                            If v.PlaneSW = 1 Then
+                            If v.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.Yes Then
                                 Select Case v.GeomType
                                     Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point
                                         Dim iP As Integer = User.getMeshIJKOfLocation(v.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
@@ -527,7 +527,7 @@ Partial Module GlbModelE
                                         Next
                                 End Select
                             End If
-                        ElseIf v.PlaneSW = 1 Then
+                        ElseIf v.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.Yes Then
                             'this would be a node with a link
                             Dim nd As New inpNode(Me.nextNodeID, v)
                             Me.lstNodes.Add(nd)
