@@ -70,7 +70,7 @@ Partial Public Module GlbXML
                 ' The name lists are built only when PlaneSW is 0. For any other plane setting,
                 ' surfNames, blkNames and solNames stay Nothing, and XmlSerializer writes no
                 ' element for them.
-                If ex.PlaneSW = 0 Then
+                If ex.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                     surfNames = New List(Of String)
                     blkNames = New List(Of String)
                     solNames = New List(Of String)
