@@ -111,8 +111,7 @@ Module BCHeatedVolume
         Public Overrides Sub modify_BC_color(ByVal name_ As String, ByVal colorStr As String)
             Dim tmpBC = EMod.BCHeatedVolumes(name_)
             Dim CurSet As String = "heatedvolume.modify_BC_color(" + tmpBC.Name + ", " + User.getColorName(EMod.HeatedVolumeColor) + ")"
-            Dim tmpColor As System.Drawing.Color = User.getColorFromNameOrARGB(colorStr)
-            EMod.HeatedVolumeColor = tmpColor
+            EMod.HeatedVolumeColor = User.getColorFromNameOrARGB(colorStr)
             User.PrintUndoRedo(CurSet)
             User.PrintCmd("heatedvolume.modify_BC_color(" + name_ + ", " + colorStr + ")", True)
             User.PrintComment("Heated Volume < " + name_ + " > modified successfully", False)
