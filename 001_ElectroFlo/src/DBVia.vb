@@ -99,8 +99,7 @@ Partial Public Module GlbXML
                     Dim y As Double = 0.0
                     Dim z As Double = 0.0
                     vi.getXYZ(x, y, z)
-                    Dim dbPt = New DBViaPoint(New GlbGeom.Point_XYZ(x, y, z), 0)
-                    viPoints.Add(dbPt)
+                    viPoints.Add(New DBViaPoint(New GlbGeom.Point_XYZ(x, y, z), 0))
                 End If
                 ' surf2Name depends only on AppReg2. End 2 never adds points.
                 If vi.AppReg2 = GlbVia.ViaAREnum.Surface Then
@@ -110,8 +109,7 @@ Partial Public Module GlbXML
                 End If
                 viExcs = New List(Of DBViaExc)
                 For Each viae In vi.lstExcs
-                    Dim dbViae = New DBViaExc(viae)
-                    Me.viExcs.Add(dbViae)
+                    Me.viExcs.Add(New DBViaExc(viae))
                 Next
             End Sub
         End Class
