@@ -519,8 +519,7 @@ Partial Module GlbModelE
                     Dim eltGrp As Integer = j + 1
                     solSW.WriteLine(eltGrp & vbTab & elGroup.elts.Count & vbTab & elGroup.type)
                     For m As Integer = 0 To elGroup.elts.Count - 1
-                        Dim nelt As GlbSolid2D.Solid2dElt = elGroup.elts(m)
-                        solSW.WriteLine(nelt.eltID)
+                        solSW.WriteLine(elGroup.elts(m).eltID)
                     Next
                 Next
 
