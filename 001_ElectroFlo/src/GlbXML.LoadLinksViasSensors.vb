@@ -383,7 +383,7 @@ Partial Public Module GlbXML
                 Dim surf1 As String = .surf1Name
                 Dim surf2 As String = .surf2Name
                 Dim useAP2 As Double = .point2
-                Dim asic As String = CStr(.include)
+                Dim incl As String = CStr(.include)
                 Dim hide As String = CStr(.hidden)
                 Dim mat As String = .matName
                 Dim vcsa As Double = .areaCS
@@ -483,7 +483,7 @@ Partial Public Module GlbXML
                     dicNames.Add(GetType(GlbVia.Via).Name & " " & dvi.name, nam)
                 End If
                 vi.create_via(nam, lnr1, lnr2, mldr, surf1, vpts, surf2, _
-                            CStr(useAP2), asic, hide, mat, CStr(vcsa), isol, CStr(resT), CStr(resE), cond, part, assm)
+                            CStr(useAP2), incl, hide, mat, CStr(vcsa), isol, CStr(resT), CStr(resE), cond, part, assm)
             End With
         Next
     End Sub
