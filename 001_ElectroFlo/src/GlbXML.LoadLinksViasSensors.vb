@@ -379,7 +379,7 @@ Partial Public Module GlbXML
                 Dim nam As String = .name
                 Dim lnr1 As String = CStr(.appReg1)
                 Dim lnr2 As String = CStr(.appReg2)
-                Dim mldr As String = CStr(.direction)
+                Dim dir As String = CStr(.direction)
                 Dim surf1 As String = .surf1Name
                 Dim surf2 As String = .surf2Name
                 Dim useAP2 As Double = .point2
@@ -482,7 +482,7 @@ Partial Public Module GlbXML
                     nam += GlbDefinition.User.getNextNameIndexDict(nam, EMod.Vias)
                     dicNames.Add(GetType(GlbVia.Via).Name & " " & dvi.name, nam)
                 End If
-                vi.create_via(nam, lnr1, lnr2, mldr, surf1, vpts, surf2, _
+                vi.create_via(nam, lnr1, lnr2, dir, surf1, vpts, surf2, _
                             CStr(useAP2), incl, hide, mat, CStr(vcsa), isol, CStr(resT), CStr(resE), cond, part, assm)
             End With
         Next
