@@ -180,16 +180,16 @@ Public Class formVel
     End Sub
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         Try
-            Dim tabule_ As Byte
+            Dim dataSW As Byte
             Dim strtable As String = ""
             If ConstantRadioButton.Checked = True Then
-                ' tabule_ 0 means a constant speed with an empty table list. If neither radio is
+                ' dataSW 0 means a constant speed with an empty table list. If neither radio is
                 ' checked, the Byte stays at its default of 0.
-                tabule_ = 0
+                dataSW = 0
                 strtable = ""
             ElseIf VariableRadioButton.Checked = True Then
-                tabule_ = 1
-                ' For tabule_ 1, the table names are wrapped in brackets.
+                dataSW = 1
+                ' For dataSW 1, the table names are wrapped in brackets.
                 strtable = "[" & User.getNamesFromListBox(CtrlTabFuns1.TabFunListBox) & "]"
             End If
 
@@ -212,7 +212,7 @@ Public Class formVel
                         ' reordered to match the label swap in cbodir_SelectedIndexChanged. The
                         ' same argument layout must stay in step with ApplyPlaneButton_Click and
                         ' with the load in NameListBox_SelectedIndexChanged.
-                        VelCreate.create_Velocity(NameTextBox.Text, X1TextBox.Text, Y1TextBox.Text, Z1TextBox.Text, X1TextBox.Text, Y2TextBox.Text, Z2TextBox.Text, tabule_, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
+                        VelCreate.create_Velocity(NameTextBox.Text, X1TextBox.Text, Y1TextBox.Text, Z1TextBox.Text, X1TextBox.Text, Y2TextBox.Text, Z2TextBox.Text, dataSW, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
                     Case 1, 4
                         If YVecTextBox.Text = "0" Then
                             If User.PrintWarn("The velocity is in the Y direction, but the Y vector is 0. Are you sure you would like to do this?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -221,7 +221,7 @@ Public Class formVel
                         End If
                         ' With normal Y, X1TextBox (labelled Y) fills the second slot twice, and
                         ' Y1/Y2 (labelled X) fill the first.
-                        VelCreate.create_Velocity(NameTextBox.Text, Y1TextBox.Text, X1TextBox.Text, Z1TextBox.Text, Y2TextBox.Text, X1TextBox.Text, Z2TextBox.Text, tabule_, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
+                        VelCreate.create_Velocity(NameTextBox.Text, Y1TextBox.Text, X1TextBox.Text, Z1TextBox.Text, Y2TextBox.Text, X1TextBox.Text, Z2TextBox.Text, dataSW, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
                     Case 2, 5
                         If ZVecTextBox.Text = "0" Then
                             If User.PrintWarn("The velocity is in the Z direction, but the Z vector is 0. Are you sure you would like to do this?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -230,9 +230,9 @@ Public Class formVel
                         End If
                         ' With normal Z, X1TextBox (labelled Z) fills the third slot twice, Y1/Y2
                         ' (labelled X) the first, and Z1/Z2 (labelled Y) the second.
-                        VelCreate.create_Velocity(NameTextBox.Text, Y1TextBox.Text, Z1TextBox.Text, X1TextBox.Text, Y2TextBox.Text, Z2TextBox.Text, X1TextBox.Text, tabule_, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
+                        VelCreate.create_Velocity(NameTextBox.Text, Y1TextBox.Text, Z1TextBox.Text, X1TextBox.Text, Y2TextBox.Text, Z2TextBox.Text, X1TextBox.Text, dataSW, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
                     Case Else
-                        VelCreate.create_Velocity(NameTextBox.Text, X1TextBox.Text, Y1TextBox.Text, Z1TextBox.Text, X1TextBox.Text, Y2TextBox.Text, Z2TextBox.Text, tabule_, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
+                        VelCreate.create_Velocity(NameTextBox.Text, X1TextBox.Text, Y1TextBox.Text, Z1TextBox.Text, X1TextBox.Text, Y2TextBox.Text, Z2TextBox.Text, dataSW, strtable, IncludeCheckBox.Checked, VelocityTextBox.Text, cbodir.SelectedIndex, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
                 End Select
             End If
             newName(NameTextBox.Text)
@@ -352,13 +352,13 @@ Public Class formVel
 
     Private Sub ApplyDataButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyDataButton.Click
         Try
-            Dim tabule_ As Byte
+            Dim dataSW As Byte
             Dim strtable As String = ""
             If ConstantRadioButton.Checked = True Then
-                tabule_ = 0
+                dataSW = 0
                 strtable = ""
             ElseIf VariableRadioButton.Checked = True Then
-                tabule_ = 1
+                dataSW = 1
                 strtable = "[" & User.getNamesFromListBox(CtrlTabFuns1.TabFunListBox) & "]"
             End If
 
@@ -384,7 +384,7 @@ Public Class formVel
                 End Select
 
                 ' All selected items receive the same speed and vector.
-                vel_.modify_Velocity_data(vel_.Name, tabule_, strtable, VelocityTextBox.Text, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
+                vel_.modify_Velocity_data(vel_.Name, dataSW, strtable, VelocityTextBox.Text, XVecTextBox.Text, YVecTextBox.Text, ZVecTextBox.Text)
             Next
         Catch ex As Exception
             User.PrintErr(ex, False, "")
