@@ -209,7 +209,7 @@ Public Class formMultiSys
 
             Dim InputFileName As String = ""
             Dim OutputFileName As String = ""
-            Dim sing As String = My.Application.Info.DirectoryPath & "\" & Solver_Name
+            Dim solverPath As String = My.Application.Info.DirectoryPath & "\" & Solver_Name
             projE.ParentModel.ModelVars.SwMultiSys = 1
             projE.ChildModel.ModelVars.SwMultiSys = 2
 
@@ -220,7 +220,7 @@ Public Class formMultiSys
             If create_input Then
                 EMod.Create_Input_File(InputFileName, OutputFileName, True, "")
             End If
-            run.RunModel(OutputFileName, sing, projE.Interface_Path & "\")
+            run.RunModel(OutputFileName, solverPath, projE.Interface_Path & "\")
 
             User.DoEvents()
             System.Threading.Thread.Sleep(2000)
@@ -232,7 +232,7 @@ Public Class formMultiSys
             If create_input Then
                 EMod.Create_Input_File(InputFileName, OutputFileName, True, "")
             End If
-            run.RunModel(OutputFileName, sing, projE.Interface_Path & "\")
+            run.RunModel(OutputFileName, solverPath, projE.Interface_Path & "\")
 
         Catch ex As Exception
             Throw ex
