@@ -410,13 +410,13 @@ Partial Public Module GlbXML
             With dbConvection
                 Dim surfaceStr As String = ""
                 Dim tmpFtNames As String = ""
-                Dim tmbFtNames As String = ""
+                Dim tAmbFtNames As String = ""
 
                 If .dataSW = 1 Then
                     tmpFtNames = getBCFunTabStr(blnImport, .functs, .tables)
                 End If
                 If .tAmbSW = 1 Then
-                    tmbFtNames = getBCFunTabStr(blnImport, .tAmbFuncts, .tAmbTables)
+                    tAmbFtNames = getBCFunTabStr(blnImport, .tAmbFuncts, .tAmbTables)
                 End If
 
                 ' Surfaces are listed only when planeSW is 0. Otherwise surfaceStr stays empty and
@@ -494,7 +494,7 @@ Partial Public Module GlbXML
                                     .planeSW, surfaceStr, _
                                     .dataSW, tmpFtNames, .include, hValue, charLength, _
                                     correlName, .direction, .tAmbSW, tAmbient, .tNodeName, _
-                                    .corrSW, velocity, tmbFtNames)
+                                    .corrSW, velocity, tAmbFtNames)
 
             End With
 
@@ -505,13 +505,13 @@ Partial Public Module GlbXML
         For Each dbCRegion As DBModel.DBConvectionRegion In dbMod.convectionRegions
             With dbCRegion
                 Dim tmpFtNames As String = ""
-                Dim tmbFtNames As String = ""
+                Dim tAmbFtNames As String = ""
 
                 If .dataSW = 1 Then
                     tmpFtNames = getBCFunTabStr(blnImport, .functs, .tables)
                 End If
                 If .tAmbSW = 1 Then
-                    tmbFtNames = getBCFunTabStr(blnImport, .tAmbFuncts, .tAmbTables)
+                    tAmbFtNames = getBCFunTabStr(blnImport, .tAmbFuncts, .tAmbTables)
                 End If
                 Dim region As BCConvectionRegion.ConvectionRegion = New BCConvectionRegion.ConvectionRegion
                 Dim name As String = .name
@@ -558,7 +558,7 @@ Partial Public Module GlbXML
                                     name, x1, y1, z1, x2, y2, z2, _
                                     .xDir, .yDir, .zDir, .dataSW, tmpFtNames, .include, hValue, _
                                     charLength, correlName, .tAmbSW, tAmbient, .tNodeName, _
-                                    .corrSW, velocity, .tolerance, tmbFtNames)
+                                    .corrSW, velocity, .tolerance, tAmbFtNames)
 
             End With
 
