@@ -325,7 +325,7 @@ Module BCFlowBarE
         ''' carried over.
         ''' </summary>
         Public Function Copy(ByVal FBPts As String, Optional ByVal newPrtName As String = "", Optional ByVal newAsmName As String = "") As EFlowBarE
-            Dim RotpolyBC As New EFlowBarE
+            Dim newFlowbar As New EFlowBarE
             Dim PrtName As String = ""
             Dim AsmName As String = ""
             Dim FBSegs As String = ""
@@ -346,8 +346,8 @@ Module BCFlowBarE
             If User.ObjectExistsInList(bcname, prt.Flowbars) Then
                 bcname = Name & "_" & User.getNextNameIndex(Name & "_", prt.Flowbars)
             End If
-            RotpolyBC.create_flowbar(bcname, FBPts, FBSegs, PrtName, AsmName, CrdFrm)
-            Return (RotpolyBC)
+            newFlowbar.create_flowbar(bcname, FBPts, FBSegs, PrtName, AsmName, CrdFrm)
+            Return (newFlowbar)
         End Function
         Public Sub Move(ByVal crdfrm As CoordFrame, ByVal copies As Integer, ByVal dX As Double, ByVal dY As Double, ByVal dZ As Double, Optional ByVal newPrtName As String = "", Optional ByVal newAsmName As String = "")
             Dim blkTmp As New Block()
