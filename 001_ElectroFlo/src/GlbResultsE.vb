@@ -727,8 +727,8 @@ Module GlbResultsE
                         Dim tmaxbuf As String() = allLines(2).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                         Dim TmaxStr As String = tmaxbuf(1)
 
-                        Dim tmminbuf As String() = allLines(3).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-                        Dim TminStr As String = tmminbuf(1)
+                        Dim tminbuf As String() = allLines(3).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                        Dim TminStr As String = tminbuf(1)
 
                         Dim vmaxbuf As String() = allLines(4).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                         Dim VoltMaxBuf As String = vmaxbuf(1)
