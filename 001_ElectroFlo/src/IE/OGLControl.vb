@@ -21,7 +21,7 @@ Public Class OGLControl
     ''' When True, the left button selects and the right button opens the menus. When False, a left
     ''' drag rotates.
     ''' </summary>
-    Public SelectMoDe3D As Boolean
+    Public SelectMode3D As Boolean
 
     Private myView As New OGLshell
     Protected myCurrentMode As CurrentAction3d
@@ -129,7 +129,7 @@ Public Class OGLControl
             ' Ctrl alone (value 2) skips this block and goes to the Else branch below, where the
             ' left button starts a rotation. MouseMove and MouseUp detect the same Ctrl rotation
             ' through myCurrentPressedKey.
-            If SelectMoDe3D = True And curentKeys <> 2 Then
+            If SelectMode3D = True And curentKeys <> 2 Then
                 Select Case e.Button
 
                     Case MouseButtons.Left
@@ -560,13 +560,13 @@ Public Class OGLControl
 
                     frmDraw3D.OGLControl.SelectionMode("SOLID")
 
-                    frmDraw3D.OGLControl.SelectMoDe3D = True
+                    frmDraw3D.OGLControl.SelectMode3D = True
 
                 ElseIf My.Forms.MDI3D.SurfaceRadioButton.Checked = True Then
 
                     frmDraw3D.OGLControl.SelectionMode("FACE")
 
-                    frmDraw3D.OGLControl.SelectMoDe3D = True
+                    frmDraw3D.OGLControl.SelectMode3D = True
                 End If
 
 
@@ -596,13 +596,13 @@ Public Class OGLControl
 
                     frmDraw3D.OGLControl.SelectionMode("SOLID")
 
-                    frmDraw3D.OGLControl.SelectMoDe3D = True
+                    frmDraw3D.OGLControl.SelectMode3D = True
 
                 ElseIf My.Forms.MDI3D.SurfaceRadioButton.Checked = True Then
 
                     frmDraw3D.OGLControl.SelectionMode("FACE")
 
-                    frmDraw3D.OGLControl.SelectMoDe3D = True
+                    frmDraw3D.OGLControl.SelectMode3D = True
                 End If
 
                 Dim myMulti1 As String = ""
