@@ -167,7 +167,7 @@ Public Class formHeatEx
     ''' Each time the panel is shown, it reloads the list under isRefreshing, puts the 3D pick mode
     ''' back to match the plane mode, and prepares a new default name.
     ''' </summary>
-    Private Sub FoRMHX_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+    Private Sub formHeatEx_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
         Try
             If Me.Visible = True Then
                 isRefreshing = True
