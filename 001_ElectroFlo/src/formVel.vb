@@ -5,7 +5,7 @@
 Public Class formVel
 
     ''' <summary>
-    ''' True only while FoRMVel_VisibleChanged refreshes the list; it stops
+    ''' True only while formVel_VisibleChanged refreshes the list; it stops
     ''' NameListBox_SelectedIndexChanged from overwriting the editor.
     ''' </summary>
     Private isRefreshing As Boolean = False
@@ -132,7 +132,7 @@ Public Class formVel
         End Try
     End Sub
 
-    Private Sub FoRMVel_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub formVel_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         Try
             If Me.Visible = True Then
                 ' Finally clears the flag even when the refresh throws, so later selections load
