@@ -312,9 +312,9 @@ Module BCFlowBarE
                 If seg.Shape = FBTypeEnum.Rectangular Then
                     str = "0"
                 End If
-                Dim str2 As Integer = lstPts.IndexOf(seg.ptStart)
-                Dim str3 As Integer = lstPts.IndexOf(seg.ptEnd)
-                strRet = strRet & ("[" & CStr(str2) & " " & CStr(str3) & " " & CStr(seg.Width) & " " & CStr(seg.Height) & " " & str & " " & CStr(seg.Roughness) & "]")
+                Dim iStart As Integer = lstPts.IndexOf(seg.ptStart)
+                Dim iEnd As Integer = lstPts.IndexOf(seg.ptEnd)
+                strRet = strRet & ("[" & CStr(iStart) & " " & CStr(iEnd) & " " & CStr(seg.Width) & " " & CStr(seg.Height) & " " & str & " " & CStr(seg.Roughness) & "]")
             Next
             Return (strRet)
         End Function
