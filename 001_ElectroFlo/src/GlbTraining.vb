@@ -24,8 +24,7 @@ Public Module GlbTraining
         Public helpPath As String
 
         Public Function GetFullModelPath() As String
-            Dim pthModel As String = GlbDefinition.PthGUI & "Examples\" & modelPath
-            Return pthModel
+            Return GlbDefinition.PthGUI & "Examples\" & modelPath
         End Function
 
         Public Function GetFullDestinationPath() As String
@@ -34,8 +33,7 @@ Public Module GlbTraining
                 System.IO.Directory.CreateDirectory(pthExamplesDir)
             End If
 
-            Dim pthModel As String = pthExamplesDir & "\" & modelPath
-            Return pthModel
+            Return pthExamplesDir & "\" & modelPath
         End Function
 
         Public Overrides Function ToString() As String
