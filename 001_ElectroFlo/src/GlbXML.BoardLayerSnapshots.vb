@@ -40,8 +40,7 @@ Partial Public Module GlbXML
                 For Each lyr In brd.lstLayers
                     ' The id is the position of the first matching entry in lstLayers.
                     ' includeAllLayers decides whether the layer's solid name is kept.
-                    Dim dbLayer As New DBLayer(lyr, brd.lstLayers.IndexOf(lyr), brd.IncludeAllLayers)
-                    layers.Add(dbLayer)
+                    layers.Add(New DBLayer(lyr, brd.lstLayers.IndexOf(lyr), brd.IncludeAllLayers))
                 Next
 
             End Sub
