@@ -221,10 +221,10 @@ Partial Public Module GlbXML
 
             'Convection Regions 
             convectionRegions = New List(Of DBConvectionRegion)
-            Dim regin As DBConvectionRegion
+            Dim dConReg As DBConvectionRegion
             For Each cnvReg As BCConvectionRegion.ConvectionRegion In mdl.BCConvectionRegions.Values
-                regin = New DBConvectionRegion(cnvReg)
-                convectionRegions.Add(regin)
+                dConReg = New DBConvectionRegion(cnvReg)
+                convectionRegions.Add(dConReg)
             Next
 
             'Radiation Network Planes 
