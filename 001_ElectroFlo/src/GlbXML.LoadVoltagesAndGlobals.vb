@@ -592,7 +592,7 @@ Partial Public Module GlbXML
             Voltage.create_Voltage(
                             name, CStr(x1), CStr(y1), CStr(z1), CStr(x2), CStr(y2), CStr(z2),
                             CStr(imVoltage.planeSW), loadString, CStr(imVoltage.dataSW), functString, CStr(imVoltage.include),
-                            CStr(volt), CStr(imVoltage.direction), CStr(ptSide), CStr(resist), CStr(resistDataSW), CStr(resistFunctString))
+                            CStr(volt), CStr(imVoltage.direction), CStr(ptSide), CStr(resist), resistDataSW, resistFunctString)
         Next
     End Sub
 
