@@ -312,7 +312,6 @@ Partial Public Module GlbXML
                 ConvertImportedLength(csArea)
             End If
             If elem1Used Then
-                Dim xdbLink As DBModel.DBLink = dLink
 
                 'Now, create the parent (main) node
                 lenr2 = GlbLink.LnkAR2Enum.Node
@@ -352,15 +351,14 @@ Partial Public Module GlbXML
                                           "Global", "False", "False", "0", "0", "0", "", "Model", _
                                           "Default", "True", linkTemp, "0", "0", "", "0", "", "False", "False", _
                     "0", "0", "", "0", "0", "", "False")
-                link.create_link(xmlName, xdbLink.thermal, xdbLink.electrical, lenr1, node1Nam, surfNames1, x1, y1, z1, _
-                                     lenr2, node2Name, surfNames2, x2, y2, z2, xdbLink.variableTemp, CStr(linkTemp), "", xdbLink.variableVolt, linkVolt, "", xdbLink.dataConnTypeSW, length, _
-                                     csArea, matNam, xdbLink.variableTherm, linkThCo, vaThNames, xdbLink.variableElec, linkRese, vaElNames, crdNam, xdbLink.hidden, xdbLink.unInclude, asmNam, prtNam, _
+                link.create_link(xmlName, dLink.thermal, dLink.electrical, lenr1, node1Nam, surfNames1, x1, y1, z1, _
+                                     lenr2, node2Name, surfNames2, x2, y2, z2, dLink.variableTemp, CStr(linkTemp), "", dLink.variableVolt, linkVolt, "", dLink.dataConnTypeSW, length, _
+                                     csArea, matNam, dLink.variableTherm, linkThCo, vaThNames, dLink.variableElec, linkRese, vaElNames, crdNam, dLink.hidden, dLink.unInclude, asmNam, prtNam, _
                                      blk1, blk2, elem2Used, sh1Pct, sh2Pct)
             Else
-                Dim xdbLink As DBModel.DBLink = dLink
-                link.create_link(xmlName, xdbLink.thermal, xdbLink.electrical, lenr1, node1Nam, surfNames1, x1, y1, z1, _
-                                     lenr2, node2Nam, surfNames2, x2, y2, z2, xdbLink.variableTemp, CStr(linkTemp), "", xdbLink.variableVolt, linkVolt, "", xdbLink.dataConnTypeSW, length, _
-                                     csArea, matNam, xdbLink.variableTherm, linkThCo, vaThNames, xdbLink.variableElec, linkRese, vaElNames, crdNam, xdbLink.hidden, xdbLink.unInclude, asmNam, prtNam, _
+                link.create_link(xmlName, dLink.thermal, dLink.electrical, lenr1, node1Nam, surfNames1, x1, y1, z1, _
+                                     lenr2, node2Nam, surfNames2, x2, y2, z2, dLink.variableTemp, CStr(linkTemp), "", dLink.variableVolt, linkVolt, "", dLink.dataConnTypeSW, length, _
+                                     csArea, matNam, dLink.variableTherm, linkThCo, vaThNames, dLink.variableElec, linkRese, vaElNames, crdNam, dLink.hidden, dLink.unInclude, asmNam, prtNam, _
                                      blk1, blk2, elem2Used, sh1Pct, sh2Pct)
             End If
         Next
