@@ -383,8 +383,8 @@ Partial Public Module GlbXML
             'Flowbars
             flowbars = New List(Of DBFlowbar)
             Dim dFlwBr As DBFlowbar
-            For Each ftype As EFlowBarE In mdl.lstFlowBars
-                dFlwBr = New DBFlowbar(ftype)
+            For Each flwBr As EFlowBarE In mdl.lstFlowBars
+                dFlwBr = New DBFlowbar(flwBr)
                 flowbars.Add(dFlwBr)
             Next
 
