@@ -674,8 +674,8 @@ Partial Public Module GlbXML
                 ' solNames is always created, so a resistance with no extra solids saves an empty
                 ' list.
                 solNames = New List(Of String)
-                For Each srf As GlbGeom.Solid In res.solids
-                    solNames.Add(srf.Name)
+                For Each sol As GlbGeom.Solid In res.solids
+                    solNames.Add(sol.Name)
                 Next
             End Sub
 
