@@ -276,9 +276,9 @@ Partial Public Module GlbXML
             ' An existing template is never overwritten. A failure to create it only shows a
             ' message, and the caller is not told.
             If Not File.Exists(flnm) Then
-                Dim strFile As Byte()
-                strFile = My.Resources.template
-                My.Computer.FileSystem.WriteAllBytes(flnm, strFile, False)
+                Dim fileBytes As Byte()
+                fileBytes = My.Resources.template
+                My.Computer.FileSystem.WriteAllBytes(flnm, fileBytes, False)
             End If
         Catch ex As Exception
             MsgBox("Unable to create the template file. Please contact support.")
