@@ -120,28 +120,28 @@ Public Class OGLControl
             myYmax = e.Y
 
             'This part deal with Multi Select
-            Dim curentKeys As Short
+            Dim currentKeys As Short
             ' Control.ModifierKeys keeps Shift, Ctrl and Alt in bits 16, 17 and 18, so dividing by
             ' 65536 gives 1 for Shift, 2 for Ctrl, 3 for Shift+Ctrl and 4 for Alt. For example,
             ' Ctrl alone is 131072 \ 65536 = 2.
-            curentKeys = CType((Control.ModifierKeys \ 65536), Short)
+            currentKeys = CType((Control.ModifierKeys \ 65536), Short)
 
             ' Ctrl alone (value 2) skips this block and goes to the Else branch below, where the
             ' left button starts a rotation. MouseMove and MouseUp detect the same Ctrl rotation
             ' through myCurrentPressedKey.
-            If SelectMode3D = True And curentKeys <> 2 Then
+            If SelectMode3D = True And currentKeys <> 2 Then
                 Select Case e.Button
 
                     Case MouseButtons.Left
 
-                        If curentKeys = 2 Then 'Only CTrL
+                        If currentKeys = 2 Then 'Only CTrL
                             myCurrentMode = CurrentAction3d.CurAction3d_DynamicZooming
 
 
                         Else
                             Select Case myCurrentMode
                                 Case CurrentAction3d.CurAction3d_Nothing
-                                    If curentKeys = 1 Then 'Shift
+                                    If currentKeys = 1 Then 'Shift
                                         ' State -1 only stores the press point. MouseUp passes 1
                                         ' to do the selection.
                                         MultiDragEvent(myXmax, myYmax, -1)
@@ -161,7 +161,7 @@ Public Class OGLControl
                             End Select
                         End If
                     Case MouseButtons.Right
-                        If curentKeys = 2 Then
+                        If currentKeys = 2 Then
                             If myDegenerateModeIsOn = False Then
                                 myView.SetDegenerateModeOn()
                             End If
