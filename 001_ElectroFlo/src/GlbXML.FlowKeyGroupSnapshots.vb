@@ -58,7 +58,7 @@ Partial Public Module GlbXML
 
                 ' The surface, block and solid name lists exist only when PlaneSW is 0; for any
                 ' other value they stay Nothing.
-                If volt.PlaneSW = 0 Then
+                If volt.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                     surfNames = New List(Of String)
                     For Each srf As GlbSurface.Surface In volt.Surfaces
                         ' Surfaces and blocks are saved by their ToString text while solids use
@@ -166,7 +166,7 @@ Partial Public Module GlbXML
                         tables.Add(t.Name)
                     Next
                 End If
-                If conv.PlaneSW = 0 Then
+                If conv.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                     surfNames = New List(Of String)
                     For Each srf As GlbSurface.Surface In conv.TSurfaces
                         surfNames.Add(srf.ToString())
@@ -414,7 +414,7 @@ Partial Public Module GlbXML
                 ' With PlaneSW 0 the location is a named item and all six coordinates are saved as
                 ' 0; a first block wins over the surface, and with neither the name is empty. Any
                 ' other PlaneSW keeps the coordinates and saves an empty name.
-                If hx.PlaneSW = 0 Then
+                If hx.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                     If hx.Blocks.Count > 0 Then
                         surfName = hx.Blocks(0).ToString()
                     ElseIf hx.Surface IsNot Nothing Then
@@ -623,7 +623,7 @@ Partial Public Module GlbXML
                 y2 = inOut.Y2
                 z1 = inOut.Z1
                 z2 = inOut.Z2
-                If inOut.PlaneSW = 0 Then
+                If inOut.PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                     surfNames = New List(Of String)
                     For Each srf As GlbSurface.Surface In inOut.surfaces
                         surfNames.Add(srf.ToString())
