@@ -31,7 +31,7 @@ Partial Public Module GlbXML
             Dim loadString As String = ""
 
             'Check if  it is on a plane
-            If imExternalWire.planeSW = 0 Then
+            If imExternalWire.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 loadString = "["
                 'Load surface names
                 For Each nam As String In imExternalWire.surfNames
@@ -157,7 +157,7 @@ Partial Public Module GlbXML
             blnBlocks = imHeatedVolume.blnBlocks
             blnDistribute = imHeatedVolume.blnDistribute
 
-            If imHeatedVolume.planeSW = 0 Then
+            If imHeatedVolume.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 loadString = "["
                 'Load block names
                 If (blnBlocks) Then
@@ -238,7 +238,7 @@ Partial Public Module GlbXML
                 functString = getBCFunTabStr(blnImport, imHeatFlux.functs, imHeatFlux.tables)
             End If
 
-            If imHeatFlux.planeSW = 0 Then
+            If imHeatFlux.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 loadString = "["
                 'Load surface names
                 For Each imName As String In imHeatFlux.surfNames
@@ -314,7 +314,7 @@ Partial Public Module GlbXML
                 funStringVF = getBCFunTabStr(blnImport, imRadiation.vFuncts, imRadiation.vTables)
             End If
 
-            If imRadiation.planeSW = 0 Then
+            If imRadiation.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 loadString = "["
                 'Load surface names
                 For Each imName As String In imRadiation.surfNames
@@ -383,7 +383,7 @@ Partial Public Module GlbXML
                 functString = getBCFunTabStr(blnImport, imResistance.functs, imResistance.tables)
             End If
 
-            If imResistance.planeSW = 0 Then
+            If imResistance.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 loadString = "["
                 'Load surface names
                 For Each imName As String In imResistance.surfNames
@@ -520,7 +520,7 @@ Partial Public Module GlbXML
 
             ' Surfaces, then blocks, then solids go into one bracketed list in that order. Each
             ' kind keeps its own dot-separated format.
-            If imVoltage.planeSW = 0 Then
+            If imVoltage.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 loadString = "["
                 'Load surface names
                 For Each imName As String In imVoltage.surfNames
