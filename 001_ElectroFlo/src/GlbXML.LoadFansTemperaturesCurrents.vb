@@ -356,7 +356,7 @@ Partial Public Module GlbXML
             ' With planeSW 0 the target is given by names, not coordinates. fromStr becomes a
             ' bracketed, space-separated list, e.g. "[S1.top.B2 B3.1 S4]". Surface entries need
             ' three dot parts and block entries need two.
-            If dbTemp.planeSW = 0 Then
+            If dbTemp.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 fromStr = "["
                 For Each strsn As String In dbTemp.surfNames
                     Dim ssplit() As String = strsn.Split(".")
@@ -457,7 +457,7 @@ Partial Public Module GlbXML
 
             ' Same name-list format as temperatures: surfaces "a.b.c", blocks "a.b", then solids,
             ' all inside one pair of brackets.
-            If dbCur.planeSW = 0 Then
+            If dbCur.planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                 fromStr = "["
                 For Each strsn As String In dbCur.surfNames
                     Dim ssplit() As String = strsn.Split(".")

@@ -421,7 +421,7 @@ Partial Public Module GlbXML
 
                 ' Surfaces are listed only when planeSW is 0. Otherwise surfaceStr stays empty and
                 ' the box coordinates define the plane.
-                If .planeSW = 0 Then
+                If .planeSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                     surfaceStr = "["
                     For Each surfName As String In .surfNames
                         ' Each name must have at least three dot-separated parts, solid.a.b, or
