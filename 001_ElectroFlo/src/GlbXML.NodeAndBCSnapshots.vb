@@ -308,7 +308,7 @@ Public Module GlbXML
                     ' The surface, block and solid lists are written only when PlaneSW is 0. For
                     ' other values they stay Nothing, and only the coordinates x1 to z2, which are
                     ' always copied, describe the region.
-                    If .PlaneSW = 0 Then
+                    If .PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                         surfNames = New List(Of String)
                         For Each srf As GlbSurface.Surface In .Surfaces
                             ' Surfaces and blocks are stored by their ToString result, while
@@ -392,7 +392,7 @@ Public Module GlbXML
                     End If
                     ' Same rule as for the other boundary conditions: the geometry name lists
                     ' exist only when PlaneSW is 0, and the coordinates are always saved.
-                    If .PlaneSW = 0 Then
+                    If .PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                         surfNames = New List(Of String)
                         For Each srf As GlbSurface.Surface In .Surfaces
                             surfNames.Add(srf.ToString)
@@ -475,7 +475,7 @@ Public Module GlbXML
                             tables.Add(tab.Name)
                         Next
                     End If
-                    If .PlaneSW = 0 Then
+                    If .PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                         ' Only one of the two lists is filled, chosen by blnBlocks. The other
                         ' stays Nothing even when the source holds entries for it.
                         If .blnBlocks Then
@@ -556,7 +556,7 @@ Public Module GlbXML
                     End If
                     ' Only surfaces can define the plane here, taken from TSurfaces. There are no
                     ' block or solid lists.
-                    If .PlaneSW = 0 Then
+                    If .PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                         surfNames = New List(Of String)
                         For Each surf As GlbSurface.Surface In .TSurfaces
                             surfNames.Add(surf.ToString)
@@ -645,7 +645,7 @@ Public Module GlbXML
                             vTables.Add(tab.Name)
                         Next
                     End If
-                    If .PlaneSW = 0 Then
+                    If .PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                         surfNames = New List(Of String)
                         For Each surf As GlbSurface.Surface In .TSurfaces
                             surfNames.Add(surf.ToString)
@@ -714,7 +714,7 @@ Public Module GlbXML
                             tables.Add(tab.Name)
                         Next
                     End If
-                    If .PlaneSW = 0 Then
+                    If .PlaneSW = GlbBC.BCwPtSurfBlk.PlaneSwEnum.No Then
                         surfNames = New List(Of String)
                         For Each surf As GlbSurface.Surface In .TSurfaces
                             surfNames.Add(surf.ToString)
