@@ -85,8 +85,7 @@ Module BCVoltage
         Public Overrides Sub modify_BC_color(ByVal name_ As String, ByVal colorStr As String)
             Dim V As Voltage = EMod.BCVoltages(name_)
 
-            Dim temp As Color = User.getColorFromNameOrARGB(colorStr)
-            EMod.VoltageColor = temp
+            EMod.VoltageColor = User.getColorFromNameOrARGB(colorStr)
 
             'updates console
             User.PrintCmd("voltage.modify_BC_color(" & name_ & ", " & colorStr & ")", True)
