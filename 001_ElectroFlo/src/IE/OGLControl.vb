@@ -289,14 +289,12 @@ Public Class OGLControl
                         If Not CurrentGeometry.Contains(mySolid) Then CurrentGeometry.Add(mySolid)
                     Else
                         ' A block is looked up by its full "solid.block" name.
-                        Dim myBlock As Block = User.getBlockFromName(mySelected(i))
-                        CurrentGeometry.Add(myBlock)
+                        CurrentGeometry.Add(User.getBlockFromName(mySelected(i)))
                     End If
 
                 ElseIf myPieces.Length = 3 Then
                     'It's a surface -- nothing should call MultiFillText for surface right now though.
-                    Dim mySurface As Surface = User.getSurfFromName(mySelected(i))
-                    CurrentGeometry.Add(mySurface)
+                    CurrentGeometry.Add(User.getSurfFromName(mySelected(i)))
 
                 End If
             End If
