@@ -445,8 +445,8 @@ Public Class formVel
             If NameListBox.Text = "" Then Exit Sub
             Dim nmList As String = ""
             For j = 0 To NameListBox.SelectedItems.Count - 1
-                Dim conv_ As BCVelocity.Velocity = NameListBox.SelectedItems(j)
-                nmList = nmList & "[Velocity " & conv_.Name & "]"
+                Dim vel_ As BCVelocity.Velocity = NameListBox.SelectedItems(j)
+                nmList = nmList & "[Velocity " & vel_.Name & "]"
             Next
 
             Dim current As New BCVelocity.Velocity
