@@ -421,10 +421,10 @@ Public Class formVel
             Dim current As New BCCurrent.Current
             If CopyCheckBox.Checked = True Then
                 ' Copies add new items, so the list is refilled; a move keeps the same items.
-                current.copy_BCs(nmList, CStr(dXTextBox.Text), CStr(dYTextBox.Text), CStr(dZTextBox.Text), CStr(CopiesNumericUpDown.Value))
+                current.copy_BCs(nmList, dXTextBox.Text, dYTextBox.Text, dZTextBox.Text, CStr(CopiesNumericUpDown.Value))
                 RefreshListBox()
             Else
-                current.move_BCs(nmList, CStr(dXTextBox.Text), CStr(dYTextBox.Text), CStr(dZTextBox.Text))
+                current.move_BCs(nmList, dXTextBox.Text, dYTextBox.Text, dZTextBox.Text)
             End If
 
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
