@@ -1154,13 +1154,13 @@ Partial Friend Module GlbMsh
 
             Dim cutVisited(imax, jmax, kmax) As Boolean
             'initialize by setting everything to be fluid
-            Dim flu As Single = getKvalueOfFluid(GlbModelE.EMod.ModelVars.Temp, GlbModelE.EMod.Fluid_Current)
+            Dim kFluid As Single = getKvalueOfFluid(GlbModelE.EMod.ModelVars.Temp, GlbModelE.EMod.Fluid_Current)
             For i = 0 To imax
                 For j = 0 To jmax
                     For k = 0 To kmax
-                        DcMT1(i, j, k) = flu
-                        DcMT2(i, j, k) = flu
-                        DcMT3(i, j, k) = flu
+                        DcMT1(i, j, k) = kFluid
+                        DcMT2(i, j, k) = kFluid
+                        DcMT3(i, j, k) = kFluid
                     Next
                 Next
             Next
