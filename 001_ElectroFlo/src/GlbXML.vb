@@ -378,8 +378,8 @@ Partial Public Module GlbXML
             ' assembly.
             If GlbModelE.EMod.CurrentPart Is Nothing Then
                 If GlbModelE.EMod.Assemblies.Count = 0 Then
-                    Dim AS2 As New GlbAssembly.Assembly
-                    AS2.create_assembly_and_part("Model", "")
+                    Dim newAsm As New GlbAssembly.Assembly
+                    newAsm.create_assembly_and_part("Model", "")
                 ElseIf GlbModelE.EMod.Assemblies(0).PaRts.Count = 0 Then
                     Dim pt2 As New GlbAssembly.PaRtE
                     pt2.create_part("Default", GlbModelE.EMod.Assemblies(0).Name, "")
