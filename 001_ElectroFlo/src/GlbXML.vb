@@ -381,8 +381,8 @@ Partial Public Module GlbXML
                     Dim newAsm As New GlbAssembly.Assembly
                     newAsm.create_assembly_and_part("Model", "")
                 ElseIf GlbModelE.EMod.Assemblies(0).PaRts.Count = 0 Then
-                    Dim pt2 As New GlbAssembly.PaRtE
-                    pt2.create_part("Default", GlbModelE.EMod.Assemblies(0).Name, "")
+                    Dim newPart As New GlbAssembly.PaRtE
+                    newPart.create_part("Default", GlbModelE.EMod.Assemblies(0).Name, "")
                 End If
                 GlbModelE.EMod.CurrentPart = GlbModelE.EMod.Assemblies(0).PaRts(0)
             End If
