@@ -12,7 +12,7 @@ Public Class Temperature
     Public ThermCoef As New VariableValue
 
 #Region " Variable public property assignment "
-    Public Property an As Single
+    Public Property TempValue As Single
         Get
             Return TempVar_.Value
         End Get
@@ -80,7 +80,7 @@ Public Class Temperature
         If (CInt(DataSW_) = 1) Then
             User.setTablesAndFunctionsFromString(FunctsTablesstr, Functs, Tables)
         Else
-            an = CSng(Temperature_)
+            TempValue = CSng(Temperature_)
         End If
         setBCPtSrfBkValues(Name_, Include_, PlaneSW_, GType_)
         setPlaneInfo(GListstr_, X1_, Y1_, Z1_, X2_, Y2_, Z2_, Direction_)
@@ -120,8 +120,8 @@ Public Class Temperature
     End Sub
     Public Overrides Sub modify_BC_value(ByVal name_ As String, ByVal value As String)
         Dim Temp_ As Temperature = GlbModelE.EMod.BCTemperatures.Item(name_)
-        Dim UndoString As String = "temperature.modify_BC_value(" + name_ + ", " + CStr(Temp_.an) + ")"
-        Temp_.an = CSng(value)
+        Dim UndoString As String = "temperature.modify_BC_value(" + name_ + ", " + CStr(Temp_.TempValue) + ")"
+        Temp_.TempValue = CSng(value)
         User.PrintUndoRedo(UndoString)
         User.PrintCmd("temperature.modify_BC_value(" + name_ + ", " + value + ")", True)
         User.PrintComment("Temperature < " + name_ + " > modified successfully", False)
@@ -133,7 +133,7 @@ Public Class Temperature
     Public Sub modify_temperature_plane(ByVal Name_ As String, ByVal X1_ As String, ByVal Y1_ As String, ByVal Z1_ As String, ByVal X2_ As String, ByVal Y2_ As String, ByVal Z2_ As String, ByVal PlaneSW_ As String, ByVal SListstr As String, ByVal Direction_ As String, Optional ByVal GType_ As String = "-1")
         Dim Temp_ As Temperature = GlbModelE.EMod.BCTemperatures.Item(Name_)
         If (Temp_ Is Nothing = False) Then
-            Temp_.check_temp_parameters(Name_, X1_, Y1_, Z1_, X2_, Y2_, Z2_, PlaneSW_, SListstr, "1", "0", Temp_.Include, Temp_.an)
+            Temp_.check_temp_parameters(Name_, X1_, Y1_, Z1_, X2_, Y2_, Z2_, PlaneSW_, SListstr, "1", "0", Temp_.Include, Temp_.TempValue)
             If (GType_ = "-1") Then
                 GType_ = getGTypeForOldTemp(SListstr, PlaneSW_)
             End If
@@ -164,7 +164,7 @@ Public Class Temperature
             If (CInt(DataSW_) = 1) Then
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, Temp_.Functs, Temp_.Tables)
             Else
-                Temp_.an = CSng(Temperature_)
+                Temp_.TempValue = CSng(Temperature_)
             End If
 
 

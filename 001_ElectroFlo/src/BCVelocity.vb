@@ -4,13 +4,13 @@ Module BCVelocity
         Inherits BC
 
         ''' <summary>
-        ''' Holds the fixed value, functions, tables and data switch of this velocity; the ao,
+        ''' Holds the fixed value, functions, tables and data switch of this velocity; the VelocityValue,
         ''' Functs, Tables and DataSW properties below only forward to it.
         ''' </summary>
         Public VelVar_ As New VariableValue
         Public XVec, YVec, ZVec As Single  'unit free vector of velocity
         Public Direction As Byte
-        Public Property ao() As Single
+        Public Property VelocityValue() As Single
             Get
                 Return VelVar_.Value
             End Get
@@ -67,7 +67,7 @@ Module BCVelocity
             If DataSW_ = 0 Then
                 If Velocity_ = "" Then Throw New Exception("Please enter Velocity Value")
                 If IsNumeric(Velocity_) = False Then Throw New Exception("Invalid Velocity Value")
-                ao = Velocity_
+                VelocityValue = Velocity_
             Else
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, Functs, Tables)
             End If
@@ -107,10 +107,10 @@ Module BCVelocity
         End Sub
         Public Overrides Sub modify_BC_value(ByVal name_ As String, ByVal value As String)
             Dim V As Velocity = EMod.BCVelocities(name_)
-            ' The old value is captured before the overwrite so undo can restore it; only ao
+            ' The old value is captured before the overwrite so undo can restore it; only VelocityValue
             ' changes and the data switch is kept.
-            Dim undo_str As String = "velocity.modify_BC_value(" & V.Name & ", " & V.ao & ")"
-            V.ao = value
+            Dim undo_str As String = "velocity.modify_BC_value(" & V.Name & ", " & V.VelocityValue & ")"
+            V.VelocityValue = value
 
             'updates console
             User.PrintUndoRedo(undo_str)
@@ -141,7 +141,7 @@ Module BCVelocity
 
             ' The current functions and tables are flattened with getFunTabStr so undo can rebuild
             ' them from text.
-            Dim undo_str As String = "velocity.modify_velocity_data(" & V.Name & ", " & V.DataSW & ", " & V.getFunTabStr(V.VelVar_) & ", " & V.ao & ", " & V.XVec & ", " & V.YVec & ", " & V.ZVec & ")"
+            Dim undo_str As String = "velocity.modify_velocity_data(" & V.Name & ", " & V.DataSW & ", " & V.getFunTabStr(V.VelVar_) & ", " & V.VelocityValue & ", " & V.XVec & ", " & V.YVec & ", " & V.ZVec & ")"
 
             ' All three components are checked before any field is written.
             If IsNumeric(XVec_) = False Then Throw New Exception("Invalid X Vector Value")
@@ -158,7 +158,7 @@ Module BCVelocity
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, V.Functs, V.Tables)
             Else
                 If (IsNumeric(Velocity_) = False) Then Throw New Exception("Invalid Velocity Value")
-                V.ao = Velocity_
+                V.VelocityValue = Velocity_
             End If
 
             'updates console
@@ -173,7 +173,7 @@ Module BCVelocity
 
             ' Undoing a delete is a full create call rebuilt from the stored fields, so it must be
             ' built before the BC is removed.
-            Dim undo_str As String = "velocity.create_velocity(" & V.Name & ", " & V.X1user & ", " & V.Y1user & ", " & V.Z1user & ", " & V.X2user & ", " & V.Y2user & ", " & V.Z2user & ", " & V.DataSW & ", " & V.getFunTabStr(V.VelVar_) & ", " & V.Include & ", " & V.ao & ", " & V.Direction & ", " & V.XVec & ", " & V.YVec & ", " & V.ZVec & ")"
+            Dim undo_str As String = "velocity.create_velocity(" & V.Name & ", " & V.X1user & ", " & V.Y1user & ", " & V.Z1user & ", " & V.X2user & ", " & V.Y2user & ", " & V.Z2user & ", " & V.DataSW & ", " & V.getFunTabStr(V.VelVar_) & ", " & V.Include & ", " & V.VelocityValue & ", " & V.Direction & ", " & V.XVec & ", " & V.YVec & ", " & V.ZVec & ")"
             'delete Velocity here
             MyBase.Delete(Name_, EMod.BCVelocities)
             'updates console

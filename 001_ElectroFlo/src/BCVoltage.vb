@@ -4,12 +4,12 @@ Module BCVoltage
         Inherits BCwPtSurfBlk
 
         ''' <summary>
-        ''' VoltVar_ backs ap, Functs, Tables and DataSW; ResistVar holds the resistance and is read
+        ''' VoltVar_ backs VoltageValue, Functs, Tables and DataSW; ResistVar holds the resistance and is read
         ''' and written directly.
         ''' </summary>
         Public VoltVar_ As New VariableValue
         Public ResistVar As New VariableValue
-        Public Property ap() As Single
+        Public Property VoltageValue() As Single
             Get
                 Return VoltVar_.Value
             End Get
@@ -69,7 +69,7 @@ Module BCVoltage
             End If
             ' Fixed values are stored only for a switch of 0; entries driven by tables or
             ' functions leave them at their defaults.
-            If DataSW_ = 0 Then ap = Voltage_
+            If DataSW_ = 0 Then VoltageValue = Voltage_
             If ResistVar.DataSW = 0 Then ResistVar.Value = Resist_
             ' The BC is added to the model only after every value is set.
             EMod.BCVoltages.Add(Name, Me)
@@ -95,7 +95,7 @@ Module BCVoltage
             Dim V As Voltage = EMod.BCVoltages(name_)
 
             ' Only the fixed voltage changes; the data switch and the resistance are kept.
-            V.ap = value
+            V.VoltageValue = value
 
             'updates console
             User.PrintCmd("voltage.modify_BC_value(" & name_ & ", " & value & ")", True)
@@ -127,7 +127,7 @@ Module BCVoltage
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, V.Functs, V.Tables)
             Else
                 If IsNumeric(Voltage_) = False Then Throw New Exception("Invalid Voltage Value")
-                V.ap = Voltage_
+                V.VoltageValue = Voltage_
             End If
 
             ' The resistance switch is applied after the voltage data and separately from it.

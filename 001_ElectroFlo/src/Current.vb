@@ -12,7 +12,7 @@ Module BCCurrent
 
         Public CurrVar_ As New VariableValue()
 
-        Public Property al() As Single     'Current value
+        Public Property CurrentValue() As Single     'Current value
             Get
                 Return CurrVar_.Value
             End Get
@@ -78,7 +78,7 @@ Module BCCurrent
                 End If
             End If
             ' This is a string comparison, so only exactly "0" reads Current_. For example "00" or
-            ' "0.0" pass through without setting al, even though CInt above treats them as 0.
+            ' "0.0" pass through without setting CurrentValue, even though CInt above treats them as 0.
             If DataSW_ = "0" Then   'Current val based
                 'Error check Current value
                 If Current_ = "" Then
@@ -86,7 +86,7 @@ Module BCCurrent
                 ElseIf IsNumeric(Current_) = False Then
                     Throw New Exception("Invalid Current Value")
                 Else
-                    Me.al = CSng(Current_)
+                    Me.CurrentValue = CSng(Current_)
                 End If
             End If
 
@@ -143,7 +143,7 @@ Module BCCurrent
                 .DataSW = CByte(DataSW_)
 
                 ' Unlike create, any DataSW other than 1 is treated as a literal, and Current_
-                ' must then be numeric. Example: DataSW_ "0" with Current_ "2.5" sets al to 2.5.
+                ' must then be numeric. Example: DataSW_ "0" with Current_ "2.5" sets CurrentValue to 2.5.
                 If .DataSW = 1 Then          'A function or Table is being used
                     User.setTablesAndFunctionsFromString(FunctsTablesstr, .Functs, .Tables)
                 Else        'No table used
@@ -151,7 +151,7 @@ Module BCCurrent
                     If IsNumeric(Current_) = False Then
                         Throw New Exception("Invalid Current Value")
                     Else
-                        .al = CSng(Current_)
+                        .CurrentValue = CSng(Current_)
                     End If
                 End If
             End With
@@ -178,10 +178,10 @@ Module BCCurrent
         Public Overrides Sub modify_BC_value(name_ As String, value As String)
             Dim bc_ As Current = GlbModelE.EMod.BCCurrents(name_)
 
-            ' The old value is captured before the overwrite. Example: with al at 2 and value "5",
-            ' the undo entry logged is "current.modify_BC_value(name, 2)", and al becomes 5.
-            Dim cmd As String = "current.modify_BC_value(" & bc_.Name & ", " & CStr(bc_.al) & ")"
-            bc_.al = CSng(value)
+            ' The old value is captured before the overwrite. Example: with CurrentValue at 2 and value "5",
+            ' the undo entry logged is "current.modify_BC_value(name, 2)", and CurrentValue becomes 5.
+            Dim cmd As String = "current.modify_BC_value(" & bc_.Name & ", " & CStr(bc_.CurrentValue) & ")"
+            bc_.CurrentValue = CSng(value)
             User.PrintUndoRedo(cmd)
             User.PrintCmd("current.modify_BC_value(" & name_ & ", " & value & ")", True)
             User.PrintComment("Current < " & name_ & " > modified successfully", False)

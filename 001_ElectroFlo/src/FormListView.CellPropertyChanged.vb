@@ -81,7 +81,7 @@ Partial Public Class FormListView
                             Case 1
                                 ListViewChangeBCName(.Name, e.Cell, "Current")
                             Case 10
-                                If New Decimal(.al) <> e.Cell.Data Then
+                                If New Decimal(.CurrentValue) <> e.Cell.Data Then
                                     .modify_BC_value(.Name, CStr((e.Cell.Data)))
                                 Else
                                     If CDec(newValue) <> e.Cell.Data Then
@@ -162,7 +162,7 @@ Partial Public Class FormListView
                             Case 1
                                 ListViewChangeBCName(.Name, e.Cell, "PointSource")
                             Case 10
-                                If New Decimal(.am) <> e.Cell.Data Then
+                                If New Decimal(.SourceValue) <> e.Cell.Data Then
                                     .modify_BC_value(.Name, CStr((e.Cell.Data)))
                                 Else
                                     If CDec(newValue) <> e.Cell.Data Then
@@ -242,7 +242,7 @@ Partial Public Class FormListView
                             Case 1
                                 ListViewChangeBCName(.Name, e.Cell, "Temperature")
                             Case 10
-                                If New Decimal(.an) <> e.Cell.Data Then
+                                If New Decimal(.TempValue) <> e.Cell.Data Then
                                     .modify_BC_value(.Name, CStr((e.Cell.Data)))
                                 Else
                                     If CDec(newValue) <> e.Cell.Data Then
@@ -263,7 +263,7 @@ Partial Public Class FormListView
                             Case 1
                                 ListViewChangeBCName(.Name, e.Cell, "Velocity")
                             Case 10
-                                If New Decimal(.ao) <> e.Cell.Data Then
+                                If New Decimal(.VelocityValue) <> e.Cell.Data Then
                                     .modify_BC_value(.Name, CStr((e.Cell.Data)))
                                 Else
                                     If CDec(newValue) <> e.Cell.Data Then
@@ -283,7 +283,7 @@ Partial Public Class FormListView
                             Case 1
                                 ListViewChangeBCName(.Name, e.Cell, "Voltage")
                             Case 10
-                                If New Decimal(.ap) <> e.Cell.Data Then
+                                If New Decimal(.VoltageValue) <> e.Cell.Data Then
                                     .modify_BC_value(.Name, CStr((e.Cell.Data)))
                                 Else
                                     If CDec(newValue) <> e.Cell.Data Then

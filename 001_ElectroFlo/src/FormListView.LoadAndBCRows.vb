@@ -423,13 +423,13 @@ Partial Public Class FormListView
                 If TypeOf bc Is BCTemp.Temperature Then 'temperature or heat source
                     Dim bctmp As BCTemp.Temperature = CType(bc, BCTemp.Temperature)
                     If bctmp.DataSW = 0 Then
-                        cell1 = New Cell(bctmp.an) 'temperature value
+                        cell1 = New Cell(bctmp.TempValue) 'temperature value
                     End If
                     colorBC = EMod.TemperatureColor
                 ElseIf TypeOf bc Is BCCurrent.Current Then ' current bc
                     Dim bccur As BCCurrent.Current = CType(bc, BCCurrent.Current)
                     If bccur.DataSW = 0 Then
-                        cell1 = New Cell(bccur.al)
+                        cell1 = New Cell(bccur.CurrentValue)
                     End If
                     colorBC = EMod.CurrentColor
                 ElseIf TypeOf bc Is BCExternalWire.ExternalWire Then 'current bc
@@ -439,7 +439,7 @@ Partial Public Class FormListView
                 ElseIf TypeOf bc Is BCVoltage.Voltage Then
                     Dim bcvo As BCVoltage.Voltage = CType(bc, BCVoltage.Voltage)
                     If bcvo.DataSW = 0 Then
-                        cell1 = New Cell(bcvo.ap)
+                        cell1 = New Cell(bcvo.VoltageValue)
                     End If
                     colorBC = EMod.VoltageColor
                 End If
@@ -491,7 +491,7 @@ Partial Public Class FormListView
                 If TypeOf bc Is BCPointSource.PointSource Then 'point source
                     Dim bcpoint As BCPointSource.PointSource = CType(bc, BCPointSource.PointSource)
                     If bcpoint.DataSW = 0 Then
-                        cell1 = New Cell(bcpoint.am) 'point source value
+                        cell1 = New Cell(bcpoint.SourceValue) 'point source value
                     End If
                     colorBC = EMod.PointSourceColor
                 ElseIf TypeOf bc Is BCHeatedVolume.HeatedVolume Then 'heated volume
@@ -522,7 +522,7 @@ Partial Public Class FormListView
                 If TypeOf bc Is BCVelocity.Velocity Then 'velocity
                     Dim bcvel As BCVelocity.Velocity = CType(bc, BCVelocity.Velocity)
                     If bcvel.DataSW = 0 Then
-                        cell1 = New Cell(bcvel.ao) 'velocity value
+                        cell1 = New Cell(bcvel.VelocityValue) 'velocity value
                     End If
                     colorBC = EMod.VelocityColor
                 ElseIf TypeOf bc Is BCResistSolid.SolidResistance Then 'resistance

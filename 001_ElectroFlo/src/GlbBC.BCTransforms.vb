@@ -65,7 +65,7 @@ Partial Module GlbBC
                 Dim curr As BCCurrent.Current = CType(Me, BCCurrent.Current)
                 If curr.PlaneSW = EFType.Point Then
                     Dim newCurr As New BCCurrent.Current
-                    newCurr.create_Current(curr.Name & "_" & CStr(User.getNextNameIndexDict(curr.Name & "_", EMod.BCCurrents)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(curr.PlaneSW), "", CStr(curr.DataSW), curr.getFunTabStr(curr.CurrVar_), CStr(curr.Include), CStr(curr.al), CStr(curr.Direction), CStr(curr.GeomType))
+                    newCurr.create_Current(curr.Name & "_" & CStr(User.getNextNameIndexDict(curr.Name & "_", EMod.BCCurrents)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(curr.PlaneSW), "", CStr(curr.DataSW), curr.getFunTabStr(curr.CurrVar_), CStr(curr.Include), CStr(curr.CurrentValue), CStr(curr.Direction), CStr(curr.GeomType))
                 Else
                     User.PrintWarn(Me.GetType().Name & " " & Name & " will not be copied because it is associated to geometry")
                 End If
@@ -90,7 +90,7 @@ Partial Module GlbBC
                 If psrc.PlaneSW = EFType.Point Then
                     Dim newPSrc As New BCPointSource.PointSource
                     ' A point source has one corner, so only X1_, Y1_ and Z1_ are passed.
-                    newPSrc.create_PointSource(psrc.Name & "_" & CStr(User.getNextNameIndexDict(psrc.Name & "_", EMod.BCPointSources)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(psrc.PlaneSW), "", CStr(psrc.DataSW), psrc.getFunTabStr(psrc.PSrcVar_), CStr(psrc.Include), CStr(psrc.am), CStr(psrc.SourceSW), "")
+                    newPSrc.create_PointSource(psrc.Name & "_" & CStr(User.getNextNameIndexDict(psrc.Name & "_", EMod.BCPointSources)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(psrc.PlaneSW), "", CStr(psrc.DataSW), psrc.getFunTabStr(psrc.PSrcVar_), CStr(psrc.Include), CStr(psrc.SourceValue), CStr(psrc.SourceSW), "")
                 Else
                     User.PrintWarn(Me.GetType().Name & " " & Name & " will not be copied because it is associated to geometry")
                 End If
@@ -118,7 +118,7 @@ Partial Module GlbBC
                 Dim temp As BCTemp.Temperature = CType(Me, BCTemp.Temperature)
                 If temp.PlaneSW = EFType.Point Then
                     Dim newTemp As New BCTemp.Temperature
-                    newTemp.create_temperature(temp.Name & "_" & CStr(User.getNextNameIndexDict(temp.Name & "_", EMod.BCTemperatures)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(temp.PlaneSW), "", CStr(temp.DataSW), temp.getFunTabStr(temp.TempVar_), CStr(temp.Include), CStr(temp.an), CStr(temp.Direction), CStr(temp.CondSW), CStr(temp.GeomType), CStr(temp.ThermCoef.DataSW), CStr(temp.ThermCoef.Value), temp.getFunTabStr(temp.ThermCoef))
+                    newTemp.create_temperature(temp.Name & "_" & CStr(User.getNextNameIndexDict(temp.Name & "_", EMod.BCTemperatures)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(temp.PlaneSW), "", CStr(temp.DataSW), temp.getFunTabStr(temp.TempVar_), CStr(temp.Include), CStr(temp.TempValue), CStr(temp.Direction), CStr(temp.CondSW), CStr(temp.GeomType), CStr(temp.ThermCoef.DataSW), CStr(temp.ThermCoef.Value), temp.getFunTabStr(temp.ThermCoef))
                 Else
                     User.PrintWarn(Me.GetType().Name & " " & Name & " will not be copied because it is associated to geometry")
                 End If
@@ -126,7 +126,7 @@ Partial Module GlbBC
                 Dim vel As BCVelocity.Velocity = CType(Me, BCVelocity.Velocity)
                 If vel.PlaneSW = EFType.Point Then
                     Dim newVel As New BCVelocity.Velocity
-                    newVel.create_Velocity(vel.Name & "_" & CStr(User.getNextNameIndexDict(vel.Name & "_", EMod.BCVelocities)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(vel.DataSW), vel.getFunTabStr(vel.VelVar_), CStr(vel.Include), CStr(vel.ao), CStr(vel.Direction), CStr(vel.XVec), CStr(vel.YVec), CStr(vel.ZVec))
+                    newVel.create_Velocity(vel.Name & "_" & CStr(User.getNextNameIndexDict(vel.Name & "_", EMod.BCVelocities)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(vel.DataSW), vel.getFunTabStr(vel.VelVar_), CStr(vel.Include), CStr(vel.VelocityValue), CStr(vel.Direction), CStr(vel.XVec), CStr(vel.YVec), CStr(vel.ZVec))
                 Else
                     User.PrintWarn(Me.GetType().Name & " " & Name & " will not be copied because it is associated to geometry")
                 End If
@@ -134,7 +134,7 @@ Partial Module GlbBC
                 Dim volt As BCVoltage.Voltage = CType(Me, BCVoltage.Voltage)
                 If volt.PlaneSW = EFType.Point Then
                     Dim newVolt As New BCVoltage.Voltage
-                    newVolt.create_Voltage(volt.Name & "_" & CStr(User.getNextNameIndexDict(volt.Name & "_", EMod.BCVoltages)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(volt.PlaneSW), "", CStr(volt.DataSW), volt.getFunTabStr(volt.VoltVar_), CStr(volt.Include), CStr(volt.ap), CStr(volt.Direction), CStr(volt.GeomType), CStr(volt.ResistVar.Value), CStr(volt.ResistVar.DataSW), volt.getFunTabStr(volt.ResistVar))
+                    newVolt.create_Voltage(volt.Name & "_" & CStr(User.getNextNameIndexDict(volt.Name & "_", EMod.BCVoltages)), CStr(X1_), CStr(Y1_), CStr(Z1_), CStr(X2_), CStr(Y2_), CStr(Z2_), CStr(volt.PlaneSW), "", CStr(volt.DataSW), volt.getFunTabStr(volt.VoltVar_), CStr(volt.Include), CStr(volt.VoltageValue), CStr(volt.Direction), CStr(volt.GeomType), CStr(volt.ResistVar.Value), CStr(volt.ResistVar.DataSW), volt.getFunTabStr(volt.ResistVar))
                 Else
                     User.PrintWarn(Me.GetType().Name & " " & Name & " will not be copied because it is associated to geometry")
                 End If

@@ -109,7 +109,7 @@ Partial Module GlbBC
                                                 BC.X2user + CDbl(dX_) * ii, BC.Y2user + CDbl(dY_) * ii, _
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.CurrVar_), _
-                                                BC.Include, BC.al, BC.Direction, BC.GeomType)
+                                                BC.Include, BC.CurrentValue, BC.Direction, BC.GeomType)
                                     Catch ex As ArgumentException
                                         k = User.getNextNameIndexDict(BC.Name & "_", EMod.BCCurrents)
                                         BCcopy.create_Current(BC.Name & "_" & k, _
@@ -118,7 +118,7 @@ Partial Module GlbBC
                                                 BC.X2user + CDbl(dX_) * ii, BC.Y2user + CDbl(dY_) * ii, _
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.CurrVar_), _
-                                                BC.Include, BC.al, BC.Direction, BC.GeomType)
+                                                BC.Include, BC.CurrentValue, BC.Direction, BC.GeomType)
                                     End Try
                                     k += 1
                                 Next ii
@@ -200,14 +200,14 @@ Partial Module GlbBC
                                                 BC.X1 + CDbl(dX_) * ii, _
                                                 BC.Y1 + CDbl(dY_) * ii, BC.Z1 + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.PSrcVar_), _
-                                                BC.Include, BC.am, BC.SourceSW, "")
+                                                BC.Include, BC.SourceValue, BC.SourceSW, "")
                                     Catch ex As ArgumentException
                                         k = User.getNextNameIndexDict(BC.Name & "_", EMod.BCPointSources)
                                         BCcopy.create_PointSource(BC.Name & "_" & k, _
                                                 BC.X1 + CDbl(dX_) * ii, _
                                                 BC.Y1 + CDbl(dY_) * ii, BC.Z1 + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.PSrcVar_), _
-                                                BC.Include, BC.am, BC.SourceSW, "")
+                                                BC.Include, BC.SourceValue, BC.SourceSW, "")
                                     End Try
                                     k += 1
                                 Next ii
@@ -301,7 +301,7 @@ Partial Module GlbBC
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.TempVar_), _
                                                 BC.Include, _
-                                                BC.an, BC.Direction, BC.CondSW, BC.GeomType, _
+                                                BC.TempValue, BC.Direction, BC.CondSW, BC.GeomType, _
                                                 BC.ThermCoef.DataSW, BC.ThermCoef.Value, BC.getFunTabStr(BC.ThermCoef))
                                     Catch ex As ArgumentException
                                         k = User.getNextNameIndexDict(BC.Name & "_", EMod.BCTemperatures)
@@ -312,7 +312,7 @@ Partial Module GlbBC
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.TempVar_), _
                                                 BC.Include, _
-                                                BC.an, BC.Direction, BC.CondSW, BC.GeomType, _
+                                                BC.TempValue, BC.Direction, BC.CondSW, BC.GeomType, _
                                                 BC.ThermCoef.DataSW, BC.ThermCoef.Value, BC.getFunTabStr(BC.ThermCoef))
                                     End Try
                                     k += 1
@@ -337,7 +337,7 @@ Partial Module GlbBC
                                                 BC.X2user + CDbl(dX_) * ii, BC.Y2user + CDbl(dY_) * ii, _
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.DataSW, BC.getFunTabStr(BC.VelVar_), _
-                                                BC.Include, BC.ao, BC.Direction, BC.XVec, BC.YVec, BC.ZVec)
+                                                BC.Include, BC.VelocityValue, BC.Direction, BC.XVec, BC.YVec, BC.ZVec)
                                     Catch ex As ArgumentException
                                         k = User.getNextNameIndexDict(BC.Name & "_", EMod.BCVelocities)
                                         BCcopy.create_Velocity(BC.Name & "_" & k, _
@@ -346,7 +346,7 @@ Partial Module GlbBC
                                                 BC.X2user + CDbl(dX_) * ii, BC.Y2user + CDbl(dY_) * ii, _
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.DataSW, BC.getFunTabStr(BC.VelVar_), _
-                                                BC.Include, BC.ao, BC.Direction, BC.XVec, BC.YVec, BC.ZVec)
+                                                BC.Include, BC.VelocityValue, BC.Direction, BC.XVec, BC.YVec, BC.ZVec)
                                     End Try
                                     k += 1
                                 Next ii
@@ -370,7 +370,7 @@ Partial Module GlbBC
                                                 BC.X2user + CDbl(dX_) * ii, BC.Y2user + CDbl(dY_) * ii, _
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.VoltVar_), _
-                                                BC.Include, BC.ap, BC.Direction, BC.GeomType, _
+                                                BC.Include, BC.VoltageValue, BC.Direction, BC.GeomType, _
                                                 BC.ResistVar.Value, BC.ResistVar.DataSW, BC.getFunTabStr(BC.ResistVar))
                                     Catch ex As ArgumentException
                                         k = User.getNextNameIndexDict(BC.Name & "_", EMod.BCVoltages)
@@ -380,7 +380,7 @@ Partial Module GlbBC
                                                 BC.X2user + CDbl(dX_) * ii, BC.Y2user + CDbl(dY_) * ii, _
                                                 BC.Z2user + CDbl(dZ_) * ii, _
                                                 BC.PlaneSW, "", BC.DataSW, BC.getFunTabStr(BC.VoltVar_), _
-                                                BC.Include, BC.ap, BC.Direction, BC.GeomType, _
+                                                BC.Include, BC.VoltageValue, BC.Direction, BC.GeomType, _
                                                 BC.ResistVar.Value, BC.ResistVar.DataSW, BC.getFunTabStr(BC.ResistVar))
                                     End Try
                                     k += 1

@@ -1898,7 +1898,7 @@ Module GlbBlk
                         If cBC.Blocks.Contains(Me) Then
                             If cBC.DataSW = 0 Then
                                 'Constant value
-                                temp = cBC.an
+                                temp = cBC.TempValue
                                 Return temp
                             Else
                                 'Time Table

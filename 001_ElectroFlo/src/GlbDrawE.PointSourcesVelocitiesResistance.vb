@@ -94,9 +94,9 @@ Partial Module GlbDrawE
             ' since they are added to the get* results.
             Len = 20
             Amp = 10
-            ' A negative ao reverses every arrow by flipping the sign of Len, not the direction
+            ' A negative VelocityValue reverses every arrow by flipping the sign of Len, not the direction
             ' components.
-            If vel.ao < 0 Then Len = -Len
+            If vel.VelocityValue < 0 Then Len = -Len
             ' Directions 0, 1 and 2 are the X, Y and Z normals. The view facing the inlet gets a
             ' rectangle, and the two edge-on views get a line with arrows. Any other value throws
             ' before anything is drawn or refreshed.
@@ -254,8 +254,8 @@ Partial Module GlbDrawE
             For Each vel In EMod.BCVelocities.Values
                 If Not vel.Hidden And vel.Include Then
                     ' Len is shared by every inlet in the loop, so it is set both ways each time.
-                    ' Setting it only when ao is negative would leave all later inlets reversed.
-                    If vel.ao < 0 Then Len = -20 Else Len = 20
+                    ' Setting it only when VelocityValue is negative would leave all later inlets reversed.
+                    If vel.VelocityValue < 0 Then Len = -20 Else Len = 20
                     Select Case vel.Direction
                         ' Unlike Draw_Vel, no face rectangle is drawn. An X-direction inlet
                         ' therefore shows nothing when only the YZ view is requested.

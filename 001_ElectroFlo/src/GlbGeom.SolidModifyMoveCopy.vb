@@ -166,7 +166,7 @@ Partial Module GlbGeom
                             If strList.Count = 0 Then strList.Add("0")
                             Return strList
                         Else
-                            strList.Add(itm.an)
+                            strList.Add(itm.TempValue)
                             Return strList
                         End If
                     End If

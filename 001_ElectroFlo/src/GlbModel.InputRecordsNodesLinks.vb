@@ -473,7 +473,7 @@ Partial Module GlbModel
             Public Sub New(ByVal ID_ As Integer, ByVal volt As BCVoltage.Voltage)
                 ID_Electrical = ID_
                 SwVoltage = 1
-                Voltage_NonSI = volt.ap
+                Voltage_NonSI = volt.VoltageValue
                 VoltDataSW = volt.DataSW
                 VoltFuncts = volt.Functs
                 VoltTables = volt.Tables

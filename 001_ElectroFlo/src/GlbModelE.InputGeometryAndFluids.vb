@@ -166,7 +166,7 @@ Partial Module GlbModelE
                     ' temperature.
                     ctSW = 1
 
-                    BlkTemp = assignedBC.an
+                    BlkTemp = assignedBC.TempValue
                     'BlkTemp is what is user is using in the model. For eflo it has to be in SI
                 Else
                     'Else just set his as the temperature CurBlk.strInitTemp always the temperature in deg C

@@ -338,10 +338,10 @@ Partial Module GlbModelE
                     If BCVel.Include Then
 
 
-                        ' The magnitude is read from ao and converted to SI in place. It is
+                        ' The magnitude is read from VelocityValue and converted to SI in place. It is
                         ' then multiplied by XVec, YVec and ZVec for the three columns, so the
                         ' direction vector sets both the sign and the share of each component.
-                        Dim Vel As Single = BCVel.ao
+                        Dim Vel As Single = BCVel.VelocityValue
                         User.Convert_Value_To_SI(Vel, EnumUnitE.Velocity)
 
                         'fix it so periodic do not use the face coordinate

@@ -215,7 +215,7 @@ Partial Module GlbModelE
             Public Sub New(ByVal ID_ As Integer, _
                            ByVal temp As BCTemp.Temperature)
                 ID_Thermal = ID_
-                Temperature_NonSI = temp.an
+                Temperature_NonSI = temp.TempValue
                 Fixed_Temperature = True
                 Mass_NonSI = 0
                 Specific_Heat_NonSI = 0

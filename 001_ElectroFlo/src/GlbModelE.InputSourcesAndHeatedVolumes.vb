@@ -22,7 +22,7 @@ Partial Module GlbModelE
                 If pntsrc.Include Then
                     If EMod.ModelVars.swElect OrElse pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Heat OrElse
                         pntsrc.SourceSW = BCPointSource.PSrcTypeEnum.Temperature Then
-                        SVal = pntsrc.am
+                        SVal = pntsrc.SourceValue
                         ' Type is 1 for Current and Heat and 2 for Temperature and Voltage.
                         ' SwEl is 1 for the electrical kinds (Current and Voltage) and 0 for
                         ' the thermal ones.

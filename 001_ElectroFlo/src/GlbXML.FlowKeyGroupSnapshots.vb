@@ -15,7 +15,7 @@ Partial Public Module GlbXML
             Friend Sub New(ByVal volt As BCVoltage.Voltage)
                 dataSW = volt.DataSW
                 direction = volt.Direction
-                voltage = volt.ap
+                voltage = volt.VoltageValue
                 hidden = volt.Hidden
                 include = volt.Include
                 name = volt.Name

@@ -269,7 +269,7 @@ Public Module GlbXML
                     include = .Include
                     name = .Name
                     planeSW = .PlaneSW
-                    temperature = .an
+                    temperature = .TempValue
                     x1 = .X1
                     x2 = .X2
                     y1 = .Y1
@@ -366,7 +366,7 @@ Public Module GlbXML
 
             Friend Sub New(ByVal curr As BCCurrent.Current)
                 With curr
-                    current = .al
+                    current = .CurrentValue
                     dataSW = .DataSW
                     direction = .Direction
                     hidden = .Hidden
@@ -766,7 +766,7 @@ Public Module GlbXML
                     hidden = .Hidden
                     include = .Include
                     name = .Name
-                    velocity = .ao
+                    velocity = .VelocityValue
                     x1 = .X1
                     x2 = .X2
                     xVec = .XVec

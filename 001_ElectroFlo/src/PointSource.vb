@@ -12,7 +12,7 @@ Module BCPointSource
 
     ''' <summary>
     ''' A point source is located by PlaneSW: 0 ties it to solid blocks, 1 to one coordinate, 2 to
-    ''' nodes. When DataSW is 0 its value is the constant am; otherwise it uses the functions and
+    ''' nodes. When DataSW is 0 its value is the constant SourceValue; otherwise it uses the functions and
     ''' tables in PSrcVar_.
     ''' </summary>
     <Serializable()> _
@@ -21,14 +21,14 @@ Module BCPointSource
 
 #Region "Properties"
         ''' <summary>
-        ''' am, DataSW, Functs and Tables all read and write through this one object, so replacing
+        ''' SourceValue, DataSW, Functs and Tables all read and write through this one object, so replacing
         ''' it changes all four at once.
         ''' </summary>
         Public PSrcVar_ As New GlbBC.VariableValue
 
-        Public Property am() As Single
+        Public Property SourceValue() As Single
             Get
-                am = PSrcVar_.Value
+                SourceValue = PSrcVar_.Value
             End Get
             Set(ByVal value As Single)
                 PSrcVar_.Value = value
@@ -224,7 +224,7 @@ Module BCPointSource
                 ' The empty string is rejected first so that it gets its own message.
                 If PointSource_ = "" Then Throw New Exception("Please enter Point Source Value")
                 If Not IsNumeric(PointSource_) Then Throw New Exception("Invalid Point Source Value")
-                am = CSng(PointSource_)
+                SourceValue = CSng(PointSource_)
             Else ' time-varying
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, Functs, Tables)
             End If
@@ -286,10 +286,10 @@ Module BCPointSource
             M = EMod.BCPointSources(name_)
 
             ' PrintUndoRedo
-            Dim undocmd As String = "pointsource.modify_BC_value(" & M.Name & ", " & M.am & ")"
+            Dim undocmd As String = "pointsource.modify_BC_value(" & M.Name & ", " & M.SourceValue & ")"
 
             ' modify bc
-            M.am = CSng(value)
+            M.SourceValue = CSng(value)
 
             ' PrintUndoRedo
             User.PrintUndoRedo(undocmd)
@@ -373,7 +373,7 @@ Module BCPointSource
             pointsrce = EMod.BCPointSources(Name_)
 
             ' PrintUndoRedo
-            Dim undocmd As String = "pointsource.modify_PointSource_data(" & pointsrce.Name & ", " & pointsrce.DataSW & ", " & pointsrce.getFunTabStr(pointsrce.PSrcVar_) & ", " & pointsrce.Include & ", " & pointsrce.am & ", " & pointsrce.SourceSW & ")"
+            Dim undocmd As String = "pointsource.modify_PointSource_data(" & pointsrce.Name & ", " & pointsrce.DataSW & ", " & pointsrce.getFunTabStr(pointsrce.PSrcVar_) & ", " & pointsrce.Include & ", " & pointsrce.SourceValue & ", " & pointsrce.SourceSW & ")"
 
             ' Check Parameters
             Dim errorString As String = pointsrce.check_parameters(Name_, pointsrce.X1, pointsrce.Y1, pointsrce.Z1, pointsrce.PlaneSW, "", DataSW_, FunctsTablesstr, Include_, PointSource_, SourceSW_)
@@ -389,7 +389,7 @@ Module BCPointSource
             ' Set Data
             If DataSW_ = 0 Then ' constant
                 If Not IsNumeric(PointSource_) Then Throw New Exception("Invalid PointSource Value")
-                pointsrce.am = CSng(PointSource_)
+                pointsrce.SourceValue = CSng(PointSource_)
             Else ' time-varying
                 ' Only functions and tables change in time-varying mode; am keeps its previous
                 ' value.
@@ -419,7 +419,7 @@ Module BCPointSource
 
             ' Print Undo/Redo
             Dim undocmd As String = "pointsource.create_PointSource(" & pointsrce.Name & ", " & pointsrce.X1 & ", " & pointsrce.Y1 & ", " & pointsrce.Z1 & ", " & pointsrce.PlaneSW & ", " & pointsrce.getBlockList() & ", " & _
-                                    pointsrce.DataSW & ", " & pointsrce.getFunTabStr(pointsrce.PSrcVar_) & ", " & pointsrce.Include & ", " & pointsrce.am & ", " & pointsrce.SourceSW & ", " & pointsrce.getNodeNames() & ")"
+                                    pointsrce.DataSW & ", " & pointsrce.getFunTabStr(pointsrce.PSrcVar_) & ", " & pointsrce.Include & ", " & pointsrce.SourceValue & ", " & pointsrce.SourceSW & ", " & pointsrce.getNodeNames() & ")"
 
             Me.Delete(Name_, EMod.BCPointSources)
 

@@ -14,7 +14,7 @@ Partial Module GlbModelE
             If EMod.ModelVars.swElect = True Then
                 For Each curr As BCCurrent.Current In mdl.BCCurrents.Values
                     If curr.Include Then
-                        Dim data0 As Single = curr.al
+                        Dim data0 As Single = curr.CurrentValue
                         User.Convert_Value_To_SI(data0, GlbUnitE.EnumUnitE.Current)
                         Dim dataStr As String = Utility.CSciStrInvariant(data0, "#.00000000e+00")
 
@@ -300,7 +300,7 @@ Partial Module GlbModelE
                     Continue For
                 End If
 
-                tVal = temp.an
+                tVal = temp.TempValue
                 User.Convert_Value_To_SI(tVal, GlbUnitE.EnumUnitE.Temperature)
                 tSVal = Utility.CSciStrInvariant(tVal, "#.00000000e+00")
 
@@ -463,7 +463,7 @@ Partial Module GlbModelE
             If EMod.ModelVars.swElect Then
                 For Each v As BCVoltage.Voltage In mdl.BCVoltages.Values
                     If v.Include Then
-                        Dim Val1 As Single = v.ap
+                        Dim Val1 As Single = v.VoltageValue
                         User.Convert_Value_To_SI(Val1, GlbUnitE.EnumUnitE.Voltage)
 
                         ' value1 (SI) is used by region entries. Point sources pass the raw value
@@ -482,7 +482,7 @@ Partial Module GlbModelE
                                         Dim iP As Integer = User.getMeshIJKOfLocation(v.X1, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
                                         Dim jP As Integer = User.getMeshIJKOfLocation(v.Y1, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True)
                                         Dim kP As Integer = User.getMeshIJKOfLocation(v.Z1, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
-                                        Me.lstPointSources.Add(New inpPointSource(Utility.CStrInvariant(v.ap), CStr(iP), CStr(jP), CStr(kP), "2", "1", CStr(v.DataSW), CStr(EMod.VoltageUnit.ConversionMult), CStr(EMod.VoltageUnit.ConversionConst), v.Functs, v.Tables, v.Name))
+                                        Me.lstPointSources.Add(New inpPointSource(Utility.CStrInvariant(v.VoltageValue), CStr(iP), CStr(jP), CStr(kP), "2", "1", CStr(v.DataSW), CStr(EMod.VoltageUnit.ConversionMult), CStr(EMod.VoltageUnit.ConversionConst), v.Functs, v.Tables, v.Name))
                                     Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D
                                         X1 = v.X1
                                         Y1 = v.Y1
@@ -502,7 +502,7 @@ Partial Module GlbModelE
                                             Dim iP As Integer = User.getMeshIJKOfLocation(pt.X, EMod.MeshProperties.x1fm, EMod.MeshProperties.imax, True)
                                             Dim jP As Integer = User.getMeshIJKOfLocation(pt.Y, EMod.MeshProperties.x2fm, EMod.MeshProperties.jmax, True)
                                             Dim kP As Integer = User.getMeshIJKOfLocation(pt.Z, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax, True)
-                                            Me.lstPointSources.Add(New inpPointSource(Utility.CStrInvariant(v.ap), CStr(iP), CStr(jP), CStr(kP), "2", "1", CStr(v.DataSW), CStr(EMod.VoltageUnit.ConversionMult), CStr(EMod.VoltageUnit.ConversionConst), v.Functs, v.Tables, v.Name))
+                                            Me.lstPointSources.Add(New inpPointSource(Utility.CStrInvariant(v.VoltageValue), CStr(iP), CStr(jP), CStr(kP), "2", "1", CStr(v.DataSW), CStr(EMod.VoltageUnit.ConversionMult), CStr(EMod.VoltageUnit.ConversionConst), v.Functs, v.Tables, v.Name))
                                         Next
 
                                     Case GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D

@@ -171,9 +171,9 @@ Partial Public Class formCndPost
                                     'if a region is found that coincides with pt specified then: add the sld and reg
                                     bcs.Add(bcCurr)
                                     bcRnums.Add(GrpAssocs(CondGrid(localX, localY, localZ)))
-                                    ' The point label shows al, not DefVal.Value, as the value,
+                                    ' The point label shows CurrentValue, not DefVal.Value, as the value,
                                     ' followed by the current unit name.
-                                    bcAss.Add("(X = " & CStr(pnt.X) & ", Y = " & CStr(pnt.Y) & ", Z = " & CStr(pnt.Z) & ") = " & bcCurr.al & " " & EMod.CurrentUnit.Name)
+                                    bcAss.Add("(X = " & CStr(pnt.X) & ", Y = " & CStr(pnt.Y) & ", Z = " & CStr(pnt.Z) & ") = " & bcCurr.CurrentValue & " " & EMod.CurrentUnit.Name)
                                     ptOK = True
                                 End If
                             Next
@@ -329,7 +329,7 @@ Partial Public Class formCndPost
                                 'if a region is found that coincides with pt specified then: add the sld and reg
                                 bcs.Add(bcCurr)
                                 bcRnums.Add(GrpAssocs(CondGrid(localX, localY, localZ)))
-                                bcAss.Add("(X = " & CStr(bcCurr.X1) & ", Y = " & CStr(bcCurr.Y1) & ", Z = " & CStr(bcCurr.Z1) & ") = " & bcCurr.al & " " & EMod.CurrentUnit.Name)
+                                bcAss.Add("(X = " & CStr(bcCurr.X1) & ", Y = " & CStr(bcCurr.Y1) & ", Z = " & CStr(bcCurr.Z1) & ") = " & bcCurr.CurrentValue & " " & EMod.CurrentUnit.Name)
                             End If
                         ' The plane's own key indices give the starting range, before the
                         ' direction widens it.
@@ -601,9 +601,9 @@ Partial Public Class formCndPost
                                         voltRegs.Add(bcVolt.Name, lR)
                                     End If
 
-                                    ' Voltage labels show ap at points and use the voltage unit
+                                    ' Voltage labels show VoltageValue at points and use the voltage unit
                                     ' name instead of the current unit.
-                                    bcAss.Add("(X = " & CStr(pnt.X) & ", Y = " & CStr(pnt.Y) & ", Z = " & CStr(pnt.Z) & ") = " & bcVolt.ap & " " & EMod.VoltageUnit.Name)
+                                    bcAss.Add("(X = " & CStr(pnt.X) & ", Y = " & CStr(pnt.Y) & ", Z = " & CStr(pnt.Z) & ") = " & bcVolt.VoltageValue & " " & EMod.VoltageUnit.Name)
                                     ptOK = True
                                 End If
                             Next
@@ -757,7 +757,7 @@ Partial Public Class formCndPost
                                 bcs.Add(bcVolt)
                                 Dim lR As Integer = CondGrid(localX, localY, localZ)
                                 bcRnums.Add(GrpAssocs(lR))
-                                bcAss.Add("(X = " & CStr(bcVolt.X1) & ", Y = " & CStr(bcVolt.Y1) & ", Z = " & CStr(bcVolt.Z1) & ") = " & bcVolt.ap & " " & EMod.VoltageUnit.Name)
+                                bcAss.Add("(X = " & CStr(bcVolt.X1) & ", Y = " & CStr(bcVolt.Y1) & ", Z = " & CStr(bcVolt.Z1) & ") = " & bcVolt.VoltageValue & " " & EMod.VoltageUnit.Name)
                                 If voltRegs.ContainsKey(bcVolt.Name) Then
                                     voltRegs.Item(bcVolt.Name) = lR
                                 Else
@@ -827,7 +827,7 @@ Partial Public Class formCndPost
                             ' test as point conditions.
                             bcRnums.Add(GrpAssocs(CondGrid(localX, localY, localZ)))
                             ' Point-source labels show am with no unit name appended.
-                            bcAss.Add("(X = " & CStr(x) & ", Y = " & CStr(y) & ", Z = " & CStr(z) & ") = " & ps.am)
+                            bcAss.Add("(X = " & CStr(x) & ", Y = " & CStr(y) & ", Z = " & CStr(z) & ") = " & ps.SourceValue)
                         End If
                     Else
                         'point source with solid
@@ -844,7 +844,7 @@ Partial Public Class formCndPost
                                     'if a region is found that coincides with pt specified then: add the sld and reg
                                     bcs.Add(ps)
                                     bcRnums.Add(GrpAssocs(CondGrid(localX, localY, localZ)))
-                                    bcAss.Add("(X = " & CStr(x) & ", Y = " & CStr(y) & ", Z = " & CStr(z) & ") = " & ps.am)
+                                    bcAss.Add("(X = " & CStr(x) & ", Y = " & CStr(y) & ", Z = " & CStr(z) & ") = " & ps.SourceValue)
                                 End If
                             End If
                         Next blkC

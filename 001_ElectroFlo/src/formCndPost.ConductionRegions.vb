@@ -306,7 +306,7 @@ Partial Public Class formCndPost
                     lstV = New List(Of Single)
                     d_CndRegNum_lstV.Add(lstBCGroupNums(bcIndex), lstV)
                 End If
-                lstV.Add(volBC.ap) 'ok for a uniform bc
+                lstV.Add(volBC.VoltageValue) 'ok for a uniform bc
             ElseIf TypeOf curBC Is BCPointSource.PointSource AndAlso CType(curBC, BCPointSource.PointSource).SourceSW = BCPointSource.PSrcTypeEnum.Voltage Then
                 Dim hsour As BCPointSource.PointSource = curBC
                 If hsour.DataSW <> 0 Then
@@ -319,7 +319,7 @@ Partial Public Class formCndPost
                     lstV = New List(Of Single)
                     d_CndRegNum_lstV.Add(lstBCGroupNums(bcIndex), lstV)
                 End If
-                lstV.Add(hsour.am) 'ok for a uniform bc
+                lstV.Add(hsour.SourceValue) 'ok for a uniform bc
             End If
         Next
 

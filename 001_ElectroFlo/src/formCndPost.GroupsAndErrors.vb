@@ -454,7 +454,7 @@ Partial Public Class formCndPost
                 varCrntExist = True
                 Exit For
             Else
-                currSum += crnt.al
+                currSum += crnt.CurrentValue
             End If
         Next
 
@@ -498,7 +498,7 @@ Partial Public Class formCndPost
             For Each volt In cndVolts
                 If volt.DataSW = 0 Then
                     voltSet = True
-                    volts = volt.ap
+                    volts = volt.VoltageValue
                     Exit For
                 End If
             Next
@@ -517,12 +517,12 @@ Partial Public Class formCndPost
                 For Each volt In cndVolts
                     If volt.DataSW = 0 Then
                         If firstIsVariable = False Then
-                            volts = volt.ap
+                            volts = volt.VoltageValue
                             firstIsVariable = True
                         Else
                             ' Values are compared exactly as Single, without EMod.Tolerance, and
                             ' at most one warning is added per list.
-                            If volt.ap <> volts Then
+                            If volt.VoltageValue <> volts Then
                                 lstWarns.Add("Cnd. " & regNum & " has at least 2 voltages of different voltage value")
                                 Exit For
                             End If

@@ -558,7 +558,7 @@ Public Class formCurrent
                 Next
             Else
                 Me.ConstantRadioButton.Checked = True
-                Me.CurrentTextBox.Text = current_.al
+                Me.CurrentTextBox.Text = current_.CurrentValue
             End If
 
             Me.HideCheckBox.Checked = current_.Hidden

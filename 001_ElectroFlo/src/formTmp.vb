@@ -479,7 +479,7 @@ Public Class formTmp
                 Next
             Else
                 rdbTempConst.Checked = True
-                TemperatureTextBox.Text = mytemp.an
+                TemperatureTextBox.Text = mytemp.TempValue
             End If
 
             If mytemp.CondSW = 1 Then

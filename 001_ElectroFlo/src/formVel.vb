@@ -298,10 +298,10 @@ Public Class formVel
                     Z2TextBox.Text = CStr(vel_.Y2user)
             End Select
 
-            ' The editor always shows the constant speed held in ao, whatever the item's tabule
+            ' The editor always shows the constant speed held in VelocityValue, whatever the item's tabule
             ' setting.
             ConstantRadioButton.Checked = True
-            VelocityTextBox.Text = CStr(vel_.ao)
+            VelocityTextBox.Text = CStr(vel_.VelocityValue)
 
             ' Setting these boxes also raises their CheckedChanged handlers with the newly loaded
             ' values.

@@ -571,7 +571,7 @@ Public Class formVolt
             Else
                 ' Constant branch leaves the tab-function list untouched.
                 Me.ConstantRadioButton.Checked = True
-                Me.VoltageTextBox.Text = CType(Volt.ap, String)
+                Me.VoltageTextBox.Text = CType(Volt.VoltageValue, String)
             End If
 
             If Volt.ResistVar.DataSW = 1 Then
