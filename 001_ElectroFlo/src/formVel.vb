@@ -298,7 +298,7 @@ Public Class formVel
                     Z2TextBox.Text = CStr(vel_.Y2user)
             End Select
 
-            ' The editor always shows the constant speed held in VelocityValue, whatever the item's tabule
+            ' The editor always shows the constant speed held in VelocityValue, whatever the item's DataSW
             ' setting.
             ConstantRadioButton.Checked = True
             VelocityTextBox.Text = CStr(vel_.VelocityValue)
