@@ -336,7 +336,7 @@ Partial Public Class FormListView
         End Try
     End Sub
 
-    Private Sub FrmListView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FormListView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             ' A tree update takes precedence and also reloads the list. Otherwise a pending list
             ' update is skipped once while ComboModifying is set, and the flag is then cleared so

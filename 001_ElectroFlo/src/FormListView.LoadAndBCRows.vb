@@ -2,7 +2,7 @@ Imports XPTable.Models
 Partial Public Class FormListView
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmListView_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FormListView_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             ' Keeps the closed tree's node collection so the next window can read which nodes were
             ' checked. Only node texts and check states are read back, matched by dotted path, so
@@ -13,7 +13,7 @@ Partial Public Class FormListView
         End Try
     End Sub
     
-    Private Sub FrmListView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormListView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         
         Try
             Dim a As Reflection.Assembly = Me.GetType.Assembly
@@ -95,7 +95,7 @@ Partial Public Class FormListView
             ' New list on every load so paths from an earlier restore do not carry over.
             strCheckedNodes = New List(Of String)
 
-            'treeNodes is a treeNodeCollection saved in FrmListView_FormClosed
+            'treeNodes is a treeNodeCollection saved in FormListView_FormClosed
             If treeNodes IsNot Nothing Then 'checking that FrmListView has been opened before
                 Dim nod As TreeNode
                 ' Reads the saved paths before the live tree is touched.

@@ -19,7 +19,7 @@ Public Class formColorMaterial
     End Try
   End Sub
 
-  Private Sub formColorAssembly_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+  Private Sub formColorMaterial_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
     Try
       If Visible Then
         ListBox1.Items.Clear()

@@ -57,7 +57,7 @@ Public Class formHeatEx
     ''' Starting at index 0 ("-X") keeps the Case Else branches in the apply handlers from being
     ''' reached in normal use.
     ''' </summary>
-    Private Sub FormCurrent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formHeatEx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ApplyDataButton.Visible = False
             pnlApplyPlane.Visible = False

@@ -86,7 +86,7 @@ Public Class formPlnRth
         End Try
     End Sub
 
-    Private Sub FoRMHFL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formPlnRth_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The form opens in Create mode, so the Copy/Move section and the per-section Apply
             ' buttons start hidden.
@@ -228,7 +228,7 @@ Public Class formPlnRth
         End Try
     End Sub
 
-    Private Sub FoRMRes_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub formPlnRth_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         Try
             ' The table/function lists and the generated name are refreshed each time the form is
             ' shown.

@@ -276,7 +276,7 @@ Partial Public Class formDraw3D
         End Try
     End Sub
 
-    Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub formDraw3D_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Try
             If toolBarView.Visible Then
                 SelectionChanged()
