@@ -498,7 +498,7 @@ Module GlbDefinition
                     lstCommands_.Add(New StringColorCmd(str, Color.White, True))
                     'have to always add something to undo indices when msgs are sent to the console
                     If UndoIndices.Count > 0 Then UndoIndices.Push(UndoIndices.Pop + 1)
-                    PrintLine(10, str)
+                    PrintLine(FileNumber.Session, str)
                 End If
             Else
                 If EMod IsNot Nothing Then
@@ -547,7 +547,7 @@ Module GlbDefinition
                     If UndoIndices.Count > 0 Then UndoIndices.Push(UndoIndices.Pop + 1)
                 End If
 
-                PrintLine(10, str)
+                PrintLine(FileNumber.Session, str)
 
                 'Print to the console
                 frmCmd.CmdDisplayRichTextBox.SelectionStart = frmCmd.CmdDisplayRichTextBox.TextLength
@@ -683,7 +683,7 @@ Module GlbDefinition
                     'indices must always be added when a line is sent to the console
                     If UndoIndices.Count > 0 Then UndoIndices.Push(UndoIndices.Pop + 1)
 
-                    PrintLine(10, str)
+                    PrintLine(FileNumber.Session, str)
 
                     'Print to the console
                     frmCmd.CmdDisplayRichTextBox.SelectionStart = frmCmd.CmdDisplayRichTextBox.TextLength
@@ -727,7 +727,7 @@ Module GlbDefinition
                 'Console Output should always happen
                 lstCommands_.Add(New StringColorCmd(str_, Color.Yellow, False))
 
-                PrintLine(10, str_)
+                PrintLine(FileNumber.Session, str_)
 
                 'Print to the console
                 frmCmd.CmdDisplayRichTextBox.SelectionStart = frmCmd.CmdDisplayRichTextBox.TextLength
@@ -740,7 +740,7 @@ Module GlbDefinition
                 'Console Output should always happen
                 lstCommands_.Add(New StringColorCmd(istr, Color.LightBlue, False))
 
-                PrintLine(10, istr)
+                PrintLine(FileNumber.Session, istr)
 
                 'Print to the console
                 frmCmd.CmdDisplayRichTextBox.SelectionColor = Color.LightBlue
@@ -762,7 +762,7 @@ Module GlbDefinition
 
                 lstCommands_.Add(New StringColorCmd(str_, Color.Yellow, False))
 
-                PrintLine(10, str_)
+                PrintLine(FileNumber.Session, str_)
 
                 Try
                     'Print to the console
@@ -805,7 +805,7 @@ Module GlbDefinition
                         lstCommands_.Add(New StringColorCmd(str_, Color.LightGreen, False))
 
                         If UndoIndices.Count > 0 Then UndoIndices.Push(UndoIndices.Pop + 1)
-                        PrintLine(10, str_)
+                        PrintLine(FileNumber.Session, str_)
 
                     End If
 
@@ -818,7 +818,7 @@ Module GlbDefinition
                     'have to always add something to undo indices when msgs are sent to the console
                     If UndoIndices.Count > 0 Then UndoIndices.Push(UndoIndices.Pop + 1)
 
-                    PrintLine(10, str_)
+                    PrintLine(FileNumber.Session, str_)
 
                     'Print to the console
                     frmCmd.CmdDisplayRichTextBox.SelectionStart = frmCmd.CmdDisplayRichTextBox.TextLength

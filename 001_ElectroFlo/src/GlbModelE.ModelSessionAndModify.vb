@@ -253,15 +253,15 @@ Partial Module GlbModelE
             End Try
             ' Channel 10 holds .ses open for append. It must be closed before .ses is overwritten
             ' below and is reopened afterwards.
-            FileClose(10) : FileClose(9)
+            FileClose(FileNumber.Session) : FileClose(FileNumber.History)
             If File.Exists(FilePathAndName + ".hist") Then
                 ' The session starts from the saved history: .hist replaces .ses, and new commands
                 ' are appended after it.
                 System.IO.File.Copy(FilePathAndName + ".hist", FilePathAndName + ".ses", True)
             End If
-            FileOpen(10, FilePathAndName + ".ses", OpenMode.Append)
+            FileOpen(FileNumber.Session, FilePathAndName + ".ses", OpenMode.Append)
             User_Functions.lstCommands_.Clear()
-            FileClose(9)
+            FileClose(FileNumber.History)
             If File.Exists(EMod.FilePathAndName + ".hist") Then
                 For Each Command As String In File.ReadAllLines(EMod.FilePathAndName + ".hist")
                     User_Functions.lstCommands_.Add(New User_Functions.StringColorCmd(Command, Color.White, False))
@@ -274,22 +274,22 @@ Partial Module GlbModelE
             GlbFile.UndoIndices.Push(GlbFile.sessionStartIndex)
         End Sub
         Private Sub OpenUndoFiles()
-            FileClose(11)
+            FileClose(FileNumber.Undo)
             Try
                 ' A missing .undo file is ignored. Append mode then creates .bac.undo if it does
                 ' not exist.
                 System.IO.File.Copy(FilePathAndName + ".undo", FilePathAndName + ".bac.undo", True)
             Catch ex As Exception
             End Try
-            FileOpen(11, FilePathAndName + ".bac.undo", OpenMode.Append)
-            PrintLine(11, "// Commands to undo the last command")
-            FileClose(11)
+            FileOpen(FileNumber.Undo, FilePathAndName + ".bac.undo", OpenMode.Append)
+            PrintLine(FileNumber.Undo, "// Commands to undo the last command")
+            FileClose(FileNumber.Undo)
         End Sub
         Public Sub ReloadSessionFiles()
             User_Functions.lstCommands_.Clear()
             ' Closing channel 10 flushes pending writes, so ReadAllLines sees every command of the
             ' current session.
-            FileClose(10)
+            FileClose(FileNumber.Session)
             If File.Exists(EMod.FilePathAndName + ".ses") Then
                 ' Reloads from .ses rather than .hist, so commands of the current session are
                 ' kept.
@@ -297,7 +297,7 @@ Partial Module GlbModelE
                     User_Functions.lstCommands_.Add(New User_Functions.StringColorCmd(Command, Color.White, False))
                 Next
             End If
-            FileOpen(10, FilePathAndName + ".ses", OpenMode.Append)
+            FileOpen(FileNumber.Session, FilePathAndName + ".ses", OpenMode.Append)
             GlbFile.UndoIndices.Clear()
             GlbFile.sessionStartIndex = User_Functions.lstCommands_.Count - 1
             GlbFile.UndoIndices.Push(GlbFile.sessionStartIndex)
@@ -306,10 +306,10 @@ Partial Module GlbModelE
         Public Sub WriteSesUndoToHistory()
             ' Channel 10 is closed so .ses is flushed and can be copied. If .ses is missing, Copy
             ' throws and channel 10 stays closed.
-            FileClose(10)
-            FileClose(9)
+            FileClose(FileNumber.Session)
+            FileClose(FileNumber.History)
             File.Copy(FilePathAndName + ".ses", FilePathAndName + ".hist", True)
-            FileOpen(10, FilePathAndName + ".ses", OpenMode.Append)
+            FileOpen(FileNumber.Session, FilePathAndName + ".ses", OpenMode.Append)
         End Sub
         Public Function ModelToBeDrawn() As Boolean
             'Determine if we need to draw a model or not

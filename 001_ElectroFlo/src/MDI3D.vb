@@ -349,10 +349,10 @@ Public Class MDI3D
             SaveFileDialog1.FileName = EMod.FileName
             If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim oldSession As String = EMod.FilePathAndName & ".ses"
-            FileClose(10)
+            FileClose(FileNumber.Session)
             EMod.FileName = SaveFileDialog1.FileName
             If File.Exists(oldSession) Then File.Copy(oldSession, EMod.FilePathAndName & ".ses", True)
-            FileOpen(10, EMod.FilePathAndName & ".ses", OpenMode.Append)
+            FileOpen(FileNumber.Session, EMod.FilePathAndName & ".ses", OpenMode.Append)
             GlbFile.SaveDatabase(EMod.FileName, True)
             prefs.AddOpenedModel(EMod.FileName)
         Catch ex As Exception
@@ -993,9 +993,9 @@ Public Class MDI3D
                 lines.AddRange(RedoLines.Pop())
                 UndoIndices.Push(lines.Count - 1)
             End If
-            FileClose(10)
+            FileClose(FileNumber.Session)
             File.WriteAllLines(filePath & ".ses", lines.Select(Function(c) c.str))
-            FileOpen(10, filePath & ".ses", OpenMode.Append)
+            FileOpen(FileNumber.Session, filePath & ".ses", OpenMode.Append)
             User.PrintComment(label & ": " & cmd, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
