@@ -231,7 +231,7 @@ Partial Module GlbDataBase
             ' block must be created against an existing solid object. Duplicate solid names in the
             ' block table share one list.
             For Each blkrow As dsEFlo.BlockRow In block_dt
-                If tmp_solid_dt.ContainsKey(blkrow.SolidName) = True Then       'IMPORT issue 2)
+                If tmp_solid_dt.ContainsKey(blkrow.SolidName) = True Then
                     tmp_solid_dt(blkrow.SolidName).Add(blkrow)
                 Else
                     Dim tmpList As New List(Of dsEFlo.BlockRow)
@@ -277,7 +277,6 @@ Partial Module GlbDataBase
                         ' When nameConcat is set, the solid always gets the next index suffix,
                         ' even if no solid of that name exists yet.
                         If CMod.Solid_Exists(strName) OrElse nameConcat <> "" Then
-                            'IMPORT issue 2)
                             strName &= User.getNextNameIndexDict(strName, CMod.Solids_Dict)
                             ' A duplicate key throws here and the catch at the end of the loop
                             ' skips the whole solid, blocks included.
@@ -465,7 +464,6 @@ Partial Module GlbDataBase
                                 tmpBlock.Create(tmpSolid, CStr(row.ID), XX1, YY1, ZZ1, XX2, YY2, ZZ2, CStr(row.CutOut), "Global", initTemp, GlbGeom.Direction2DEnum.ThreeD, 0.0)
                             Next
                         Else
-                            'IMPORT issue 2)
                             User.PrintWarn(solidrow.Name & " does not have any blocks")
                         End If
                     End If

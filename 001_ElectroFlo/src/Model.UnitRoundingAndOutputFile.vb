@@ -1,11 +1,9 @@
 Partial Module GlbModel
     Partial Public Class Model
 
-        'START: TASK051249 - IMPORTANT
         'Reason: Within any type of inputs file, we can have any unit convertions
 
         Private Function RoundToTolerance(ByRef num As Double) As Double
-            'START: TASK051249 - IMPORTANT
             'Reason: ROUND all coordinates based on Tolerance
             'original code : round_double_to_tolerence function
             Dim numLength As Short = CShort(Math.Min(num.ToString.Length, 15))
@@ -29,7 +27,6 @@ Partial Module GlbModel
             num = System.Math.Round(num, numLength)
 
             Return num
-            'END: TASK051249 - IMPORTANT
         End Function
 
         ''' <summary>
@@ -65,7 +62,6 @@ Partial Module GlbModel
             y1 *= UnitChange
             z1 *= UnitChange
         End Sub
-        'END: TASK051249 - IMPORTANT
         Private Sub Input_OpenFiles(ByVal Inp_FileName As String)
             GlbFile.Output_File = Inp_FileName ' InputFile_Name
 
