@@ -4,7 +4,6 @@ Option Explicit On
 Imports System
 
 Imports System.Math
-Imports NWMath = System.Math
 
 Imports System.Windows.Forms
 
