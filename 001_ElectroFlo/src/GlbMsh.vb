@@ -963,7 +963,7 @@ Partial Friend Module GlbMsh
         ''' </summary>
         Public Sub CalcPID()
             ' calculates porosity array. if a cel is cut-out, then its porosity = 1
-            Dim ivis As Boolean
+            Dim isFluid As Boolean
             Try
                 pid = New Short(imax, jmax, kmax) {}
             Catch ex As Exception
@@ -1004,8 +1004,8 @@ Partial Friend Module GlbMsh
                                 'Find Porosity Array
                                 Dim mat = block.Solid.mat
                                 ' A fluid material leaves pid at 1; a solid sets it to 0.
-                                ivis = GlbMat.MaterialE.isMaterialFluid(mat)
-                                If ivis Then
+                                isFluid = GlbMat.MaterialE.isMaterialFluid(mat)
+                                If isFluid Then
                                     Fluid = False
                                 Else
                                     Fluid = True
