@@ -972,7 +972,7 @@ Partial Friend Module GlbMsh
 
             Dim CutOutColor As Boolean = False
             Dim CutOutSolid As GlbGeom.Solid = Nothing
-            Dim Fluid As Boolean = False
+            Dim isSolid As Boolean = False
 
             Dim i, j, k As Integer
             For i = 0 To imax
@@ -1006,12 +1006,12 @@ Partial Friend Module GlbMsh
                                 ' A fluid material leaves pid at 1; a solid sets it to 0.
                                 isFluid = GlbMat.MaterialE.isMaterialFluid(mat)
                                 If isFluid Then
-                                    Fluid = False
+                                    isSolid = False
                                 Else
-                                    Fluid = True
+                                    isSolid = True
                                 End If
                             Else
-                                Fluid = False
+                                isSolid = False
                             End If
 
                             For elt1 = KeyPntsX(i).FirstMeshEltIndex To KeyPntsX(i + 1).FirstMeshEltIndex - 1
@@ -1028,7 +1028,7 @@ Partial Friend Module GlbMsh
                                         If cutVisited(elt1, elt2, elt3) Then Continue For  'we have already been through the cel
 
                                         cutVisited(elt1, elt2, elt3) = True
-                                        If Fluid Then
+                                        If isSolid Then
                                             pid(elt1 + 1, elt2 + 1, elt3 + 1) = 0
                                         Else
                                             pid(elt1 + 1, elt2 + 1, elt3 + 1) = 1
