@@ -112,7 +112,7 @@ Module GlbResultsE
 #Region "Reading Results"
         'July 2015, read in results and draw on 2D windows if needed
         Public Sub ReadVTKResults(ByVal filename As String, Optional ByVal externalRes As Boolean = False, Optional ByVal openFormAndDraw As Boolean = True)
-            Dim Tempst As Single
+            Dim stepTime As Single
             Dim stepID As Integer = -1
 
             ' Each arrow scale is one fortieth of the sum of that view plane's two extents. For
@@ -157,11 +157,11 @@ Module GlbResultsE
             ' Anything in between, such as this -1, starts reading at the top of the log. A
             ' transient .pvd beside the file switches the default to -10, so the last logged time
             ' is used.
-            Tempst = -1
+            stepTime = -1
             blockResultFile = basefilename & ".log"
             If File.Exists(basefilename & ".transient.pvd") Then
                 '17/3/2016 Added so that ReadBlockResults reads the last time if no 'Seconds' found in .log file
-                Tempst = -10 'Be any old negative number
+                stepTime = -10 'Be any old negative number
             End If
             'RESULTS DO NOT NEED BLOCK SPECIFIC RESULTS, IT'S NOT USED AT ALL - IT IS FOR VALIDATION ONLY AND FURTHER DEBUGGING IF NEEDED
             'Skips the air log of a model split into air and solid
@@ -172,9 +172,9 @@ Module GlbResultsE
                 ' .pvd is scanned for the line naming '.<step>.<extension>', and the first
                 ' double-quoted value on that line is taken as the step's time. For example,
                 ' splitting a line like a="0.25" b="run.3.vtr" on quotes gives 0.25 at index 1. If
-                ' no line matches, Tempst keeps -10 and the last logged time is read.
+                ' no line matches, stepTime keeps -10 and the last logged time is read.
                 If File.Exists(blockResultFile) AndAlso stepID = -1 Then
-                    ReadBlockResults(blockResultFile, Tempst)
+                    ReadBlockResults(blockResultFile, stepTime)
                 ElseIf File.Exists(basefilename & ".transient.pvd") Then
                     Dim pvdString As String()
                     pvdString = IO.File.ReadAllLines(basefilename & ".transient.pvd")
@@ -184,12 +184,12 @@ Module GlbResultsE
                         If pvdString(i).Contains("." & stepID & "." & lastBit1) Then
                             Dim pvdString2 As String() = pvdString(i).Split(Chr(34))
                             If IsNumeric(pvdString2(1)) Then
-                                Tempst = CSng(pvdString2(1))
+                                stepTime = CSng(pvdString2(1))
                                 Exit For
                             End If
                         End If
                     Next
-                    ReadBlockResults(blockResultFile, Tempst)
+                    ReadBlockResults(blockResultFile, stepTime)
                 End If
             End If
 
