@@ -2571,8 +2571,8 @@ Module GlbResultsE
                             For i As Integer = 0 To m.KeyPntsX.Count - 2
                                 Dim keyI = m.KeyPntsX(i)
                                 For ii As Integer = keyI.FirstMeshEltIndex To keyI.FirstMeshEltIndex + keyI.Ncv - 1
-                                    Dim intState As GlbMat.MaterialE = GlbGeom.MatGrid(i, j, k)
-                                    If intState Is Nothing OrElse GlbMat.MaterialE.isMaterialFluid(intState) Then
+                                    Dim cellMat As GlbMat.MaterialE = GlbGeom.MatGrid(i, j, k)
+                                    If cellMat Is Nothing OrElse GlbMat.MaterialE.isMaterialFluid(cellMat) Then
                                         blnSolid(ii + 1, jJ + 1, kk + 1) = False
                                     Else
                                         blnSolid(ii + 1, jJ + 1, kk + 1) = True
