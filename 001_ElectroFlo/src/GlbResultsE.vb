@@ -2670,7 +2670,7 @@ Module GlbResultsE
         ''' computed first because the neighbour checks read it.
         ''' </summary>
         Public Function getAllSolidSurfaceElements() As Dictionary(Of String, List(Of ElementResult))
-            Dim solidSurfaceEltStrings As New Dictionary(Of String, List(Of ElementResult))
+            Dim solidSurfaceElts As New Dictionary(Of String, List(Of ElementResult))
             Dim lstBlk As New List(Of GlbGeom.Region)
             lstBlk = GlbMultiSys.getShadowBlocksFor3DResult()
             eresult.CalcSolidResultElements()
@@ -2821,11 +2821,11 @@ Module GlbResultsE
                             ' owns its block, found through BlockID.
                             Dim solName = reselt.GetBlock().Solid.Name
                             Dim lst_elts As List(Of ElementResult) = Nothing
-                            If solidSurfaceEltStrings.ContainsKey(solName) Then
-                                lst_elts = solidSurfaceEltStrings(solName)
+                            If solidSurfaceElts.ContainsKey(solName) Then
+                                lst_elts = solidSurfaceElts(solName)
                             Else
                                 lst_elts = New List(Of ElementResult)
-                                solidSurfaceEltStrings.Add(solName, lst_elts)
+                                solidSurfaceElts.Add(solName, lst_elts)
                             End If
                             lst_elts.Add(reselt)
                         End If
@@ -2833,7 +2833,7 @@ Module GlbResultsE
                 Next
             Next
 
-            Return solidSurfaceEltStrings
+            Return solidSurfaceElts
 
         End Function
 
