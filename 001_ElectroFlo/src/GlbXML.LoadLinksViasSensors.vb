@@ -496,7 +496,7 @@ Partial Public Module GlbXML
             With dsens
                 Dim stype As GlbBlk.SensorE.STypeEnum = .type
                 Dim usedPos As Boolean = False
-                Dim tempX As Single
+                Dim critTemp As Single
                 Dim tempY As Single
                 Select Case stype
                     ' Plane, point and region sensors stand alone at coordinates, so they are
@@ -521,7 +521,7 @@ Partial Public Module GlbXML
                             ConvertImportedLength(y2)
                             ConvertImportedLength(z2)
                         End If
-                        sd.create_sensor(.type, snam, x1, y1, z1, x2, y2, z2, usedPos, tempX, tempY)
+                        sd.create_sensor(.type, snam, x1, y1, z1, x2, y2, z2, usedPos, critTemp, tempY)
                     Case Else
                         ' Other sensor types are named after the object they watch. The name is
                         ' remapped to that object's new name instead of being de-duplicated, and
@@ -577,10 +577,10 @@ Partial Public Module GlbXML
                                     snam = solNamPart & "." & subNamPart
                             End Select
                         End If
-                        ' tempX and tempY are never assigned here, so they pass as 0 and usedPos
+                        ' critTemp and tempY are never assigned here, so they pass as 0 and usedPos
                         ' as False.
                         sd.create_sensor(.type, snam, "0", "0", "0", _
-                                            "0", "0", "0", usedPos, tempX, tempY)
+                                            "0", "0", "0", usedPos, critTemp, tempY)
                 End Select
 
             End With
