@@ -497,7 +497,7 @@ Partial Public Module GlbXML
                 Dim stype As GlbBlk.SensorE.STypeEnum = .type
                 Dim usedPos As Boolean = False
                 Dim critTemp As Single
-                Dim tempY As Single
+                Dim warnTemp As Single
                 Select Case stype
                     ' Plane, point and region sensors stand alone at coordinates, so they are
                     ' de-duplicated by name and their coordinates converted.
@@ -521,7 +521,7 @@ Partial Public Module GlbXML
                             ConvertImportedLength(y2)
                             ConvertImportedLength(z2)
                         End If
-                        sd.create_sensor(.type, snam, x1, y1, z1, x2, y2, z2, usedPos, critTemp, tempY)
+                        sd.create_sensor(.type, snam, x1, y1, z1, x2, y2, z2, usedPos, critTemp, warnTemp)
                     Case Else
                         ' Other sensor types are named after the object they watch. The name is
                         ' remapped to that object's new name instead of being de-duplicated, and
@@ -577,10 +577,10 @@ Partial Public Module GlbXML
                                     snam = solNamPart & "." & subNamPart
                             End Select
                         End If
-                        ' critTemp and tempY are never assigned here, so they pass as 0 and usedPos
+                        ' critTemp and warnTemp are never assigned here, so they pass as 0 and usedPos
                         ' as False.
                         sd.create_sensor(.type, snam, "0", "0", "0", _
-                                            "0", "0", "0", usedPos, critTemp, tempY)
+                                            "0", "0", "0", usedPos, critTemp, warnTemp)
                 End Select
 
             End With
