@@ -495,7 +495,7 @@ Partial Public Module GlbXML
             Dim sd As New GlbBlk.SensorE
             With dsens
                 Dim stype As GlbBlk.SensorE.STypeEnum = .type
-                Dim usedPos As Boolean = False
+                Dim blnTemp As Boolean = False
                 Dim critTemp As Single
                 Dim warnTemp As Single
                 Select Case stype
@@ -521,7 +521,7 @@ Partial Public Module GlbXML
                             ConvertImportedLength(y2)
                             ConvertImportedLength(z2)
                         End If
-                        sd.create_sensor(.type, snam, x1, y1, z1, x2, y2, z2, usedPos, critTemp, warnTemp)
+                        sd.create_sensor(.type, snam, x1, y1, z1, x2, y2, z2, blnTemp, critTemp, warnTemp)
                     Case Else
                         ' Other sensor types are named after the object they watch. The name is
                         ' remapped to that object's new name instead of being de-duplicated, and
@@ -577,10 +577,10 @@ Partial Public Module GlbXML
                                     snam = solNamPart & "." & subNamPart
                             End Select
                         End If
-                        ' critTemp and warnTemp are never assigned here, so they pass as 0 and usedPos
+                        ' critTemp and warnTemp are never assigned here, so they pass as 0 and blnTemp
                         ' as False.
                         sd.create_sensor(.type, snam, "0", "0", "0", _
-                                            "0", "0", "0", usedPos, critTemp, warnTemp)
+                                            "0", "0", "0", blnTemp, critTemp, warnTemp)
                 End Select
 
             End With
