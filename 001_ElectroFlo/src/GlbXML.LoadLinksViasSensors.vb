@@ -380,7 +380,7 @@ Partial Public Module GlbXML
                 Dim dir As String = CStr(.direction)
                 Dim surf1 As String = .surf1Name
                 Dim surf2 As String = .surf2Name
-                Dim useAP2 As Double = .point2
+                Dim pt2 As Double = .point2
                 Dim incl As String = CStr(.include)
                 Dim hide As String = CStr(.hidden)
                 Dim mat As String = .matName
@@ -465,7 +465,7 @@ Partial Public Module GlbXML
                         End If
                         surf2 = solNamPart & "." & surNamPart & "." & sidNamPart
                     End If
-                    ConvertImportedLength(useAP2)
+                    ConvertImportedLength(pt2)
                     ' This is a cross-section area, so the length conversion is applied twice,
                     ' once per dimension.
                     ConvertImportedLength(vcsa)
@@ -481,7 +481,7 @@ Partial Public Module GlbXML
                     dicNames.Add(GetType(GlbVia.Via).Name & " " & dvi.name, nam)
                 End If
                 vi.create_via(nam, lnr1, lnr2, dir, surf1, vpts, surf2, _
-                            CStr(useAP2), incl, hide, mat, CStr(vcsa), isol, CStr(resT), CStr(resE), cond, part, assm)
+                            CStr(pt2), incl, hide, mat, CStr(vcsa), isol, CStr(resT), CStr(resE), cond, part, assm)
             End With
         Next
     End Sub
