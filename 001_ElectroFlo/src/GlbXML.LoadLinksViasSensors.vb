@@ -375,8 +375,8 @@ Partial Public Module GlbXML
         For Each dvi As DBModel.DBVia In dbMod.vias
             With dvi
                 Dim nam As String = .name
-                Dim lnr1 As String = CStr(.appReg1)
-                Dim lnr2 As String = CStr(.appReg2)
+                Dim appReg1 As String = CStr(.appReg1)
+                Dim appReg2 As String = CStr(.appReg2)
                 Dim dir As String = CStr(.direction)
                 Dim surf1 As String = .surf1Name
                 Dim surf2 As String = .surf2Name
@@ -480,7 +480,7 @@ Partial Public Module GlbXML
                     nam += GlbDefinition.User.getNextNameIndexDict(nam, EMod.Vias)
                     dicNames.Add(GetType(GlbVia.Via).Name & " " & dvi.name, nam)
                 End If
-                vi.create_via(nam, lnr1, lnr2, dir, surf1, vpts, surf2, _
+                vi.create_via(nam, appReg1, appReg2, dir, surf1, vpts, surf2, _
                             CStr(pt2), incl, hide, mat, CStr(vcsa), isol, CStr(resT), CStr(resE), cond, part, assm)
             End With
         Next
