@@ -22,8 +22,8 @@ Partial Public Module GlbXML
     ''' </summary>
     Public Sub LoadLinksFromDB(ByVal dbMod As DBModel, ByVal blnImport As Boolean)
         Dim link As GlbLink.Link
-        Dim lenr1 As GlbLink.LnkAR1Enum
-        Dim lenr2 As GlbLink.LnkAR2Enum
+        Dim appReg1 As GlbLink.LnkAR1Enum
+        Dim appReg2 As GlbLink.LnkAR2Enum
         Dim surfNames1 As String = ""
         Dim surfNames2 As String = ""
         Dim blk1 As String = ""
@@ -37,8 +37,8 @@ Partial Public Module GlbXML
 
         For Each dLink As DBModel.DBLink In dbMod.links
             elem1Used = False
-            lenr1 = dLink.appReg1
-            lenr2 = dLink.appReg2
+            appReg1 = dLink.appReg1
+            appReg2 = dLink.appReg2
 
             'Get the thermal variable functions or tables associated with the link.
             If dLink.thermal Then
@@ -111,7 +111,7 @@ Partial Public Module GlbXML
             'We cannot check here if surfaces and blocks contain nodes because they should have been 
             'removed during the export process. this is done so that we don't have to check for names 
             'in the import dictionary since elements are not always uniquely named.
-            Select Case lenr1
+            Select Case appReg1
                 Case GlbLink.LnkAR1Enum.SurfaceCenters, GlbLink.LnkAR1Enum.Surface
                     surfNames1 = "["
                     For Each surfaceName1 As String In dLink.surfNames1
@@ -160,7 +160,7 @@ Partial Public Module GlbXML
 
             'Get the link elements if the link is attached to surfaces only.
             If Not elem1Used Then
-                Select Case lenr2
+                Select Case appReg2
                     Case GlbLink.LnkAR2Enum.Surface
                         surfNames2 = "["
                         For Each surfaceName2 As String In dLink.surfNames2
@@ -201,12 +201,12 @@ Partial Public Module GlbXML
                 End Select
             End If
 
-            If lenr1 = GlbLink.LnkAR1Enum.Node Then
+            If appReg1 = GlbLink.LnkAR1Enum.Node Then
                 Dim tempname = dLink.node1Name 'used to solve overloading issue.
             End If
 
             If Not elem1Used Then
-                If lenr2 = GlbLink.LnkAR2Enum.Node Then
+                If appReg2 = GlbLink.LnkAR2Enum.Node Then
                     Dim tempname = dLink.node2Name 'used to solve overloading issue.
                 End If
             End If
@@ -314,25 +314,25 @@ Partial Public Module GlbXML
             If elem1Used Then
 
                 'Now, create the parent (main) node
-                lenr2 = GlbLink.LnkAR2Enum.Node
+                appReg2 = GlbLink.LnkAR2Enum.Node
                 Dim x_dummy_node As New GlbLink.Node
                 Dim node2Name As String = xmlName & "_Node"
                 Dim xnode, ynode, znode As Double
                 xnode = x1
                 ynode = y1
                 znode = z1
-                If lenr1 = GlbLink.LnkAR1Enum.XYZ Then
+                If appReg1 = GlbLink.LnkAR1Enum.XYZ Then
                     xnode = x1
                     ynode = y1
                     znode = z1
-                ElseIf lenr1 = GlbLink.LnkAR1Enum.Block OrElse lenr1 = GlbLink.LnkAR1Enum.BlockCenters OrElse lenr1 = GlbLink.LnkAR1Enum.BlockSurfaces Then
+                ElseIf appReg1 = GlbLink.LnkAR1Enum.Block OrElse appReg1 = GlbLink.LnkAR1Enum.BlockCenters OrElse appReg1 = GlbLink.LnkAR1Enum.BlockSurfaces Then
                     blk1 = blk1.Remove(0, 1)
                     blk1 = blk1.Remove(blk1.Length - 1, 1)
                     Dim splitArray() As String = blk1.Split(New Char() {" "c})
                     Dim blockName As String = splitArray(0)
                     Dim sblock As GlbBlk.Block = GlbDefinition.User.getBlockFromName(blockName)
                     sblock.getBlockPointLocation(sblock, xnode, ynode, znode)
-                ElseIf lenr1 = GlbLink.LnkAR1Enum.SurfaceCenters OrElse lenr1 = GlbLink.LnkAR1Enum.Surface Then
+                ElseIf appReg1 = GlbLink.LnkAR1Enum.SurfaceCenters OrElse appReg1 = GlbLink.LnkAR1Enum.Surface Then
                     surfNames1 = surfNames1.Remove(0, 1)
                     surfNames1 = surfNames1.Remove(surfNames1.Length - 1, 1)
                     Dim splitArray() As String = surfNames1.Split(New Char() {" "c})
@@ -341,7 +341,7 @@ Partial Public Module GlbXML
                     'We don't need the surface ID since it is not required when using
                     'the XYZ parameter
                     sSurface.getSurfaceMidPt("XYZ", xnode, ynode, znode)
-                ElseIf lenr1 = GlbLink.LnkAR1Enum.Node Then
+                ElseIf appReg1 = GlbLink.LnkAR1Enum.Node Then
                     Dim linkNode As GlbLink.Node = GlbDefinition.User.getObjectFromList(node1Nam, EMod.Nodes)
                     xnode = linkNode.X
                     ynode = linkNode.Y
@@ -351,13 +351,13 @@ Partial Public Module GlbXML
                                           "Global", "False", "False", "0", "0", "0", "", "Model", _
                                           "Default", "True", linkTemp, "0", "0", "", "0", "", "False", "False", _
                     "0", "0", "", "0", "0", "", "False")
-                link.create_link(xmlName, dLink.thermal, dLink.electrical, lenr1, node1Nam, surfNames1, x1, y1, z1, _
-                                     lenr2, node2Name, surfNames2, x2, y2, z2, dLink.variableTemp, CStr(linkTemp), "", dLink.variableVolt, linkVolt, "", dLink.dataConnTypeSW, length, _
+                link.create_link(xmlName, dLink.thermal, dLink.electrical, appReg1, node1Nam, surfNames1, x1, y1, z1, _
+                                     appReg2, node2Name, surfNames2, x2, y2, z2, dLink.variableTemp, CStr(linkTemp), "", dLink.variableVolt, linkVolt, "", dLink.dataConnTypeSW, length, _
                                      csArea, matNam, dLink.variableTherm, linkThCo, vaThNames, dLink.variableElec, linkRese, vaElNames, crdNam, dLink.hidden, dLink.unInclude, asmNam, prtNam, _
                                      blk1, blk2, elem2Used, sh1Pct, sh2Pct)
             Else
-                link.create_link(xmlName, dLink.thermal, dLink.electrical, lenr1, node1Nam, surfNames1, x1, y1, z1, _
-                                     lenr2, node2Nam, surfNames2, x2, y2, z2, dLink.variableTemp, CStr(linkTemp), "", dLink.variableVolt, linkVolt, "", dLink.dataConnTypeSW, length, _
+                link.create_link(xmlName, dLink.thermal, dLink.electrical, appReg1, node1Nam, surfNames1, x1, y1, z1, _
+                                     appReg2, node2Nam, surfNames2, x2, y2, z2, dLink.variableTemp, CStr(linkTemp), "", dLink.variableVolt, linkVolt, "", dLink.dataConnTypeSW, length, _
                                      csArea, matNam, dLink.variableTherm, linkThCo, vaThNames, dLink.variableElec, linkRese, vaElNames, crdNam, dLink.hidden, dLink.unInclude, asmNam, prtNam, _
                                      blk1, blk2, elem2Used, sh1Pct, sh2Pct)
             End If
