@@ -332,7 +332,7 @@ Partial Public Module GlbXML
 
         For Each dbTemp As DBModel.DBTemperature In dbMod.temperatures
             Dim fromStr As String = ""
-            Dim surfBound As String = ""
+            Dim tempFtNames As String = ""
             Dim blockBound As String = ""
             Dim condSW As String = "0"
             Dim condDataSW As String = "0"
@@ -346,7 +346,7 @@ Partial Public Module GlbXML
             ' With dataSW 1 the temperature comes from functions and tables rather than the single
             ' value.
             If dbTemp.dataSW = 1 Then
-                surfBound = getBCFunTabStr(blnImport, dbTemp.tempFuncts, dbTemp.tempTables)
+                tempFtNames = getBCFunTabStr(blnImport, dbTemp.tempFuncts, dbTemp.tempTables)
             End If
             ' With condDataSW 1 the coefficient also comes from functions and tables.
             If dbTemp.condDataSW = 1 Then
@@ -431,7 +431,7 @@ Partial Public Module GlbXML
             End If
 
             nt.create_temperature(name, x1, y1, z1, x2, y2, z2, dbTemp.planeSW, fromStr,
-                                  dbTemp.dataSW, surfBound, dbTemp.include, temp,
+                                  dbTemp.dataSW, tempFtNames, dbTemp.include, temp,
                                   dbTemp.direction, condSW, geomType, condDataSW, thermCoef,
                                   blockBound)
         Next
