@@ -333,7 +333,7 @@ Partial Public Module GlbXML
         For Each dbTemp As DBModel.DBTemperature In dbMod.temperatures
             Dim fromStr As String = ""
             Dim tempFtNames As String = ""
-            Dim blockBound As String = ""
+            Dim coefFtNames As String = ""
             Dim condSW As String = "0"
             Dim condDataSW As String = "0"
             Dim geomType As GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Region_2D    'init to holdup compiler
@@ -350,7 +350,7 @@ Partial Public Module GlbXML
             End If
             ' With condDataSW 1 the coefficient also comes from functions and tables.
             If dbTemp.condDataSW = 1 Then
-                blockBound = getBCFunTabStr(blnImport, dbTemp.coefFuncts, dbTemp.coefTables)
+                coefFtNames = getBCFunTabStr(blnImport, dbTemp.coefFuncts, dbTemp.coefTables)
             End If
 
             ' With planeSW 0 the target is given by names, not coordinates. fromStr becomes a
@@ -433,7 +433,7 @@ Partial Public Module GlbXML
             nt.create_temperature(name, x1, y1, z1, x2, y2, z2, dbTemp.planeSW, fromStr,
                                   dbTemp.dataSW, tempFtNames, dbTemp.include, temp,
                                   dbTemp.direction, condSW, geomType, condDataSW, thermCoef,
-                                  blockBound)
+                                  coefFtNames)
         Next
 
     End Sub
