@@ -302,7 +302,7 @@ Partial Public Module GlbXML
                 Dim matSpecHeat As Single
                 Dim runIsFixTmp As Boolean = False
                 Dim tmpValue As Single = 0
-                Dim runTmpMult As Byte = 0
+                Dim tmpDataSW As Byte = 0
                 Dim htValue As Single
                 Dim runHtMult As Byte
                 Dim htFtNames As String = ""
@@ -319,10 +319,10 @@ Partial Public Module GlbXML
 
                 runIsFixTmp = .fixedTemperature
                 tmpValue = .temperature
-                runTmpMult = .tempDataSW
+                tmpDataSW = .tempDataSW
                 ' Function and table names are collected only when the data switch is 1. Other
                 ' values leave the string empty.
-                If runTmpMult = 1 Then
+                If tmpDataSW = 1 Then
                     tmpFtNames = getBCFunTabStr(blnImport, .tempFuncts, .tempTables)
                 End If
                 hasElec = .setElectrical
@@ -398,7 +398,7 @@ Partial Public Module GlbXML
                                coName, .capacitanceSW, volMatSW, matMass, _
                                matSpecHeat, matVol, matName, _
                                asmName, partName, runIsFixTmp, _
-                               tmpValue, htValue, runTmpMult, tmpFtNames, runHtMult, htFtNames, hasElec, hasVolt, currValue, runCurrMult, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
+                               tmpValue, htValue, tmpDataSW, tmpFtNames, runHtMult, htFtNames, hasElec, hasVolt, currValue, runCurrMult, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
             End With
 
         Next
