@@ -304,7 +304,7 @@ Partial Public Module GlbXML
                 Dim tmpValue As Single = 0
                 Dim tmpDataSW As Byte = 0
                 Dim htValue As Single
-                Dim runHtMult As Byte
+                Dim htDataSW As Byte
                 Dim htFtNames As String = ""
 
                 Dim hasElec As Boolean = False
@@ -354,8 +354,8 @@ Partial Public Module GlbXML
                         End If
                     End If
                     htValue = .heat
-                    runHtMult = .heatDataSW
-                    If runHtMult = 1 Then
+                    htDataSW = .heatDataSW
+                    If htDataSW = 1 Then
                         htFtNames = getBCFunTabStr(blnImport, .heatFuncts, .heatTables)
                     End If
                 End If
@@ -398,7 +398,7 @@ Partial Public Module GlbXML
                                coName, .capacitanceSW, volMatSW, matMass, _
                                matSpecHeat, matVol, matName, _
                                asmName, partName, runIsFixTmp, _
-                               tmpValue, htValue, tmpDataSW, tmpFtNames, runHtMult, htFtNames, hasElec, hasVolt, currValue, runCurrMult, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
+                               tmpValue, htValue, tmpDataSW, tmpFtNames, htDataSW, htFtNames, hasElec, hasVolt, currValue, runCurrMult, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
             End With
 
         Next
