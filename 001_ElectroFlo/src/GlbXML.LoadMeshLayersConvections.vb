@@ -310,7 +310,7 @@ Partial Public Module GlbXML
                 Dim hasElec As Boolean = False
                 Dim hasVolt As Boolean = False
                 Dim currValue As Single = 0
-                Dim runCurrMult As Byte = 0
+                Dim currDataSW As Byte = 0
                 Dim voltageValue As Single = 0
                 Dim runVoltMult As Byte = 0
                 Dim currFtNames As String = ""
@@ -328,11 +328,11 @@ Partial Public Module GlbXML
                 hasElec = .setElectrical
                 hasVolt = .setVoltage
                 currValue = .current
-                runCurrMult = .currDataSW
+                currDataSW = .currDataSW
                 voltageValue = .voltage
                 runVoltMult = .voltDataSW
 
-                If runCurrMult = 1 Then
+                If currDataSW = 1 Then
                     currFtNames = getBCFunTabStr(blnImport, .currFuncts, .currTables)
                 End If
                 If runVoltMult = 1 Then
@@ -398,7 +398,7 @@ Partial Public Module GlbXML
                                coName, .capacitanceSW, volMatSW, matMass, _
                                matSpecHeat, matVol, matName, _
                                asmName, partName, runIsFixTmp, _
-                               tmpValue, htValue, tmpDataSW, tmpFtNames, htDataSW, htFtNames, hasElec, hasVolt, currValue, runCurrMult, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
+                               tmpValue, htValue, tmpDataSW, tmpFtNames, htDataSW, htFtNames, hasElec, hasVolt, currValue, currDataSW, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
             End With
 
         Next
