@@ -312,7 +312,7 @@ Partial Public Module GlbXML
                 Dim currValue As Single = 0
                 Dim currDataSW As Byte = 0
                 Dim voltageValue As Single = 0
-                Dim runVoltMult As Byte = 0
+                Dim voltDataSW As Byte = 0
                 Dim currFtNames As String = ""
                 Dim voltFtNames As String = ""
                 Dim blnExternal = "False"
@@ -330,12 +330,12 @@ Partial Public Module GlbXML
                 currValue = .current
                 currDataSW = .currDataSW
                 voltageValue = .voltage
-                runVoltMult = .voltDataSW
+                voltDataSW = .voltDataSW
 
                 If currDataSW = 1 Then
                     currFtNames = getBCFunTabStr(blnImport, .currFuncts, .currTables)
                 End If
-                If runVoltMult = 1 Then
+                If voltDataSW = 1 Then
                     voltFtNames = getBCFunTabStr(blnImport, .voltFuncts, .voltTables)
                 End If
                 ' Capacitance and heat are read only for nodes without a fixed temperature.
@@ -398,7 +398,7 @@ Partial Public Module GlbXML
                                coName, .capacitanceSW, volMatSW, matMass, _
                                matSpecHeat, matVol, matName, _
                                asmName, partName, runIsFixTmp, _
-                               tmpValue, htValue, tmpDataSW, tmpFtNames, htDataSW, htFtNames, hasElec, hasVolt, currValue, currDataSW, currFtNames, voltageValue, runVoltMult, voltFtNames, blnExternal)
+                               tmpValue, htValue, tmpDataSW, tmpFtNames, htDataSW, htFtNames, hasElec, hasVolt, currValue, currDataSW, currFtNames, voltageValue, voltDataSW, voltFtNames, blnExternal)
             End With
 
         Next
