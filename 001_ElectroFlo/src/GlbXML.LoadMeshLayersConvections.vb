@@ -300,7 +300,7 @@ Partial Public Module GlbXML
                 Dim matVol As Single
                 Dim matMass As Single
                 Dim matSpecHeat As Single
-                Dim runIsFixTmp As Boolean = False
+                Dim isFixedTemp As Boolean = False
                 Dim tmpValue As Single = 0
                 Dim tmpDataSW As Byte = 0
                 Dim htValue As Single
@@ -317,7 +317,7 @@ Partial Public Module GlbXML
                 Dim voltFtNames As String = ""
                 Dim blnExternal = "False"
 
-                runIsFixTmp = .fixedTemperature
+                isFixedTemp = .fixedTemperature
                 tmpValue = .temperature
                 tmpDataSW = .tempDataSW
                 ' Function and table names are collected only when the data switch is 1. Other
@@ -340,7 +340,7 @@ Partial Public Module GlbXML
                 End If
                 ' Capacitance and heat are read only for nodes without a fixed temperature.
                 ' Fixed-temperature nodes pass zero or empty for these.
-                If runIsFixTmp = False Then
+                If isFixedTemp = False Then
                     If .capacitanceSW Then
                         volMatSW = .volMatSW
                         ' Capacitance is given either as material plus volume or as mass plus
@@ -397,7 +397,7 @@ Partial Public Module GlbXML
                 bhNode.create_node(name, xPos, yPos, zPos, .hidden, _
                                coName, .capacitanceSW, volMatSW, matMass, _
                                matSpecHeat, matVol, matName, _
-                               asmName, partName, runIsFixTmp, _
+                               asmName, partName, isFixedTemp, _
                                tmpValue, htValue, tmpDataSW, tmpFtNames, htDataSW, htFtNames, hasElec, hasVolt, currValue, currDataSW, currFtNames, voltageValue, voltDataSW, voltFtNames, blnExternal)
             End With
 
