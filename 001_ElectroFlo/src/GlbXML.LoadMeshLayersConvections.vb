@@ -19,11 +19,11 @@ Partial Public Module GlbXML
             ' and the key point is looked up by location when they differ. For older files only
             ' the stored index is used, so an index past the end of the list leaves kptX as
             ' Nothing and that entry is skipped.
-            Dim blnFormerBiggerThanTolerance As Boolean = True
+            Dim blnCheckLocation As Boolean = True
             If GlbDefinition.User.isReadInAtLeastVersion("4.5.4") Then
-                blnFormerBiggerThanTolerance = True
+                blnCheckLocation = True
             Else
-                blnFormerBiggerThanTolerance = False
+                blnCheckLocation = False
             End If
 
             For Each dbKeyPoint As DBModel.DBKeyPtMesh In dbMod.keyPointMesh
@@ -32,7 +32,7 @@ Partial Public Module GlbXML
                     If .direction = "X" Then
                         If .index <= GlbModelE.EMod.MeshProperties.KeyPntsX.Count - 1 Then
                             kptX = GlbModelE.EMod.MeshProperties.KeyPntsX(.index)
-                            If blnFormerBiggerThanTolerance Then
+                            If blnCheckLocation Then
                                 ' The match uses a tenth of the model tolerance, so a key point
                                 ' that is off by less than that keeps its index-based match.
                                 If GlbDefinition.User.isBiggerThanTolerance( _
@@ -48,7 +48,7 @@ Partial Public Module GlbXML
                                 End If
                             End If
                         Else
-                            If blnFormerBiggerThanTolerance Then
+                            If blnCheckLocation Then
                                 ' No in-range index to fall back on here, so a failed lookup
                                 ' leaves kptX as Nothing and this saved entry is dropped.
                                 Try
@@ -62,7 +62,7 @@ Partial Public Module GlbXML
                     ElseIf .direction = "Y" Then
                         If .index <= GlbModelE.EMod.MeshProperties.KeyPntsY.Count - 1 Then
                             kptX = GlbModelE.EMod.MeshProperties.KeyPntsY(.index)
-                            If blnFormerBiggerThanTolerance Then
+                            If blnCheckLocation Then
                                 If GlbDefinition.User.isBiggerThanTolerance( _
                                     kptX.XK, .value, GlbModelE.EMod.Tolerance * 0.1) Then
                                     Try
@@ -74,7 +74,7 @@ Partial Public Module GlbXML
                                 End If
                             End If
                         Else
-                            If blnFormerBiggerThanTolerance Then
+                            If blnCheckLocation Then
                                 Try
                                     kptX = GlbDefinition.User.getKeyPtOfLocation( _
                                         .value, GlbModelE.EMod.MeshProperties.KeyPntsY)
@@ -87,7 +87,7 @@ Partial Public Module GlbXML
                         If .index <= GlbModelE.EMod.MeshProperties.KeyPntsZ.Count - 1 Then
 
                             kptX = GlbModelE.EMod.MeshProperties.KeyPntsZ(.index)
-                            If blnFormerBiggerThanTolerance Then
+                            If blnCheckLocation Then
                                 If GlbDefinition.User.isBiggerThanTolerance( _
                                     kptX.XK, .value, GlbModelE.EMod.Tolerance * 0.1) Then
                                     Try
@@ -99,7 +99,7 @@ Partial Public Module GlbXML
                                 End If
                             End If
                         Else
-                            If blnFormerBiggerThanTolerance Then
+                            If blnCheckLocation Then
                                 Try
                                     kptX = GlbDefinition.User.getKeyPtOfLocation( _
                                         .value, GlbModelE.EMod.MeshProperties.KeyPntsZ)
