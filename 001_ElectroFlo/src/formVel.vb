@@ -123,8 +123,8 @@ Public Class formVel
                     nmList = nmList & "[Velocity " & vel_.Name & "]"
                 Next
                 If included = True Then
-                    Dim current As New BCVelocity.Velocity
-                    current.modify_BCs_include(nmList, IncludeCheckBox.Checked)
+                    Dim bcobj As New BCVelocity.Velocity
+                    bcobj.modify_BCs_include(nmList, IncludeCheckBox.Checked)
                 End If
             End If
         Catch ex As Exception
@@ -400,9 +400,9 @@ Public Class formVel
                 nmList = nmList & "[" & bc_.GetType.Name & " " & bc_.Name & "]"
             Next
 
-            Dim current As New BCConvection.Convection
+            Dim bcobj As New BCConvection.Convection
             ' The list is refilled before the redraw so deleted names leave the list box.
-            current.delete_BCs(nmList)
+            bcobj.delete_BCs(nmList)
             RefreshListBox()
 
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
@@ -418,13 +418,13 @@ Public Class formVel
                 nmList = nmList & "[" & bc_.GetType.Name & " " & bc_.Name & "]"
             Next
 
-            Dim current As New BCCurrent.Current
+            Dim bcobj As New BCCurrent.Current
             If CopyCheckBox.Checked = True Then
                 ' Copies add new items, so the list is refilled; a move keeps the same items.
-                current.copy_BCs(nmList, dXTextBox.Text, dYTextBox.Text, dZTextBox.Text, CStr(CopiesNumericUpDown.Value))
+                bcobj.copy_BCs(nmList, dXTextBox.Text, dYTextBox.Text, dZTextBox.Text, CStr(CopiesNumericUpDown.Value))
                 RefreshListBox()
             Else
-                current.move_BCs(nmList, dXTextBox.Text, dYTextBox.Text, dZTextBox.Text)
+                bcobj.move_BCs(nmList, dXTextBox.Text, dYTextBox.Text, dZTextBox.Text)
             End If
 
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
@@ -449,8 +449,8 @@ Public Class formVel
                 nmList = nmList & "[Velocity " & vel_.Name & "]"
             Next
 
-            Dim current As New BCVelocity.Velocity
-            current.modify_BCs_hidden(nmList, HideCheckBox.Checked)
+            Dim bcobj As New BCVelocity.Velocity
+            bcobj.modify_BCs_hidden(nmList, HideCheckBox.Checked)
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
@@ -463,8 +463,8 @@ Public Class formVel
             For Each bc_ As BCVelocity.Velocity In EMod.BCVelocities.Values
                 nmList = nmList & "[Velocity " & bc_.Name & "]"
             Next
-            Dim current As New BCVelocity.Velocity
-            current.modify_BCs_hidden(nmList, HideAllCheckBox.Checked)
+            Dim bcobj As New BCVelocity.Velocity
+            bcobj.modify_BCs_hidden(nmList, HideAllCheckBox.Checked)
             Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex, False, "")
