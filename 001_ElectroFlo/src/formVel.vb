@@ -590,10 +590,10 @@ Public Class formVel
             frmTmp.rdb2DRegion.Checked = True
             frmTmp.CreateRadioButton.Checked = True
 
-            Dim int1 As Boolean = False 'Determines if the velo is in the negative direction
-            ' A non-numeric speed leaves int1 False, so it counts as non-negative.
+            Dim isNegative As Boolean = False 'Determines if the velo is in the negative direction
+            ' A non-numeric speed leaves isNegative False, so it counts as non-negative.
             If IsNumeric(VelocityTextBox.Text) = True Then
-                If VelocityTextBox.Text < 0 Then int1 = True
+                If VelocityTextBox.Text < 0 Then isNegative = True
             End If
             ' The combined sign of the vector component and the speed picks the temperature
             ' direction. For example, XVec "1" with speed "-2" gives index 0, and XVec "-1" with
@@ -601,19 +601,19 @@ Public Class formVel
             ' non-numeric vector text throws and is reported by the Catch.
             Select Case cbodir.SelectedIndex
                 Case 0
-                    If (XVecTextBox.Text > 0 AndAlso int1 = False) OrElse (XVecTextBox.Text <= 0 AndAlso int1 = True) Then
+                    If (XVecTextBox.Text > 0 AndAlso isNegative = False) OrElse (XVecTextBox.Text <= 0 AndAlso isNegative = True) Then
                         frmTmp.CtlPlane1.cbodir.SelectedIndex = 3
                     Else
                         frmTmp.CtlPlane1.cbodir.SelectedIndex = 0
                     End If
                 Case 1
-                    If (YVecTextBox.Text > 0 AndAlso int1 = False) OrElse (YVecTextBox.Text <= 0 AndAlso int1 = True) Then
+                    If (YVecTextBox.Text > 0 AndAlso isNegative = False) OrElse (YVecTextBox.Text <= 0 AndAlso isNegative = True) Then
                         frmTmp.CtlPlane1.cbodir.SelectedIndex = 4
                     Else
                         frmTmp.CtlPlane1.cbodir.SelectedIndex = 1
                     End If
                 Case 2
-                    If (ZVecTextBox.Text > 0 AndAlso int1 = False) OrElse (ZVecTextBox.Text <= 0 AndAlso int1 = True) Then
+                    If (ZVecTextBox.Text > 0 AndAlso isNegative = False) OrElse (ZVecTextBox.Text <= 0 AndAlso isNegative = True) Then
                         frmTmp.CtlPlane1.cbodir.SelectedIndex = 5
                     Else
                         frmTmp.CtlPlane1.cbodir.SelectedIndex = 2
