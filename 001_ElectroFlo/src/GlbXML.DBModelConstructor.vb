@@ -450,222 +450,222 @@ Partial Public Module GlbXML
             ' with convection and ending with volumetric flow rate. Nothing but what DBUnit
             ' records from each UnitE and its flag tells the groups apart.
             Dim dUnits As DBUnit
-            Dim currMet As Boolean 'holds if the unit is the current unit
+            Dim isCurrentUnit As Boolean 'holds if the unit is the current unit
 
             'Convection Units
             For Each Cu As GlbUnitE.UnitE In GlbModelE.EMod.ConvectionUnits
-                ' currMet is shared by every unit loop below, so it is reset for each unit;
+                ' isCurrentUnit is shared by every unit loop below, so it is reset for each unit;
                 ' without the reset, the first current unit would mark every later unit as current
                 ' too.
-                currMet = False
+                isCurrentUnit = False
                 ' ReferenceEquals compares object identity, so a unit is flagged current only if
                 ' it is the very object held in ConvectionUnit; an equal-valued copy stays False.
                 ' If that object is not in the list, no unit of this group is flagged, and if it
                 ' appears twice, both entries are flagged.
                 If ReferenceEquals(Cu, GlbModelE.EMod.ConvectionUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Cu, currMet)
+                dUnits = New DBUnit(Cu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Current Units
             For Each Cu As GlbUnitE.UnitE In GlbModelE.EMod.CurrentUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Cu, GlbModelE.EMod.CurrentUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Cu, currMet)
+                dUnits = New DBUnit(Cu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'HeatFlux Units
             For Each Hu As GlbUnitE.UnitE In GlbModelE.EMod.HeatFluxUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Hu, GlbModelE.EMod.HeatFluxUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Hu, currMet)
+                dUnits = New DBUnit(Hu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Length Units
             For Each Lu As GlbUnitE.UnitE In GlbModelE.EMod.LengthUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Lu, GlbModelE.EMod.LengthUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Lu, currMet)
+                dUnits = New DBUnit(Lu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Resistance Units
             For Each Rsu As GlbUnitE.UnitE In GlbModelE.EMod.ResistanceUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Rsu, GlbModelE.EMod.ResistanceUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Rsu, currMet)
+                dUnits = New DBUnit(Rsu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Temperature Units
             For Each Tu As GlbUnitE.UnitE In GlbModelE.EMod.TemperatureUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Tu, GlbModelE.EMod.TemperatureUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Tu, currMet)
+                dUnits = New DBUnit(Tu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Velocity Units
             For Each Vu As GlbUnitE.UnitE In GlbModelE.EMod.VelocityUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Vu, GlbModelE.EMod.VelocityUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Vu, currMet)
+                dUnits = New DBUnit(Vu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Voltage Units
             For Each Vlu As GlbUnitE.UnitE In GlbModelE.EMod.VoltageUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Vlu, GlbModelE.EMod.VoltageUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Vlu, currMet)
+                dUnits = New DBUnit(Vlu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Power Units
             For Each Pu As GlbUnitE.UnitE In GlbModelE.EMod.PowerUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Pu, GlbModelE.EMod.PowerUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Pu, currMet)
+                dUnits = New DBUnit(Pu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Density Units
             For Each Du As GlbUnitE.UnitE In GlbModelE.EMod.DensityUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Du, GlbModelE.EMod.DensityUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Du, currMet)
+                dUnits = New DBUnit(Du, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Conductivity Units
             For Each Cu As GlbUnitE.UnitE In GlbModelE.EMod.ConductivityUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(Cu, GlbModelE.EMod.ConductivityUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(Cu, currMet)
+                dUnits = New DBUnit(Cu, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Electrical Resistivity Units
             For Each elrU As GlbUnitE.UnitE In GlbModelE.EMod.ElectricalResistivityUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(elrU, GlbModelE.EMod.ElectricalResistivityUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(elrU, currMet)
+                dUnits = New DBUnit(elrU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Specific Heat Units
             For Each sHU As GlbUnitE.UnitE In GlbModelE.EMod.SpecificHeatUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(sHU, GlbModelE.EMod.SpecificHeatUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(sHU, currMet)
+                dUnits = New DBUnit(sHU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Electrical Resistance Units
             For Each elrU As GlbUnitE.UnitE In GlbModelE.EMod.ElectricalResistanceUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(elrU, GlbModelE.EMod.ElectricalResistanceUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(elrU, currMet)
+                dUnits = New DBUnit(elrU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Viscosity Units
             For Each visU As GlbUnitE.UnitE In GlbModelE.EMod.ViscosityUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(visU, GlbModelE.EMod.ViscosityUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(visU, currMet)
+                dUnits = New DBUnit(visU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Thermal Expansion Coef Units
             For Each thermU As GlbUnitE.UnitE In GlbModelE.EMod.ThermalExpansionCoefUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(thermU, GlbModelE.EMod.ThermalExpansionCoefUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(thermU, currMet)
+                dUnits = New DBUnit(thermU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Mass flow rate units
             For Each mFRU As GlbUnitE.UnitE In GlbModelE.EMod.MassFlowRateUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(mFRU, GlbModelE.EMod.MassFlowRateUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(mFRU, currMet)
+                dUnits = New DBUnit(mFRU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Area thermal resistance units
             For Each aTRU As GlbUnitE.UnitE In GlbModelE.EMod.AreaThermResistUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(aTRU, GlbModelE.EMod.AreaThermResistUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(aTRU, currMet)
+                dUnits = New DBUnit(aTRU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Conductance Units
             For Each condU As GlbUnitE.UnitE In GlbModelE.EMod.ConductanceUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(condU, GlbModelE.EMod.ConductanceUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(condU, currMet)
+                dUnits = New DBUnit(condU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Mass Units
             For Each mU As GlbUnitE.UnitE In GlbModelE.EMod.MassUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(mU, GlbModelE.EMod.MassUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(mU, currMet)
+                dUnits = New DBUnit(mU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
             'Volumetric Flow Rate Units
             For Each vFRU As GlbUnitE.UnitE In GlbModelE.EMod.VolumetricFlowRateUnits
-                currMet = False
+                isCurrentUnit = False
                 If ReferenceEquals(vFRU, GlbModelE.EMod.VolumetricFlowRateUnit) Then
-                    currMet = True
+                    isCurrentUnit = True
                 End If
-                dUnits = New DBUnit(vFRU, currMet)
+                dUnits = New DBUnit(vFRU, isCurrentUnit)
                 units.Add(dUnits)
             Next
 
