@@ -86,7 +86,7 @@ Public Class formVolumetricResults
         Dim tvol As Double
         Dim mat As GlbMat.MaterialE
         Dim rhoVol As Double
-        Dim _Mass As Double
+        Dim _SpecificHeat As Double
 
         '---Volume Temperature ********************************************************
         'Get Elts by DirectionL
@@ -123,9 +123,9 @@ Public Class formVolumetricResults
                                 rhoVol = mat.Rho * Volume
                                 ' This is heat capacity (rho * V * cp), not mass. The "mass"
                                 ' average temperature is weighted by heat capacity.
-                                _Mass = rhoVol * mat.SpecificHeatAtTemperature(temp)
-                                TotalSpecHeat += _Mass
-                                AvgTemp += _Mass * temp
+                                _SpecificHeat = rhoVol * mat.SpecificHeatAtTemperature(temp)
+                                TotalSpecHeat += _SpecificHeat
+                                AvgTemp += _SpecificHeat * temp
                                 If eresult.blnPowVol Then
                                     Power += ele2D.sResult.Heat * tvol
                                 End If
@@ -149,9 +149,9 @@ Public Class formVolumetricResults
                                 TotalVolume += Volume
                                 mat = ele2D.inpBlk.blk.Solid.mat
                                 rhoVol = mat.Rho * Volume
-                                _Mass = rhoVol * mat.SpecificHeatAtTemperature(temp)
-                                TotalSpecHeat += _Mass
-                                AvgTemp += _Mass * temp
+                                _SpecificHeat = rhoVol * mat.SpecificHeatAtTemperature(temp)
+                                TotalSpecHeat += _SpecificHeat
+                                AvgTemp += _SpecificHeat * temp
                                 If eresult.blnPowVol Then
                                     Power += ele2D.sResult.Heat * tvol
                                 End If
@@ -175,9 +175,9 @@ Public Class formVolumetricResults
                                 TotalVolume += Volume
                                 mat = ele2D.inpBlk.blk.Solid.mat
                                 rhoVol = mat.Rho * Volume
-                                _Mass = rhoVol * mat.SpecificHeatAtTemperature(temp)
-                                TotalSpecHeat += _Mass
-                                AvgTemp += _Mass * temp
+                                _SpecificHeat = rhoVol * mat.SpecificHeatAtTemperature(temp)
+                                TotalSpecHeat += _SpecificHeat
+                                AvgTemp += _SpecificHeat * temp
                                 If eresult.blnPowVol Then
                                     Power += ele2D.sResult.Heat * tvol
                                 End If
