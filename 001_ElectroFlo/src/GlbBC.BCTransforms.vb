@@ -238,7 +238,7 @@ Partial Module GlbBC
                 Dim Y2t As Double
                 Dim Z1t As Double
                 Dim Z2t As Double
-                Dim dirt As PlnDirEnum
+                Dim savedDir As PlnDirEnum
                 For i = 1 To copies
                     ' The temporaries are reset every pass because Rotate_Point works on its
                     ' arguments in place.
@@ -250,35 +250,35 @@ Partial Module GlbBC
                     Call User.FixLeftRight(X1t, X2t, Y1t, Y2t, Z1t, Z2t)
                     If TypeOf (Me) Is BCwRegion Then
                         With CType(Me, BCwRegion)
-                            dirt = .Direction
+                            savedDir = .Direction
                             For k = 1 To CInt(Rotangle * i / 90)
                                 Call User.RotatePlnDirection90(.Direction, direct)
                             Next
                         End With
                     ElseIf TypeOf (Me) Is BCwSurfs Then
                         With CType(Me, BCwSurfs)
-                            dirt = .Direction
+                            savedDir = .Direction
                             For k = 1 To CInt(Rotangle * i / 90)
                                 Call User.RotatePlnDirection90(.Direction, direct)
                             Next
                         End With
                     ElseIf TypeOf (Me) Is BCwPtSurfBlk Then
                         With CType(Me, BCwPtSurfBlk)
-                            dirt = .Direction
+                            savedDir = .Direction
                             For k = 1 To CInt(Rotangle * i / 90)
                                 Call User.RotatePlnDirection90(.Direction, direct)
                             Next
                         End With
                     End If
                     ' Copy reads Direction from Me, so Direction is turned before the call and put
-                    ' back from dirt afterwards, leaving the original BC's direction unchanged.
+                    ' back from savedDir afterwards, leaving the original BC's direction unchanged.
                     Call Copy(X1t, X2t, Y1t, Y2t, Z1t, Z2t)
                     If TypeOf (Me) Is BCwRegion Then
-                        CType(Me, BCwRegion).Direction = dirt
+                        CType(Me, BCwRegion).Direction = savedDir
                     ElseIf TypeOf (Me) Is BCwSurfs Then
-                        CType(Me, BCwSurfs).Direction = dirt
+                        CType(Me, BCwSurfs).Direction = savedDir
                     ElseIf TypeOf (Me) Is BCwPtSurfBlk Then
-                        CType(Me, BCwPtSurfBlk).Direction = dirt
+                        CType(Me, BCwPtSurfBlk).Direction = savedDir
                     End If
                 Next
             End If
