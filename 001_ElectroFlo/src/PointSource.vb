@@ -197,13 +197,13 @@ Module BCPointSource
                     If Not BlocksStr(Col) = "" Then
                         Dim block() As String = BlocksStr(Col).Split(CChar("."))
                         If Not block.Length = 2 Then Throw New Exception("Invalid Block format (syntax: solidName.BlockID")
-                        Dim blk As GlbGeom.Solid = EMod.Solid_GetByName(block(0))
+                        Dim sol As GlbGeom.Solid = EMod.Solid_GetByName(block(0))
                         ' BlockID is an index into the solid's Components. CInt throws if it is
                         ' not an integer.
-                        Blocks.Add(blk.Components(CInt(block(1))))
+                        Blocks.Add(sol.Components(CInt(block(1))))
                         ' The link goes both ways: the block's BCList also holds this source, so
                         ' removal has to undo both sides.
-                        blk.Components(CInt(block(1))).BCList.Add(Me)
+                        sol.Components(CInt(block(1))).BCList.Add(Me)
                     End If
                 Next
             ElseIf PlaneSW_ = 1 Then ' Points
