@@ -278,10 +278,10 @@ Public Class formGrpAsmPrt
                     sellist = sellist.TrimEnd(" "c)
                     ' This new instance only serves as the caller of the group operations on the
                     ' named groups.
-                    Dim g11 As New GlbGroup.Group
+                    Dim grp As New GlbGroup.Group
                     Select Case cboAction.Text.ToLower
                         Case "translate"
-                            g11.move_groups(sellist, XMTextBox.Text, YMTextBox.Text, ZMTextBox.Text, cboCoord.Text, _
+                            grp.move_groups(sellist, XMTextBox.Text, YMTextBox.Text, ZMTextBox.Text, cboCoord.Text, _
                                             copy, copyBCs)
                         Case "rotate"
                             Dim degrees As Integer
@@ -303,7 +303,7 @@ Public Class formGrpAsmPrt
 
                             ' Group rotate, mirror and scale take no BC-copy flag here. Copy BCs
                             ' reaches groups only through translate.
-                            g11.rotate_groups(sellist, CType(XCTextBox.Text, Single), CType(YCTextBox.Text, Single), _
+                            grp.rotate_groups(sellist, CType(XCTextBox.Text, Single), CType(YCTextBox.Text, Single), _
                                               CType(ZCTextBox.Text, Single), degrees, axis, copy, cboCoord.Text)
 
 
@@ -316,14 +316,14 @@ Public Class formGrpAsmPrt
                             Else
                                 Pln = 3
                             End If
-                            g11.mirror_groups(sellist, CType(MirVTextBox.Text, Single), Pln, copy, cboCoord.Text)
+                            grp.mirror_groups(sellist, CType(MirVTextBox.Text, Single), Pln, copy, cboCoord.Text)
                         Case "scale"
-                            g11.scale_groups(sellist, XYZScaleTextBox.Text, XYZScaleTextBox.Text, XYZScaleTextBox.Text, _
+                            grp.scale_groups(sellist, XYZScaleTextBox.Text, XYZScaleTextBox.Text, XYZScaleTextBox.Text, _
                                              copy, cboCoord.Text)
                         Case "delete"
                             ' chkDeleteMembers is visible only when groups are listed and the
                             ' action is delete.
-                            g11.delete_groups(sellist, chkDeleteMembers.Checked)
+                            grp.delete_groups(sellist, chkDeleteMembers.Checked)
                     End Select
 
                 End If
