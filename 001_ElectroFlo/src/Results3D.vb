@@ -949,16 +949,16 @@ Module Results3D
     ''' The same tie rule applies: the first element at the smallest distance is kept.
     ''' </summary>
     Public Function GetClosestResEltToPoint(ByVal pt As Point_Single, ByVal elts As List(Of Results.ElementResult)) As Results.ElementResult
-        Dim closestpt As Results.ElementResult = Nothing
+        Dim closestElt As Results.ElementResult = Nothing
         Dim currentClDist As Double = Double.MaxValue
         For Each e As Results.ElementResult In elts
             Dim dist As Double = GlbDefinition.User.dist((pt.X - e.Xmid), (pt.Y - e.Ymid), (pt.Z - e.Zmid))
             If dist < currentClDist Then
                 currentClDist = dist
-                closestpt = e
+                closestElt = e
             End If
         Next
-        Return closestpt
+        Return closestElt
     End Function
     ''' <summary>
     ''' Points are keyed by their exact Single coordinates, X then Y then Z. An STL corner shared by
