@@ -416,19 +416,19 @@ NextSolid:
             Next
             'copy to the table and check for magnitude
 
-            Dim tre(Me.TableRows.Count - 1) As XPTable.Models.Row
-            ' tre is sized TableRows.Count - 1 because VB array bounds give the upper index. With
+            Dim rowArr(Me.TableRows.Count - 1) As XPTable.Models.Row
+            ' rowArr is sized TableRows.Count - 1 because VB array bounds give the upper index. With
             ' no rows that bound is -1, which makes an empty array and leaves the table empty.
             Dim C As Int32 = 0
 
             For Each drow As XPTable.Models.Row In Me.TableRows.Values
-                tre(C) = drow
+                rowArr(C) = drow
                 C += 1
             Next
 
             ' The whole TableModel is swapped in one step from the collected rows. The Rows.Clear
             ' at 22 only empties the old model for the time this method runs.
-            Me.Table1.TableModel = New XPTable.Models.TableModel(tre)
+            Me.Table1.TableModel = New XPTable.Models.TableModel(rowArr)
             'updatelistview\editingmodel changed and all is complete so no maatter if or selected object changed there is no need to update
             GlbDefinition.User.ListViewNeedsUpdate = False
             ' This resets the retry guard after a success, so a later failure gets its own retry.
