@@ -265,7 +265,7 @@ Partial Public Class FormListView
             Dim nameHeatexs As String = ""
             ' Starts True so that only the first selected heat exchanger's name goes to the
             ' dialog. All selected names are collected for the update.
-            Dim notfirst As Boolean = True
+            Dim isFirst As Boolean = True
             ' An empty selection raises an exception whose message reaches the user through
             ' PrintErr.
             If Table1.SelectedItems.Length = 0 Then
@@ -279,9 +279,9 @@ Partial Public Class FormListView
                 If strGroupType = "heatexchanger" OrElse strGroupType = "heat exchanger" Then
                     weHaveHeatex = True
                     nameHeatexs &= strName & " "
-                    If notfirst Then
+                    If isFirst Then
                         nameHeatex = strName
-                        notfirst = False
+                        isFirst = False
                     End If
                 End If
             Next
@@ -354,7 +354,7 @@ Partial Public Class FormListView
                 ' Throw Error
                 Throw New Exception("Please select solids in ListView first")
             End If
-            Dim notfirst As Boolean = True
+            Dim isFirst As Boolean = True
             Dim nameSolids As String = ""
             Dim nameSolidList As New List(Of String)
 
@@ -367,8 +367,8 @@ Partial Public Class FormListView
                 If strGroupType = "solid_imported" Then
                     nameSolids &= strName & " "
                     nameSolidList.Add(strName)
-                    If notfirst Then
-                        notfirst = False
+                    If isFirst Then
+                        isFirst = False
                     End If
                 End If
             Next
