@@ -386,7 +386,7 @@ Partial Public Class FormListView
                         ' is converted as well.
                         If solid.ImportFilePath.EndsWith("stl", StringComparison.OrdinalIgnoreCase) AndAlso File.Exists(solid.ImportFilePath) Then
                             Dim strFilePathConverted = EMod.FilePath + "\" + solid.Name + ".blk"
-                            Dim Handled As Boolean = True
+                            Dim convertFailed As Boolean = True
                             Dim fineL As Double = CDbl(.LengthTolTextBox.Text)
                             Dim fineA As Double = CDbl(.PercentNumericUpDown.Value)
                             ' Both tolerances are doubled before the first attempt, so STL2BLK
@@ -415,11 +415,11 @@ Partial Public Class FormListView
                                 Call Shell(s3e & " -b " & s3 & batchfile & s3, AppWinStyle.NormalFocus, True, -1)
                                 ' A .blk file at this path is the only signal of success. The exit
                                 ' code of STL2BLK is not read.
-                                Handled = Not (File.Exists(strFilePathConverted))
-                                If Handled Then
+                                convertFailed = Not (File.Exists(strFilePathConverted))
+                                If convertFailed Then
                                     User.PrintWarn(solid.Name & " - " & s3 & strFilePathConverted & s3 & " could not handle the tolerance given.")
                                 End If
-                            Loop While Handled
+                            Loop While convertFailed
                             ' The import uses the tolerances as typed in the dialog, not the
                             ' doubled values that let STL2BLK succeed.
                             CAD.CADImport(strFilePathConverted, solid.Name,
