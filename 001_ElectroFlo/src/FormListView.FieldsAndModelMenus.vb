@@ -408,16 +408,16 @@ Partial Public Class FormListView
                                                        CSng(.MaxPlnAdjNumericUpDown.Value), .CloseDialogCheckBox.Checked, prefs.MaxMemory, False)
                                 ' A single double-quote character, used to wrap the paths so that
                                 ' spaces in them survive the command line.
-                                Dim s3 As String = """"
+                                Dim quote As String = """"
                                 Dim stl2blkExe As String = """" & GlbDefinition.PthGUI & "STL2BLK.exe""" ' stl2blk must be in same directory as 3dgui
                                 ' Wait is True and the timeout is -1, so this blocks until STL2BLK
                                 ' exits. The existence check below then sees the finished output.
-                                Call Shell(stl2blkExe & " -b " & s3 & batchfile & s3, AppWinStyle.NormalFocus, True, -1)
+                                Call Shell(stl2blkExe & " -b " & quote & batchfile & quote, AppWinStyle.NormalFocus, True, -1)
                                 ' A .blk file at this path is the only signal of success. The exit
                                 ' code of STL2BLK is not read.
                                 convertFailed = Not (File.Exists(strFilePathConverted))
                                 If convertFailed Then
-                                    User.PrintWarn(solid.Name & " - " & s3 & strFilePathConverted & s3 & " could not handle the tolerance given.")
+                                    User.PrintWarn(solid.Name & " - " & quote & strFilePathConverted & quote & " could not handle the tolerance given.")
                                 End If
                             Loop While convertFailed
                             ' The import uses the tolerances as typed in the dialog, not the
