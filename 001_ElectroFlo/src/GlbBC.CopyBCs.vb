@@ -13,7 +13,7 @@ Partial Module GlbBC
                             ByVal Copies_ As String)
             ' This stays "current" unless at least one point BC gets through its branch. It then
             ' holds cmd(0) of the last such entry and becomes the prefix of the recorded command.
-            Dim origin As String = "current"
+            Dim cmdPrefix As String = "current"
             ' The list is expected as bracketed pairs, such as "[a b][c d]". Trimming the trailing
             ' "]" before splitting on "]" stops Split from producing an empty last piece. Each
             ' piece keeps its leading "[", which the loop removes. TrimEnd strips every trailing
@@ -50,7 +50,7 @@ Partial Module GlbBC
                                 Dim k As Integer = 1
                                 ' CInt rounds a fractional count to the nearest even integer, so
                                 ' "2.5" gives 2. A count of zero or less makes no copies, but the
-                                ' entry still counts as done and sets origin. A string that does
+                                ' entry still counts as done and sets cmdPrefix. A string that does
                                 ' not parse throws InvalidCastException, not ArgumentException, so
                                 ' it skips the retry and reaches the outer catch.
                                 For ii As Integer = 1 To CInt(Copies_)
@@ -395,8 +395,8 @@ Partial Module GlbBC
                             Throw New Exception(BCObj.GetType.Name & " case not implemented in copy_BCs()")
                         End If
                         ' Reached only when the branch above raised nothing, so failed,
-                        ' unsupported and non-point entries never set origin.
-                        origin = cmd(0)
+                        ' unsupported and non-point entries never set cmdPrefix.
+                        cmdPrefix = cmd(0)
                     Else
                         ' Non-point BCs are skipped with a warning, not an error, and never reach
                         ' the copy code.
@@ -413,7 +413,7 @@ Partial Module GlbBC
             User.decMultiFuncLevel()
             ' NamesStr was reassigned above, so the recorded command shows the list without its
             ' trailing "]".
-            User.PrintCmd(origin & ".copy_BCs(" & NamesStr & ", " & dX_ & ", " & dY_ & ", " & dZ_ & ", " & Copies_ & ")", True)
+            User.PrintCmd(cmdPrefix & ".copy_BCs(" & NamesStr & ", " & dX_ & ", " & dY_ & ", " & dZ_ & ", " & Copies_ & ")", True)
             ' This prints whenever the loop ends, even if every entry failed or was skipped.
             ' Problems with single entries show only through PrintErr and PrintWarn.
             User.PrintComment("BCs " + NamesStr + " copied successfully", False)
