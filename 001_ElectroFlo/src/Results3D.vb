@@ -884,7 +884,7 @@ Module Results3D
             lstResEltsPoints.Add(New Point_Single(lstElts(i).Xmid, lstElts(i).Ymid, lstElts(i).Zmid))
         Next
 
-        Dim dtb4 As DateTime = Now
+        Dim startTime As DateTime = Now
 
         For Each point As Point_Single In points
             Dim closestResultPnt As Point_Single = Nothing
@@ -892,7 +892,7 @@ Module Results3D
             lstResultPoints.Add(closestResultPnt)
         Next
 
-        GlbDefinition.User.printTimeEllapsed("Time to GetClosestResElts", Now, dtb4)
+        GlbDefinition.User.printTimeEllapsed("Time to GetClosestResElts", Now, startTime)
 
         For i As Integer = 0 To lstResultPoints.Count - 1
             ' IndexOf returns the object that GetClosestResPtToPoint picked. Point_Single does not
