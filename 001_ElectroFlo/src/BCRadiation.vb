@@ -1180,7 +1180,7 @@ Module BCRadiation
             ' 0.2, 0.1 and 0.05 give maxDim 0.2 and factor 500, so a vertex at x = 0.2 is written
             ' as 100.
             Dim factor = 100 / maxDim
-            Dim cmdfilePath, cmdName As String
+            Dim quote, cmdName As String
 
             For i As Integer = 0 To lstVertices.Count - 1
                 Dim point = lstVertices(i)
@@ -1211,13 +1211,13 @@ Module BCRadiation
             ' afterwards.
             IO.Directory.SetCurrentDirectory(EMod.FilePath)
 
-            cmdfilePath = """"
-            cmdName = cmdfilePath & PthGUI & "RADVIEW.exe" & cmdfilePath
+            quote = """"
+            cmdName = quote & PthGUI & "RADVIEW.exe" & quote
             ' Wait is True and the timeout is -1, so this call blocks until the solver process
             ' exits. CreateModelViewDAT_new below therefore runs only after the solver has
             ' finished. Each path is wrapped in double quotes so that a folder name with spaces
             ' reaches the solver as one argument.
-            Shell(cmdName & " " & cmdfilePath & EMod.FilePath & "\View_In.dat" & cmdfilePath & " " & cmdfilePath & EMod.FilePath & "\VIEWF.out" & cmdfilePath, AppWinStyle.NormalFocus, True, -1)
+            Shell(cmdName & " " & quote & EMod.FilePath & "\View_In.dat" & quote & " " & quote & EMod.FilePath & "\VIEWF.out" & quote, AppWinStyle.NormalFocus, True, -1)
 
             run.CreateModelViewDAT_new()
         End Sub
