@@ -238,7 +238,7 @@ Public Class formCurrent
 
             Dim named As String
             Dim currentFuns As String
-            Dim pt_plane_pressure As Byte
+            Dim planeSW As Byte
             Dim current_pressure As Byte
 
             named = ""
@@ -259,7 +259,7 @@ Public Class formCurrent
                 ' 1 marks a region-defined condition and 0 a geometry-associated one. This is read
                 ' back as PlaneSW, and 1 selects RegionRadioButton on reload. If neither radio is
                 ' checked, the Byte stays 0.
-                pt_plane_pressure = 1
+                planeSW = 1
 
                 'check input
                 If CtlPlane1.cbodir.Text = "" Then
@@ -288,7 +288,7 @@ Public Class formCurrent
 
             ElseIf Me.AssocRadioButton.Checked Then
 
-                pt_plane_pressure = 0
+                planeSW = 0
 
                 ' Non-empty lines are joined with single spaces inside brackets. Lines "S1", ""
                 ' and "B2" give "[S1 B2]", and an empty box gives "[]".
@@ -394,7 +394,7 @@ Public Class formCurrent
             If Me.CreateRadioButton.Checked = True Then
 
                 Dim process As New BCCurrent.Current
-                process.create_Current(NameTextBox.Text, x1user, y1user, z1user, x2user, y2user, z2user, pt_plane_pressure, named, current_pressure, currentFuns, Me.IncludeCheckBox.Checked, Me.CurrentTextBox.Text, Me.CtlPlane1.cbodir.SelectedIndex, ptSrfBlkType)
+                process.create_Current(NameTextBox.Text, x1user, y1user, z1user, x2user, y2user, z2user, planeSW, named, current_pressure, currentFuns, Me.IncludeCheckBox.Checked, Me.CurrentTextBox.Text, Me.CtlPlane1.cbodir.SelectedIndex, ptSrfBlkType)
 
 
             End If
@@ -582,7 +582,7 @@ Public Class formCurrent
             named = ""
 
             Dim ptSrfBlkType As GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum
-            Dim pt_plane_pressure As Byte
+            Dim planeSW As Byte
 
             If rdbPoint.Checked = True Then
                 ptSrfBlkType = GlbBC.BCwPtSurfBlk.PtSrfBlkTypeEnum.Point
@@ -595,7 +595,7 @@ Public Class formCurrent
 
             If Me.RegionRadioButton.Checked Then
 
-                pt_plane_pressure = 1
+                planeSW = 1
 
                 'check input
                 If CtlPlane1.cbodir.Text = "" Then
@@ -622,7 +622,7 @@ Public Class formCurrent
 
             ElseIf Me.AssocRadioButton.Checked Then
 
-                pt_plane_pressure = 0
+                planeSW = 0
 
                 named = "["
                 For j As Integer = 0 To Me.CtlGeomSelect1.RegionTextBox.Lines.Length - 1
@@ -710,7 +710,7 @@ Public Class formCurrent
             ' name.
             For j As Integer = 0 To NameListBox.SelectedItems.Count - 1
                 Dim Current_ As BCCurrent.Current = NameListBox.SelectedItems.Item(j)
-                Current_.modify_Current_plane(Current_.Name, x1user, y1user, z1user, x2user, y2user, z2user, pt_plane_pressure, named, Me.CtlPlane1.cbodir.SelectedIndex, ptSrfBlkType)
+                Current_.modify_Current_plane(Current_.Name, x1user, y1user, z1user, x2user, y2user, z2user, planeSW, named, Me.CtlPlane1.cbodir.SelectedIndex, ptSrfBlkType)
             Next
             User.resetTextBoxSelection()
 
