@@ -239,7 +239,7 @@ Public Class formCurrent
             Dim named As String
             Dim currentFuns As String
             Dim planeSW As Byte
-            Dim current_pressure As Byte
+            Dim dataSW As Byte
 
             named = ""
             currentFuns = ""
@@ -305,10 +305,10 @@ Public Class formCurrent
             If (Me.ConstantRadioButton.Checked = True) Then
                 ' 0 is constant and 1 is tabulated. This is read back as DataSW, and 1 selects
                 ' VariableRadioButton on reload.
-                current_pressure = 0
+                dataSW = 0
                 currentFuns = ""
             ElseIf (Me.VariableRadioButton.Checked = True) Then
-                current_pressure = 1
+                dataSW = 1
                 currentFuns = "[" & User.getNamesFromListBox(Me.CtrlTabFuns1.TabFunListBox) & "]"
             End If
 
@@ -394,7 +394,7 @@ Public Class formCurrent
             If Me.CreateRadioButton.Checked = True Then
 
                 Dim process As New BCCurrent.Current
-                process.create_Current(NameTextBox.Text, x1user, y1user, z1user, x2user, y2user, z2user, planeSW, named, current_pressure, currentFuns, Me.IncludeCheckBox.Checked, Me.CurrentTextBox.Text, Me.CtlPlane1.cbodir.SelectedIndex, ptSrfBlkType)
+                process.create_Current(NameTextBox.Text, x1user, y1user, z1user, x2user, y2user, z2user, planeSW, named, dataSW, currentFuns, Me.IncludeCheckBox.Checked, Me.CurrentTextBox.Text, Me.CtlPlane1.cbodir.SelectedIndex, ptSrfBlkType)
 
 
             End If
@@ -723,14 +723,14 @@ Public Class formCurrent
     Private Sub ApplyDataButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyDataButton.Click
         Try
             Dim currentFuns As String
-            Dim current_pressure As Byte
+            Dim dataSW As Byte
             currentFuns = ""
 
             If Me.ConstantRadioButton.Checked Then
-                current_pressure = 0
+                dataSW = 0
                 currentFuns = ""
             ElseIf Me.VariableRadioButton.Checked Then
-                current_pressure = 1
+                dataSW = 1
                 currentFuns = "[" & User.getNamesFromListBox(Me.CtrlTabFuns1.TabFunListBox) & "]"
             End If
 
@@ -739,7 +739,7 @@ Public Class formCurrent
                 Dim Current_ As BCCurrent.Current = NameListBox.SelectedItems.Item(j)
 
                 ' The constant text is passed even when tabulated data is chosen.
-                Current_.modify_Current_data(Current_.Name, current_pressure, currentFuns, Me.CurrentTextBox.Text)
+                Current_.modify_Current_data(Current_.Name, dataSW, currentFuns, Me.CurrentTextBox.Text)
             Next
 
         Catch ex As Exception
