@@ -270,16 +270,16 @@ Public Class formVent
         Try
             ' The list text is empty when nothing is selected.
             If Me.NameListBox.Text = "" Then Exit Sub
-            Dim BCNumstring As String
+            Dim BCNames As String
             Dim SelVent As BCVent.Vent
-            BCNumstring = ""
+            BCNames = ""
             For index = 0 To Me.NameListBox.SelectedItems.Count - 1
                 SelVent = Me.NameListBox.SelectedItems(index)
-                BCNumstring = BCNumstring + "[Vent " & SelVent.Name & "]"
+                BCNames = BCNames + "[Vent " & SelVent.Name & "]"
             Next index
 
             Dim BCDoor As New BCConvection.Convection
-            BCDoor.modify_BCs_hidden(BCNumstring, Me.HideCheckBox.Checked)
+            BCDoor.modify_BCs_hidden(BCNames, Me.HideCheckBox.Checked)
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.BC_Change)
 
@@ -290,16 +290,16 @@ Public Class formVent
 
     Private Sub HideAllCheckBox_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles HideAllCheckBox.CheckedChanged
         Try
-            Dim BCNumstring As String
+            Dim BCNames As String
             Dim SelVent As BCVent.Vent
-            BCNumstring = ""
+            BCNames = ""
             ' This covers every vent in the model, not only the selected ones.
             For Each SelVent In GlbModelE.EMod.BCVents.Values
-                BCNumstring = BCNumstring + "[Vent " & SelVent.Name & "]"
+                BCNames = BCNames + "[Vent " & SelVent.Name & "]"
             Next
 
             Dim BCDoor As New BCConvection.Convection
-            BCDoor.modify_BCs_hidden(BCNumstring, Me.HideAllCheckBox.Checked)
+            BCDoor.modify_BCs_hidden(BCNames, Me.HideAllCheckBox.Checked)
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.BC_Change)
 
@@ -339,20 +339,20 @@ Public Class formVent
             Dim change As Boolean = False
 
             If ModifyRadioButton.Checked Then
-                Dim BCNumstring As String
-                BCNumstring = ""
+                Dim BCNames As String
+                BCNames = ""
                 For index = 0 To Me.NameListBox.SelectedItems.Count - 1
                     Dim SelVent As BCVent.Vent = Me.NameListBox.SelectedItems(index)
                     ' A write happens only if some selected vent differs from the box. Loading a
                     ' vent's own value therefore writes nothing unless another selected vent
                     ' differs.
                     If SelVent.Include <> Me.IncludeCheckBox.Checked Then change = True
-                    BCNumstring = BCNumstring & "[Vent " & SelVent.Name & "]"
+                    BCNames = BCNames & "[Vent " & SelVent.Name & "]"
                 Next index
 
                 If change Then
                     Dim BCDoor As New BCVent.Vent
-                    BCDoor.modify_BCs_include(BCNumstring, Me.IncludeCheckBox.Checked)
+                    BCDoor.modify_BCs_include(BCNames, Me.IncludeCheckBox.Checked)
                 End If
             End If
 
