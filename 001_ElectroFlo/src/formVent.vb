@@ -258,7 +258,7 @@ Public Class formVent
                 Dim bc As GlbBC.BC = Me.NameListBox.SelectedItems(index)
                 vents = vents & bc.Name & " "
             Next
-            Dim BCDoor As New BCVent.Vent
+            Dim bcObj As New BCVent.Vent
             Dim selVent As BCVent.Vent = Me.NameListBox.SelectedItem
             selVent.modify_vents_data(vents, Me.txtOpenRatio.Text, Me.txtLossCoef.Text, "Fluid")
         Catch ex As Exception
@@ -278,8 +278,8 @@ Public Class formVent
                 BCNames = BCNames + "[Vent " & SelVent.Name & "]"
             Next index
 
-            Dim BCDoor As New BCConvection.Convection
-            BCDoor.modify_BCs_hidden(BCNames, Me.HideCheckBox.Checked)
+            Dim bcObj As New BCConvection.Convection
+            bcObj.modify_BCs_hidden(BCNames, Me.HideCheckBox.Checked)
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.BC_Change)
 
@@ -298,8 +298,8 @@ Public Class formVent
                 BCNames = BCNames + "[Vent " & SelVent.Name & "]"
             Next
 
-            Dim BCDoor As New BCConvection.Convection
-            BCDoor.modify_BCs_hidden(BCNames, Me.HideAllCheckBox.Checked)
+            Dim bcObj As New BCConvection.Convection
+            bcObj.modify_BCs_hidden(BCNames, Me.HideAllCheckBox.Checked)
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.BC_Change)
 
@@ -351,8 +351,8 @@ Public Class formVent
                 Next index
 
                 If change Then
-                    Dim BCDoor As New BCVent.Vent
-                    BCDoor.modify_BCs_include(BCNames, Me.IncludeCheckBox.Checked)
+                    Dim bcObj As New BCVent.Vent
+                    bcObj.modify_BCs_include(BCNames, Me.IncludeCheckBox.Checked)
                 End If
             End If
 
