@@ -1121,58 +1121,58 @@ Module GlbDefinition
 
         ''' <summary>
         ''' Rotates in the plane perpendicular to axis idirect (1 = X, 2 = Y, 3 = Z), about the
-        ''' origin's coordinates on the other two axes. zrot holds the cosine and yrot the sine.
+        ''' origin's coordinates on the other two axes. cosAng holds the cosine and sinAng the sine.
         ''' Multiples of 90 use exact values, because the cosine of a computed pi/2 is about
         ''' 6e-17 rather than 0. Any other idirect leaves the point unchanged.
         ''' </summary>
         Public Sub Rotate_Point(ByRef idirect As Byte, ByRef xv As Double, ByRef yv As Double, ByRef zv As Double, ByRef xori As Double, ByRef yori As Double, ByRef Zori As Double, ByRef ang_rotate As Integer)
-            Dim zrot As Double
-            Dim yrot As Double
+            Dim cosAng As Double
+            Dim sinAng As Double
             If ang_rotate = 90 Then
-                zrot = 0.0
-                yrot = 1.0
+                cosAng = 0.0
+                sinAng = 1.0
             ElseIf ang_rotate = 180 Then
-                zrot = -1.0
-                yrot = 0.0
+                cosAng = -1.0
+                sinAng = 0.0
             ElseIf ang_rotate = 270 Then
-                zrot = 0.0
-                yrot = -1.0
+                cosAng = 0.0
+                sinAng = -1.0
             ElseIf ang_rotate = 360 Then
-                zrot = 1.0
-                yrot = 0.0
+                cosAng = 1.0
+                sinAng = 0.0
             ElseIf ang_rotate = -90 Then
-                zrot = 0.0
-                yrot = -1.0
+                cosAng = 0.0
+                sinAng = -1.0
             ElseIf ang_rotate = -180 Then
-                zrot = -1.0
-                yrot = 0.0
+                cosAng = -1.0
+                sinAng = 0.0
             ElseIf ang_rotate = -270 Then
-                zrot = 0.0
-                yrot = 1.0
+                cosAng = 0.0
+                sinAng = 1.0
             ElseIf ang_rotate = -360 Then
-                zrot = 1.0
-                yrot = 0.0
+                cosAng = 1.0
+                sinAng = 0.0
             Else
                 ' Atan(1) * 4 is pi, so the argument is the angle in radians; 45 gives about
                 ' 0.785.
-                zrot = Math.Cos((Atan(1) * 4 * ang_rotate) / 180)
-                yrot = Math.Sin((Atan(1) * 4 * ang_rotate) / 180)
+                cosAng = Math.Cos((Atan(1) * 4 * ang_rotate) / 180)
+                sinAng = Math.Sin((Atan(1) * 4 * ang_rotate) / 180)
             End If
             If idirect = 1 Then
                 ' Example with idirect = 1, angle 90 and origin 0: the point y = 1, z = 0
                 ' moves to y = 0, z = 1.
-                Dim yvt As Double = zrot * (yv - yori) - yrot * (zv - Zori) + yori
-                Dim zvt As Double = yrot * (yv - yori) + zrot * (zv - Zori) + Zori
+                Dim yvt As Double = cosAng * (yv - yori) - sinAng * (zv - Zori) + yori
+                Dim zvt As Double = sinAng * (yv - yori) + cosAng * (zv - Zori) + Zori
                 yv = yvt
                 zv = zvt
             ElseIf idirect = 2 Then
-                Dim zvt As Double = zrot * (zv - Zori) - yrot * (xv - xori) + Zori
-                Dim xvt As Double = yrot * (zv - Zori) + zrot * (xv - xori) + xori
+                Dim zvt As Double = cosAng * (zv - Zori) - sinAng * (xv - xori) + Zori
+                Dim xvt As Double = sinAng * (zv - Zori) + cosAng * (xv - xori) + xori
                 zv = zvt
                 xv = xvt
             ElseIf idirect = 3 Then
-                Dim xvt As Double = zrot * (xv - xori) - yrot * (yv - yori) + xori
-                Dim yvt As Double = yrot * (xv - xori) + zrot * (yv - yori) + yori
+                Dim xvt As Double = cosAng * (xv - xori) - sinAng * (yv - yori) + xori
+                Dim yvt As Double = sinAng * (xv - xori) + cosAng * (yv - yori) + yori
                 xv = xvt
                 yv = yvt
             End If
