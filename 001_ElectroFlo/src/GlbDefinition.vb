@@ -3232,7 +3232,7 @@ Module GlbDefinition
                 ' The count restarts at 1 for the base result, then rises by one for each
                 ' solver time step that passes a print time.
                 stepCount = 1
-                Dim tsteps As Integer = 0
+                Dim reachedIvl As Integer = 0
 
                 'This is more inclusive, modeled off of the transient solve routine in the solver itself
                 Dim lastTime As New List(Of Double)
@@ -3242,11 +3242,11 @@ Module GlbDefinition
 
                     For i = 1 To tP.Steps
 
-                        ' tsteps remembers the output interval reached so far, so later time
+                        ' reachedIvl remembers the output interval reached so far, so later time
                         ' steps resume from it instead of scanning again from the first
                         ' interval.
-                        For No = tsteps To EMod.OutputVars.lstOutPrmIvls.Count - 1
-                            tsteps = No
+                        For No = reachedIvl To EMod.OutputVars.lstOutPrmIvls.Count - 1
+                            reachedIvl = No
                             Dim oPrm As GlbModelE.EModel.OutPrmIvl = EMod.OutputVars.lstOutPrmIvls(No)
 
                             'start at the end of the print interval,
@@ -3267,7 +3267,7 @@ Module GlbDefinition
                                 If User.isGreaterThan(Prnt, tP.t1 + tP.Dt * (i - 1)) Then
                                     stepCount = stepCount + 1
                                     lastTime.Add(CurrentTime)
-                                    tsteps = No
+                                    reachedIvl = No
                                     ' GoTo leaves both inner loops, so each solver step adds
                                     ' at most one printed step even when several print times
                                     ' fall inside it.
@@ -3279,7 +3279,7 @@ Module GlbDefinition
                                 End If
                             Loop
                             If User.isGreaterThan(Prnt, CurrentTime) Then Exit For
-                            tsteps = No
+                            reachedIvl = No
                         Next
 OutOfLoop:
                     Next
