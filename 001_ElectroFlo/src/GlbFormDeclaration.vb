@@ -800,7 +800,7 @@ Module GlbFormDeclaration
             ' just set. Example: tab control 800 high with a 200 high command window gives rows of
             ' 300.
             If frmCmd.Visible Then
-                frmCmd.OffResSW = False
+                frmCmd.ConsoleShown = False
                 frmCmd.ResetSize()
                 frmDraw3d_xy.Height = (MDI3D.TabControl.Height - frmCmd.Height) / 2
             Else

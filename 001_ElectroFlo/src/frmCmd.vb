@@ -221,14 +221,14 @@ Public Class frmCmd
         Try
             ' Clearing the flag first makes ResetSize show the console on load rather than hide
             ' it.
-            OffResSW = False
+            ConsoleShown = False
             ResetSize()
         Catch ex As Exception
             GlbDefinition.User.PrintErr(ex, False, "")
         End Try
     End Sub
 
-    Public OffResSW As Boolean = False
+    Public ConsoleShown As Boolean = False
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()
@@ -262,9 +262,9 @@ Public Class frmCmd
     End Sub
 
     Public Sub ResetSize()
-        ' OffResSW True means the console is shown; each call toggles between showing it at the
+        ' ConsoleShown True means the console is shown; each call toggles between showing it at the
         ' default size and hiding it.
-        If OffResSW = False Then
+        If ConsoleShown = False Then
             Me.Show()
             Me.Left = 0
             ' 42 matches the designer client height: a 4-pixel resize bar, then the 20-pixel
@@ -278,10 +278,10 @@ Public Class frmCmd
             CmdDisplayRichTextBox.Top = ResizeButton.Top + ResizeButton.Height
             CommandTextBox.Top = CmdDisplayRichTextBox.Top + CmdDisplayRichTextBox.Height
             Me.BringToFront()
-            OffResSW = True
+            ConsoleShown = True
         Else
             Me.Hide()
-            OffResSW = False
+            ConsoleShown = False
         End If
     End Sub
 End Class
