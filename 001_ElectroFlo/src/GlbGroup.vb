@@ -389,8 +389,8 @@ Module GlbGroup
                 ' copies them.
                 If Copies > 0 Then
                     'copy solids
-                    For Each sold As GlbGeom.Solid In grp.Solids
-                        sold.Copy_Solid(dX_, dY_, dZ_, Copies, Coord_, sold.Overwrite, CopyBCs_, "", "")
+                    For Each sld As GlbGeom.Solid In grp.Solids
+                        sld.Copy_Solid(dX_, dY_, dZ_, Copies, Coord_, sld.Overwrite, CopyBCs_, "", "")
                     Next
                 Else
                     'move solids
