@@ -211,7 +211,7 @@ Module IDFReader
         Dim boardthickness_Str As String = GetArgsFromString_AcctForQuotes(fieldargs(n_boardoutline_s))(0)
         Dim boardthickness As Single
 
-        Dim board_sbxy As Single = 0.00001 'Largest board x/y dimension
+        Dim board_maxxy As Single = 0.00001 'Largest board x/y dimension
         Dim board_lbxy As Single = 1000000 'Smallest board x/y dimension
 
         '''''Convert to inches
@@ -277,9 +277,9 @@ Module IDFReader
                     ' 0 to 4000 THOU gives 12 THOU, about 0.000305 m before ConversionMult. Only
                     ' loop 0 updates it, and its final value serves every later solid.
                     If v < board_lbxy Then board_lbxy = v
-                    If v > board_sbxy Then board_sbxy = v
+                    If v > board_maxxy Then board_maxxy = v
 
-                    board_curvaturetol = (board_sbxy - board_lbxy) * 0.003
+                    board_curvaturetol = (board_maxxy - board_lbxy) * 0.003
                     If thicknesscheck = "THOU" Then
                         board_curvaturetol = board_curvaturetol / 39370.078
                         board_curvaturetol = board_curvaturetol / GlbModelE.EMod.LengthUnit.ConversionMult
