@@ -212,7 +212,7 @@ Module IDFReader
         Dim boardthickness As Single
 
         Dim board_maxxy As Single = 0.00001 'Largest board x/y dimension
-        Dim board_lbxy As Single = 1000000 'Smallest board x/y dimension
+        Dim board_minxy As Single = 1000000 'Smallest board x/y dimension
 
         '''''Convert to inches
         '''''================================================================================
@@ -276,10 +276,10 @@ Module IDFReader
                     ' Only x is tracked here. The tolerance is 0.3% of the x extent so far: x from
                     ' 0 to 4000 THOU gives 12 THOU, about 0.000305 m before ConversionMult. Only
                     ' loop 0 updates it, and its final value serves every later solid.
-                    If v < board_lbxy Then board_lbxy = v
+                    If v < board_minxy Then board_minxy = v
                     If v > board_maxxy Then board_maxxy = v
 
-                    board_curvaturetol = (board_maxxy - board_lbxy) * 0.003
+                    board_curvaturetol = (board_maxxy - board_minxy) * 0.003
                     If thicknesscheck = "THOU" Then
                         board_curvaturetol = board_curvaturetol / 39370.078
                         board_curvaturetol = board_curvaturetol / GlbModelE.EMod.LengthUnit.ConversionMult
