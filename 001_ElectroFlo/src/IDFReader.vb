@@ -85,7 +85,7 @@ Module IDFReader
         Dim vert_info As String
         Dim x11_str As String
         Dim y11_str As String
-        Dim zaxis_str As String
+        Dim angle_str As String
         Dim thicknesscheck_EMP As String
         Dim thickness_z As String = "0"
         Dim x11 As Single
@@ -373,12 +373,12 @@ Module IDFReader
             End If
 
             If version_identifier = 2.0 Then
-                zaxis_str = fieldargs_placement_single_a(2)
+                angle_str = fieldargs_placement_single_a(2)
             Else
-                zaxis_str = fieldargs_placement_single_a(3)
+                angle_str = fieldargs_placement_single_a(3)
             End If
 
-            angle = CSng(zaxis_str)
+            angle = CSng(angle_str)
             If thicknesscheck = "THOU" Then
                 Dim vert_info_str_array() As String = GetArgsFromString_AcctForQuotes(vert_info_str)
                 x11_str = vert_info_str_array(0)
