@@ -90,7 +90,7 @@ Module IDFReader
         Dim thickness_z As String = "0"
         Dim x11 As Single
         Dim y11 As Single
-        Dim zaxis As Single
+        Dim height_sign As Single
 
         Dim str_output As String = ""
         Dim boardnumber As String = "1"
@@ -352,21 +352,21 @@ Module IDFReader
             ' previous record's settings, or 0 for the first record.
             If version_identifier = 2.0 Then
                 If fieldargs_placement_single_a(3) = "TOP" Then 'position of cutout//
-                    zaxis = 1 'determines if there needs to be an additional thickness subtracted when determining vertical position
+                    height_sign = 1 'determines if there needs to be an additional thickness subtracted when determining vertical position
                     rotation_direction = 1 'rotation direction
                     vert_info_str = vert_info_str & "   " & boardthickness_Str
                 ElseIf fieldargs_placement_single_a(3) = "BOTTOM" Then
-                    zaxis = -1
+                    height_sign = -1
                     rotation_direction = 0
                     vert_info_str = vert_info_str & "   0.000"
                 End If
             ElseIf version_identifier = 3.0 Then
                 If fieldargs_placement_single_a(4) = "TOP" Then 'position of cutout//
-                    zaxis = 1 'determines if there needs to be an additional thickness subtracted when determining vertical position
+                    height_sign = 1 'determines if there needs to be an additional thickness subtracted when determining vertical position
                     rotation_direction = 1 'rotation direction
                     vert_info_str = vert_info_str & "   " & boardthickness_Str
                 ElseIf fieldargs_placement_single_a(4) = "BOTTOM" Then
-                    zaxis = -1
+                    height_sign = -1
                     rotation_direction = 0
                     vert_info_str = vert_info_str & "   0.000"
                 End If
@@ -400,7 +400,7 @@ Module IDFReader
             vert_info_str = CStr(x11) & "    " & CStr(y11) & "    " & CStr(z1)
 
             ' The first .EMP line whose first token equals the outline name supplies the unit
-            ' (token 2) and the height (token 3). The height is signed by zaxis, so 100 THOU on
+            ' (token 2) and the height (token 3). The height is signed by height_sign, so 100 THOU on
             ' BOTTOM gives -0.00254 m.
             x = -1
             For y = 0 To n_placement_EMP_outlines - 1
@@ -411,9 +411,9 @@ Module IDFReader
                     thickness_z = fieldargs_EMP_single(3)
                     thicknesscheck_EMP = fieldargs_EMP_single(2)
                     If thicknesscheck_EMP = "THOU" Then
-                        thickness_z = CStr(CSng(zaxis * (CDbl(thickness_z) / 39370.078)))
+                        thickness_z = CStr(CSng(height_sign * (CDbl(thickness_z) / 39370.078)))
                     ElseIf thicknesscheck_EMP = "MM" Then
-                        thickness_z = CStr(CSng(zaxis * (CDbl(thickness_z) / 1000)))
+                        thickness_z = CStr(CSng(height_sign * (CDbl(thickness_z) / 1000)))
                     End If
                     x = y
                     Exit For
