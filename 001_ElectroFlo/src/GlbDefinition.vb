@@ -1258,14 +1258,14 @@ Module GlbDefinition
             If val >= 100000 Then
                 Return Format(val, "0")
             Else
-                Dim oldval As String = val.ToString
-                If oldval.Length > 6 Then
+                Dim valStr As String = val.ToString
+                If valStr.Length > 6 Then
                     If val < 0.01 Then
                         Return Format(val, "#.00000e+00")
                     End If
-                    Return oldval.Substring(0, 7)
+                    Return valStr.Substring(0, 7)
                 End If
-                Return oldval
+                Return valStr
             End If
         End Function
 
