@@ -2801,15 +2801,15 @@ Module GlbDefinition
             ' spelling) is chosen, and failing that the first entry. With an empty box,
             ' SelectedIndex = 0 throws.
             If tmp Is Nothing OrElse cbomat.Items.Contains(tmp) = False Then
-                Dim c As Boolean = False
+                Dim foundAluminum As Boolean = False
                 For i As Integer = 0 To cbomat.Items.Count - 1
                     If CType(cbomat.Items.Item(i), GlbMat.MaterialE).Name = "Aluminum" Then
                         cbomat.SelectedIndex = i
-                        c = True
+                        foundAluminum = True
                         Exit For
                     End If
                 Next
-                If c = False Then
+                If foundAluminum = False Then
                     cbomat.SelectedIndex = 0
                 End If
             Else
