@@ -48,7 +48,7 @@ Partial Module GlbModelE
                 PrintLine(2)
                 PrintLine(2, "    X1FanL          X1FanR          X2FanL          X2FanR          X3FanL          X3FanR         Cir_OrgX        Cir_Orgy        Cir_Orgz        Rad_Fan      Radh_Fan     Hub%   CS   Dir  NPt  swSwirl  SwrlTp    RPM" & vbTab & "  Slip   SwrlMg   HPower  flowType   Flow    flowRateType  ClckWiseTp")
                 PrintLine(2, "--------------  --------------  --------------  --------------  --------------  --------------  --------------  --------------  --------------  --------------  ---------    -----  ---  ---  ---  ------    -----     ---- ----   ------   -----    -------   ----     -------      --------")  ' RPM/Slip is = 8 digit wide
-                Dim blnCS As Byte = 1
+                Dim fanShape As Byte = 1
                 Dim dirIndex As Short = 3    'flow is in z direction
                 Dim blnNoTDat As Integer = 0
                 Dim Radh_Fan As Single = 0.0!, hubSizePctg As Single = 0.0!
@@ -134,7 +134,7 @@ Partial Module GlbModelE
                         End If
 
                         If fan.blnCircular Then
-                            blnCS = 2     '=2 for circular
+                            fanShape = 2     '=2 for circular
                             RadFan = fan.Radius
                             ' Coff1 and Coff2 are the two cross-plane centre coordinates, in X, Y,
                             ' Z order with the flow axis left out. The cross-plane box is centre
@@ -249,7 +249,7 @@ Partial Module GlbModelE
                         Else
                             ' Square fans write their box as it stands. HubX, Hl1, Hl2 and RadFan
                             ' are set to zero in this branch.
-                            blnCS = 1     '= 1 for Square Fan
+                            fanShape = 1     '= 1 for Square Fan
                             HubX = 0 : Hl1 = 0 : Hl2 = 0 : RadFan = 0
                             If fan.PlaneSW = BCFan.Fan.PlaneSelection.Region Then
                                 L1 = fan.X1
@@ -298,7 +298,7 @@ Partial Module GlbModelE
                         End If
                         ' The field order must follow the header at 54, since values are separated
                         ' only by SPC(2).
-                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), blnCS, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), blnSwrlTp, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
+                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), fanShape, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), blnSwrlTp, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
                         'Only if variable
                         If fan.flowType = BCFan.Fan.FanFlowTypeEnum.FanCurve Then
                             PrintLine(2, SPC(7), "    Fan DP          Fan Q     ")
