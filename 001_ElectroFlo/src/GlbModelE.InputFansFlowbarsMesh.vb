@@ -53,7 +53,7 @@ Partial Module GlbModelE
                 Dim blnNoTDat As Integer = 0
                 Dim Radh_Fan As Single = 0.0!, hubSizePctg As Single = 0.0!
                 Dim blnSwirl As Byte = 0
-                Dim blnSwrlTp As Byte = 1
+                Dim swirlType As Byte = 1
                 Dim fanRPM As Single = 0.0!   'RPM
                 Dim SlipVar As Single = 0.05  'Slip Variable
                 Dim SwrlMg As Single = 0.0!   'Swirl Magnitude
@@ -114,19 +114,19 @@ Partial Module GlbModelE
 
                             'rmp or slip?
                             If fan.isRPM Then
-                                blnSwrlTp = 1  'rpm =1
+                                swirlType = 1  'rpm =1
                                 fanRPM = fan.rpm
                                 SlipVar = fan.slippingFactor * 0.01
                                 SwrlMg = 0.0!
                             Else
-                                blnSwrlTp = 2  'slip =2
+                                swirlType = 2  'slip =2
                                 fanRPM = 0.0
                                 SlipVar = 0.0
                                 SwrlMg = fan.magnitude
                             End If
                         Else
                             blnSwirl = 0
-                            blnSwrlTp = 1
+                            swirlType = 1
                             fanRPM = 0.0
                             SlipVar = 0.0
                             SwrlMg = 0.0
@@ -298,7 +298,7 @@ Partial Module GlbModelE
                         End If
                         ' The field order must follow the header at 54, since values are separated
                         ' only by SPC(2).
-                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), fanShape, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), blnSwrlTp, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
+                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), fanShape, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), swirlType, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
                         'Only if variable
                         If fan.flowType = BCFan.Fan.FanFlowTypeEnum.FanCurve Then
                             PrintLine(2, SPC(7), "    Fan DP          Fan Q     ")
