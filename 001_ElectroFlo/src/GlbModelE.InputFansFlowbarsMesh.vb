@@ -61,7 +61,7 @@ Partial Module GlbModelE
                 Dim flowType As Byte = 0    'Flow Type
                 Dim FanFlowRate As Single = 0.0!
                 Dim FlowRateType As Byte = 1   'volumetric flow rate
-                Dim blnClockWise As Byte = 1   'default is clock wise
+                Dim clockWiseType As Byte = 1   'default is clock wise
 
                 For Each fan In Me.BCFans.Values
                     ' Same filter as the count above. Change both together or the count line will
@@ -107,9 +107,9 @@ Partial Module GlbModelE
                             blnSwirl = 1
                             'Swirl Type Index
                             If fan.isClockWise Then
-                                blnClockWise = 1
+                                clockWiseType = 1
                             Else
-                                blnClockWise = 2
+                                clockWiseType = 2
                             End If
 
                             'rmp or slip?
@@ -130,7 +130,7 @@ Partial Module GlbModelE
                             fanRPM = 0.0
                             SlipVar = 0.0
                             SwrlMg = 0.0
-                            blnClockWise = 1
+                            clockWiseType = 1
                         End If
 
                         If fan.blnCircular Then
@@ -298,7 +298,7 @@ Partial Module GlbModelE
                         End If
                         ' The field order must follow the header at 54, since values are separated
                         ' only by SPC(2).
-                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), fanShape, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), swirlType, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), blnClockWise)
+                        PrintLine(2, CStrInvariant(L1), SPC(2), CStrInvariant(L2), SPC(2), CStrInvariant(WL1), SPC(2), CStrInvariant(WL2), SPC(2), CStrInvariant(RL1), SPC(2), CStrInvariant(RL2), SPC(2), CStrInvariant(HubX), SPC(2), CStrInvariant(Hl1), SPC(2), CStrInvariant(Hl2), SPC(2), CStrInvariant(RadFan), SPC(2), CStrInvariant(Radh_Fan), SPC(2), CStrInvariant(hubSizePctg), SPC(2), fanShape, SPC(2), dirIndex, SPC(2), nTable, SPC(2), blnSwirl, SPC(2), swirlType, SPC(2), CStrInvariant(fanRPM), SPC(2), CStrInvariant(SlipVar), SPC(2), CStrInvariant(SwrlMg), SPC(2), CStrInvariant(HPower), SPC(2), flowType, SPC(2), CStrInvariant(FanFlowRate), SPC(2), FlowRateType, SPC(2), clockWiseType)
                         'Only if variable
                         If fan.flowType = BCFan.Fan.FanFlowTypeEnum.FanCurve Then
                             PrintLine(2, SPC(7), "    Fan DP          Fan Q     ")
