@@ -329,7 +329,7 @@ Partial Module GlbModelE
             Dim xmax As Double, ymax As Double, zmax As Double
             Dim Dir As Short
             Dim fbName As String
-            Dim width As Double
+            Dim radius As Double
             PrintLine(2, "==========================================================")
             PrintLine(2, "<< Flowbars >>")
             PrintLine(2)
@@ -390,21 +390,21 @@ Partial Module GlbModelE
                         'Radius
                         Select Case f.Shape
                             Case BCFlowBarE.EFlowBarE.FBTypeEnum.Rectangular
-                                width = Math.Sqrt((f.Width * f.Height) / Math.PI)
+                                radius = Math.Sqrt((f.Width * f.Height) / Math.PI)
                             Case BCFlowBarE.EFlowBarE.FBTypeEnum.Oval
-                                width = Math.Sqrt(f.Width * f.Height * 0.25)
+                                radius = Math.Sqrt(f.Width * f.Height * 0.25)
                             Case Else
-                                width = Math.Sqrt(f.Width * f.Height * 0.25)
+                                radius = Math.Sqrt(f.Width * f.Height * 0.25)
                         End Select
                         ' The radius is scaled here on its own. RoundAndChangeUnit below handles
                         ' only the six bounds.
-                        width = width * UnitChange
+                        radius = radius * UnitChange
                         ' The start can lie past the end on the flow axis (a negative Dir), so the
                         ' bounds are passed through FixLeftRight before they are scaled and
                         ' printed.
                         GlbDefinition.User.FixLeftRight(xmin, xmax, ymin, ymax, zmin, zmax)
                         RoundAndChangeUnit(xmin, xmax, ymin, ymax, zmin, zmax, Me.UnitChange)
-                        PrintLine(2, ifb1, SPC(2), CStrInvariant(xmin), SPC(2), CStrInvariant(xmax), SPC(2), CStrInvariant(ymin), SPC(2), CStrInvariant(ymax), SPC(2), CStrInvariant(zmin), SPC(2), CStrInvariant(zmax), SPC(2), CStrInvariant(width), SPC(2), Dir, SPC(2), type, SPC(2), "'" & namecnt & "'")
+                        PrintLine(2, ifb1, SPC(2), CStrInvariant(xmin), SPC(2), CStrInvariant(xmax), SPC(2), CStrInvariant(ymin), SPC(2), CStrInvariant(ymax), SPC(2), CStrInvariant(zmin), SPC(2), CStrInvariant(zmax), SPC(2), CStrInvariant(radius), SPC(2), Dir, SPC(2), type, SPC(2), "'" & namecnt & "'")
                     Next
                 Next
 
