@@ -309,19 +309,19 @@ Partial Module GlbModelE
                             mtClony.CopyConstruct(mt)
                             ' The swaps act on the TempDepProps of the copy built by
                             ' CopyConstruct, not on mt.
-                            For Each mtPropClony1 In mtClony.TempDepProps
-                                Dim a = mtPropClony1.Ky
-                                mtPropClony1.Ky = mtPropClony1.Kz
-                                mtPropClony1.Kz = a
+                            For Each tdProp In mtClony.TempDepProps
+                                Dim a = tdProp.Ky
+                                tdProp.Ky = tdProp.Kz
+                                tdProp.Kz = a
                             Next
                             inpInfo.lstInpMaterials.Add(mtClony)
 
                             Dim mtClonz As New GlbMat.MaterialE
                             mtClonz.CopyConstruct(mt)
-                            For Each mtPropClony1 In mtClonz.TempDepProps
-                                Dim a = mtPropClony1.Kx
-                                mtPropClony1.Kx = mtPropClony1.Kz
-                                mtPropClony1.Kz = a
+                            For Each tdProp In mtClonz.TempDepProps
+                                Dim a = tdProp.Kx
+                                tdProp.Kx = tdProp.Kz
+                                tdProp.Kz = a
                             Next
                             inpInfo.lstInpMaterials.Add(mtClonz)
                         End If
@@ -343,19 +343,19 @@ Partial Module GlbModelE
                     If bmat.SWorth = 1 Then
                         Dim mtClony As New GlbMat.MaterialE
                         mtClony.CopyConstruct(bmat)
-                        For Each mtPropClony1 In mtClony.TempDepProps
-                            Dim a = mtPropClony1.Ky
-                            mtPropClony1.Ky = mtPropClony1.Kz
-                            mtPropClony1.Kz = a
+                        For Each tdProp In mtClony.TempDepProps
+                            Dim a = tdProp.Ky
+                            tdProp.Ky = tdProp.Kz
+                            tdProp.Kz = a
                         Next
                         inpInfo.lstInpMaterials.Add(mtClony)
 
                         Dim mtClonz As New GlbMat.MaterialE
                         mtClonz.CopyConstruct(bmat)
-                        For Each mtPropClony1 In mtClonz.TempDepProps
-                            Dim a = mtPropClony1.Kx
-                            mtPropClony1.Kx = mtPropClony1.Kz
-                            mtPropClony1.Kz = a
+                        For Each tdProp In mtClonz.TempDepProps
+                            Dim a = tdProp.Kx
+                            tdProp.Kx = tdProp.Kz
+                            tdProp.Kz = a
                         Next
                         inpInfo.lstInpMaterials.Add(mtClonz)
                     End If
