@@ -15,7 +15,7 @@ Partial Module GlbModelE
         Private Sub Input_PointSources()
             Dim VarTyp As Byte, SourceVarTyp As Byte
             Dim SVal As Single
-            Dim VarTyps As String
+            Dim SValStr As String
             Dim pntsrc As BCPointSource.PointSource
 
             For Each pntsrc In BCPointSources.Values
@@ -48,7 +48,7 @@ Partial Module GlbModelE
                         End Select
                         ' SVal is already in SI at this point. For example, 1.5 becomes
                         ' "1.50000000e+00".
-                        VarTyps = Utility.CSciStrInvariant(SVal, "#.00000000e+00")
+                        SValStr = Utility.CSciStrInvariant(SVal, "#.00000000e+00")
 
                         Dim I1 = 0
                         Dim J1 = 0
@@ -79,7 +79,7 @@ Partial Module GlbModelE
                             J1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.Y1, MeshProperties.x2fm, MeshProperties.jmax, True)
                             K1 = GlbDefinition.User.getMeshIJKOfLocation(pntsrc.Z1, MeshProperties.x3fm, MeshProperties.kmax, True)
 
-                            inpInfo.lstPointSources.Add(New clsInputE.inpPointSource(VarTyps, I1, J1, K1, SourceVarTyp, VarTyp, pntsrc.DataSW, conv1, offset1, pntsrc.Functs, pntsrc.Tables, pntsrc.Name))
+                            inpInfo.lstPointSources.Add(New clsInputE.inpPointSource(SValStr, I1, J1, K1, SourceVarTyp, VarTyp, pntsrc.DataSW, conv1, offset1, pntsrc.Functs, pntsrc.Tables, pntsrc.Name))
                         Else
                             For Each blk As GlbBlk.Block In pntsrc.Blocks
                                 If blk.Solid.Include Then
@@ -90,7 +90,7 @@ Partial Module GlbModelE
                                     J1 = GlbDefinition.User.getMeshIJKOfLocation(Y, MeshProperties.x2fm, MeshProperties.jmax, True)
                                     K1 = GlbDefinition.User.getMeshIJKOfLocation(Z, MeshProperties.x3fm, MeshProperties.kmax, True)
 
-                                    inpInfo.lstPointSources.Add(New clsInputE.inpPointSource(VarTyps, I1, J1, K1, SourceVarTyp, VarTyp, pntsrc.DataSW, conv1, offset1, pntsrc.Functs, pntsrc.Tables, pntsrc.Name))
+                                    inpInfo.lstPointSources.Add(New clsInputE.inpPointSource(SValStr, I1, J1, K1, SourceVarTyp, VarTyp, pntsrc.DataSW, conv1, offset1, pntsrc.Functs, pntsrc.Tables, pntsrc.Name))
                                 End If
                             Next
                         End If
