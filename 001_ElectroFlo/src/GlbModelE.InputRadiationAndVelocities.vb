@@ -158,21 +158,21 @@ Partial Module GlbModelE
 
                         ' The sign gives the facing and the magnitude gives the axis (1 = X, 2 =
                         ' Y, 3 = Z). A direction matching no case keeps the default 1.
-                        Dim flg As Integer
-                        flg = 1
+                        Dim dirIndex As Integer
+                        dirIndex = 1
                         Select Case Pl.Pln.Direction
                             Case PlnDirEnum.Xneg
-                                flg = -1
+                                dirIndex = -1
                             Case PlnDirEnum.Xpos
-                                flg = 1
+                                dirIndex = 1
                             Case PlnDirEnum.Yneg
-                                flg = -2
+                                dirIndex = -2
                             Case PlnDirEnum.Ypos
-                                flg = 2
+                                dirIndex = 2
                             Case PlnDirEnum.Zneg
-                                flg = -3
+                                dirIndex = -3
                             Case PlnDirEnum.Zpos
-                                flg = 3
+                                dirIndex = 3
                         End Select
 
                         ' Set to 1 only when the surface's cell index falls outside the mesh (0,
@@ -265,7 +265,7 @@ Partial Module GlbModelE
                               TAB(230), Jmx,
                               TAB(235), Kmn,
                               TAB(240), Kmx,
-                              TAB(245), flg,
+                              TAB(245), dirIndex,
                               TAB(250), IsOuter,
                               TAB(275), grpidx)
                     Catch ex As Exception
