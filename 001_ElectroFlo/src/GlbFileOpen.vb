@@ -1669,7 +1669,7 @@ l2:
                 Temp = "Point Source BC Section (016)."
                 POSI = POSI + 3
                 Dim BCGNamestr As String, pipeDiam As String, BCmulti As String, astrBCX1 As String
-                Dim astrBCY1 As String, astrBCZ1 As String, mulbc As String, watrT As String, massflo As String
+                Dim astrBCY1 As String, astrBCZ1 As String, mulbc As String, watrT As String, electricSW As String
                 Dim pntSrcType As BCPointSource.PSrcTypeEnum
                 Dim swAd As Boolean
                 Dim BCPointSrcNum As Integer = CInt(S(POSI))
@@ -1685,19 +1685,19 @@ l2:
                         watrT = tabVar(5)
                         BCmulti = tabVar(6)
                         mulbc = tabVar(7)
-                        massflo = tabVar(8)
+                        electricSW = tabVar(8)
                         Dim excludeFlag As String = tabVar(9)
 
-                        ' watrT = 1 gives Heat when massflo = 0 and Current otherwise. Any other
-                        ' watrT gives Temperature when massflo = 0 and Voltage otherwise.
+                        ' watrT = 1 gives Heat when electricSW = 0 and Current otherwise. Any other
+                        ' watrT gives Temperature when electricSW = 0 and Voltage otherwise.
                         If CInt(watrT) = 1 Then
-                            If CInt(massflo) = 0 Then
+                            If CInt(electricSW) = 0 Then
                                 pntSrcType = BCPointSource.PSrcTypeEnum.Heat
                             Else
                                 pntSrcType = BCPointSource.PSrcTypeEnum.Current
                             End If
                         Else
-                            If CInt(massflo) = 0 Then
+                            If CInt(electricSW) = 0 Then
                                 pntSrcType = BCPointSource.PSrcTypeEnum.Temperature
                             Else
                                 pntSrcType = BCPointSource.PSrcTypeEnum.Voltage
