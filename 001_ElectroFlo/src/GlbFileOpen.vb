@@ -1669,7 +1669,7 @@ l2:
                 Temp = "Point Source BC Section (016)."
                 POSI = POSI + 3
                 Dim BCGNamestr As String, pipeDiam As String, BCmulti As String, astrBCX1 As String
-                Dim astrBCY1 As String, astrBCZ1 As String, mulbc As String, watrT As String, electricSW As String
+                Dim astrBCY1 As String, astrBCZ1 As String, mulbc As String, heatOrCurrentSW As String, electricSW As String
                 Dim pntSrcType As BCPointSource.PSrcTypeEnum
                 Dim swAd As Boolean
                 Dim BCPointSrcNum As Integer = CInt(S(POSI))
@@ -1682,15 +1682,15 @@ l2:
                         astrBCX1 = tabVar(2)
                         astrBCY1 = tabVar(3)
                         astrBCZ1 = tabVar(4)
-                        watrT = tabVar(5)
+                        heatOrCurrentSW = tabVar(5)
                         BCmulti = tabVar(6)
                         mulbc = tabVar(7)
                         electricSW = tabVar(8)
                         Dim excludeFlag As String = tabVar(9)
 
-                        ' watrT = 1 gives Heat when electricSW = 0 and Current otherwise. Any other
-                        ' watrT gives Temperature when electricSW = 0 and Voltage otherwise.
-                        If CInt(watrT) = 1 Then
+                        ' heatOrCurrentSW = 1 gives Heat when electricSW = 0 and Current otherwise. Any other
+                        ' heatOrCurrentSW gives Temperature when electricSW = 0 and Voltage otherwise.
+                        If CInt(heatOrCurrentSW) = 1 Then
                             If CInt(electricSW) = 0 Then
                                 pntSrcType = BCPointSource.PSrcTypeEnum.Heat
                             Else
