@@ -2617,15 +2617,15 @@ l3:
                 POSI = POSI + 6
                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                 Dim voltCalc As Integer = 1
-                Dim tmrad As Double = 0.0#
+                Dim tmxVolt As Double = 0.0#
                 voltCalc = CInt(tabVar(0))
                 ' A missing or non-numeric time leaves TmxVolt at 0.
                 Try
-                    tmrad = CDbl(tabVar(1))
+                    tmxVolt = CDbl(tabVar(1))
                 Catch ex As Exception
 
                 End Try
-                EMod.TmxVolt = CSng(tmrad)
+                EMod.TmxVolt = CSng(tmxVolt)
                 EMod.IStpVolt = CShort(voltCalc)
 #End Region
             Catch ex As Exception
