@@ -1571,7 +1571,7 @@ nextj:
         Dim atmp As Double
         Dim ll1, ll2 As Double
         Dim kkk As Integer
-        Dim acfile As String = ""
+        Dim tmpSolidName As String = ""
         Try
             Dim ext As New GlbMultiSys.Extent
             'Determine
@@ -1638,27 +1638,27 @@ nextj:
 
                 ' The name must not clash with an existing solid, since the temporary solid is
                 ' deleted by this name after SubBry2.
-                acfile = "Delete_Me_" & User.getNextNameIndexDict("Delete_Me_", EMod.Solids_Dict)
+                tmpSolidName = "Delete_Me_" & User.getNextNameIndexDict("Delete_Me_", EMod.Solids_Dict)
 
-                solid.Create_solid_helper(acfile, "Global", mat.Name, EMod.CurrentPart.Name, "", EMod.CurrentPart.AssemblyPtr.Name, "True", "False", 0, 0, 0, "True", "0", "", False)
+                solid.Create_solid_helper(tmpSolidName, "Global", mat.Name, EMod.CurrentPart.Name, "", EMod.CurrentPart.AssemblyPtr.Name, "True", "False", 0, 0, 0, "True", "0", "", False)
 
                 Dim regCnt As Integer = 0
                 ' Each shadow block becomes a block of the temporary solid, so the blocks are part
                 ' of cMdl when SubBry2 recomputes its grids.
                 For Each reg As Region In shadowRegions
                     Dim bk As Block = New Block
-                    bk.create_block(acfile, regCnt, reg.X1, reg.Y1, reg.Z1, reg.X2, reg.Y2, reg.Z2, "False", "Global", "", "0", "0", True)
+                    bk.create_block(tmpSolidName, regCnt, reg.X1, reg.Y1, reg.Z1, reg.X2, reg.Y2, reg.Z2, "False", "Global", "", "0", "0", True)
                     regCnt += 1
                 Next
                 User.decMultiFuncLevel()
                 EMod.Block_Priority()
                 SubBry2(SubBryFile, cMdl, ext)
-                If acfile <> "" Then
+                If tmpSolidName <> "" Then
                     Dim solid2 As Solid = New Solid
                     User.incMultiFuncLevel()
                     ' The temporary solid is removed right after SubBry2, so only the SubBry
                     ' arrays keep its effect.
-                    solid2.delete_solid(acfile)
+                    solid2.delete_solid(tmpSolidName)
                     EMod.Block_Priority()
                     User.decMultiFuncLevel()
                 End If
