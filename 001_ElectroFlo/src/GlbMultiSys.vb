@@ -1171,7 +1171,7 @@ nextj:
         sw.WriteLine("1")
         sw.WriteLine(numElts)
 
-        Dim rXZ As Double
+        Dim eltArea As Double
         Dim elNumUsed As Integer = 0
         Dim numRo As Integer = 0
         Dim dir As Short
@@ -1188,15 +1188,15 @@ nextj:
             elNumUsed += 1
             dir = getDirAsNum(elt.dir)
             For Each smallElt As MultiSysData.EFloMeshElt In elt.lstEFLmeshElts
-                rXZ = smallElt.Area
+                eltArea = smallElt.Area
                 ' Pieces without a positive area are reported and left out, and they do not
                 ' advance numRo.
-                If rXZ > 0 Then
+                If eltArea > 0 Then
                     numRo += 1
                     Dim cond As Double = EMod.MeshProperties.DcMT1(smallElt.i, smallElt.j, smallElt.k)
                     Dim l As Double = EMod.MeshProperties.DXM1(smallElt.i) / 2
                     elt1 = numRo & "   -1 -1 0  0 " & elNumUsed & "  " & CStr(-dir) & " "
-                    elt2 = Format(cond, "#.00000000e+00") & "  " & Format(l, "#.00000000e+00") & "   " & smallElt.i & "   " & smallElt.j & "   " & smallElt.k & "   " & dir & "   " & CStr(rXZ)
+                    elt2 = Format(cond, "#.00000000e+00") & "  " & Format(l, "#.00000000e+00") & "   " & smallElt.i & "   " & smallElt.j & "   " & smallElt.k & "   " & dir & "   " & CStr(eltArea)
                     sw.WriteLine(elt1 & elt2)
                 Else
                     User.PrintWarn(smallElt.i & " " & smallElt.j & " " & smallElt.k & " in dir " & elt.dir & " has 0 area")
