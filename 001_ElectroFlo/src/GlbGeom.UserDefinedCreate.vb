@@ -327,7 +327,7 @@ Partial Module GlbGeom
             Dim blkmark(Nx - 1, Ny - 1) As Integer
             Dim i1 As Integer
             Dim m As Integer, i As Integer
-            Dim xkrit As Integer
+            Dim insideSW As Integer
             Dim aj12, ak12, bj12, bk12, bm As Double
             Dim xk As Double
 
@@ -386,19 +386,19 @@ loop_continue_across:
                 ' that cell's centre. Cells reached while inside are marked, and the cell where
                 ' the flip leaves the outline is not. Column Nx-1 and row Ny-1 never receive
                 ' crossings, so they stay 0.
-                xkrit = 0
+                insideSW = 0
                 For m = 0 To Nx - 1
-                    If (xkrit = 1) Then
+                    If (insideSW = 1) Then
                         If (xh(m, j) Mod 2 = 0) Then
                             blkmark(m, j) = -1
                         Else
-                            xkrit = 0
+                            insideSW = 0
                         End If
                         GoTo end_loop_here
                     End If
                     If (xh(m, j) Mod 2 <> 0) Then
                         blkmark(m, j) = -1
-                        xkrit = 1
+                        insideSW = 1
                     End If
 end_loop_here:
                 Next m
@@ -442,19 +442,19 @@ loop_continue_down:
 
                 'mark prism out of the array
                 For j = 0 To Ny - 1
-                    xkrit = 0
+                    insideSW = 0
                     For m = 0 To Nx - 1
-                        If (xkrit = 1) Then
+                        If (insideSW = 1) Then
                             If (xh(m, j) Mod 2 = 0) Then
                                 blkmark(m, j) = 0
                             Else
-                                xkrit = 0
+                                insideSW = 0
                             End If
                             GoTo end_loop_down
                         End If
                         If (xh(m, j) Mod 2 <> 0) Then
                             blkmark(m, j) = 0
-                            xkrit = 1
+                            insideSW = 1
                         End If
 end_loop_down:
                     Next m
