@@ -63,27 +63,27 @@ Partial Module GlbGeom
                 End If
 
                 'Now make the blocks and the surface only BCs
-                For Each vb6blk In Components.Values
+                For Each compBlk In Components.Values
                     Dim newBlk As New Block
                     Dim newX1, newY1, newZ1 As Double
                     ' Each block corner moves by the frame-converted offset times the copy number.
                     ' An offset of 2 on copy 3 moves a corner by 6.
-                    newX1 = vb6blk.X1user + xT * I
-                    newY1 = vb6blk.Y1user + yT * I
-                    newZ1 = vb6blk.Z1user + zT * I
+                    newX1 = compBlk.X1user + xT * I
+                    newY1 = compBlk.Y1user + yT * I
+                    newZ1 = compBlk.Z1user + zT * I
                     Dim newX2, newY2, newZ2 As Double
-                    newX2 = vb6blk.X2user + xT * I
-                    newY2 = vb6blk.Y2user + yT * I
-                    newZ2 = vb6blk.Z2user + zT * I
+                    newX2 = compBlk.X2user + xT * I
+                    newY2 = compBlk.Y2user + yT * I
+                    newZ2 = compBlk.Z2user + zT * I
 
                     ' Corners are passed in global terms. The copy keeps the source block's ID,
                     ' thickness, cut-out flag and 2D direction.
-                    newBlk.create_block(solid.Name, CStr(vb6blk.ID), CStr(newX1), CStr(newY1), CStr(newZ1), CStr(newX2), CStr(newY2), CStr(newZ2), CStr(vb6blk.CutOut), "Global", "", CStr(vb6blk.direction2D), CStr(vb6blk.thickness), True)
+                    newBlk.create_block(solid.Name, CStr(compBlk.ID), CStr(newX1), CStr(newY1), CStr(newZ1), CStr(newX2), CStr(newY2), CStr(newZ2), CStr(compBlk.CutOut), "Global", "", CStr(compBlk.direction2D), CStr(compBlk.thickness), True)
 
                     If CopyBCs_ = True Then
-                        CopyBlockAndSurfaceBCs(vb6blk, newBlk)
+                        CopyBlockAndSurfaceBCs(compBlk, newBlk)
                     End If
-                Next vb6blk
+                Next compBlk
                 ' Temp advances once per copy, so copies are named Name_1, Name_2 and so on,
                 ' unless the catch above reset the sequence.
                 Temp += 1
@@ -277,23 +277,23 @@ Partial Module GlbGeom
                 End If
 
                 'Now make the blocks and the surface only BCs
-                For Each vb6blk In Components.Values
+                For Each compBlk In Components.Values
                     Dim newBlk As New Block
                     Dim newX1, newY1, newZ1 As Double
-                    newX1 = vb6blk.X1user + xT * I
-                    newY1 = vb6blk.Y1user + yT * I
-                    newZ1 = vb6blk.Z1user + zT * I
+                    newX1 = compBlk.X1user + xT * I
+                    newY1 = compBlk.Y1user + yT * I
+                    newZ1 = compBlk.Z1user + zT * I
                     Dim newX2, newY2, newZ2 As Double
-                    newX2 = vb6blk.X2user + xT * I
-                    newY2 = vb6blk.Y2user + yT * I
-                    newZ2 = vb6blk.Z2user + zT * I
+                    newX2 = compBlk.X2user + xT * I
+                    newY2 = compBlk.Y2user + yT * I
+                    newZ2 = compBlk.Z2user + zT * I
 
-                    newBlk.create_block(solid.Name, CStr(vb6blk.ID), CStr(newX1), CStr(newY1), CStr(newZ1), CStr(newX2), CStr(newY2), CStr(newZ2), CStr(vb6blk.CutOut), "Global", "", CStr(vb6blk.direction2D), CStr(vb6blk.thickness), True)
+                    newBlk.create_block(solid.Name, CStr(compBlk.ID), CStr(newX1), CStr(newY1), CStr(newZ1), CStr(newX2), CStr(newY2), CStr(newZ2), CStr(compBlk.CutOut), "Global", "", CStr(compBlk.direction2D), CStr(compBlk.thickness), True)
 
                     If CopyBCs_ = True Then
-                        CopyBlockAndSurfaceBCs(vb6blk, newBlk)
+                        CopyBlockAndSurfaceBCs(compBlk, newBlk)
                     End If
-                Next vb6blk
+                Next compBlk
                 Temp += 1
             Next
         End Sub
@@ -362,23 +362,23 @@ Partial Module GlbGeom
             getGlobalValuesFromSolidCoordsAndCrdFrm(xori, yori, zori, Coord_, xori, yori, zori)
 
             If Copies = 0 Then
-                For Each vb6blk In Components.Values
-                    vb6blk.Rotate_Surfaces_Of_Block(vb6blk, idirect, CInt(Rotangle))
+                For Each compBlk In Components.Values
+                    compBlk.Rotate_Surfaces_Of_Block(compBlk, idirect, CInt(Rotangle))
                     'rotate block
                     Dim rot_x1, rot_x2, rot_y1, rot_y2, rot_z1, rot_z2 As Double
-                    rot_x1 = vb6blk.X1user
-                    rot_x2 = vb6blk.X2user
-                    rot_y1 = vb6blk.Y1user
-                    rot_y2 = vb6blk.Y2user
-                    rot_z1 = vb6blk.Z1user
-                    rot_z2 = vb6blk.Z2user
+                    rot_x1 = compBlk.X1user
+                    rot_x2 = compBlk.X2user
+                    rot_y1 = compBlk.Y1user
+                    rot_y2 = compBlk.Y2user
+                    rot_z1 = compBlk.Z1user
+                    rot_z2 = compBlk.Z2user
                     User.Rotate_Point(idirect, rot_x1, rot_y1, rot_z1, xori, yori, zori, Rotangle)
                     User.Rotate_Point(idirect, rot_x2, rot_y2, rot_z2, xori, yori, zori, Rotangle)
                     ' Rotation can reverse which corner is lower on an axis. An x range from 1 to
                     ' 3 turned 180 degrees about the origin becomes -1 to -3, so the pair is
                     ' reordered here.
                     User.FixLeftRight(rot_x1, rot_x2, rot_y1, rot_y2, rot_z1, rot_z2)
-                    vb6blk.setGlobalBlockDimensions(rot_x1, rot_x2, rot_y1, rot_y2, rot_z1, rot_z2, True)
+                    compBlk.setGlobalBlockDimensions(rot_x1, rot_x2, rot_y1, rot_y2, rot_z1, rot_z2, True)
                 Next
             Else
                 Dim PartName As String = ""
@@ -401,31 +401,31 @@ Partial Module GlbGeom
                         CopySolidBCs(Me, new_solid)
                     End If
 
-                    For Each vb6blk In Components.Values
+                    For Each compBlk In Components.Values
                         'rotate block
                         Dim rot_x1, rot_x2, rot_y1, rot_y2, rot_z1, rot_z2 As Double
-                        rot_x1 = vb6blk.X1user
-                        rot_x2 = vb6blk.X2user
-                        rot_y1 = vb6blk.Y1user
-                        rot_y2 = vb6blk.Y2user
-                        rot_z1 = vb6blk.Z1user
-                        rot_z2 = vb6blk.Z2user
+                        rot_x1 = compBlk.X1user
+                        rot_x2 = compBlk.X2user
+                        rot_y1 = compBlk.Y1user
+                        rot_y2 = compBlk.Y2user
+                        rot_z1 = compBlk.Z1user
+                        rot_z2 = compBlk.Z2user
                         User.Rotate_Point(idirect, rot_x1, rot_y1, rot_z1, xori, yori, zori, CInt(Rotangle * I))
                         User.Rotate_Point(idirect, rot_x2, rot_y2, rot_z2, xori, yori, zori, CInt(Rotangle * I))
                         User.FixLeftRight(rot_x1, rot_x2, rot_y1, rot_y2, rot_z1, rot_z2)
 
-                        Dim newDirec2D As Direction2DEnum = vb6blk.direction2D
+                        Dim newDirec2D As Direction2DEnum = compBlk.direction2D
                         ' The 2D direction is turned by the same angle so it follows the rotated
                         ' block.
                         newDirec2D = User.get2dDirectionFromRotation(newDirec2D, idirect, CInt(Rotangle * I))
 
                         Dim newBlk As New Block
-                        newBlk.create_block(new_solid.Name, CStr(vb6blk.ID), CStr(rot_x1), CStr(rot_y1), CStr(rot_z1), CStr(rot_x2), CStr(rot_y2), CStr(rot_z2), CStr(vb6blk.CutOut), "Global", "", CStr(newDirec2D), CStr(vb6blk.thickness), True)
+                        newBlk.create_block(new_solid.Name, CStr(compBlk.ID), CStr(rot_x1), CStr(rot_y1), CStr(rot_z1), CStr(rot_x2), CStr(rot_y2), CStr(rot_z2), CStr(compBlk.CutOut), "Global", "", CStr(newDirec2D), CStr(compBlk.thickness), True)
 
                         If CopyBCs_ = True Then
-                            CopyBlockAndSurfaceBCs(vb6blk, newBlk)
+                            CopyBlockAndSurfaceBCs(compBlk, newBlk)
                         End If
-                    Next vb6blk
+                    Next compBlk
                 Next I
             End If
 
