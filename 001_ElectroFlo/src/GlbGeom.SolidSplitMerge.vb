@@ -328,7 +328,7 @@ Partial Module GlbGeom
 			
 			'now organize the block groups with thier new solids based on the shared materials
 			'set solids and groupnums
-			Dim GN_str As String = ""
+			Dim matName As String = ""
 			
 			'code to set a block list so the material grid can function
 			'function takes list of solids but the solid is gone
@@ -358,7 +358,7 @@ Partial Module GlbGeom
             ' material stays empty and the part is "Default".
             If lstSldNms.Count > 0 Then
                 Dim blkTest As Block = GlbDefinition.User.getBlockFromName(lstSldNms.Item(0))
-                GN_str = blkTest.Solid.mat.Name
+                matName = blkTest.Solid.mat.Name
                 SolStr_out = blkTest.Solid.PartPtr.Name
 
             End If
@@ -376,7 +376,7 @@ Partial Module GlbGeom
 			For Each sn As Integer In lstElCndt
 				If Not GlbModelE.EMod.Solids_Dict.ContainsKey(SolStr_uh & sn) Then
 					Dim sldOut As New GlbGeom.Solid_Imported
-					sldOut.Create_solid_helper(SolStr_uh & sn, "Global", GN_str, SolStr_out, "", "Model", "True", "False", 0, 0, 0, "True", "0", "", False)
+					sldOut.Create_solid_helper(SolStr_uh & sn, "Global", matName, SolStr_out, "", "Model", "True", "False", 0, 0, 0, "True", "0", "", False)
 				End If
 			Next
 			
