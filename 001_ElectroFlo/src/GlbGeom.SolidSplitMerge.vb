@@ -352,14 +352,14 @@ Partial Module GlbGeom
 			frmCndPost.getCndBlks(lstSldNms, lstElCndt, frmCndPost.lstGrpNums)
 			
 			'set numbers
-			Dim SolStr_out As String
-			SolStr_out = "Default"
+			Dim prtName As String
+			prtName = "Default"
             ' Material and part are taken from the first block's solid. With no blocks, the
             ' material stays empty and the part is "Default".
             If lstSldNms.Count > 0 Then
                 Dim blkTest As Block = GlbDefinition.User.getBlockFromName(lstSldNms.Item(0))
                 matName = blkTest.Solid.mat.Name
-                SolStr_out = blkTest.Solid.PartPtr.Name
+                prtName = blkTest.Solid.PartPtr.Name
 
             End If
 
@@ -376,7 +376,7 @@ Partial Module GlbGeom
 			For Each sn As Integer In lstElCndt
 				If Not GlbModelE.EMod.Solids_Dict.ContainsKey(SolStr_uh & sn) Then
 					Dim sldOut As New GlbGeom.Solid_Imported
-					sldOut.Create_solid_helper(SolStr_uh & sn, "Global", matName, SolStr_out, "", "Model", "True", "False", 0, 0, 0, "True", "0", "", False)
+					sldOut.Create_solid_helper(SolStr_uh & sn, "Global", matName, prtName, "", "Model", "True", "False", 0, 0, 0, "True", "0", "", False)
 				End If
 			Next
 			
