@@ -167,12 +167,12 @@ Partial Module GlbGeom
                 ' Only volume blocks are replaced, and planar blocks stay in the solid. They are
                 ' collected into a list first so that deleting them does not happen while
                 ' Components is being enumerated.
-                Dim lstBocks As New List(Of Block)
+                Dim lstBlocks As New List(Of Block)
                 For Each CurrentB In Components.Values
-                    If CurrentB.direction2D = Direction2DEnum.ThreeD Then lstBocks.Add(CurrentB)
+                    If CurrentB.direction2D = Direction2DEnum.ThreeD Then lstBlocks.Add(CurrentB)
                 Next
-                For I = lstBocks.Count - 1 To 0 Step -1
-                    lstBocks(I).Delete()
+                For I = lstBlocks.Count - 1 To 0 Step -1
+                    lstBlocks(I).Delete()
                 Next
 
                 Dim CurrentR As Region
