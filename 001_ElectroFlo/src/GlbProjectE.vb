@@ -48,14 +48,14 @@ Module GlbProjectE
             My.Computer.FileSystem.WriteAllText(path & "\MSErrStat.dat", "   1" & vbCrLf, False, System.Text.Encoding.ASCII)
 
             Dim MaxSt As String       'Value used for files when MS group is inactive
-            Dim Trans As String       'Value used for files when MS group is inactive
+            Dim WideSpacer As String       'Value used for files when MS group is inactive
             MaxSt = "0.00000E+00"       'Initialize Value
-            Trans = "          "       'Initialize Value
+            WideSpacer = "          "       'Initialize Value
             Dim Spacer As String = "   "     'Used for spacing in file
             Dim DoubleSpacer As String = Spacer & Spacer   'Used for spacing in file 
             Dim SwStatFile As String = "   0      "       'Value used for files when MS group is inactive
             Dim MDP_Line As String     'String used to create text of points for surface
-            MDP_Line = MaxSt & Trans & MaxSt & Trans & MaxSt
+            MDP_Line = MaxSt & WideSpacer & MaxSt & WideSpacer & MaxSt
             Dim ErrLine As String = ""       'String used to create Error file
             Dim modelNum As Short      'Model Index used in file
             modelNum = 0
