@@ -574,7 +574,7 @@ Partial Module GlbFile
                             Else
                                 walType = True
                             End If
-                            Dim srvNum, lnkAr1, coalDens, lnkAr2 As Integer
+                            Dim srvNum, lnkAr1, totVolSW, lnkAr2 As Integer
                             Dim wallTemp As Single = CSng(tabVar(9))
                             srvNum = CInt(tabVar(10))
                             Dim heatValue As Single = CSng(tabVar(11))
@@ -587,7 +587,7 @@ Partial Module GlbFile
                                 heatGen = False
                             End If
                             lnkAr1 = CInt(tabVar(16))
-                            coalDens = CInt(tabVar(17))
+                            totVolSW = CInt(tabVar(17))
                             lnkAr2 = CInt(tabVar(18))
                             WallName = ""
                             For a As Integer = 19 To tabVar.Length - 1
@@ -640,7 +640,7 @@ Partial Module GlbFile
                                     ' name count is three lines further, and one name per line
                                     ' follows after two more lines.
                                     POSI += 3
-                                    coalDens = CInt(S(POSI))
+                                    totVolSW = CInt(S(POSI))
                                     POSI += 3
                                     Dim fcount As Integer = CInt(S(POSI))
                                     POSI = POSI + 2
@@ -653,11 +653,11 @@ Partial Module GlbFile
                                     Next
                                     User.TrimBlankSpaceFromEnd(heatFnctNames)
                                 Else
-                                    coalDens = 0
+                                    totVolSW = 0
                                 End If
                                 Dim hvol As BCHeatedVolume.HeatedVolume
                                 hvol = New BCHeatedVolume.HeatedVolume
-                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, coalDens, "False", "False")
+                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, totVolSW, "False", "False")
                             End If
 
                             ' A wall gets its own temperature only when it differs from the model
@@ -705,7 +705,7 @@ Partial Module GlbFile
                             For i As Integer = 1 To lupWdNm
                                 WallName = "" : MtrStrName = ""
                                 Dim cuboid As New GlbGeom.Cuboid
-                                Dim lnkAr1, coalDens As Integer
+                                Dim lnkAr1, totVolSW As Integer
                                 Dim heatValue As Single
                                 If i Mod 100 = 0 Then
                                     Dim ldng As String = ""
@@ -764,7 +764,7 @@ Partial Module GlbFile
                                         heatGen = False
                                     End If
                                     lnkAr1 = CInt(tabVar(16))
-                                    coalDens = CInt(tabVar(17))
+                                    totVolSW = CInt(tabVar(17))
                                     lnkAr2 = CInt(tabVar(18))
                                     WallName = ""
                                     For a As Integer = 19 To tabVar.Length - 1
@@ -814,7 +814,7 @@ Partial Module GlbFile
                                     If lnkAr1 = 1 Then
                                         fast = "1"
                                         POSI += 3
-                                        coalDens = CInt(S(POSI))
+                                        totVolSW = CInt(S(POSI))
                                         POSI += 3
                                         Dim fcount As Integer = CInt(S(POSI))
                                         POSI = POSI + 2
@@ -827,7 +827,7 @@ Partial Module GlbFile
                                         Next
                                         User.TrimBlankSpaceFromEnd(heatFnctNames)
                                     Else
-                                        coalDens = 0
+                                        totVolSW = 0
                                     End If
                                     ' The heated volume is created only for a wall loaded in this
                                     ' pass. For a skipped wall, the lines above were read just to
@@ -835,7 +835,7 @@ Partial Module GlbFile
                                     If Not NotPCBfirst Then
                                         Dim hvol As BCHeatedVolume.HeatedVolume
                                         hvol = New BCHeatedVolume.HeatedVolume
-                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, coalDens, "False", "False")
+                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, totVolSW, "False", "False")
                                     End If
                                 End If
 
