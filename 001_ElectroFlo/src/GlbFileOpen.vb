@@ -1367,7 +1367,7 @@ Continue1:
                                 Dim def As String = ""
                                 Dim at0 As String = "0"
                                 Dim tblAmb As String = ""
-                                Dim incVar, hValue, stam As String
+                                Dim incVar, hValue, charLength As String
                                 Dim tempVar4 As String = ""
                                 Dim cmb, tempVar1, stfm As String
                                 Dim fnctNames As String = ""
@@ -1420,7 +1420,7 @@ Continue1:
                                 POSI = POSI + 1
                                 hValue = tabVar(1)
                                 stfm = tabVar(2)
-                                stam = tabVar(3)
+                                charLength = tabVar(3)
                                 BcTyp = tabVar(4)
 
                                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
@@ -1469,7 +1469,7 @@ Continue1:
                                 End If
 
                                 Dim convBC As New BCConvection.Convection
-                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, hValue, stam, tempVar4, cmb, tempVar1, stfm, fnctNames, corrSW, BcTyp, "")
+                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, hValue, charLength, tempVar4, cmb, tempVar1, stfm, fnctNames, corrSW, BcTyp, "")
 
 
                             Catch ex As Exception
