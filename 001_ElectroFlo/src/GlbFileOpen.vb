@@ -1369,7 +1369,7 @@ Continue1:
                                 Dim tblAmb As String = ""
                                 Dim incVar, hValue, charLength As String
                                 Dim tempVar4 As String = ""
-                                Dim cmb, tempVar1, stfm As String
+                                Dim cmb, tempVar1, tAmb As String
                                 Dim fnctNames As String = ""
                                 Dim corrSW, BcTyp As String
                                 Dim swAdd As Boolean = False
@@ -1419,7 +1419,7 @@ Continue1:
                                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                                 POSI = POSI + 1
                                 hValue = tabVar(1)
-                                stfm = tabVar(2)
+                                tAmb = tabVar(2)
                                 charLength = tabVar(3)
                                 BcTyp = tabVar(4)
 
@@ -1469,7 +1469,7 @@ Continue1:
                                 End If
 
                                 Dim convBC As New BCConvection.Convection
-                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, hValue, charLength, tempVar4, cmb, tempVar1, stfm, fnctNames, corrSW, BcTyp, "")
+                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, hValue, charLength, tempVar4, cmb, tempVar1, tAmb, fnctNames, corrSW, BcTyp, "")
 
 
                             Catch ex As Exception
