@@ -1371,7 +1371,7 @@ Continue1:
                                 Dim tempVar4 As String = ""
                                 Dim cmb, tempVar1, tAmb As String
                                 Dim fnctNames As String = ""
-                                Dim corrSW, BcTyp As String
+                                Dim corrSW, velocity As String
                                 Dim swAdd As Boolean = False
                                 Dim ddx As Integer
                                 Dim CorCl As GlbBC.Correlation = Nothing
@@ -1421,7 +1421,7 @@ Continue1:
                                 hValue = tabVar(1)
                                 tAmb = tabVar(2)
                                 charLength = tabVar(3)
-                                BcTyp = tabVar(4)
+                                velocity = tabVar(4)
 
                                 tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                                 POSI = POSI + 1
@@ -1469,7 +1469,7 @@ Continue1:
                                 End If
 
                                 Dim convBC As New BCConvection.Convection
-                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, hValue, charLength, tempVar4, cmb, tempVar1, tAmb, fnctNames, corrSW, BcTyp, "")
+                                convBC.Create_Convection(nam, xmn, xmx, ymn, zmn, zmx, ymx, inv, def, at0, tblAmb, incVar, hValue, charLength, tempVar4, cmb, tempVar1, tAmb, fnctNames, corrSW, velocity, "")
 
 
                             Catch ex As Exception
