@@ -1507,7 +1507,7 @@ Continue1:
                             Dim tmbNm, tmpBCX1, tmpBCX2, tmpBCY1, tmpBCZ1, tmpBCZ2, tmpBCY2 As String
                             Dim inv As String = "1"
                             Dim def As String = ""
-                            Dim stam As String
+                            Dim dataSW As String
                             Dim tempVar3 As String = ""
                             Dim incVar As String
                             tmbNm = S(POSI)
@@ -1526,7 +1526,7 @@ Continue1:
                             ect = CStr(CInt(User.getPosPlnDir(CDbl(tmpBCX1), CDbl(tmpBCX2), CDbl(tmpBCY1), CDbl(tmpBCZ1), CDbl(tmpBCZ2), CDbl(tmpBCY2))))
                             ' Source type is 1-based in the file and stored 0-based. A stored
                             ' value of 1 means a list of function names follows.
-                            stam = CStr(CInt(tabVar(2)) - 1)
+                            dataSW = CStr(CInt(tabVar(2)) - 1)
                             Dim lcat As Integer = CInt(tabVar(3))
                             ' As with convection, tempIncl carries over from the previous record
                             ' when the include flag is missing.
@@ -1545,7 +1545,7 @@ Continue1:
                             POSI = POSI + 2
                             POSI = POSI + 1
 
-                            If CInt(stam) = 1 Then
+                            If CInt(dataSW) = 1 Then
                                 POSI = POSI + 1
                                 Dim nwVrStrng As String = ""
                                 ' Each name is looked up among Functions first, then Tables. A
@@ -1571,7 +1571,7 @@ l1:
                                 User.TrimBlankSpaceFromEnd(tempVar3)
                             End If
                             Dim tempBC As New BCTemp.Temperature
-                            tempBC.create_temperature(tmbNm, tmpBCX1, tmpBCX2, tmpBCY1, tmpBCZ1, tmpBCZ2, tmpBCY2, inv, def, stam, tempVar3, incVar, cmb, ect, "0", CStr(1), "0", "0", "")
+                            tempBC.create_temperature(tmbNm, tmpBCX1, tmpBCX2, tmpBCY1, tmpBCZ1, tmpBCZ2, tmpBCY2, inv, def, dataSW, tempVar3, incVar, cmb, ect, "0", CStr(1), "0", "0", "")
                         Next
                     End If
                 End If
