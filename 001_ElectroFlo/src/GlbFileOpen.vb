@@ -1527,7 +1527,7 @@ Continue1:
                             ' Source type is 1-based in the file and stored 0-based. A stored
                             ' value of 1 means a list of function names follows.
                             dataSW = CStr(CInt(tabVar(2)) - 1)
-                            Dim lcat As Integer = CInt(tabVar(3))
+                            Dim fnctCount As Integer = CInt(tabVar(3))
                             ' As with convection, tempIncl carries over from the previous record
                             ' when the include flag is missing.
                             If tabVar.Length = 5 Then
@@ -1550,7 +1550,7 @@ Continue1:
                                 Dim nwVrStrng As String = ""
                                 ' Each name is looked up among Functions first, then Tables. A
                                 ' name found in neither is left out without a warning.
-                                For j As Object = 1 To lcat
+                                For j As Object = 1 To fnctCount
                                     nwVrStrng = S(POSI).Trim
                                     nwVrStrng = User.forceValidName(nwVrStrng)
                                     For Each Ft As GlbBC.VarFunct In EMod.Functions
