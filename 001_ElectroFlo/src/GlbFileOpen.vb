@@ -1513,7 +1513,7 @@ Continue1:
                             tmbNm = S(POSI)
                             POSI = POSI + 3
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
-                            Dim cmb As String = tabVar(0)
+                            Dim tempValue As String = tabVar(0)
                             Dim ect As String
                             Dim plnNum As Integer = CInt(tabVar(1))
                             Dim Plane() As Double = TransVal.BCPlanes(plnNum - 1)
@@ -1571,7 +1571,7 @@ l1:
                                 User.TrimBlankSpaceFromEnd(tempVar3)
                             End If
                             Dim tempBC As New BCTemp.Temperature
-                            tempBC.create_temperature(tmbNm, tmpBCX1, tmpBCX2, tmpBCY1, tmpBCZ1, tmpBCZ2, tmpBCY2, inv, def, dataSW, tempVar3, incVar, cmb, ect, "0", CStr(1), "0", "0", "")
+                            tempBC.create_temperature(tmbNm, tmpBCX1, tmpBCX2, tmpBCY1, tmpBCZ1, tmpBCZ2, tmpBCY2, inv, def, dataSW, tempVar3, incVar, tempValue, ect, "0", CStr(1), "0", "0", "")
                         Next
                     End If
                 End If
