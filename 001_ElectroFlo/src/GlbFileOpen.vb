@@ -1592,14 +1592,14 @@ l1:
                     POSI = POSI + 1
                     If nmrHFBc > 0 Then
                         For i As Integer = 1 To nmrHFBc
-                            Dim hfdef As String
+                            Dim hfName As String
                             Dim inv As String = "1"
                             Dim def As String = ""
                             Dim stamh As String
                             Dim tempVar2 As String = ""
                             Dim incVar As String
                             Dim HFplNum As String
-                            hfdef = S(POSI)
+                            hfName = S(POSI)
                             POSI = POSI + 3
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                             Dim planeCombo As String = tabVar(0)
@@ -1653,7 +1653,7 @@ l2:
                                 User.TrimBlankSpaceFromEnd(tempVar2)
                             End If
                             Dim hflux As New BCHeatFlux.HeatFlux
-                            hflux.create_heatflux(hfdef, CStr(XMin), CStr(XMax), CStr(YMin), CStr(ZMin), CStr(ZMax), CStr(YMax), inv, def, stamh, tempVar2, incVar, planeCombo, HFplNum)
+                            hflux.create_heatflux(hfName, CStr(XMin), CStr(XMax), CStr(YMin), CStr(ZMin), CStr(ZMax), CStr(YMax), inv, def, stamh, tempVar2, incVar, planeCombo, HFplNum)
                         Next
                     End If
                 End If
