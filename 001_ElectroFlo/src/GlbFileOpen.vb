@@ -1595,7 +1595,7 @@ l1:
                             Dim hfName As String
                             Dim inv As String = "1"
                             Dim def As String = ""
-                            Dim stamh As String
+                            Dim dataSW As String
                             Dim tempVar2 As String = ""
                             Dim incVar As String
                             Dim HFplNum As String
@@ -1611,7 +1611,7 @@ l1:
                             ZMin = Plane(1)
                             ZMax = Plane(3)
                             YMax = Plane(5)
-                            stamh = CStr(CInt(tabVar(2)) - 1)
+                            dataSW = CStr(CInt(tabVar(2)) - 1)
                             Dim jd As Integer = CInt(tabVar(3))
                             ' The file stores 0 for an included heat flux.
                             If CByte(tabVar(4)) = 0 Then
@@ -1629,7 +1629,7 @@ l1:
                             HFplNum = CStr(CInt(pln2))
                             POSI += 2
                             POSI = POSI + 1
-                            If CInt(stamh) = 1 Then
+                            If CInt(dataSW) = 1 Then
                                 POSI = POSI + 1
                                 Dim nwVrStrng As String = ""
                                 For j As Object = 1 To jd
@@ -1653,7 +1653,7 @@ l2:
                                 User.TrimBlankSpaceFromEnd(tempVar2)
                             End If
                             Dim hflux As New BCHeatFlux.HeatFlux
-                            hflux.create_heatflux(hfName, CStr(XMin), CStr(XMax), CStr(YMin), CStr(ZMin), CStr(ZMax), CStr(YMax), inv, def, stamh, tempVar2, incVar, planeCombo, HFplNum)
+                            hflux.create_heatflux(hfName, CStr(XMin), CStr(XMax), CStr(YMin), CStr(ZMin), CStr(ZMax), CStr(YMax), inv, def, dataSW, tempVar2, incVar, planeCombo, HFplNum)
                         Next
                     End If
                 End If
