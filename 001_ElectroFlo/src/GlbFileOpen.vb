@@ -1602,7 +1602,7 @@ l1:
                             hfName = S(POSI)
                             POSI = POSI + 3
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
-                            Dim planeCombo As String = tabVar(0)
+                            Dim hfValue As String = tabVar(0)
                             Dim plnNy As Integer = CInt(tabVar(1))
                             Dim Plane() As Double = TransVal.BCPlanes(plnNy - 1)
                             XMin = Plane(0)
@@ -1653,7 +1653,7 @@ l2:
                                 User.TrimBlankSpaceFromEnd(tempVar2)
                             End If
                             Dim hflux As New BCHeatFlux.HeatFlux
-                            hflux.create_heatflux(hfName, CStr(XMin), CStr(XMax), CStr(YMin), CStr(ZMin), CStr(ZMax), CStr(YMax), inv, def, dataSW, tempVar2, incVar, planeCombo, HFplNum)
+                            hflux.create_heatflux(hfName, CStr(XMin), CStr(XMax), CStr(YMin), CStr(ZMin), CStr(ZMax), CStr(YMax), inv, def, dataSW, tempVar2, incVar, hfValue, HFplNum)
                         Next
                     End If
                 End If
