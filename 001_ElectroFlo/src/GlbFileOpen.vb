@@ -2075,10 +2075,10 @@ l3:
                 If POSI > 0 Then
                     Temp = "Voltage BC Section (022)."
                     POSI = POSI + 3
-                    Dim VlatNum As Integer = CInt(S(POSI))
+                    Dim voltNum As Integer = CInt(S(POSI))
                     POSI = POSI + 3
-                    If VlatNum > 0 Then
-                        For v As Integer = 1 To VlatNum
+                    If voltNum > 0 Then
+                        For v As Integer = 1 To voltNum
 
                             Dim volt As New BCVoltage.Voltage
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
