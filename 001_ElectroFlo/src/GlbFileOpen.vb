@@ -2083,7 +2083,7 @@ l3:
                             Dim volt As New BCVoltage.Voltage
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                             Dim vn As String = tabVar(0)
-                            Dim covn As Single = CSng(tabVar(1))
+                            Dim voltValue As Single = CSng(tabVar(1))
                             Dim pln As Integer = CInt(tabVar(2))
                             Dim fx, sw As Byte
                             ' 1 means a constant value. Anything else means sw function names
@@ -2127,14 +2127,14 @@ l3:
                             End If
                             Try
                                 volt.create_Voltage(vn, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
-                                                                           vnams, tp, covn, CStr(pDir), CStr(1), "0", "0", "")
+                                                                           vnams, tp, voltValue, CStr(pDir), CStr(1), "0", "0", "")
                             Catch ex As Exception
 
                                 ' Any error from create_Voltage is treated as a duplicate name and
                                 ' retried with the next free suffix.
                                 User.PrintWarn("Voltage " + vn + " appears in the model twice")
                                 volt.create_Voltage(vn & "_" & CStr(User.getNextNameIndexDict(vn & "_", EMod.BCVoltages)), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
-                                                                           vnams, tp, covn, CStr(pDir), CStr(1), "0", "0", "")
+                                                                           vnams, tp, voltValue, CStr(pDir), CStr(1), "0", "0", "")
                             End Try
                         Next
                     End If
