@@ -2150,10 +2150,10 @@ l3:
                 If POSI > 0 Then
                     Temp = "Current BC Section (023)."
                     POSI = POSI + 3
-                    Dim VlatNum As Integer = CInt(S(POSI))
+                    Dim currNum As Integer = CInt(S(POSI))
                     POSI = POSI + 3
-                    If VlatNum > 0 Then
-                        For v As Integer = 1 To VlatNum
+                    If currNum > 0 Then
+                        For v As Integer = 1 To currNum
 
                             Dim volt As New BCCurrent.Current
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
