@@ -2158,7 +2158,7 @@ l3:
                             Dim volt As New BCCurrent.Current
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                             'Name, X, Y, Z, type, current, circuit, fnctName, includeDNP, DMDinc, totCurr, (dir), (wdth)
-                            Dim covn As Single = CSng(tabVar(0))
+                            Dim currValue As Single = CSng(tabVar(0))
                             Dim pln As Integer = CInt(tabVar(1))
                             Dim fx As Byte
                             If CByte(tabVar(2)) = 1 Then
@@ -2207,12 +2207,12 @@ l3:
 
                             Try
                                 volt.create_Current(pcbnam, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
-                                                                           vnams, tp, covn, CStr(pdir), CStr(1))
+                                                                           vnams, tp, currValue, CStr(pdir), CStr(1))
                             Catch ex As Exception
                                 Dim PCBnamInd As Integer = User.getNextNameIndexDict(pcbnam & "_", EMod.BCCurrents)
                                 User.PrintWarn("Current " & pcbnam & " name already exists in model. changed name to " & pcbnam & "_" & CStr(PCBnamInd))
                                 volt.create_Current(pcbnam & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
-                                                           vnams, tp, covn, CStr(pdir), CStr(1))
+                                                           vnams, tp, currValue, CStr(pdir), CStr(1))
                             End Try
 
                         Next
