@@ -2155,7 +2155,7 @@ l3:
                     If currNum > 0 Then
                         For v As Integer = 1 To currNum
 
-                            Dim volt As New BCCurrent.Current
+                            Dim currBC As New BCCurrent.Current
                             tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
                             'Name, X, Y, Z, type, current, circuit, fnctName, includeDNP, DMDinc, totCurr, (dir), (wdth)
                             Dim currValue As Single = CSng(tabVar(0))
@@ -2206,12 +2206,12 @@ l3:
                             End If
 
                             Try
-                                volt.create_Current(pcbnam, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
+                                currBC.create_Current(pcbnam, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                                            vnams, tp, currValue, CStr(pdir), CStr(1))
                             Catch ex As Exception
                                 Dim PCBnamInd As Integer = User.getNextNameIndexDict(pcbnam & "_", EMod.BCCurrents)
                                 User.PrintWarn("Current " & pcbnam & " name already exists in model. changed name to " & pcbnam & "_" & CStr(PCBnamInd))
-                                volt.create_Current(pcbnam & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
+                                currBC.create_Current(pcbnam & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                            vnams, tp, currValue, CStr(pdir), CStr(1))
                             End Try
 
