@@ -2177,7 +2177,7 @@ l3:
                             ' It is not recomputed again at 2493.
                             Dim pdir As Short = CShort(tabVar(5))
                             ' The current's name is token 6, not token 0.
-                            Dim pcbnam As String = tabVar(6)
+                            Dim currName As String = tabVar(6)
 
                             Dim Plane() As Double = TransVal.BCPlanes(pln - 1)
                             Dim xmn As Double = Plane(0)
@@ -2206,12 +2206,12 @@ l3:
                             End If
 
                             Try
-                                currBC.create_Current(pcbnam, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
+                                currBC.create_Current(currName, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                                            vnams, tp, currValue, CStr(pdir), CStr(1))
                             Catch ex As Exception
-                                Dim PCBnamInd As Integer = User.getNextNameIndexDict(pcbnam & "_", EMod.BCCurrents)
-                                User.PrintWarn("Current " & pcbnam & " name already exists in model. changed name to " & pcbnam & "_" & CStr(PCBnamInd))
-                                currBC.create_Current(pcbnam & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
+                                Dim PCBnamInd As Integer = User.getNextNameIndexDict(currName & "_", EMod.BCCurrents)
+                                User.PrintWarn("Current " & currName & " name already exists in model. changed name to " & currName & "_" & CStr(PCBnamInd))
+                                currBC.create_Current(currName & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                            vnams, tp, currValue, CStr(pdir), CStr(1))
                             End Try
 
