@@ -2209,9 +2209,9 @@ l3:
                                 currBC.create_Current(currName, CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                                            vnams, tp, currValue, CStr(pdir), CStr(1))
                             Catch ex As Exception
-                                Dim PCBnamInd As Integer = User.getNextNameIndexDict(currName & "_", EMod.BCCurrents)
-                                User.PrintWarn("Current " & currName & " name already exists in model. changed name to " & currName & "_" & CStr(PCBnamInd))
-                                currBC.create_Current(currName & "_" & CStr(PCBnamInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
+                                Dim nameInd As Integer = User.getNextNameIndexDict(currName & "_", EMod.BCCurrents)
+                                User.PrintWarn("Current " & currName & " name already exists in model. changed name to " & currName & "_" & CStr(nameInd))
+                                currBC.create_Current(currName & "_" & CStr(nameInd), CStr(xmn), CStr(xmx), CStr(ymn), CStr(zmn), CStr(zmx), CStr(ymx), "1", "", fx,
                                                            vnams, tp, currValue, CStr(pdir), CStr(1))
                             End Try
 
