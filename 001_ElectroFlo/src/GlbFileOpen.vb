@@ -2390,7 +2390,7 @@ l3:
                             Dim resistorVar As Single = 0
                             Dim lnkrd As Single
                             Dim isThermal As Boolean = False
-                            Dim ncirl As Boolean = False
+                            Dim isElectrical As Boolean = False
 
                             Dim lnkval As String
                             Dim linkPartName As String = "Default"
@@ -2416,7 +2416,7 @@ l3:
                             If CByte(tabVar(9)) = 1 Then
                                 isThermal = True
                             Else
-                                ncirl = True
+                                isElectrical = True
                             End If
                             lnkrd = CSng(tabVar(8))
                             If isThermal Then
@@ -2450,11 +2450,11 @@ l3:
                                 nodename.create_node(NdNm, CStr(Lix), CStr(Liy), CStr(Liz), "False", "Global", "False", "False", "0", "0", "0", "", "Model", "Default", "True", CStr(resistorVar), "0", "0", "", "0", "", "False", "False", "0", "0", "", "0", "0", "", "False")
 
                                 Try
-                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(isElectrical), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 Catch ex As ArgumentException
                                     User.PrintWarn("Link " + lnkval + " appears twice in the model")
                                     lnkval = lnkval & "_" & CStr(User.getNextNameIndexDict(lnkval & "_", EMod.Links))
-                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(isElectrical), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 End Try
 
                                 ' lstLnkNams keeps final link names in file order for Groups at
@@ -2462,11 +2462,11 @@ l3:
                                 lstLnkNams.Add(lnkval)
                             Else
                                 Try
-                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(isElectrical), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 Catch ex As ArgumentException
                                     User.PrintWarn("Link " + lnkval + " appears twice in the model")
                                     lnkval = lnkval & "_" & CStr(User.getNextNameIndexDict(lnkval & "_", EMod.Links))
-                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(ncirl), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
+                                    LnkStk.create_link(lnkval, CStr(isThermal), CStr(isElectrical), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), "", "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
                                 End Try
 
                                 lstLnkNams.Add(lnkval)
