@@ -2442,12 +2442,12 @@ l3:
                             User.TrimBlankSpaceFromEnd(lnkval)
                             lnkval = lnkval.TrimEnd("_")
                             If isNode Then
-                                Dim nodename As GlbLink.Node
-                                nodename = New GlbLink.Node
+                                Dim linkNode As GlbLink.Node
+                                linkNode = New GlbLink.Node
                                 ' The node "<link>_Node" is created before its link, so the link
                                 ' can name it as its end.
                                 Dim NdNm As String = lnkval & "_Node"
-                                nodename.create_node(NdNm, CStr(Lix), CStr(Liy), CStr(Liz), "False", "Global", "False", "False", "0", "0", "0", "", "Model", "Default", "True", CStr(resistorVar), "0", "0", "", "0", "", "False", "False", "0", "0", "", "0", "0", "", "False")
+                                linkNode.create_node(NdNm, CStr(Lix), CStr(Liy), CStr(Liz), "False", "Global", "False", "False", "0", "0", "0", "", "Model", "Default", "True", CStr(resistorVar), "0", "0", "", "0", "", "False", "False", "0", "0", "", "0", "0", "", "False")
 
                                 Try
                                     LnkStk.create_link(lnkval, CStr(isThermal), CStr(isElectrical), CStr(lnkar1_corsys), "", "", CStr(Lix), CStr(Liy), CStr(Liz), CStr(lnkar2_axis), NdNm, "", CStr(Lfx), CStr(Lfy), CStr(Lfz), "False", CStr(resistorVar), "", "False", CStr(resistorVar), "", "1", "0", "0", "", "False", CStr(lnkrd), "", "False", CStr(lnkrd), "", "Global", "False", CStr(swLL), "Model", linkPartName, "", "", "False", "50", "50")
