@@ -29,7 +29,7 @@ Partial Module GlbFile
             Dim Visible As Boolean
             Dim resistValue As Single
 
-            Dim Color As Byte
+            Dim thermElecSW As Byte
             Dim ResLine As Integer
             ResLine = Array.IndexOf(Lines, " Section: 030     << Rth Planes >>")
 
@@ -70,16 +70,16 @@ Partial Module GlbFile
                     Z2 = CType(ModArray(length - 2), Double)
                     PlnDir = CType(User.getPosPlnDir(X1, Y1, Z1, X2, Y2, Z2), Byte)
                     resistValue = CType(ModArray(length - 1), Single)
-                    Color = CType(ModArray(length), Byte)
+                    thermElecSW = CType(ModArray(length), Byte)
                     'End of part common for all types.
 
                     'Place 1 is for future expansion to planes 2 through 6 which are always off
                     Try
-                        Pln.create_resistance(PlnName, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(Visible, String), resistValue, PlnDir, Color)
+                        Pln.create_resistance(PlnName, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(Visible, String), resistValue, PlnDir, thermElecSW)
                     Catch ex As ArgumentException
                         Dim Nextcnt As Integer = User.getNextNameIndexDict(PlnName & "_", GlbModelE.EMod.BCResistances)
                         User.PrintWarn("Pln Resistance " & PlnName & " name already exists in the model. changed name to " & PlnName & "_" & Nextcnt)
-                        Pln.create_resistance(PlnName & "_" & Nextcnt, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(Visible, String), resistValue, PlnDir, Color)
+                        Pln.create_resistance(PlnName & "_" & Nextcnt, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(Visible, String), resistValue, PlnDir, thermElecSW)
                     End Try
 
                 Catch ex As Exception
