@@ -26,7 +26,7 @@ Partial Module GlbFile
             Dim Y2 As Double
             Dim Z2 As Double
             Dim PlnDir As Byte
-            Dim Visible As Boolean
+            Dim included As Boolean
             Dim resistValue As Single
 
             Dim thermElecSW As Byte
@@ -45,8 +45,8 @@ Partial Module GlbFile
                     ModArray = Lines(ResLine).Split(User.sepCommaSpace, StringSplitOptions.RemoveEmptyEntries)
                     ResLine = ResLine + 1
                     Dim notvisible As Byte = CType(Lines(ResLine), Byte)
-                    Visible = True
-                    If notvisible = 1 Then Visible = False
+                    included = True
+                    If notvisible = 1 Then included = False
                     ResLine = ResLine + 3
 
                     Dim length As Integer = ModArray.Length - 1
@@ -75,11 +75,11 @@ Partial Module GlbFile
 
                     'Place 1 is for future expansion to planes 2 through 6 which are always off
                     Try
-                        Pln.create_resistance(PlnName, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(Visible, String), resistValue, PlnDir, thermElecSW)
+                        Pln.create_resistance(PlnName, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(included, String), resistValue, PlnDir, thermElecSW)
                     Catch ex As ArgumentException
                         Dim Nextcnt As Integer = User.getNextNameIndexDict(PlnName & "_", GlbModelE.EMod.BCResistances)
                         User.PrintWarn("Pln Resistance " & PlnName & " name already exists in the model. changed name to " & PlnName & "_" & Nextcnt)
-                        Pln.create_resistance(PlnName & "_" & Nextcnt, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(Visible, String), resistValue, PlnDir, thermElecSW)
+                        Pln.create_resistance(PlnName & "_" & Nextcnt, CType(X1, String), CType(Y1, String), CType(Z1, String), CType(X2, String), CType(Y2, String), CType(Z2, String), "1", "", "0", "", CType(included, String), resistValue, PlnDir, thermElecSW)
                     End Try
 
                 Catch ex As Exception
