@@ -44,9 +44,9 @@ Partial Module GlbFile
                     Pln = New BCResist.Resistance
                     ModArray = Lines(ResLine).Split(User.sepCommaSpace, StringSplitOptions.RemoveEmptyEntries)
                     ResLine = ResLine + 1
-                    Dim notvisible As Byte = CType(Lines(ResLine), Byte)
+                    Dim excludeFlag As Byte = CType(Lines(ResLine), Byte)
                     included = True
-                    If notvisible = 1 Then included = False
+                    If excludeFlag = 1 Then included = False
                     ResLine = ResLine + 3
 
                     Dim length As Integer = ModArray.Length - 1
