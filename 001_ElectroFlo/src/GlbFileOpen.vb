@@ -217,7 +217,7 @@ Partial Module GlbFile
                 MaterialNumbers = CInt(S(POSI))
 
                 For i As Integer = 1 To MaterialNumbers
-                    Dim MatName As String, MatCon As String, MatTp As String
+                    Dim MatName As String, orthoSW As String, MatTp As String
                     Dim MIU, CorCFromFres, CorNO, Mansga As String
                     Dim Diel As String = ""
                     Dim LbMr As String = "0"
@@ -229,7 +229,7 @@ Partial Module GlbFile
                     ' two more lines, then one row per temperature-dependent value.
                     POSI = POSI + 4
                     tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
-                    MatCon = tabVar(1)
+                    orthoSW = tabVar(1)
                     MatTp = tabVar(2)
                     ' Token 3 is the number of temperature rows. Tokens from 4 onward are the
                     ' material name, joined with underscores.
@@ -269,13 +269,13 @@ Partial Module GlbFile
 
                     Dim Material As New GlbMat.MaterialE
                     Try
-                        Material.create_material(MatName, MatCon, MatTp, MIU, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, MIU, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
                     Catch ex As ArgumentException
                         ' A duplicate name gets the next free numbered suffix. If the second call
                         ' also fails, the outer catch warns, and the remaining materials are not
                         ' read.
                         MatName += "_" + CStr(User.getNextNameIndex(MatName + "_", EMod.Materials_Model))
-                        Material.create_material(MatName, MatCon, MatTp, MIU, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, MIU, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
                     End Try
 
                 Next
