@@ -218,14 +218,14 @@ Partial Module GlbFile
 
                 For i As Integer = 1 To MaterialNumbers
                     Dim MatName As String, orthoSW As String, MatTp As String
-                    Dim MIU, CorCFromFres, CorNO, Mansga As String
+                    Dim rho, CorCFromFres, CorNO, Mansga As String
                     Dim Diel As String = ""
                     Dim LbMr As String = "0"
                     Dim MatKs As String = ""
                     Dim ElCon As String = ""
                     Dim emis As String = ".7"
                     ' Each material starts four lines further on. Its layout is: a header line,
-                    ' then three lines down the coefficient line, then two lines down MIU, then
+                    ' then three lines down the coefficient line, then two lines down rho, then
                     ' two more lines, then one row per temperature-dependent value.
                     POSI = POSI + 4
                     tabVar = S(POSI).Split(seperators, StringSplitOptions.RemoveEmptyEntries)
@@ -247,7 +247,7 @@ Partial Module GlbFile
                     CorNO = tabVar(1)
                     Mansga = tabVar(2)
                     POSI = POSI + 2
-                    MIU = S(POSI)
+                    rho = S(POSI)
                     POSI = POSI + 2
 
                     Dim TDP As New GlbMat.TempDepProp
@@ -269,13 +269,13 @@ Partial Module GlbFile
 
                     Dim Material As New GlbMat.MaterialE
                     Try
-                        Material.create_material(MatName, orthoSW, MatTp, MIU, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, rho, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
                     Catch ex As ArgumentException
                         ' A duplicate name gets the next free numbered suffix. If the second call
                         ' also fails, the outer catch warns, and the remaining materials are not
                         ' read.
                         MatName += "_" + CStr(User.getNextNameIndex(MatName + "_", EMod.Materials_Model))
-                        Material.create_material(MatName, orthoSW, MatTp, MIU, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, rho, CorCFromFres, CorNO, Mansga, Diel, LbMr, MatKs, ElCon, emis, False)
                     End Try
 
                 Next
