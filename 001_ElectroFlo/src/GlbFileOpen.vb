@@ -220,7 +220,7 @@ Partial Module GlbFile
                     Dim MatName As String, orthoSW As String, MatTp As String
                     Dim rho, elecRho, alpha, tRef As String
                     Dim matComment As String = ""
-                    Dim LbMr As String = "0"
+                    Dim perm As String = "0"
                     Dim MatKs As String = ""
                     Dim ElCon As String = ""
                     Dim emis As String = ".7"
@@ -269,13 +269,13 @@ Partial Module GlbFile
 
                     Dim Material As New GlbMat.MaterialE
                     Try
-                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, LbMr, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, perm, MatKs, ElCon, emis, False)
                     Catch ex As ArgumentException
                         ' A duplicate name gets the next free numbered suffix. If the second call
                         ' also fails, the outer catch warns, and the remaining materials are not
                         ' read.
                         MatName += "_" + CStr(User.getNextNameIndex(MatName + "_", EMod.Materials_Model))
-                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, LbMr, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, perm, MatKs, ElCon, emis, False)
                     End Try
 
                 Next
