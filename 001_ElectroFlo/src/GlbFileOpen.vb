@@ -222,7 +222,7 @@ Partial Module GlbFile
                     Dim matComment As String = ""
                     Dim perm As String = "0"
                     Dim MatKs As String = ""
-                    Dim ElCon As String = ""
+                    Dim matColorName As String = ""
                     Dim emis As String = ".7"
                     ' Each material starts four lines further on. Its layout is: a header line,
                     ' then three lines down the coefficient line, then two lines down rho, then
@@ -269,13 +269,13 @@ Partial Module GlbFile
 
                     Dim Material As New GlbMat.MaterialE
                     Try
-                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, perm, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, perm, MatKs, matColorName, emis, False)
                     Catch ex As ArgumentException
                         ' A duplicate name gets the next free numbered suffix. If the second call
                         ' also fails, the outer catch warns, and the remaining materials are not
                         ' read.
                         MatName += "_" + CStr(User.getNextNameIndex(MatName + "_", EMod.Materials_Model))
-                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, perm, MatKs, ElCon, emis, False)
+                        Material.create_material(MatName, orthoSW, MatTp, rho, elecRho, alpha, tRef, matComment, perm, MatKs, matColorName, emis, False)
                     End Try
 
                 Next
