@@ -630,12 +630,12 @@ Partial Module GlbFile
                             ' function list, a positive heat value, or both.
                             If lnkAr1 = 1 Or heatValue > 0 Then
                                 Dim powerVolName As String = cuboid.Name + "_Power"
-                                Dim fast As String = "0"
+                                Dim dataSW As String = "0"
                                 Dim heatFnctNames As String = ""
                                 Dim coaltempVar As New BCHeatedVolume.HeatedVolume
-                                fast = "0"
+                                dataSW = "0"
                                 If lnkAr1 = 1 Then
-                                    fast = "1"
+                                    dataSW = "1"
                                     ' With a function list, the density is three lines down, the
                                     ' name count is three lines further, and one name per line
                                     ' follows after two more lines.
@@ -657,7 +657,7 @@ Partial Module GlbFile
                                 End If
                                 Dim hvol As BCHeatedVolume.HeatedVolume
                                 hvol = New BCHeatedVolume.HeatedVolume
-                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, totVolSW, "False", "False")
+                                hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, dataSW, heatFnctNames, incVar, heatValue, totVolSW, "False", "False")
                             End If
 
                             ' A wall gets its own temperature only when it differs from the model
@@ -805,14 +805,14 @@ Partial Module GlbFile
                                 End If
                                 If lnkAr1 = 1 Or heatValue > 0 Then
                                     Dim powerVolName As String = cuboid.Name + "_Power"
-                                    Dim fast As String = "0"
+                                    Dim dataSW As String = "0"
                                     Dim heatFnctNames As String = ""
                                     Dim coaltempVar As New BCHeatedVolume.HeatedVolume
-                                    fast = "0"
+                                    dataSW = "0"
                                     ' The extra lines are consumed whether or not the wall was
                                     ' loaded in this pass. Only their use at 725 depends on it.
                                     If lnkAr1 = 1 Then
-                                        fast = "1"
+                                        dataSW = "1"
                                         POSI += 3
                                         totVolSW = CInt(S(POSI))
                                         POSI += 3
@@ -835,7 +835,7 @@ Partial Module GlbFile
                                     If Not NotPCBfirst Then
                                         Dim hvol As BCHeatedVolume.HeatedVolume
                                         hvol = New BCHeatedVolume.HeatedVolume
-                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, fast, heatFnctNames, incVar, heatValue, totVolSW, "False", "False")
+                                        hvol.create_HeatedVolume(powerVolName, "0", "0", "0", "0", "0", "0", "0", cuboid.Name, dataSW, heatFnctNames, incVar, heatValue, totVolSW, "False", "False")
                                     End If
                                 End If
 
