@@ -789,10 +789,10 @@ Public Class formVolt
         Try    ' delete a Boundary
             Dim names As String = ""
             For i As Integer = Me.NameListBox.SelectedItems.Count - 1 To 0 Step -1
-                Dim surf As GlbBC.BC = CType(Me.NameListBox.SelectedItems(i), GlbBC.BC)
+                Dim bc As GlbBC.BC = CType(Me.NameListBox.SelectedItems(i), GlbBC.BC)
                 ' GetType.Name tags each entry with its runtime type. A BCVoltage.Voltage named
                 ' Volt_2 gives "[Voltage Volt_2]".
-                names = names & "[" & surf.GetType.Name & " " & surf.Name & "]"
+                names = names & "[" & bc.GetType.Name & " " & bc.Name & "]"
             Next
 
             Dim conv As New BCConvection.Convection
@@ -810,8 +810,8 @@ Public Class formVolt
         Try
             Dim names As String = ""
             For i As Integer = 0 To Me.NameListBox.SelectedItems.Count - 1
-                Dim surf As GlbBC.BC = CType(Me.NameListBox.SelectedItems(i), GlbBC.BC)
-                names = names & "[" & surf.GetType.Name & " " & surf.Name & "]"
+                Dim bc As GlbBC.BC = CType(Me.NameListBox.SelectedItems(i), GlbBC.BC)
+                names = names & "[" & bc.GetType.Name & " " & bc.Name & "]"
             Next
 
 
