@@ -34,43 +34,43 @@ Partial Module GlbUtilityE
             Dim list1 As New List(Of RadSurf)
             Dim list2 As New List(Of RadSurf)
             Dim delimeter As Char() = CType(" ", Char())
-            Dim strChord() As String
+            Dim fields() As String
             For i As Integer = 6 To CInt(fileContent1(3))
-                strChord = fileContent1(i).Split(delimeter, StringSplitOptions.RemoveEmptyEntries)
+                fields = fileContent1(i).Split(delimeter, StringSplitOptions.RemoveEmptyEntries)
                 Dim temp As New RadSurf
-                temp.ID = CInt(strChord(0))
-                temp.X1 = CDbl(strChord(1))
-                temp.Y1 = CDbl(strChord(2))
-                temp.Z1 = CDbl(strChord(3))
-                temp.X2 = CDbl(strChord(4))
-                temp.Y2 = CDbl(strChord(5))
-                temp.Z2 = CDbl(strChord(6))
-                temp.X3 = CDbl(strChord(7))
-                temp.Y3 = CDbl(strChord(8))
-                temp.Z3 = CDbl(strChord(9))
-                temp.X4 = CDbl(strChord(10))
-                temp.Y4 = CDbl(strChord(11))
-                temp.Z4 = CDbl(strChord(12))
+                temp.ID = CInt(fields(0))
+                temp.X1 = CDbl(fields(1))
+                temp.Y1 = CDbl(fields(2))
+                temp.Z1 = CDbl(fields(3))
+                temp.X2 = CDbl(fields(4))
+                temp.Y2 = CDbl(fields(5))
+                temp.Z2 = CDbl(fields(6))
+                temp.X3 = CDbl(fields(7))
+                temp.Y3 = CDbl(fields(8))
+                temp.Z3 = CDbl(fields(9))
+                temp.X4 = CDbl(fields(10))
+                temp.Y4 = CDbl(fields(11))
+                temp.Z4 = CDbl(fields(12))
 
                 list1.Add(temp)
             Next
 
             For i As Integer = 6 To CInt(fileContent2(3))
-                strChord = fileContent2(i).Split(delimeter, StringSplitOptions.RemoveEmptyEntries)
+                fields = fileContent2(i).Split(delimeter, StringSplitOptions.RemoveEmptyEntries)
                 Dim temp As New RadSurf
-                temp.ID = CInt(strChord(0))
-                temp.X1 = CDbl(strChord(1))
-                temp.Y1 = CDbl(strChord(2))
-                temp.Z1 = CDbl(strChord(3))
-                temp.X2 = CDbl(strChord(4))
-                temp.Y2 = CDbl(strChord(5))
-                temp.Z2 = CDbl(strChord(6))
-                temp.X3 = CDbl(strChord(7))
-                temp.Y3 = CDbl(strChord(8))
-                temp.Z3 = CDbl(strChord(9))
-                temp.X4 = CDbl(strChord(10))
-                temp.Y4 = CDbl(strChord(11))
-                temp.Z4 = CDbl(strChord(12))
+                temp.ID = CInt(fields(0))
+                temp.X1 = CDbl(fields(1))
+                temp.Y1 = CDbl(fields(2))
+                temp.Z1 = CDbl(fields(3))
+                temp.X2 = CDbl(fields(4))
+                temp.Y2 = CDbl(fields(5))
+                temp.Z2 = CDbl(fields(6))
+                temp.X3 = CDbl(fields(7))
+                temp.Y3 = CDbl(fields(8))
+                temp.Z3 = CDbl(fields(9))
+                temp.X4 = CDbl(fields(10))
+                temp.Y4 = CDbl(fields(11))
+                temp.Z4 = CDbl(fields(12))
 
                 list2.Add(temp)
             Next
@@ -197,11 +197,11 @@ Nextsurf1:
                 Dim delimeter As Char() = CType(" ", Char())
 
                 For i = 0 To fileContent.Length - 1
-                    Dim strChord() As String = fileContent(i).Split(delimeter, StringSplitOptions.RemoveEmptyEntries)
+                    Dim fields() As String = fileContent(i).Split(delimeter, StringSplitOptions.RemoveEmptyEntries)
 
-                    If strChord.Length > 0 Then
-                        If IsNumeric(strChord(0)) Then
-                            badsurfs.Add(CInt(strChord(0)))
+                    If fields.Length > 0 Then
+                        If IsNumeric(fields(0)) Then
+                            badsurfs.Add(CInt(fields(0)))
                         End If
                     End If
                 Next
