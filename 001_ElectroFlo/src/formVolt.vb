@@ -717,8 +717,8 @@ Public Class formVolt
 
 
             For i As Integer = 0 To Me.NameListBox.SelectedItems.Count - 1
-                Dim NameString As BCVoltage.Voltage = CType(Me.NameListBox.SelectedItems(i), BCVoltage.Voltage)
-                With NameString
+                Dim volt As BCVoltage.Voltage = CType(Me.NameListBox.SelectedItems(i), BCVoltage.Voltage)
+                With volt
                     .modify_Voltage_plane(.Name, X1Value, Y1Value, Z1Value, X2Value, _
                                                     Y2Value, Z2Value, _
                                                     CType(assoc, String), region, CType(Me.CtlPlane1.cbodir.SelectedIndex, String), CType(region_type, String))
@@ -769,8 +769,8 @@ Public Class formVolt
 
 
             For i As Integer = 0 To Me.NameListBox.SelectedItems.Count - 1
-                Dim NameString As BCVoltage.Voltage = CType(Me.NameListBox.SelectedItems(i), BCVoltage.Voltage)
-                With NameString
+                Dim volt As BCVoltage.Voltage = CType(Me.NameListBox.SelectedItems(i), BCVoltage.Voltage)
+                With volt
 
                     .modify_Voltage_data(.Name, CType(volt_sw, String), DictName, Me.VoltageTextBox.Text, _
                     Me.txtResistance.Text, CType(resist_sw, String), Resist_Dict)
