@@ -161,7 +161,7 @@ Public Class formFan
         Try
 
             Dim geomtype As String
-            Dim solutionSpecifications As String = ""
+            Dim QDpStr As String = ""
             Dim strBlocks As String
 
             Dim circExtrudeNegative As String = "False"
@@ -192,7 +192,7 @@ Public Class formFan
                         ' no fan is created.
                         newQD.Q = CSng(Me.getCellVal(row, 1))
                         newQD.Dp = CSng(Me.getCellVal(row, 2))
-                        solutionSpecifications &= "[" & newQD.Q & " " & newQD.Dp & "]"
+                        QDpStr &= "[" & newQD.Q & " " & newQD.Dp & "]"
                         num = 0
                     Else
                         num += 1
@@ -286,7 +286,7 @@ Public Class formFan
             Dim new_fan As New BCFan.Fan
             ' Booleans and the flow-type enum are passed as strings. flowType goes as its integer
             ' value.
-            new_fan.create_fan(NameTextBox.Text, CircNewX, CircNewY, CircNewZ, CircNewW, CircNewH, CircNewD, geomtype, strBlocks, CStr(Me.cbodir.SelectedIndex), CircRadioButton.Checked.ToString, circD, Origin1TextBox.Text, Origin2TextBox.Text, solutionSpecifications, IncludeCheckBox.Checked.ToString, circW1, circW2, Me.chkHub.Checked.ToString, Me.txtHubDiam.Text, Me.txtHubSizePct.Text, Me.txtPower.Text, Me.chkModelSwirl.Checked.ToString, Me.rdbRPM.Checked.ToString, Me.txtRPM.Text, Me.txtSlipFactor.Text, Me.txtMagnitude.Text, CInt(flowType).ToString, Me.rdbVolFlowRate.Checked.ToString, Me.txtVolFlowRate.Text, Me.txtMassFlowRate.Text, IsClockWise, circExtrudeNegative)
+            new_fan.create_fan(NameTextBox.Text, CircNewX, CircNewY, CircNewZ, CircNewW, CircNewH, CircNewD, geomtype, strBlocks, CStr(Me.cbodir.SelectedIndex), CircRadioButton.Checked.ToString, circD, Origin1TextBox.Text, Origin2TextBox.Text, QDpStr, IncludeCheckBox.Checked.ToString, circW1, circW2, Me.chkHub.Checked.ToString, Me.txtHubDiam.Text, Me.txtHubSizePct.Text, Me.txtPower.Text, Me.chkModelSwirl.Checked.ToString, Me.rdbRPM.Checked.ToString, Me.txtRPM.Text, Me.txtSlipFactor.Text, Me.txtMagnitude.Text, CInt(flowType).ToString, Me.rdbVolFlowRate.Checked.ToString, Me.txtVolFlowRate.Text, Me.txtMassFlowRate.Text, IsClockWise, circExtrudeNegative)
 
             ' Prepares the next free name so that pressing Apply again creates a separate fan.
             newName(NameTextBox.Text)
