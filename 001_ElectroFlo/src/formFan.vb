@@ -586,10 +586,10 @@ Public Class formFan
 
             For index = Me.NameListBox.SelectedItems.Count - 1 To 0 Step -1
 
-                Dim SelItemName As GlbBC.BC = CType(Me.NameListBox.SelectedItems.Item(index), GlbBC.BC)
+                Dim selBC As GlbBC.BC = CType(Me.NameListBox.SelectedItems.Item(index), GlbBC.BC)
                 ' Each entry is tagged with the runtime type name and the fan name, e.g. "[Fan
                 ' Fan_3]".
-                ids &= "[" & SelItemName.GetType.Name & " " & SelItemName.Name & "]"
+                ids &= "[" & selBC.GetType.Name & " " & selBC.Name & "]"
 
             Next index
 
