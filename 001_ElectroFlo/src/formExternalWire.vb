@@ -51,9 +51,9 @@ Public Class formExternalWire
             For Each files In sFileNames
                 ' The last part of the split path is the file name (either separator, as Mono
                 ' returns "/").
-                Dim idparts() As String = files.Split("\/".ToCharArray)
-                If idparts.Length > 1 Then
-                    Me.WiresComboBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(idparts(idparts.Length - 1)))
+                Dim pathParts() As String = files.Split("\/".ToCharArray)
+                If pathParts.Length > 1 Then
+                    Me.WiresComboBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(pathParts(pathParts.Length - 1)))
                 End If
             Next
         Catch ex As Exception
