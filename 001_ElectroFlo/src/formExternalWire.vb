@@ -48,10 +48,10 @@ Public Class formExternalWire
             sFileNames = My.Computer.FileSystem.GetFiles( _
                 PthGUI & "Libraries\Wires\", _
                 Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.dat")
-            For Each files In sFileNames
+            For Each wireFile In sFileNames
                 ' The last part of the split path is the file name (either separator, as Mono
                 ' returns "/").
-                Dim pathParts() As String = files.Split("\/".ToCharArray)
+                Dim pathParts() As String = wireFile.Split("\/".ToCharArray)
                 If pathParts.Length > 1 Then
                     Me.WiresComboBox.Items.Add(System.IO.Path.GetFileNameWithoutExtension(pathParts(pathParts.Length - 1)))
                 End If
