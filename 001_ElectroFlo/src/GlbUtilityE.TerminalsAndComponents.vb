@@ -22,7 +22,7 @@ Partial Module GlbUtilityE
                 Dim cu_mat As String
                 Dim cu_cmp As String
 
-                Dim t As Boolean = True
+                Dim noTerminalsPart As Boolean = True
                 ' The inner Exit For leaves only the part loop, so if several assemblies hold a
                 ' "Terminals" part, the last one in Assemblies sets PrtName. If none does, the
                 ' current part's assembly name is kept.
@@ -35,14 +35,14 @@ Partial Module GlbUtilityE
                     For Each prtA_ In assM_.PaRts
                         If (prtA_.Name = PrtNameTerminals) Then
                             PrtName = assM_.Name
-                            t = False
+                            noTerminalsPart = False
                             Exit For
                         End If
                     Next
                 Next
                 ' The Terminals part is created before Type is checked, so it remains even when an
                 ' unknown type or direction ends the method without geometry.
-                If t Then
+                If noTerminalsPart Then
                     Dim prtT_ As New GlbAssembly.PaRtE
                     prtT_.create_part(PrtNameTerminals, GlbModelE.EMod.CurrentPart.AssemblyPtr.Name, System.Drawing.Color.Gold.Name)
                 End If
