@@ -308,8 +308,8 @@ Partial Public Class formCndPost
                 End If
                 lstV.Add(volBC.VoltageValue) 'ok for a uniform bc
             ElseIf TypeOf curBC Is BCPointSource.PointSource AndAlso CType(curBC, BCPointSource.PointSource).SourceSW = BCPointSource.PSrcTypeEnum.Voltage Then
-                Dim hsour As BCPointSource.PointSource = curBC
-                If hsour.DataSW <> 0 Then
+                Dim voltSrc As BCPointSource.PointSource = curBC
+                If voltSrc.DataSW <> 0 Then
                     Continue For
                 End If
                 Dim lstV As List(Of Single)
@@ -319,7 +319,7 @@ Partial Public Class formCndPost
                     lstV = New List(Of Single)
                     d_CndRegNum_lstV.Add(lstBCGroupNums(bcIndex), lstV)
                 End If
-                lstV.Add(hsour.SourceValue) 'ok for a uniform bc
+                lstV.Add(voltSrc.SourceValue) 'ok for a uniform bc
             End If
         Next
 
