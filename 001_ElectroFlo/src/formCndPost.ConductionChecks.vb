@@ -38,7 +38,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                             Dim ptx As Double
                             Dim pty As Double
                             Dim ptz As Double
-                            Dim FoundIt As Integer
+                            Dim foundGrp As Integer
 
                             Dim blnBlocksAssignedToCnd As Boolean = False
                             For Each blk As GlbBlk.Block In lnk.Blocks1
@@ -48,7 +48,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                         ' not every cell it covers as CheckBlocksCond does.
                                         blk.getBlockPointLocation(blk, ptx, pty, ptz)
                                         getXYZGridLocation(ptx, pty, ptz, xindex, yindex, zindex, xflip, yflip, zflip)
-                                        FoundIt = CondGrid(xindex, yindex, zindex)
+                                        foundGrp = CondGrid(xindex, yindex, zindex)
                                     Else
                                         ' The 2D branches use Me.s2dInfo, which is set only when
                                         ' EMod.inpInfo exists.
@@ -56,16 +56,16 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                         If Elts.Count > 0 Then
                                             ' Only the first 2D element of the block decides its
                                             ' conductor group.
-                                            FoundIt = Elts(0).cndGrp
+                                            foundGrp = Elts(0).cndGrp
                                         End If
                                     End If
                                     ' Zero in CondGrid or cndGrp means no conductor. Any other
                                     ' value is an index into GrpAssocs, so GrpAssocs must cover
                                     ' every value that can appear.
-                                    If FoundIt Then
+                                    If foundGrp Then
                                         blnBlocksAssignedToCnd = True
-                                        If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                            lstGrpNums.Add(GrpAssocs(FoundIt))
+                                        If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                            lstGrpNums.Add(GrpAssocs(foundGrp))
                                         End If
                                     End If
                                 End If
@@ -91,7 +91,7 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                             Dim ptx As Double
                             Dim pty As Double
                             Dim ptz As Double
-                            Dim FoundIt As Integer
+                            Dim foundGrp As Integer
 
                             Dim blnBlocksAssignedToCnd As Boolean = False
                             For Each blk As GlbBlk.Block In lnk.Blocks1
@@ -99,17 +99,17 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                     If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         blk.getBlockCenterLocation(blk, ptx, pty, ptz)
                                         getXYZGridLocation(ptx, pty, ptz, xindex, yindex, zindex, xflip, yflip, zflip)
-                                        FoundIt = CondGrid(xindex, yindex, zindex)
+                                        foundGrp = CondGrid(xindex, yindex, zindex)
                                     Else
                                         Dim Elts As List(Of GlbSolid2D.Solid2dElt) = Me.s2dInfo.GetEltsOfBlockCenter(blk)
                                         If Elts.Count > 0 Then
-                                            FoundIt = Elts(0).cndGrp
+                                            foundGrp = Elts(0).cndGrp
                                         End If
                                     End If
-                                    If FoundIt Then
+                                    If foundGrp Then
                                         blnBlocksAssignedToCnd = True
-                                        If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                            lstGrpNums.Add(GrpAssocs(FoundIt))
+                                        If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                            lstGrpNums.Add(GrpAssocs(foundGrp))
                                         End If
                                     End If
                                 End If
@@ -138,21 +138,21 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                         Dim yindex As Integer = 0
                                         Dim zindex As Integer = 0
 
-                                        Dim FoundIt As Integer
+                                        Dim foundGrp As Integer
                                         If blk.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                             getSurfaceGridLocation(surf, xindex, yindex, zindex)
-                                            FoundIt = CondGrid(xindex, yindex, zindex)
+                                            foundGrp = CondGrid(xindex, yindex, zindex)
                                         Else
                                             Dim Elts As List(Of GlbSolid2D.Solid2dElt) = Me.s2dInfo.GetEltsOfSurface(surf)
                                             If Elts.Count > 0 Then
-                                                FoundIt = Elts(0).cndGrp
+                                                foundGrp = Elts(0).cndGrp
                                             End If
                                         End If
 
-                                        If FoundIt Then
+                                        If foundGrp Then
                                             blnBlocksAssignedToCnd = True
-                                            If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                                lstGrpNums.Add(GrpAssocs(FoundIt))
+                                            If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                                lstGrpNums.Add(GrpAssocs(foundGrp))
                                             End If
                                         End If
                                     Next
@@ -204,24 +204,24 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                             Dim ptx As Double
                                             Dim pty As Double
                                             Dim ptz As Double
-                                            Dim FoundIt As Integer
+                                            Dim foundGrp As Integer
 
                                             Dim blnBlocksAssignedToCnd As Boolean = False
                                             If .direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                                 .getBlockPointLocation(lnk.Block2, ptx, pty, ptz)
                                                 getXYZGridLocation(ptx, pty, ptz, xindex, yindex, zindex, xflip, yflip, zflip)
-                                                FoundIt = CondGrid(xindex, yindex, zindex)
+                                                foundGrp = CondGrid(xindex, yindex, zindex)
                                             Else
                                                 Dim Elts As List(Of GlbSolid2D.Solid2dElt) = Me.s2dInfo.GetEltsOfBlock(lnk.Block2)
                                                 If Elts.Count > 0 Then
-                                                    FoundIt = Elts(0).cndGrp
+                                                    foundGrp = Elts(0).cndGrp
                                                 End If
                                             End If
 
-                                            If FoundIt Then
+                                            If foundGrp Then
                                                 blnBlocksAssignedToCnd = True
-                                                If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                                    lstGrpNums.Add(GrpAssocs(FoundIt))
+                                                If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                                    lstGrpNums.Add(GrpAssocs(foundGrp))
                                                 End If
                                             End If
 
@@ -247,21 +247,21 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                             Dim yindex As Integer = 0
                                             Dim zindex As Integer = 0
 
-                                            Dim FoundIt As Integer
+                                            Dim foundGrp As Integer
                                             If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                                 getSurfaceGridLocation(surf, xindex, yindex, zindex)
-                                                FoundIt = CondGrid(xindex, yindex, zindex)
+                                                foundGrp = CondGrid(xindex, yindex, zindex)
                                             Else
                                                 Dim Elts As List(Of GlbSolid2D.Solid2dElt) = Me.s2dInfo.GetEltsOfSurface(surf)
                                                 If Elts.Count > 0 Then
-                                                    FoundIt = Elts(0).cndGrp
+                                                    foundGrp = Elts(0).cndGrp
                                                 End If
                                             End If
 
-                                            If FoundIt Then
+                                            If foundGrp Then
                                                 blnBlocksAssignedToCnd = True
-                                                If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                                    lstGrpNums.Add(GrpAssocs(FoundIt))
+                                                If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                                    lstGrpNums.Add(GrpAssocs(foundGrp))
                                                 End If
                                             End If
                                         End If
@@ -282,13 +282,13 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                     ' An XYZ endpoint is looked up directly in the grid, with no
                                     ' Include check.
                                     getXYZGridLocation(lnk.GetGlbX2, lnk.GetGlbY2, lnk.GetGlbZ2, xindex, yindex, zindex, xflip, yflip, zflip)
-                                    Dim FoundIt As Integer = CondGrid(xindex, yindex, zindex)
-                                    If FoundIt = 0 Then
+                                    Dim foundGrp As Integer = CondGrid(xindex, yindex, zindex)
+                                    If foundGrp = 0 Then
                                         Continue For
                                     Else
                                         NumNeighbors = NumNeighbors + 1
-                                        If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                            lstGrpNums.Add(GrpAssocs(FoundIt))
+                                        If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                            lstGrpNums.Add(GrpAssocs(foundGrp))
                                         End If
                                     End If
                             End Select
@@ -306,21 +306,21 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                                     Dim yindex As Integer = 0
                                     Dim zindex As Integer = 0
 
-                                    Dim FoundIt As Integer
+                                    Dim foundGrp As Integer
                                     If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         getSurfaceGridLocation(surf, xindex, yindex, zindex)
-                                        FoundIt = CondGrid(xindex, yindex, zindex)
+                                        foundGrp = CondGrid(xindex, yindex, zindex)
                                     Else
                                         Dim Elts As List(Of GlbSolid2D.Solid2dElt) = Me.s2dInfo.GetEltsOfSurface(surf)
                                         If Elts.Count > 0 Then
-                                            FoundIt = Elts(0).cndGrp
+                                            foundGrp = Elts(0).cndGrp
                                         End If
                                     End If
 
-                                    If FoundIt Then
+                                    If foundGrp Then
                                         blnBlocksAssignedToCnd = True
-                                        If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                            lstGrpNums.Add(GrpAssocs(FoundIt))
+                                        If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                            lstGrpNums.Add(GrpAssocs(foundGrp))
                                         End If
                                     End If
                                 End If
@@ -341,24 +341,24 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                             ' without a separate count check.
                             For Each surf As GlbSurface.Surface In lnk.Surfaces1
                                 If surf.Block.Solid.Include Then
-                                    Dim FoundIt As Integer
+                                    Dim foundGrp As Integer
                                     ' For 3D blocks a surface center uses the same grid lookup as
                                     ' a whole surface. Only 2D blocks use the center-specific
                                     ' element query.
                                     If surf.Block.direction2D = GlbGeom.Direction2DEnum.ThreeD Then
                                         getSurfaceGridLocation(surf, xindex, yindex, zindex)
-                                        FoundIt = CondGrid(xindex, yindex, zindex)
+                                        foundGrp = CondGrid(xindex, yindex, zindex)
                                     Else
                                         Dim Elts As List(Of GlbSolid2D.Solid2dElt) = Me.s2dInfo.GetEltsOfSurfaceCenter(surf)
                                         If Elts.Count > 0 Then
-                                            FoundIt = Elts(0).cndGrp
+                                            foundGrp = Elts(0).cndGrp
                                         End If
                                     End If
 
-                                    If FoundIt Then
+                                    If foundGrp Then
                                         blnBlocksAssignedToCnd = True
-                                        If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                            lstGrpNums.Add(GrpAssocs(FoundIt))
+                                        If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                            lstGrpNums.Add(GrpAssocs(foundGrp))
                                         End If
                                     End If
                                 End If
@@ -379,13 +379,13 @@ Partial Public Class formCndPost : Inherits ElectroFlo.ControlTemplate
                             Dim zflip As Boolean = False
 
                             getXYZGridLocation(lnk.GetGlbX1, lnk.GetGlbY1, lnk.GetGlbZ1, xindex, yindex, zindex, xflip, yflip, zflip)
-                            Dim FoundIt As Integer = CondGrid(xindex, yindex, zindex)
-                            If FoundIt = 0 Then
+                            Dim foundGrp As Integer = CondGrid(xindex, yindex, zindex)
+                            If foundGrp = 0 Then
                                 Continue For
                             Else
                                 NumNeighbors = NumNeighbors + 1
-                                If Not lstGrpNums.Contains(GrpAssocs(FoundIt)) Then
-                                    lstGrpNums.Add(GrpAssocs(FoundIt))
+                                If Not lstGrpNums.Contains(GrpAssocs(foundGrp)) Then
+                                    lstGrpNums.Add(GrpAssocs(foundGrp))
                                 End If
                             End If
                     End Select
