@@ -16,7 +16,7 @@ Partial Public Class formCndPost
         Dim regName As String
         Dim I As Integer, J As Integer, K As Integer, L As Integer
         Dim x1 As Integer, x2 As Integer, y1 As Integer, y2 As Integer, z1 As Integer, z2 As Integer
-        Dim addb As Boolean
+        Dim alreadyListed As Boolean
         Dim reg As Integer
         Dim blk As Block
         Dim k2d As Integer
@@ -75,25 +75,25 @@ Partial Public Class formCndPost
                                             blks.Add(blk)
                                             blkRnums.Add(reg)
                                         Else
-                                            addb = False
+                                            alreadyListed = False
                                             K2d = blks.IndexOf(blk)
                                             If blkRnums(K2d) = reg Then
-                                                addb = True
+                                                alreadyListed = True
                                             Else
                                                 L = K2d
                                                 K2d = blks.IndexOf(blk, L + 1)
                                                 ' Ends when a matching region is found, or when
                                                 ' IndexOf returns -1 after the last occurrence of
                                                 ' the block.
-                                                Do While addb = False AndAlso K2d <> -1
+                                                Do While alreadyListed = False AndAlso K2d <> -1
                                                     If blkRnums(K2d) = reg Then
-                                                        addb = True
+                                                        alreadyListed = True
                                                     Else
                                                         L = K2d
                                                         K2d = blks.IndexOf(blk, L + 1)
                                                     End If
                                                 Loop
-                                                If addb = False Then
+                                                If alreadyListed = False Then
                                                     blks.Add(blk)
                                                     blkRnums.Add(reg)
                                                 End If
@@ -118,22 +118,22 @@ Partial Public Class formCndPost
                                 blks.Add(blk)
                                 blkRnums.Add(reg)
                             Else
-                                addb = False
+                                alreadyListed = False
                                 K2d = blks.IndexOf(blk)
                                 If blkRnums(K2d) = reg Then
-                                    addb = True
+                                    alreadyListed = True
                                 Else
                                     L = K2d
                                     K2d = blks.IndexOf(blk, L + 1)
-                                    Do While addb = False AndAlso K2d <> -1
+                                    Do While alreadyListed = False AndAlso K2d <> -1
                                         If blkRnums(K2d) = reg Then
-                                            addb = True
+                                            alreadyListed = True
                                         Else
                                             L = K2d
                                             K2d = blks.IndexOf(blk, L + 1)
                                         End If
                                     Loop
-                                    If addb = False Then
+                                    If alreadyListed = False Then
                                         blks.Add(blk)
                                         blkRnums.Add(reg)
                                     End If
