@@ -302,17 +302,17 @@ Partial Module GlbUtilityE
             Dim singleNames() As String = NamesStr.Split(CChar("]"))
             For i As Integer = 0 To singleNames.Length - 1
                 Try
-                    Dim obj As String = ""
+                    Dim objType As String = ""
                     Dim objName As String = ""
                     singleNames(i) = singleNames(i).TrimStart(CChar("["))
                     ' Only the first word after the type is taken as the name, so a name that
                     ' contains a space is cut short.
                     Dim temp() As String = singleNames(i).Split(CChar(" "))
-                    obj = temp(0)
+                    objType = temp(0)
                     ' An item with no name throws here. The Catch reports it and the loop goes on
                     ' to the next item.
                     objName = temp(1)
-                    Select Case obj.ToLower
+                    Select Case objType.ToLower
                         Case "link"
                             Dim link As New GlbLink.Link
                             link.delete_link(objName)
@@ -321,12 +321,12 @@ Partial Module GlbUtilityE
                             node.delete_node(objName)
                         Case Else
                             'check whether it is a solid 
-                            If isSolidTypeName(obj) Then
+                            If isSolidTypeName(objType) Then
                                 Dim solid As New GlbGeom.Solid
                                 solid.delete_solid(objName)
                             Else
                                 'it is a BC
-                                User.getBCOfType(temp(1), obj).Delete()
+                                User.getBCOfType(temp(1), objType).Delete()
                             End If
                     End Select
                 Catch ex As Exception
