@@ -9,11 +9,11 @@ Partial Module GlbGeom
             Dim _ytra As Double = CDbl(yTrans)
             Dim _ztra As Double = CDbl(zTrans)
 
-            Dim dt As GlbBlk.CoordFrame = GlbDefinition.User.getObjectFromList(Coord_, GlbModelE.EMod.CoordFrames)
+            Dim crdFrm As GlbBlk.CoordFrame = GlbDefinition.User.getObjectFromList(Coord_, GlbModelE.EMod.CoordFrames)
             ' This converts the offsets to Global values. They apply only to the blocks below,
             ' which are created in "Global". The enclosure itself stays in its own frame and is
             ' shifted by the raw offsets. With xTrans = 5, the third copy sits at X1 + 15.
-            GlbBlk.Block.getMoveValuesFromCoordFrame(_xtra, _ytra, _ztra, dt)
+            GlbBlk.Block.getMoveValuesFromCoordFrame(_xtra, _ytra, _ztra, crdFrm)
             Dim PName As String = ""
             Dim AssemblyName As String = ""
             If newPrtName <> "" Then
