@@ -280,14 +280,14 @@ Module GlbRunE
 
 
                 ' When frmAnalysis is Nothing, the ADFlo3D path is taken.
-                Dim demFlag As Boolean = True
+                Dim useADFlo3D As Boolean = True
                 If frmAnalysis IsNot Nothing Then
                     If frmAnalysis.chkADFlo3D.Checked = False Then
-                        demFlag = False
+                        useADFlo3D = False
                     End If
                 End If
 
-                If demFlag = True Then
+                If useADFlo3D = True Then
                     Dim ModName As String = GlbDefinition.User.getNameFromFileName(Inp_FileName)
                     Dim FilePath As String = GlbDefinition.User.getFilePathFromFileName(Inp_FileName)
                     Dim slnPath As String = PthGUI.TrimEnd("\")
