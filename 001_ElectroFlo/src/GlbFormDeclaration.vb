@@ -754,12 +754,12 @@ Module GlbFormDeclaration
     ''' Example: client width 1200 with a 300 wide tab control gives a 900 wide view.
     ''' </summary>
     Sub Maximize3DWindow()
-        Dim FormWith As Integer
-        FormWith = MDI3D.TabControl.Width
+        Dim TabWidth As Integer
+        TabWidth = MDI3D.TabControl.Width
 
         frmDraw3D.Left = 0
         frmDraw3D.Top = 0
-        frmDraw3D.Width = MDI3D.ClientSize.Width - FormWith
+        frmDraw3D.Width = MDI3D.ClientSize.Width - TabWidth
         frmDraw3D.Height = MDI3D.TabControl.Height
 
     End Sub
