@@ -334,7 +334,7 @@ Partial Public Class formDraw3D
     End Sub
 
     Public Sub DrawResults(Optional ByVal objType As formResults3D.ObjTypeEnum = formResults3D.ObjTypeEnum.Block, Optional ByVal resType As formResults3D.ResTypeEnum = formResults3D.ResTypeEnum.TempMax)
-        Dim nbot As Integer = 0
+        Dim numBoxes As Integer = 0
         ' Previous shapes are cleared even when nothing new gets drawn, which leaves the view
         ' empty.
         Me.OGLControl.DeleteObjects()
@@ -342,21 +342,21 @@ Partial Public Class formDraw3D
         Select Case objType
             Case formResults3D.ObjTypeEnum.Element
                 Select Case resType
-                    ' Only these four result types draw elements. Any other leaves nbot at 0 and
+                    ' Only these four result types draw elements. Any other leaves numBoxes at 0 and
                     ' the view empty.
                     Case formResults3D.ResTypeEnum.TempMax, formResults3D.ResTypeEnum.TempMin, formResults3D.ResTypeEnum.TempAvg, formResults3D.ResTypeEnum.Power_Total
-                        nbot = Draw_ResultBoxes_Elements()
+                        numBoxes = Draw_ResultBoxes_Elements()
                 End Select
 
             Case formResults3D.ObjTypeEnum.Block
-                nbot = Draw_ResultBoxes_Blocks(resType)
+                numBoxes = Draw_ResultBoxes_Blocks(resType)
             Case formResults3D.ObjTypeEnum.Solid
-                nbot = Draw_ResultBoxes_Blocks(resType)
+                numBoxes = Draw_ResultBoxes_Blocks(resType)
             Case formResults3D.ObjTypeEnum.Part
-                nbot = Draw_ResultBoxes_Blocks(resType)
+                numBoxes = Draw_ResultBoxes_Blocks(resType)
         End Select
         ' DrawAll runs only when at least one object was added; ZoomAllView runs either way.
-        If nbot > 0 Then Me.OGLControl.DrawAll()
+        If numBoxes > 0 Then Me.OGLControl.DrawAll()
         Me.OGLControl.View.ZoomAllView()
     End Sub
 
