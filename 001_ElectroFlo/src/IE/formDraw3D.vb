@@ -361,7 +361,7 @@ Partial Public Class formDraw3D
     End Sub
 
     Public Function Draw_ResultBoxes_Elements() As Integer
-        Dim nbpt As Integer = 0
+        Dim numBoxes As Integer = 0
         With Me.OGLControl
             For Each b As GlbBlk.Block In EMod.Blk_Ordered
                 ' Unlike the per-block branch, Include is not checked here; only hidden and 2D
@@ -372,16 +372,16 @@ Partial Public Class formDraw3D
                         Dim c As Color = eresult.getTempColor(v.Temp)
                         ' Each element is drawn as the box of its cell, so it shows on any block face.
                         .makebox(v.X1, v.y1, v.z1, v.X2, v.y2, v.z2, c.R, c.G, c.B, True, False, True, b.ToString)
-                        nbpt += 1
+                        numBoxes += 1
                     Next
                 End If
             Next b
         End With
-        Return nbpt
+        Return numBoxes
     End Function
 
     Public Function Draw_ResultBoxes_Blocks(ByVal resType As formResults3D.ResTypeEnum) As Integer
-        Dim nbpt As Integer = 0
+        Dim numBoxes As Integer = 0
         'definemode
         frmDraw3D.OGLControl.SelectionMode("SOLID")
 
@@ -397,7 +397,7 @@ Partial Public Class formDraw3D
                         Dim resultValue As Single = eresult.getTempAtPoint(.X1 + (.X2 / 2), .Y1 + (.Y2 / 2), .Z1 + (.Z2 / 2))
                         Dim col As Color = eresult.getTempColor(resultValue)
                         Me.OGLControl.makebox(.X1, .Y1, .Z1, .X2, .Y2, .Z2, col.R, col.G, col.B, True, False, True, .ToString)
-                        nbpt += 1
+                        numBoxes += 1
                     End With
                 End If
             Next b
@@ -431,14 +431,14 @@ Partial Public Class formDraw3D
                         ' Results are always drawn shaded, opaque and visible, ignoring the
                         ' block's own wireframe, transparent and hidden settings.
                         Me.OGLControl.makebox(.X1, .Y1, .Z1, .X2, .Y2, .Z2, col.R, col.G, col.B, True, False, True, .ToString)
-                        nbpt += 1
+                        numBoxes += 1
                     End With
                 End If
             Next b
 
         End If
 
-        Return nbpt
+        Return numBoxes
 
     End Function
 
