@@ -10,11 +10,11 @@ Public Class frmBlockImport
             Dim SolidName As String = Me.txtSolidName.Text
             Dim MatName As String = Me.cboMat.Text
             Dim STLFileName As String = Me.txtSTLFileName.Text
-            Dim Sing As Integer = 1 'single
+            Dim precision As Integer = 1
 
             ' Texts are passed exactly as typed, with no check here. An empty or wrong entry fails
             ' inside the import call and goes to the Catch below.
-            GlbCAD.CAD.ReadFromBlockFileSingleSolid(BlkFileName, SolidName, MatName, STLFileName, Sing, False)
+            GlbCAD.CAD.ReadFromBlockFileSingleSolid(BlkFileName, SolidName, MatName, STLFileName, precision, False)
 
             ' The redraw happens only after a successful import, so the new solid is shown in the
             ' 2D and 3D views before the message appears.
