@@ -277,12 +277,12 @@ Public Class frmComponentListview
                 End If
             Next
 
-            For Each las As Link In part.Links.Values
+            For Each lnk As Link In part.Links.Values
                 Dim Suffix As String = PaRtE.GetPartSuffix(part)
-                Dim objName As String = las.Name
-                If las.Name.EndsWith(Suffix) AndAlso las.Name.StartsWith("INC") Then
+                Dim objName As String = lnk.Name
+                If lnk.Name.EndsWith(Suffix) AndAlso lnk.Name.StartsWith("INC") Then
                     Dim startPos As Integer = "INC".Length
-                    Dim varNumStr As String = GetVarNumFromFunction(las.Name, startPos)
+                    Dim varNumStr As String = GetVarNumFromFunction(lnk.Name, startPos)
                     If IsNumeric(varNumStr) Then
                         Dim varNum As Integer = varNumStr
                         Dim ind As Integer = VarIDs.IndexOf(varNum)
@@ -293,12 +293,12 @@ Public Class frmComponentListview
                         ' joined by ", ". The value shows only the last include flag found: solids
                         ' win over BCs, BCs over links, and any of them over a VAR value.
                         If varName(ind) IsNot Nothing AndAlso varName(ind).Length > 0 Then
-                            varName(ind) += ", " & las.Name.Substring(startPos, las.Name.Length - Suffix.Length - startPos)
+                            varName(ind) += ", " & lnk.Name.Substring(startPos, lnk.Name.Length - Suffix.Length - startPos)
                         Else
-                            varName(ind) = las.Name.Substring(startPos, las.Name.Length - Suffix.Length - startPos)
+                            varName(ind) = lnk.Name.Substring(startPos, lnk.Name.Length - Suffix.Length - startPos)
                         End If
 
-                        varVal(ind) = las.Include
+                        varVal(ind) = lnk.Include
                     End If
                 End If
             Next
@@ -415,8 +415,8 @@ Public Class frmComponentListview
 
         ' Links here come from the whole model, while LoadParts reads only each part's own links.
         Dim EFlo_Objs As New List(Of EFlo_Object)
-        For Each las As Link In EMod.Links.Values
-            EFlo_Objs.Add(las)
+        For Each lnk As Link In EMod.Links.Values
+            EFlo_Objs.Add(lnk)
         Next
 
         For Each bCond As BC In EMod.BCs_List
@@ -493,8 +493,8 @@ Public Class frmComponentListview
                 If Not wasModified Then
                     Dim part As PaRtE = User.getPartFromName(partName, assemName)
 
-                    For Each las As Link In part.Links.Values
-                        Dim objName As String = las.Name
+                    For Each lnk As Link In part.Links.Values
+                        Dim objName As String = lnk.Name
                         If objName.StartsWith("INC") AndAlso objName.EndsWith(Suffix) Then
                             Dim startPos As Integer = "INC".Length
                             Dim varNumString As String = GetVarNumFromFunction(objName, startPos)
@@ -509,7 +509,7 @@ Public Class frmComponentListview
                                 Catch errEx As Exception
                                     Throw New Exception("Invalid Boolean value for Include Flag. Must be True or False")
                                 End Try
-                                las.modify_links_include(las.Name, newIncl)
+                                lnk.modify_links_include(lnk.Name, newIncl)
                             End If
                         End If
                     Next
