@@ -152,27 +152,27 @@ Public Class frmComponentListview
                         ' If the solids hold no blocks, this stays Single.MinValue.
                         tempMax = tMax
 
-                        Dim totalVoldbl As Single = 0
+                        Dim volTotal As Single = 0
                         Dim tempTotal As Single = 0
                         For Each sol As Solid In part.SOlids
                             For Each blk As Block In sol.Components.Values
                                 ' Volume-weighted average: blocks (avg 20, vol 1) and (avg 50, vol
                                 ' 3) give (20 + 150) / 4 = 42.5.
                                 tempTotal += blk.bResult.Temp_Avg * blk.bResult.Volume
-                                totalVoldbl += blk.bResult.Volume
+                                volTotal += blk.bResult.Volume
                             Next
                         Next
 
-                        totalVolume = totalVoldbl
+                        totalVolume = volTotal
 
                         ' With no positive total volume, the weighted sum itself is shown as the
                         ' average, after a warning.
-                        If totalVoldbl <= 0 Then
+                        If volTotal <= 0 Then
                             ' Old flo2d files didn't assign volume
                             tempAvg = tempTotal
                             User.PrintWarn(part.Name & " has a volume less than or equal to zero!")
                         Else
-                            tempAvg = tempTotal / totalVoldbl
+                            tempAvg = tempTotal / volTotal
                         End If
                     Else
                         ' Get volume only
