@@ -440,12 +440,12 @@ Public Class formTimeTable
 
                 Dim user_data As String = ""
                 Dim iv2 As Byte = 0
-                Dim iv1_symm As Byte
-                ' iv1_symm is 1 for a periodic table, else 0.
+                Dim periodic As Byte
+                ' periodic is 1 for a periodic table, else 0.
                 If Me.PeriodicTableCheckBox.Checked Then
-                    iv1_symm = 1
+                    periodic = 1
                 Else
-                    iv1_symm = 0
+                    periodic = 0
                 End If
 
 
@@ -530,7 +530,7 @@ Public Class formTimeTable
 
                 Dim NewTab As New GlbBC.VarTable
                 If NewTable = 1 Then
-                    NewTab.create_table(Me.NameTextBox.Text, IV1, iv2, user_data, iv1_symm, bfStepFunction)
+                    NewTab.create_table(Me.NameTextBox.Text, IV1, iv2, user_data, periodic, bfStepFunction)
                     lastCreatedTable = NewTab.Name
                 Else
                     If Me.cbotable.Text = "" Then
@@ -538,7 +538,7 @@ Public Class formTimeTable
                     Else
                         ' cbotable.Text gives the table's current name and NameTextBox gives its
                         ' new name.
-                        NewTab.modify_table(Me.cbotable.Text, Me.NameTextBox.Text, IV1, iv2, user_data, iv1_symm, bfStepFunction)
+                        NewTab.modify_table(Me.cbotable.Text, Me.NameTextBox.Text, IV1, iv2, user_data, periodic, bfStepFunction)
                         lastCreatedTable = Me.NameTextBox.Text
                     End If
 
