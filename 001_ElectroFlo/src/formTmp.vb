@@ -751,8 +751,8 @@ Public Class formTmp
 
                 mytext = mytext & "[Temperature " & mytemp.Name & "]"
             Next
-            Dim myctl As New BCTemp.Temperature
-            Call myctl.modify_BCs_hidden(mytext, HideCheckBox.Checked)
+            Dim tmpBC As New BCTemp.Temperature
+            Call tmpBC.modify_BCs_hidden(mytext, HideCheckBox.Checked)
             Call Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex)
