@@ -766,9 +766,9 @@ Public Class formTmp
             For Each temp As BCTemp.Temperature In EMod.BCTemperatures.Values
                 mytemps = mytemps & "[Temperature " & temp.Name & "]"
             Next
-            Dim conv As New BCTemp.Temperature
+            Dim tmpBC As New BCTemp.Temperature
 
-            Call conv.modify_BCs_hidden(mytemps, HideAllCheckBox.Checked)
+            Call tmpBC.modify_BCs_hidden(mytemps, HideAllCheckBox.Checked)
             Call Draw_Model(DrawEnum.BC_Change, True, Draw2DWindow.All, False)
         Catch ex As Exception
             User.PrintErr(ex)
