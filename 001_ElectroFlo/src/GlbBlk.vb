@@ -2090,13 +2090,13 @@ Module GlbBlk
 
             ' Snapshot of the old values. The blocks must be mapped out of the old frame after
             ' cFrame has already been overwritten.
-            Dim blckcrd As New CoordFrame()
-            blckcrd.Name = cFrame.Name
-            blckcrd.X = cFrame.X
-            blckcrd.Y = cFrame.Y
-            blckcrd.Z = cFrame.Z
-            blckcrd.Xdir = cFrame.Xdir
-            blckcrd.Ydir = cFrame.Ydir
+            Dim oldFrame As New CoordFrame()
+            oldFrame.Name = cFrame.Name
+            oldFrame.X = cFrame.X
+            oldFrame.Y = cFrame.Y
+            oldFrame.Z = cFrame.Z
+            oldFrame.Xdir = cFrame.Xdir
+            oldFrame.Ydir = cFrame.Ydir
 
             cFrame.Name = Name_
             cFrame.X = CDbl(X_)
@@ -2108,9 +2108,9 @@ Module GlbBlk
             ' Solids refer to their frame by name, compared without case. Every block of such a
             ' solid keeps its local coordinates and is moved to the new frame's global position.
             For Each sol As Solid In EMod.Solids
-                If sol.Coord.ToLower = blckcrd.Name.ToLower Then
+                If sol.Coord.ToLower = oldFrame.Name.ToLower Then
                     For Each b As Block In sol.Components.Values
-                        b.changeBlockCoordFrame(blckcrd, cFrame)
+                        b.changeBlockCoordFrame(oldFrame, cFrame)
                     Next
                 End If
             Next
