@@ -21,7 +21,7 @@ Public Class FoRMNKEY
     Private Sub ApplyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         Try
 
-            Dim UMod As GlbKey.UserKey = Nothing
+            Dim uKey As GlbKey.UserKey = Nothing
             Dim xyz As String
             If XRadioButton.Checked Then
                 xyz = "x"
@@ -34,20 +34,20 @@ Public Class FoRMNKEY
             Dim Coord As Double = CDbl(CoordTextBox.Text)
 
             If CreateRadioButton.Checked Then
-                UMod = New GlbKey.UserKey
-                UMod.create_userkey(xyz, CStr(Coord), "", "")
+                uKey = New GlbKey.UserKey
+                uKey.create_userkey(xyz, CStr(Coord), "", "")
             Else
                 ' Modify works on one key at a time. A multiple selection raises an exception that
                 ' the catch reports, and nothing changes.
                 If NameListBox.SelectedItems.Count > 1 Then Throw New Exception("Unable to modify multiple user keys simultaneously.")
-                UMod = NameListBox.SelectedItem
-                If UMod Is Nothing Then
+                uKey = NameListBox.SelectedItem
+                If uKey Is Nothing Then
                     MsgBox("Please select a user key to modify")
                     Exit Sub
                 End If
 
                 ' The key keeps its name; only its axis and coordinate change.
-                UMod.modify_userkey(UMod.Name, xyz, CStr(Coord))
+                uKey.modify_userkey(uKey.Name, xyz, CStr(Coord))
             End If
 
             ' Redrawing the model first clears earlier highlights, so only the plane just applied
@@ -90,9 +90,9 @@ Public Class FoRMNKEY
 
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
         Try
-            Dim UMod As GlbKey.UserKey = NameListBox.SelectedItem
+            Dim uKey As GlbKey.UserKey = NameListBox.SelectedItem
             ' An empty selection is reported through the catch below.
-            If UMod Is Nothing Then Throw New Exception("Please select user key(s) first.")
+            If uKey Is Nothing Then Throw New Exception("Please select user key(s) first.")
 
             ' Several selected keys go to delete_userkeys in one call, as a single space-separated
             ' string built in the loop.
@@ -101,9 +101,9 @@ Public Class FoRMNKEY
                 For Each u As GlbKey.UserKey In NameListBox.SelectedItems
                     delString += u.Name & " "
                 Next u
-                UMod.delete_userkeys(delString)
+                uKey.delete_userkeys(delString)
             Else
-                UMod.delete_userkey(UMod.Name)
+                uKey.delete_userkey(uKey.Name)
             End If
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Non_Geom_Obj_Change, True, GlbDrawE.Draw2DWindow.All, False)
@@ -117,8 +117,8 @@ Public Class FoRMNKEY
     Private Sub DeleteAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteAllButton.Click
         Try
             ' A new instance is enough here because deleting all keys needs no selected key.
-            Dim UMod As New GlbKey.UserKey
-            UMod.delete_all_userkeys()
+            Dim uKey As New GlbKey.UserKey
+            uKey.delete_all_userkeys()
 
             GlbDrawE.Draw_Model(GlbDrawE.DrawEnum.Non_Geom_Obj_Change, True, GlbDrawE.Draw2DWindow.All, False)
             Call LoadUserKeys()
