@@ -140,16 +140,16 @@ Public Class formTmp
             If ModifyRadioButton.Checked Then
                 ' The result is one bracketed entry per item, for example "[Temperature
                 ' T1][Temperature T2]".
-                Dim Text As String = ""
+                Dim tempNames As String = ""
                 For i As Integer = 0 To NameListBox.SelectedItems.Count - 1
                     Dim mytemp As BCTemp.Temperature = NameListBox.SelectedItems(i)
                     If mytemp.Include <> IncludeCheckBox.Checked Then changed = True
-                    Text = Text & "[Temperature " & mytemp.Name & "]"
+                    tempNames = tempNames & "[Temperature " & mytemp.Name & "]"
                 Next
                 If changed = True Then
-                    ' A fresh instance only carries the call. The targets are the names in Text.
+                    ' A fresh instance only carries the call. The targets are the names in tempNames.
                     Dim temp As New BCTemp.Temperature
-                    temp.modify_BCs_include(Text, IncludeCheckBox.Checked)
+                    temp.modify_BCs_include(tempNames, IncludeCheckBox.Checked)
                 End If
             End If
 
