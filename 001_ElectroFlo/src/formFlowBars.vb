@@ -90,7 +90,7 @@ Public Class formFlowBars
         End If
         dgv(CInt(DGVCol.Dir), rowIndex).Value = Dir
         dgv(CInt(DGVCol.Dist), rowIndex).Value = Dist
-        dgv(CInt(DGVCol.AreaMult), rowIndex).Value = CInt(1)
+        dgv(CInt(DGVCol.AreaMult), rowIndex).Value = 1
 
     End Sub
     Private Sub SetDGVRow(ByVal rowIndex As Integer, ByVal pt1 As FBPoint, ByVal pt2 As FBPoint, ByVal width_ As String, ByVal height_ As String, ByVal roughness_ As String, ByVal shape_ As String)
