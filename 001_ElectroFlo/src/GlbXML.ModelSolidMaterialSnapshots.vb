@@ -775,14 +775,14 @@ Partial Public Module GlbXML
                 side1Pct = lnk.Side1Pct
                 side2Pct = lnk.Side2Pct
 
-                ' Node names are read only when the matching AppReg is 0. Otherwise node1Name is
+                ' Node names are read only when the matching AppReg is Node. Otherwise node1Name is
                 ' an empty string rather than Nothing.
-                If lnk.AppReg1 = 0 Then node1Name = lnk.Node1.Name Else node1Name = ""
+                If lnk.AppReg1 = LnkAR1Enum.Node Then node1Name = lnk.Node1.Name Else node1Name = ""
                 node2Name = ""
                 blk2Name = ""
-                ' For side 2, AppReg2 = 0 gives a node name and LnkAR2Enum.Block gives the block's
+                ' For side 2, LnkAR2Enum.Node gives a node name and LnkAR2Enum.Block gives the block's
                 ' ToString text. Any other value leaves both names empty.
-                If lnk.AppReg2 = 0 Then
+                If lnk.AppReg2 = LnkAR2Enum.Node Then
                     node2Name = lnk.Node2.Name
                 ElseIf lnk.AppReg2 = LnkAR2Enum.Block Then
                     blk2Name = lnk.Block2.ToString
