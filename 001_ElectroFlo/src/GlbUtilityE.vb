@@ -369,12 +369,12 @@ Partial Module GlbUtilityE
                         ' The comparisons are strict, so on a tie the earlier face in this order
                         ' wins.
                         Dim minVal As Double = xo1
-                        Dim sdir As Integer = 1
-                        If xo2 < minVal Then sdir = 4 : minVal = xo2
-                        If yo1 < minVal Then sdir = 2 : minVal = yo1
-                        If yo2 < minVal Then sdir = 5 : minVal = yo2
-                        If zo1 < minVal Then sdir = 3 : minVal = zo1
-                        If zo2 < minVal Then sdir = 6 : minVal = zo2
+                        Dim sdir As Integer = SurfDirEnum.X1
+                        If xo2 < minVal Then sdir = SurfDirEnum.X2 : minVal = xo2
+                        If yo1 < minVal Then sdir = SurfDirEnum.Y1 : minVal = yo1
+                        If yo2 < minVal Then sdir = SurfDirEnum.Y2 : minVal = yo2
+                        If zo1 < minVal Then sdir = SurfDirEnum.Z1 : minVal = zo1
+                        If zo2 < minVal Then sdir = SurfDirEnum.Z2 : minVal = zo2
                         ' The region only switches to surface mode when one of the block's
                         ' surfaces reports the chosen global direction. If none matches, the link
                         ' stays XYZ and nothing is added to Surfaces1.
@@ -403,12 +403,12 @@ Partial Module GlbUtilityE
                         Dim zo1 As Double = Math.Abs(blk.Z1 - link.GetGlbZ2) / (blk.Z2 - blk.Z1)
                         Dim zo2 As Double = Math.Abs(blk.Z2 - link.GetGlbZ2) / (blk.Z2 - blk.Z1)
                         Dim minVal As Double = xo1
-                        Dim sdir As Integer = 1
-                        If xo2 < minVal Then sdir = 4 : minVal = xo2
-                        If yo1 < minVal Then sdir = 2 : minVal = yo1
-                        If yo2 < minVal Then sdir = 5 : minVal = yo2
-                        If zo1 < minVal Then sdir = 3 : minVal = zo1
-                        If zo2 < minVal Then sdir = 6 : minVal = zo2
+                        Dim sdir As Integer = SurfDirEnum.X1
+                        If xo2 < minVal Then sdir = SurfDirEnum.X2 : minVal = xo2
+                        If yo1 < minVal Then sdir = SurfDirEnum.Y1 : minVal = yo1
+                        If yo2 < minVal Then sdir = SurfDirEnum.Y2 : minVal = yo2
+                        If zo1 < minVal Then sdir = SurfDirEnum.Z1 : minVal = zo1
+                        If zo2 < minVal Then sdir = SurfDirEnum.Z2 : minVal = zo2
                         For kk As Integer = 1 To 6
                             If blk.BSurfaces_array(kk).GetGlobalSurfDir = sdir Then
                                 link.AppReg2 = GlbLink.LnkAR2Enum.Surface
