@@ -52,7 +52,7 @@ Partial Module GlbModelE
                         ' A zero direction2D takes a single point location from the surface. Any
                         ' other value attaches end 2 to the surface's center elements through a
                         ' new element group. Both paths report Type2 as Point.
-                        If s.Block.direction2D = 0 Then
+                        If s.Block.direction2D = Direction2DEnum.ThreeD Then
                             s.getSurfacePointLocation(s, Me.pt2X1, Me.pt2Y1, Me.pt2Z1)
                             Me.Type2 = InpLinkTypeEnum.Point
                         Else
@@ -84,7 +84,7 @@ Partial Module GlbModelE
                         ' This is the same split as for surfaces: a zero direction2D gives one
                         ' point location from the block, otherwise the block's center elements
                         ' form a new group.
-                        If blk.direction2D = 0 Then
+                        If blk.direction2D = Direction2DEnum.ThreeD Then
                             blk.getBlockPointLocation(blk, Me.pt2X1, Me.pt2Y1, Me.pt2Z1)
                             Me.Type2 = InpLinkTypeEnum.Point
                         Else

@@ -456,7 +456,7 @@ Partial Module GlbModelE
                         Dim iLink As New inpLink(lnk, Me)
                         iLink.coef_NonSI = lnk.ThermCoef
                         iLink.ID1 = 0
-                        If surf.Block.direction2D = 0 Then
+                        If surf.Block.direction2D = Direction2DEnum.ThreeD Then
                             iLink.Type1 = inpLink.InpLinkTypeEnum.Region
                             ' 3D surfaces take their direction from the global surface direction.
                             ' 2D surfaces always use 1, and blocks always use 4.
@@ -541,7 +541,7 @@ Partial Module GlbModelE
                         Dim iLink As New inpLink(lnk, Me)
                         iLink.coef_NonSI = lnk.ThermCoef
                         iLink.ID1 = 0
-                        If blk.direction2D = 0 Then
+                        If blk.direction2D = Direction2DEnum.ThreeD Then
                             iLink.Type1 = inpLink.InpLinkTypeEnum.Region
                             iLink.Dir1 = 4
                             iLink.pt1X1 = blk.X1
@@ -577,7 +577,7 @@ Partial Module GlbModelE
                         iLink.coef_NonSI = lnk.ThermCoef
                         iLink.ID1 = 0
                         iLink.Dir1 = 0
-                        If blk.direction2D = 0 Then
+                        If blk.direction2D = Direction2DEnum.ThreeD Then
                             iLink.Type1 = inpLink.InpLinkTypeEnum.Point
                             ' For a 3D block the block's point location is written as region 1.
                             ' For a 2D block the elements at the block center form the group
@@ -615,7 +615,7 @@ Partial Module GlbModelE
                             Dim iLink As New inpLink(lnk, Me)
                             iLink.coef_NonSI = lnk.ThermCoef
                             iLink.ID1 = 0
-                            If blk.direction2D = 0 Then
+                            If blk.direction2D = Direction2DEnum.ThreeD Then
                                 iLink.Type1 = inpLink.InpLinkTypeEnum.Region
                                 iLink.Dir1 = mdl.getInpSurfDir(surf.GetGlobalDirection())
                                 iLink.pt1X1 = surf.X1
@@ -652,7 +652,7 @@ Partial Module GlbModelE
                         iLink.coef_NonSI = lnk.ThermCoef
                         iLink.ID1 = 0
                         iLink.Dir1 = 0
-                        If surf.Block.direction2D = 0 Then
+                        If surf.Block.direction2D = Direction2DEnum.ThreeD Then
                             iLink.Type1 = inpLink.InpLinkTypeEnum.Point
                             surf.getSurfacePointLocation(surf, iLink.pt1X1, iLink.pt1Y1, iLink.pt1Z1)
                             iLink.pt1X2 = 0

@@ -216,7 +216,7 @@ Module GlbSolid2D
 
             For i As Integer = 0 To EMod.Blk_Ordered.Count - 1
                 Dim blk As GlbBlk.Block = EMod.Blk_Ordered(i)
-                If blk.direction2D = 0 Then Continue For
+                If blk.direction2D = Direction2DEnum.ThreeD Then Continue For
                 Dim BID As Integer = iBlock
                 Dim Temp As Single = TempSI
                 ' Thickness is scaled by UnitChange here, but GetTotalVolumeOfElts uses

@@ -488,10 +488,10 @@ Partial Public Class formCndPost
                             Next
 
 
-                            ' Parts in 2D blocks (direction2D <> 0) are flagged on their 2D
+                            ' Parts in 2D blocks (direction2D <> Direction2DEnum.ThreeD) are flagged on their 2D
                             ' elements rather than in MeshGrid.
                             For Each surf In volt.Surfaces
-                                If surf.Block.Solid.Include AndAlso surf.Block.direction2D <> 0 Then
+                                If surf.Block.Solid.Include AndAlso surf.Block.direction2D <> Direction2DEnum.ThreeD Then
                                     Dim lst2dElts As List(Of GlbSolid2D.Solid2dElt) = s2dInfo.GetEltsOfSurface(surf)
                                     For Each elt In lst2dElts
                                         elt.hasVoltage = True
@@ -500,7 +500,7 @@ Partial Public Class formCndPost
                             Next
 
                             For Each blk In volt.Blocks
-                                If blk.Solid.Include AndAlso blk.direction2D <> 0 Then
+                                If blk.Solid.Include AndAlso blk.direction2D <> Direction2DEnum.ThreeD Then
                                     Dim lst2dElts As List(Of GlbSolid2D.Solid2dElt) = s2dInfo.GetEltsOfBlock(blk)
                                     For Each elt In lst2dElts
                                         elt.hasVoltage = True
@@ -511,7 +511,7 @@ Partial Public Class formCndPost
                             For Each sld In volt.Solids
                                 If sld.Include AndAlso sld.is2D Then
                                     For Each blk In sld.Components.Values
-                                        If blk.direction2D <> 0 Then
+                                        If blk.direction2D <> Direction2DEnum.ThreeD Then
                                             Dim lst2dElts As List(Of GlbSolid2D.Solid2dElt) = s2dInfo.GetEltsOfBlock(blk)
                                             For Each elt In lst2dElts
                                                 elt.hasVoltage = True
@@ -526,7 +526,7 @@ Partial Public Class formCndPost
 
                             For Each Surf As GlbSurface.Surface In Surfs
                                 If Surf.Block.Solid.Include Then
-                                    If Surf.Block.direction2D = 0 Then
+                                    If Surf.Block.direction2D = Direction2DEnum.ThreeD Then
                                         Dim pln As GlbGeom.PlnDirEnum
                                         ' A surface at the low end of an axis (X1, Y1, Z1) maps to
                                         ' the negative plane direction, and the high end maps to
