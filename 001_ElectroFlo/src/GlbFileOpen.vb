@@ -1979,7 +1979,7 @@ l3:
                                         iz = User.getLowerKeyPtIndexOfLocation((zmn + zmx) / 2, EMod.MeshProperties.KeyPntsZ)
 
                                         Try
-                                            If pDi = 0 Then
+                                            If pDi = GlbGeom.PlnDirEnum.Xneg Then
                                                 radNtwkPln.Mat = MatGrid(ix, iy, iz)
                                                 If radNtwkPln.Mat Is Nothing Then
                                                     radNtwkPln.Mat = MatGrid(ix + 1, iy, iz)

@@ -194,7 +194,7 @@ Partial Module GlbModelE
                             Kmn = User.getClosestMeshPtOfLocation_old(PlX.Z1, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax) + 1
                             Kmx = User.getClosestMeshPtOfLocation_old(PlX.Z2, EMod.MeshProperties.x3fm, EMod.MeshProperties.kmax)
 
-                            If Pl.Pln.Direction = 0 Then
+                            If Pl.Pln.Direction = PlnDirEnum.Xneg Then
                                 Imn = Imn + 1
                                 Imx = Imx + 1
                                 If Imx > EMod.MeshProperties.imax Then
