@@ -636,9 +636,9 @@ Partial Module GlbFile
                                 dataSW = "0"
                                 If lnkAr1 = 1 Then
                                     dataSW = "1"
-                                    ' With a function list, the density is three lines down, the
-                                    ' name count is three lines further, and one name per line
-                                    ' follows after two more lines.
+                                    ' With a function list, the total-or-volumetric switch is three
+                                    ' lines down, the name count is three lines further, and one
+                                    ' name per line follows after two more lines.
                                     POSI += 3
                                     totVolSW = CInt(S(POSI))
                                     POSI += 3
