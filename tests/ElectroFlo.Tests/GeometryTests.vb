@@ -22,7 +22,7 @@ Public Class GeometryTests
     Public Sub GeometryPanelAddsEachSolidTypeAndTheLoggedWordsReplay()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j13")
+                   Program.NewModel("solids")
                    Dim mark = Program.ConsoleLines().Count
                    main.SolidsToolStripMenuItem.PerformClick()
                    Dim f = frmGeom
@@ -81,7 +81,7 @@ Public Class GeometryTests
                    Dim words = Program.ConsoleLines().Skip(mark).Where(Function(l) Not l.StartsWith("//")).ToList()
                    Assert.Equal(6, words.Count)
                    Dim types = EMod.Solids.Select(Function(s) s.Name & ":" & s.GetType().Name).OrderBy(Function(s) s).ToList()
-                   Program.NewModel("j13replay")
+                   Program.NewModel("solidsreplay")
                    mark = Program.ConsoleLines().Count
                    Program.Cmd(String.Join(vbCrLf, words))
                    Assert.Equal("", Program.ErrorsAfter(mark))
@@ -97,7 +97,7 @@ Public Class GeometryTests
     Public Sub GeometryPanelRejectsA2DCuboidOfZeroThickness()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j13err")
+                   Program.NewModel("zerothick")
                    main.SolidsToolStripMenuItem.PerformClick()
                    Dim f = frmGeom
                    f.cboSolidType.SelectedIndex = 0
@@ -118,7 +118,7 @@ Public Class GeometryTests
     Public Sub ModifyGeometryPanelAndSolidWordsMoveCopyMirrorRotateScaleRenameDelete()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j14")
+                   Program.NewModel("modify")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 1, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
                                "cuboid.create_cuboid(B, Global, Aluminum, 0, 5, 6, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)")
                    Dim mark = Program.ConsoleLines().Count
@@ -165,7 +165,7 @@ Public Class GeometryTests
     Public Sub BlocksPanelAndBlockWordsEditTheBlocksOfASolid()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j15")
+                   Program.NewModel("blocks")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 1, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)")
                    Dim a = Sol("A")
                    Dim mark = Program.ConsoleLines().Count
@@ -205,7 +205,7 @@ Public Class GeometryTests
     Public Sub ListViewConverts3DSolidsTo2DAndBack()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j16")
+                   Program.NewModel("to2d")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 2, 0, 2, 0, 1, False, False, , , , , True, False, 0, 0)")
                    Dim mark = Program.ConsoleLines().Count
                    frmListview.Close()
@@ -241,7 +241,7 @@ Public Class GeometryTests
     Public Sub AssembliesPartsAndGroupsMoveAsAUnit()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j17")
+                   Program.NewModel("assemblies")
                    Dim mark = Program.ConsoleLines().Count
                    Program.Cmd("asm.create_assembly_and_part(Board)" & vbCrLf &
                                "cuboid.create_cuboid(B, Global, Aluminum, 0, 5, 6, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
@@ -280,7 +280,7 @@ Public Class GeometryTests
     Public Sub CoordinateFramePanelPlacesSolidsAndCopiesFrames()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j18")
+                   Program.NewModel("frames")
                    Dim mark = Program.ConsoleLines().Count
                    main.CoordFramesToolStripMenuItem.PerformClick()
                    Dim c = frmCoord
@@ -318,7 +318,7 @@ Public Class GeometryTests
     Public Sub BoardLayersAndViasPanels()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j19")
+                   Program.NewModel("layers")
                    Program.Cmd("cuboid.create_cuboid(Brd, Global, FR4, 0, 0, 10, 0, 10, 0, 1.6, False, False, , , , , True, False, 0, 0)")
                    Dim mark = Program.ConsoleLines().Count
                    main.BoardLayersToolStripMenuItem.PerformClick()
@@ -380,7 +380,7 @@ Public Class GeometryTests
     Public Sub ListViewShowsSolidsAndItsEditsChangeTheModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j20")
+                   Program.NewModel("listview")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 1, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
                                "cuboid.create_cuboid(B, Global, Aluminum, 0, 5, 6, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
                                "grp.create_group(G, [Cuboid A][Cuboid B])")
@@ -417,7 +417,7 @@ Public Class GeometryTests
     Public Sub ColourPanelsColourTheBlocksByMaterialAndAssembly()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j21")
+                   Program.NewModel("colours")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 1, 0, 1, 0, 1, False, False, , , , Red, True, False, 0, 0)")
                    Dim mark = Program.ConsoleLines().Count
                    Dim blk = Sol("A").Components(0)
@@ -452,7 +452,7 @@ Public Class GeometryTests
     Public Sub CleanUpWordsAndModelSummary()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j22")
+                   Program.NewModel("cleanup")
                    Dim mark = Program.ConsoleLines().Count
                    ' An empty model has no key points yet.
                    main.ModelSummaryToolStripMenuItem.PerformClick()

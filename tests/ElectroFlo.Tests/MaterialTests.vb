@@ -13,7 +13,7 @@ Public Class MaterialTests
     Public Sub LibraryPanelAddsToModelCommandAddsToLibraryAndEmissivityPanelApplies()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j23")
+                   Program.NewModel("matlibrary")
                    Dim globalsFile = User.getGlobalsFileName
                    Dim mark = Program.ConsoleLines().Count
                    main.MaterialLibraryToolStripMenuItem.PerformClick()
@@ -48,7 +48,7 @@ Public Class MaterialTests
     Public Sub FluidPanelSetsUserAndLibraryFluidsAndFluidWordsCreateAndDelete()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j24")
+                   Program.NewModel("fluids")
                    Dim mark = Program.ConsoleLines().Count
                    main.FluidsToolStripMenuItem.PerformClick()
                    With frmFldPrp

@@ -13,7 +13,7 @@ Public Class SessionFileTests
     Public Sub StartLandsOnTheStartPageListingRecentModels()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j01")
+                   Dim file = Program.NewModel("startpage")
                    main.CheckOpenedModel()
                    Assert.Equal("Pelrolia ElectroFlo™ 2018.0", main.Text)
                    Assert.True(main.StartPage.Visible)
@@ -55,7 +55,7 @@ Public Class SessionFileTests
     <Fact>
     Public Sub TypedCommandChangesTheModelAndIsLoggedToTheSessionFile()
         Ui.Run(Sub()
-                   Dim file = Program.NewModel("j03")
+                   Dim file = Program.NewModel("typed")
                    ' The model's windows lie within the MDI area, so no scroll bar shows there to lie over the console's command line.
                    Dim mdiArea = Program.Main().Controls.OfType(Of MdiClient).Single()
                    Assert.All(mdiArea.Controls.OfType(Of Form).Where(Function(f) f.Visible), Sub(f) Assert.True(mdiArea.ClientRectangle.Contains(f.Bounds), f.Name & " " & f.Bounds.ToString()))
@@ -82,7 +82,7 @@ Public Class SessionFileTests
     Public Sub PlaySessionMenuReplaysTheFile()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j04")
+                   Dim file = Program.NewModel("playsession")
                    Dim ses = Path.ChangeExtension(file, "play.ses")
                    System.IO.File.WriteAllText(ses, "// a session" & vbLf & Box1 & vbLf & "solid.move_solids(box1, 1, 0, 0, Global)" & vbLf)
                    Dim mark = Program.ConsoleLines().Count
@@ -97,7 +97,7 @@ Public Class SessionFileTests
     Public Sub UndoAndRedoButtonsStepThroughTheSnapshots()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j05")
+                   Dim file = Program.NewModel("undoredo")
                    Dim mark = Program.ConsoleLines().Count
                    Program.Cmd(Box1)
                    Program.Cmd(Box1.Replace("box1", "box2"))
@@ -111,7 +111,7 @@ Public Class SessionFileTests
                    Dim commands = Function(lines As IEnumerable(Of String)) lines.Where(Function(l) l.StartsWith("cuboid."))
                    Assert.Equal({Box1}, commands(Program.ConsoleLines()))
                    Assert.Equal({Box1}, commands(SessionText(file).Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)))
-                   Dim replayed = Program.NewModel("j05b")
+                   Dim replayed = Program.NewModel("undoreplay")
                    Answering(main.OpenFileDialog1, Path.ChangeExtension(file, ".ses"), Sub() main.PlaySessionToolStripMenuItem.PerformClick())
                    Assert.Equal({"box1"}, EMod.Solids.Select(Function(s) s.Name))
                    ' Reopened, the model starts its undo history afresh: the earlier opening's snapshots are gone.
@@ -135,11 +135,11 @@ Public Class SessionFileTests
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    ' Cancelling the dialog (closed unanswered) leaves the open model as it was.
-                   Dim kept = Program.NewModel("j06kept")
+                   Dim kept = Program.NewModel("kept")
                    main.NewToolStripMenuItem.PerformClick()
                    Assert.Equal(kept, EMod?.FileName)
                    main.CheckOpenedModel()
-                   Dim file = Path.Combine(Path.GetTempPath(), "eflo-tests", "j06-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".eflo")
+                   Dim file = Path.Combine(Path.GetTempPath(), "eflo-tests", "newfile-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".eflo")
                    Dim mark = Program.ConsoleLines().Count
                    Answering(main.SaveFileDialog1, file, Sub() main.NewToolStripMenuItem.PerformClick())
                    Assert.Equal("", Program.ErrorsAfter(mark))
@@ -155,7 +155,7 @@ Public Class SessionFileTests
     Public Sub FileOpenReadsTheSavedModelAndItsHistory()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j07")
+                   Dim file = Program.NewModel("fileopen")
                    Program.Cmd(Box1)
                    GlbFile.SaveDatabase(EMod.FileName)
                    main.CheckOpenedModel()
@@ -170,7 +170,7 @@ Public Class SessionFileTests
     Public Sub OpenReadsALegacyTextDeckIntoANewModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim deck = Path.Combine(Path.GetDirectoryName(Program.NewModel("j07efl")), "old.efl")
+                   Dim deck = Path.Combine(Path.GetDirectoryName(Program.NewModel("textdeck")), "old.efl")
                    System.IO.File.WriteAllLines(deck, {"Electroflo Input File, Version 3.10", "Section: 001         << Global Parameters >>", "", "",
                        "25 9.81 0 0 -1 0", "", "", "", "0 0 0 0 0", "", "", "0", "", "2", "", "1", "", "0", "", "0",
                        " Section: 012     << Planes & BC's >>", "", "", "0", " Section: 025     << Functions >>", "", "", "0", "", "",
@@ -192,7 +192,7 @@ Public Class SessionFileTests
     Public Sub OpenReportsALegacyAccessModelTheConverterCannotReadInsteadOfHanging()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim access = Path.Combine(Path.GetDirectoryName(Program.NewModel("j07mdb")), "old.eflo")
+                   Dim access = Path.Combine(Path.GetDirectoryName(Program.NewModel("accessdb")), "old.eflo")
                    System.IO.File.WriteAllBytes(access, {0, 1, 0, 0, 83, 116, 97, 110, 100, 97, 114, 100, 32, 74, 101, 116, 32, 68, 66})
                    main.CheckOpenedModel()
                    Dim mark = Program.ConsoleLines().Count
@@ -207,7 +207,7 @@ Public Class SessionFileTests
     Public Sub FileSaveWritesTheModelAndTheHistory()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j08")
+                   Dim file = Program.NewModel("filesave")
                    Program.Cmd(Box1)
                    Assert.EndsWith("*", main.Text.Split({"   -   "}, StringSplitOptions.None)(0))
                    Dim mark = Program.ConsoleLines().Count
@@ -224,10 +224,10 @@ Public Class SessionFileTests
     Public Sub SaveAsMovesTheModelAndSaveBackupCopiesIt()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j09")
+                   Dim file = Program.NewModel("saveas")
                    Program.Cmd(Box1)
-                   Dim renamed = Path.Combine(Path.GetDirectoryName(file), "j09b.eflo")
-                   Dim backup = Path.Combine(Path.GetDirectoryName(file), "j09copy.eflo")
+                   Dim renamed = Path.Combine(Path.GetDirectoryName(file), "moved.eflo")
+                   Dim backup = Path.Combine(Path.GetDirectoryName(file), "backup.eflo")
                    Dim mark = Program.ConsoleLines().Count
                    Answering(main.SaveFileDialog1, renamed, Sub() main.SaveAsToolStripMenuItem.PerformClick())
                    Answering(main.SaveFileDialog1, backup, Sub() main.SaveBackupToolStripMenuItem.PerformClick())
@@ -244,7 +244,7 @@ Public Class SessionFileTests
     Public Sub FileCloseReturnsToTheNoModelState()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j10")
+                   Program.NewModel("fileclose")
                    Dim mark = Program.ConsoleLines().Count
                    main.CloseToolStripMenuItem.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
@@ -258,10 +258,10 @@ Public Class SessionFileTests
     <Fact>
     Public Sub ImportCommandMergesAnotherModelWithAnOffset()
         Ui.Run(Sub()
-                   Dim other = Program.NewModel("j11src")
+                   Dim other = Program.NewModel("importsrc")
                    Program.Cmd(Box1)
                    GlbFile.SaveDatabase(EMod.FileName)
-                   Program.NewModel("j11")
+                   Program.NewModel("import")
                    Program.Cmd(Box1)
                    Dim mark = Program.ConsoleLines().Count
                    Program.Cmd("import(" & other & ", 5, 0, 0, X+, Y+, 0, , , )")
@@ -274,11 +274,11 @@ Public Class SessionFileTests
                    Program.Cmd("import(" & Path.ChangeExtension(other, ".hist") & ")")
                    Assert.Equal({"// Unable to import file"}, Program.ConsoleLines().Skip(mark).Select(Function(l) l.Substring(0, 24)))
                    ' An isolated via from a model in another length unit: its exceptions convert like its end.
-                   Dim milModel = Program.NewModel("j11mil")
+                   Dim milModel = Program.NewModel("milvias")
                    Program.Cmd("unit.create_unit(mil, Length, 0.0000254, 0, thou, False)" & vbCrLf & "unit.set_length_unit_default(mil)")
                    Program.Cmd("via.create_via(v1, 0, 0, 2, , [0 0 0], , 100, True, False, Copper, 1, True, 1, 1, [20 60 1 1], , )")
                    GlbFile.SaveDatabase(EMod.FileName)
-                   Program.NewModel("j11m")
+                   Program.NewModel("viaimport")
                    mark = Program.ConsoleLines().Count
                    Program.Cmd("import(" & milModel & ", 0, 0, 0, X+, Y+, 0, , , )")
                    Assert.Equal("", Program.ErrorsAfter(mark))
@@ -287,11 +287,11 @@ Public Class SessionFileTests
                    Assert.Equal(20 * toDoc, EMod.Vias("v1").lstExcs(0).Cmin, 9)
                    Assert.Equal(60 * toDoc, EMod.Vias("v1").lstExcs(0).Cmax, 9)
                    ' An exchanger fed by one saved after it, which the import renames, is fed by the imported one.
-                   Dim hxModel = Program.NewModel("j11hx")
+                   Dim hxModel = Program.NewModel("exchangers")
                    Program.Cmd("heatex.create_heatexchanger(Up, 0, 0, 8, 10, 10, 8, 1, , True, 5, 0, 0.1, 1000, 100, 0, 0, 20, )" & vbCrLf &
                                "heatex.create_heatexchanger(Down, 0, 0, 6, 10, 10, 6, 1, , True, 5, 0, 0.1, 1000, 100, 0, 1, 20, Up)")
                    GlbFile.SaveDatabase(EMod.FileName)
-                   Program.NewModel("j11hx2")
+                   Program.NewModel("hximport")
                    Program.Cmd("heatex.create_heatexchanger(Up, 0, 0, 2, 10, 10, 2, 1, , True, 5, 0, 0.1, 1000, 100, 0, 0, 20, )")
                    mark = Program.ConsoleLines().Count
                    Program.Cmd("import(" & hxModel & ", 0, 0, 0, X+, Y+, 0, , , )")
@@ -304,7 +304,7 @@ Public Class SessionFileTests
     Public Sub ASessionFileOfTheLoggedCommandsReplaysToTheSameModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim first = Program.NewModel("i7a")
+                   Dim first = Program.NewModel("logged")
                    Dim mark = Program.ConsoleLines().Count
                    Program.Cmd(String.Join(vbCrLf, {
                         "asm.create_assembly_and_part(Board, )",
@@ -321,7 +321,7 @@ Public Class SessionFileTests
                         "unit.modify_unit(mil, thou, Length, 0.0000254, 0, a thousandth)"}))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    GlbFile.SaveDatabase(first)
-                   Dim second = Program.NewModel("i7b")
+                   Dim second = Program.NewModel("replayed")
                    mark = Program.ConsoleLines().Count
                    Answering(main.OpenFileDialog1, Path.ChangeExtension(first, ".ses"), Sub() main.PlaySessionToolStripMenuItem.PerformClick())
                    Assert.Equal("", Program.ErrorsAfter(mark))
@@ -336,7 +336,7 @@ Public Class SessionFileTests
     Public Sub UnitsPanelCreatesAUnitAndMakesItTheDefault()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j59")
+                   Program.NewModel("units")
                    Dim mark = Program.ConsoleLines().Count
                    main.UnitsToolStripMenuItem.PerformClick()
                    GlbFormDeclaration.frmUnits.NewUnitButton.PerformClick()
@@ -372,7 +372,7 @@ Public Class SessionFileTests
     Public Sub PreferencesAreSavedAndWizardModeStepsThroughTheWizard()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j60")
+                   Program.NewModel("prefs")
                    Dim mark = Program.ConsoleLines().Count
                    main.PreferencesToolStripMenuItem.PerformClick()
                    Dim prefsPanel = GlbFormDeclaration.frmPrefs
@@ -413,7 +413,7 @@ Public Class SessionFileTests
     Public Sub ToolbarZoomsAndResetsTheViewsAndDisplayAndPickControlsApply()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("j61")
+                   Program.NewModel("toolbar")
                    Program.Cmd(Box1)
                    Dim mark = Program.ConsoleLines().Count
                    ' The width in pixels that the model takes in the XY view.
@@ -453,7 +453,7 @@ Public Class SessionFileTests
     Public Sub DemoModeTagsTheCaptionAndBlocksCommandsSessionsUndoAndRuns()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Dim file = Program.NewModel("j62")
+                   Dim file = Program.NewModel("demo")
                    Dim ses = Path.ChangeExtension(file, "play.ses")
                    System.IO.File.WriteAllText(ses, Box1 & vbCrLf)
                    GlbLicenseE.licenseE_Permission = 0
