@@ -400,6 +400,9 @@ Module BCExternalWire
                 Next k
                 '' call spline_cube to get second derivatives 
                 Call spline_cube(x2a, yj, na, 1.0E+30, 1.0E+30, y2j)
+                For k = 1 To na
+                    y2a(j, k) = y2j(k)
+                Next k
 
             Next j
 
