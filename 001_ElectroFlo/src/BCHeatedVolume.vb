@@ -184,7 +184,7 @@ Module BCHeatedVolume
                                         ByVal heat_ As String, ByVal totVolSW_ As String, Optional ByVal blnDistribute_ As String = "")
             Dim tmpBC = EMod.BCHeatedVolumes(name_)
             ' The undo record is captured before any field changes.
-            Dim curSet As String = "heatedvolume.modify_HeatedVolume_data(" + tmpBC.Name + ", " + CStr(tmpBC.DataSW) + ", " + tmpBC.getFunTabStr(tmpBC.HeatVar_) + ", " + CStr(tmpBC.Heat) + ", " + CStr(tmpBC.TotVolSW) + ", " + CStr(tmpBC.blnBlocks) + ")"
+            Dim curSet As String = "heatedvolume.modify_HeatedVolume_data(" + tmpBC.Name + ", " + CStr(tmpBC.DataSW) + ", " + tmpBC.getFunTabStr(tmpBC.HeatVar_) + ", " + CStr(tmpBC.Heat) + ", " + CStr(tmpBC.TotVolSW) + ", " + CStr(tmpBC.blnDistribute) + ")"
             ' An empty blnDistribute_ keeps the current setting.
             If blnDistribute_ = "" Then blnDistribute_ = CStr(tmpBC.blnDistribute)
             ' The current geometry is passed back in, so only the data arguments are validated.
