@@ -215,12 +215,9 @@ Module BCResist
             ' DataSW is being checked.
             Res.check_BCwSurfs_parameters(Name_, Res.X1.ToString, Res.Y1.ToString, Res.Z1.ToString, Res.X2.ToString, Res.Y2.ToString, Res.Z2.ToString, DataSW_, Res.Include.ToString, Res.PlaneSW.ToString, CInt(Res.Direction).ToString)
 
-            ' DataSW is stored before the branch, so the mode changes even when the branch below
-            ' throws on a bad value.
-            Res.DataSW = CByte(DataSW_)
             ' In table/function mode (1), Resist_ and ThermElecSw_ are neither checked nor stored.
             ' Only the uniform branch updates them.
-            If Res.DataSW = 1 Then
+            If CByte(DataSW_) = 1 Then
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, Res.Functs, Res.Tables)
             Else
                 If Not IsNumeric(Resist_) Then Throw New Exception("Invalid Resistance Value")
@@ -228,6 +225,8 @@ Module BCResist
                 Res.ThermElecSW = CByte(ThermElecSw_)
                 Res.Resist = CSng(Resist_)
             End If
+            ' DataSW is stored after the branch, so a bad value leaves the mode as it was.
+            Res.DataSW = CByte(DataSW_)
 
             User.PrintUndoRedo(undoStr)
             User.PrintCmd("resistance.modify_resistance_data(" + Name_ + ", " + DataSW_ + ", " + FunctsTablesstr + ", " + Resist_ + ", " + ThermElecSw_ + ")", True)
