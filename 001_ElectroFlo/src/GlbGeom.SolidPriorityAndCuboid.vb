@@ -190,8 +190,9 @@ Partial Friend Module GlbGeom
                     End If
                 Next
             Else
-                ' Walking backward while inserting at the front keeps the listed order. Example:
-                ' [A,B,C,D] with target C and names A then D gives [B,A,D,C].
+                ' Walking backward while inserting at the front, or before the solid placed last,
+                ' keeps the listed order. Example: [A,B,C,D] with target C and names A then D gives
+                ' [B,A,D,C].
                 For i As Integer = names.Length - 1 To 0 Step -1
                     names(i) = names(i).TrimStart("["c)
                     Dim parts() As String = names(i).Split(" "c)
@@ -206,6 +207,7 @@ Partial Friend Module GlbGeom
                             ' removal can shift it.
                             idx = EMod.Solid_IndexOf(target)
                             EMod.Solid_Insert(idx, sol)
+                            target = sol
                         End If
                     End If
                 Next

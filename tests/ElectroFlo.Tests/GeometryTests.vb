@@ -409,6 +409,11 @@ Public Class GeometryTests
                    frmListview.DeleteGroupsOnlyToolStripMenuItem.PerformClick()
                    Assert.Empty(EMod.Groups)
                    Assert.Equal(2, frmListview.Table1.TableModel.Rows.Count)
+                   ' Solids moved to a priority inside the list go in before the solid there, in the order listed.
+                   Program.Cmd("cuboid.create_cuboid(C, Global, Aluminum, 0, 7, 8, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
+                               "cuboid.create_cuboid(D, Global, Aluminum, 0, 9, 10, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
+                               "solid.set_priority([Cuboid A1][Cuboid D], 2)")
+                   Assert.Equal("B A1 D C", String.Join(" ", EMod.Solids.Select(Function(s) s.Name)))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
