@@ -22,30 +22,30 @@ Partial Module GlbGeom
             Dim cuboidTemp As Cuboid = CType(EMod.Solid_GetByName(Name_), Cuboid)
             ' The undo command is built from the current corners before anything is changed, so
             ' replaying it restores the old box.
-            Dim undoCmd As String = "cuboid.modify_cuboid_coords(" & Name_ & ", " & cuboidTemp.X1 & ", " & cuboidTemp.X2 & ", " & cuboidTemp.Y1 & ", " & cuboidTemp.Y2 & ", " & cuboidTemp.Z1 & ", " & cuboidTemp.Z2 & ", " & cuboidTemp.Coord & ")"
+            Dim undoCmd As String = "cuboid.modify_cuboid_coords(" & Name_ & ", " & cuboidTemp.X1 & ", " & cuboidTemp.X2 & ", " & cuboidTemp.Y1 & ", " & cuboidTemp.Y2 & ", " & cuboidTemp.Z1 & ", " & cuboidTemp.Z2 & ", " & CInt(cuboidTemp.thicknessDir) & ", " & cuboidTemp.thickness2D & ")"
 
             ' Each pair is ordered so the first value is the lower bound.
             User.FixLeftRight(X1_, X2_, Y1_, Y2_, Z1_, Z2_)
 
-            thicknessDir = CInt(dir2D_)
+            cuboidTemp.thicknessDir = CInt(dir2D_)
             ' A non-numeric thickness, such as an empty string, keeps the previous thickness.
             If IsNumeric(thickness_) Then
-                thickness2D = CDbl(thickness_)
+                cuboidTemp.thickness2D = CDbl(thickness_)
             End If
             ' A direction of None means a full 3D solid. Any other direction marks the solid as
             ' 2D.
-            If thicknessDir = Direction2DEnum.ThreeD Then
-                is2D = False
+            If cuboidTemp.thicknessDir = Direction2DEnum.ThreeD Then
+                cuboidTemp.is2D = False
             Else
-                is2D = True
+                cuboidTemp.is2D = True
             End If
 
             ' Blocks are removed from the 3D view before resizing and are rebuilt after all
             ' changes.
             For Each cuboidComponent As Block In cuboidTemp.Components.Values
                 cuboidComponent.DeleteFrom3D()
-                cuboidComponent.direction2D = thicknessDir
-                cuboidComponent.thickness = thickness2D
+                cuboidComponent.direction2D = cuboidTemp.thicknessDir
+                cuboidComponent.thickness = cuboidTemp.thickness2D
             Next
 
             If cuboidTemp.Components.Count > 1 Then

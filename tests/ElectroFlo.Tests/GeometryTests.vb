@@ -158,6 +158,12 @@ Public Class GeometryTests
                    Program.Cmd("solid.delete_solids(A2_4  A2_5)")
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.False(EMod.Solid_Exists("A2_4") OrElse EMod.Solid_Exists("A2_5"))
+                   ' A typed (or replayed) coordinate change makes the cuboid itself 2D, not only its blocks, and back.
+                   Program.Cmd("cuboid.modify_cuboid_coords(Z, 1, 3, 0, 1, 0, 0, 3, 0.5)")
+                   Assert.Equal({True, 0.5, 0.5}, {CObj(Sol("Z").is2D), CType(Sol("Z"), Cuboid).thickness2D, Sol("Z").Components.Values.Single().thickness})
+                   Program.Cmd("cuboid.modify_cuboid_coords(Z, 1, 3, 0, 1, 0, 1, 0, )")
+                   Assert.False(Sol("Z").is2D)
+                   Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
 
