@@ -511,7 +511,7 @@ Module GlbGroup
             Next
 
             GlbDefinition.User.decMultiFuncLevel()
-            GlbDefinition.User.PrintCmd("grp.scale_groups(" & NamesStr & ", " & xScale & ", " & yScale & ", " & zScale & ", " & CopyFlg & ", " & Coord_ & ")", True)
+            GlbDefinition.User.PrintCmd("grp.scale_groups(" & NamesStr & ", " & xScale & ", " & yScale & ", " & zScale & ", " & Copies & ", " & Coord_ & ")", True)
             GlbDefinition.User.PrintComment("Groups < " & NamesStr & " > scaled successfully", False)
         End Sub
         ''' <summary>

@@ -278,6 +278,11 @@ Public Class GeometryTests
                    Program.Cmd("part.mirror_parts(" & src.AssemblyPtr.Name & "." & src.Name & ", 20, 1, 2, Global, False)")
                    Assert.Equal(before + 2, src.AssemblyPtr.PaRts.Count)
                    Assert.All(src.AssemblyPtr.PaRts.Skip(before), Sub(p) Assert.Equal(src.SOlids.Count & " " & src.Nodes.Count, p.SOlids.Count & " " & p.Nodes.Count))
+                   ' Scaling a group with three copies logs the count, and the logged line replays.
+                   Program.Cmd("grp.scale_groups(G, 2, 2, 2, 3, Global)")
+                   Dim scaled = Program.ConsoleLines().Last(Function(l) l.StartsWith("grp.scale_groups"))
+                   Assert.Equal("grp.scale_groups(G, 2, 2, 2, 3, Global)", scaled)
+                   Program.Cmd(scaled)
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
