@@ -1610,8 +1610,12 @@ Module GlbBlk
 
             If CutOut_ <> "" Then blk.CutOut = CBool(CutOut_)
             ' The direction and thickness are set before the bounds, so the redraw below already
-            ' draws a box or a surface to match.
-            If direction2D_ <> "" Then blk.direction2D = CType(CInt(direction2D_), GlbGeom.Direction2DEnum)
+            ' draws a box or a surface to match. The old box or surface is deleted first, while
+            ' DeleteFrom3D still picks its call by the old direction.
+            If direction2D_ <> "" Then
+                If Not blk.Solid.Hidden AndAlso Not GlbDefinition.User.DontDraw3D Then blk.DeleteFrom3D()
+                blk.direction2D = CType(CInt(direction2D_), GlbGeom.Direction2DEnum)
+            End If
             If thickness_ <> "" Then blk.thickness = CDbl(thickness_)
 
             blk.setGlobalBlockDimensions(CDbl(X1_), CDbl(X2_), CDbl(Y1_), CDbl(Y2_), CDbl(Z1_), CDbl(Z2_))
