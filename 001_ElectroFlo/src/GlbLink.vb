@@ -1911,9 +1911,9 @@ Module GlbLink
                         If lnk.AppReg1 = LnkAR1Enum.Node And lnk.AppReg2 = LnkAR2Enum.Node Then
                             If Not ntw.Links.Contains(lnk) Then ntw.Links.Add(lnk)
                             If Not lnk.Node1 Is nod Then
-                                checkNode(lnk.Node2)
-                            ElseIf Not lnk.Node2 Is nod Then
                                 checkNode(lnk.Node1)
+                            ElseIf Not lnk.Node2 Is nod Then
+                                checkNode(lnk.Node2)
                             End If
                         End If
                     Next
