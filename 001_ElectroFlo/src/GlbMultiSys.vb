@@ -1152,7 +1152,7 @@ nextj:
     ''' <remarks></remarks>
     Public Sub Create_MuSES_Interface_File_withoutSubBry2(ByVal fileName As String)
 
-        ' MatGrid, pid and the DcMT arrays are recomputed from the current model before DcMT1 is
+        ' MatGrid, pid and the DcMT arrays are recomputed from the current model before they are
         ' read below.
         CalcMatGrid(False)
         EMod.MeshProperties.CalcPID()
@@ -1195,6 +1195,14 @@ nextj:
                     numRo += 1
                     Dim cond As Double = EMod.MeshProperties.DcMT1(smallElt.i, smallElt.j, smallElt.k)
                     Dim l As Double = EMod.MeshProperties.DXM1(smallElt.i) / 2
+                    ' Y and Z faces take the conductivity and half cell width of their own direction.
+                    If System.Math.Abs(dir) = 2 Then
+                        cond = EMod.MeshProperties.DcMT2(smallElt.i, smallElt.j, smallElt.k)
+                        l = EMod.MeshProperties.DXM2(smallElt.j) / 2
+                    ElseIf System.Math.Abs(dir) = 3 Then
+                        cond = EMod.MeshProperties.DcMT3(smallElt.i, smallElt.j, smallElt.k)
+                        l = EMod.MeshProperties.DXM3(smallElt.k) / 2
+                    End If
                     elt1 = numRo & "   -1 -1 0  0 " & elNumUsed & "  " & CStr(-dir) & " "
                     elt2 = Format(cond, "#.00000000e+00") & "  " & Format(l, "#.00000000e+00") & "   " & smallElt.i & "   " & smallElt.j & "   " & smallElt.k & "   " & dir & "   " & CStr(eltArea)
                     sw.WriteLine(elt1 & elt2)

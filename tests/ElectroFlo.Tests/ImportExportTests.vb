@@ -215,6 +215,20 @@ Public Class ImportExportTests
                    Assert.Equal(counts.Split(" "c).Where(Function(w) IsNumeric(w)), IO.File.ReadLines(neu).ElementAt(2).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(4).Take(2))
                    Assert.True(IO.File.Exists(Path.ChangeExtension(neu, Nothing) & "_Interface.dat"))
                    Assert.Contains(" 1       1       0       2", IO.File.ReadAllText(neu))
+
+                   ' The interface rows of the flow mesh pieces give each face the conductivity and half cell width of its own direction.
+                   Dim pieces = Path.ChangeExtension(neu, ".pieces.dat")
+                   GlbMultiSys.Create_MuSES_Interface_File_withoutSubBry2(pieces)
+                   Dim rows = IO.File.ReadLines(pieces).Skip(4).Select(Function(r) r.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).ToList()
+                   Dim mp = EMod.MeshProperties
+                   Assert.Contains(rows, Function(r) Math.Abs(CInt(r(12))) = 2)
+                   Assert.Contains(rows, Function(r) Math.Abs(CInt(r(12))) = 3)
+                   For Each row In rows
+                       Dim c = {CInt(row(9)), CInt(row(10)), CInt(row(11))}, axis = Math.Abs(CInt(row(12)))
+                       Dim cond = {mp.DcMT1, mp.DcMT2, mp.DcMT3}(axis - 1)(c(0), c(1), c(2))
+                       Dim half = {mp.DXM1, mp.DXM2, mp.DXM3}(axis - 1)(c(axis - 1)) / 2
+                       Assert.Equal({Format(cond, "#.00000000e+00"), Format(half, "#.00000000e+00")}, {row(7), row(8)})
+                   Next
                End Sub)
     End Sub
 
