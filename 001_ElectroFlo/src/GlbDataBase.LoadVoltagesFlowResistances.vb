@@ -385,7 +385,7 @@ Partial Module GlbDataBase
                         ' narrowed to Single.
                         resist = CSng((resist + resCnvConst) * resCnvMult)
                     Else
-                        resist = CSng((resist + resCnvConst) * resCnvMult)
+                        resist = CSng((resist + ersceCnvConst) * ersceCnvMult)
                     End If
                 End If
                 R.create_resistance(aName, CStr(x1), CStr(y1), CStr(z1), _

@@ -427,10 +427,9 @@ Partial Public Module GlbXML
                 Call ConvertImportedLength(z2)
                 'Convert depending on whether it is for thermal or electric model
                 If imResistance.thermElecSW = 0 Then 'Thermal model
-                    ' Both branches apply the same resCnvConst and resCnvMult pair.
                     resist = (resist + resCnvConst) * resCnvMult
                 Else   'Electric model
-                    resist = (resist + resCnvConst) * resCnvMult
+                    resist = (resist + ersceCnvConst) * ersceCnvMult
                 End If
             End If
 

@@ -297,6 +297,16 @@ Public Class SessionFileTests
                    Program.Cmd("import(" & hxModel & ", 0, 0, 0, X+, Y+, 0, , , )")
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal("Up2", EMod.BCHeatExchangers("Down").From_HeatEx.Name)
+                   ' An electrical resistance from a model in milliohms converts by the electrical resistance units.
+                   Dim mOhmModel = Program.NewModel("milliohms")
+                   Program.Cmd("unit.create_unit(mOhm, Electrical_Resistance, 0.001, 0, milliohm, True)" & vbCrLf &
+                               "resistance.create_resistance(Film, 0, 0, 2, 10, 10, 2, 1, , 0, , True, 5, 2, 1)")
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("resimport")
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & mOhmModel & ", 0, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Equal(0.005, EMod.BCResistances("Film").Resist, 6)
                End Sub)
     End Sub
 
