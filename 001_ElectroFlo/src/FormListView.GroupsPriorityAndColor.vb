@@ -179,8 +179,8 @@ Partial Public Class FormListView
     End Sub
 
     ''' <summary>
-    ''' Group names checked under every model's "By Group" node are joined into one space-separated
-    ''' string, such as "G1 G2 ", and deleted in a single call. EMod is switched to each model while
+    ''' Group names checked under each model's "By Group" node are joined into one space-separated
+    ''' string, such as "G1 G2 ", and deleted in one call per model. EMod is switched to each model while
     ''' walking the tree and put back only after the tree and list are reloaded.
     ''' </summary>
     Private Sub DeleteGroups(ByVal DeleteBCsGeom As Boolean)
@@ -189,8 +189,8 @@ Partial Public Class FormListView
         Dim groupstr As String = ""
 
         For Each node As TreeNode In nodeCollection
-            ' EMod is reassigned for every top-level node, so delete_groups runs with EMod set to
-            ' the last model walked.
+            ' EMod is reassigned for every top-level node, so each model's checked groups are
+            ' deleted from that model before the next node is walked.
             EMod = User.getObjectFromList(node.Text, GlbModels)
             For Each child As TreeNode In node.Nodes
                 If child.Text = "By Group" Then
@@ -201,10 +201,13 @@ Partial Public Class FormListView
                     Next
                 End If
             Next
+            If groupstr <> "" Then
+                Dim grp As New Group
+                grp.delete_groups(groupstr, DeleteBCsGeom)
+                groupstr = ""
+            End If
         Next
 
-        Dim grp As New Group
-        grp.delete_groups(groupstr, DeleteBCsGeom)
         Load_Tree()
         LoadPreviouslyCheckedBoxes()
         Load_ListViewCheckBoxes()

@@ -391,7 +391,7 @@ Public Class GeometryTests
     Public Sub ListViewShowsSolidsAndItsEditsChangeTheModel()
         Ui.Run(Sub()
                    Dim main = Program.Main()
-                   Program.NewModel("listview")
+                   Dim file = Program.NewModel("listview")
                    Program.Cmd("cuboid.create_cuboid(A, Global, Aluminum, 0, 0, 1, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
                                "cuboid.create_cuboid(B, Global, Aluminum, 0, 5, 6, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
                                "grp.create_group(G, [Cuboid A][Cuboid B])")
@@ -425,6 +425,19 @@ Public Class GeometryTests
                                "cuboid.create_cuboid(D, Global, Aluminum, 0, 9, 10, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
                                "solid.set_priority([Cuboid A1][Cuboid D], 2)")
                    Assert.Equal("B A1 D C", String.Join(" ", EMod.Solids.Select(Function(s) s.Name)))
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   ' With a second model loaded, a group ticked under the first model is deleted from that model.
+                   Dim dir = Path.GetDirectoryName(file)
+                   Program.Cmd("cuboid.create_cuboid(C, Global, Aluminum, 0, 20, 21, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf &
+                               "grp.create_group(G2, [Cuboid A1])" & vbCrLf &
+                               "model.split_model(" & Path.Combine(dir, "outer.eflo") & ", " & Path.Combine(dir, "inner.eflo") & ", 19.5, -0.5, -0.5, 21.5, 1.5, 1.5, 2)")
+                   Assert.Equal({"outer", "inner"}, GlbModels.Select(Function(md) md.Name).ToArray())
+                   frmListview.Close()
+                   main.ListviewToolStripMenuItem.PerformClick()
+                   Dim outer = frmListview.TreeView1.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "outer")
+                   outer.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "By Group").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "G2").Checked = True
+                   frmListview.DeleteGroupsOnlyToolStripMenuItem.PerformClick()
+                   Assert.Empty(GlbModels(0).Groups)
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
