@@ -392,7 +392,8 @@ Partial Public Class FormListView
                             ' Both tolerances are doubled before the first attempt, so STL2BLK
                             ' first runs with twice the entered values. An entered length of 0.01
                             ' gives 0.02, then 0.04, then 0.08. The loop repeats until the
-                            ' converted .blk file exists.
+                            ' converted .blk file exists or the user stops trying.
+                            Dim cntr As Integer = 0
                             Do
                                 fineL = fineL * 2
                                 fineA = fineA * 2
@@ -418,6 +419,13 @@ Partial Public Class FormListView
                                 convertFailed = Not (File.Exists(strFilePathConverted))
                                 If convertFailed Then
                                     User.PrintWarn(solid.Name & " - " & quote & strFilePathConverted & quote & " could not handle the tolerance given.")
+                                    cntr = cntr + 1
+                                    ' As in CAD.CADImport, the user is asked every 10th attempt; No leaves
+                                    ' this solid as it was and moves on to the next one.
+                                    If cntr Mod 10 = 0 AndAlso User.PrintWarn("The routine has tried " & cntr & " times, but cannot convert. Would you like to keep trying?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                                        User.PrintWarn("Solid < " + solidName + " > not re-converted")
+                                        Continue For
+                                    End If
                                 End If
                             Loop While convertFailed
                             ' The import uses the tolerances as typed in the dialog, not the

@@ -79,6 +79,37 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
+    ''' <summary>Retranslate from CAD in the list view retries an STL the converter cannot turn into blocks,
+    ''' asks after ten tries whether to keep trying, and on No leaves the solid as it was.</summary>
+    <Fact>
+    Public Sub ListViewRetranslateOfAnUnconvertibleStlStopsWhenTheUserSaysNo()
+        Ui.Run(Sub()
+                   Dim main = Program.Main()
+                   Dim stl = Path.Combine(Path.GetDirectoryName(Program.NewModel("stlreconvert")), "box.stl")
+                   IO.File.WriteAllText(stl, BoxStl("box", 0, 0, 0, 20, 10, 5))
+                   Dialogs.AnswerFileDialog(stl)
+                   main.ImportSTLToolStripMenuItem.PerformClick()
+                   frmImportGeom.NameTextBox.Text = "Housing"
+                   frmImportGeom.PercentNumericUpDown.Value = 25
+                   frmImportGeom.ConvertButton.PerformClick()
+                   frmImportGeom.AcceptButton.PerformClick()
+                   frmImportGeom.DoneButton.PerformClick()
+                   Dim blocks = EMod.Solid_GetByName("Housing").Components.Count
+                   IO.File.WriteAllText(stl, "solid empty" & vbLf & "endsolid empty" & vbLf)
+                   Dim mark = Program.ConsoleLines().Count
+                   frmListview.Close()
+                   main.ListviewToolStripMenuItem.PerformClick()
+                   frmListview.Table1.TableModel.Selections.SelectCells(0, 0, 0, 5)
+                   Dialogs.Answer(Of frmListViewSolConvert)(Sub(d) d.ApplyButton.PerformClick())
+                   Dim keepTrying = Dialogs.Answer(Of Form)(Sub(box) box.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick(),
+                                                             Function(box) box.GetType().Name = "MessageBoxForm")
+                   frmListview.ConvertSolidsToolStripMenuItem.PerformClick()
+                   Assert.True(keepTrying.Done)
+                   Assert.Contains(Program.ConsoleLines().Skip(mark), Function(l) l.Contains("Solid < Housing > not re-converted"))
+                   Assert.Equal(blocks, EMod.Solid_GetByName("Housing").Components.Count)
+               End Sub)
+    End Sub
+
     ''' <summary>Without a CAD kernel, a STEP file picked for import is reported as unreadable (no crash, no hang,
     ''' no solid), and the Import panel's CAD conversion asks for solids picked in the 3D view.</summary>
     <Fact>
