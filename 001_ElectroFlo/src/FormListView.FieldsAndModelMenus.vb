@@ -406,7 +406,7 @@ Partial Public Class FormListView
                                 Directory.SetCurrentDirectory(User.GetEFloDocsTEMPDir())
                                 CAD.CreateSTL2BLKBatch(batchfile, stlfile, strFilePathConverted, .LengthRadioButton.Checked,
                                                        CSng(fineL), CSng(fineA), False, CSng(.MinPlnAdjNumericUpDown.Value),
-                                                       CSng(.MaxPlnAdjNumericUpDown.Value), .CloseDialogCheckBox.Checked, prefs.MaxMemory, False)
+                                                       CSng(.MaxPlnAdjNumericUpDown.Value), .CloseDialogCheckBox.Checked, prefs.MaxMemory, True)
                                 ' A single double-quote character, used to wrap the paths so that
                                 ' spaces in them survive the command line.
                                 Dim quote As String = """"

@@ -79,10 +79,10 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>Retranslate from CAD in the list view retries an STL the converter cannot turn into blocks,
-    ''' asks after ten tries whether to keep trying, and on No leaves the solid as it was.</summary>
+    ''' <summary>Retranslate from CAD in the list view converts the solid's changed STL anew; it retries an STL the
+    ''' converter cannot turn into blocks, asks after ten tries whether to keep trying, and on No leaves the solid as it was.</summary>
     <Fact>
-    Public Sub ListViewRetranslateOfAnUnconvertibleStlStopsWhenTheUserSaysNo()
+    Public Sub ListViewRetranslateConvertsTheChangedStlAndStopsWhenTheUserSaysNo()
         Ui.Run(Sub()
                    Dim main = Program.Main()
                    Dim stl = Path.Combine(Path.GetDirectoryName(Program.NewModel("stlreconvert")), "box.stl")
@@ -94,6 +94,14 @@ Public Class ImportExportTests
                    frmImportGeom.ConvertButton.PerformClick()
                    frmImportGeom.AcceptButton.PerformClick()
                    frmImportGeom.DoneButton.PerformClick()
+                   ' The solid's STL, now a longer box, is converted anew as facet data.
+                   IO.File.WriteAllText(stl, BoxStl("box", 0, 0, 0, 40, 10, 5))
+                   frmListview.Close()
+                   main.ListviewToolStripMenuItem.PerformClick()
+                   frmListview.Table1.TableModel.Selections.SelectCells(0, 0, 0, 5)
+                   Dialogs.Answer(Of frmListViewSolConvert)(Sub(d) d.ApplyButton.PerformClick())
+                   frmListview.ConvertSolidsToolStripMenuItem.PerformClick()
+                   Assert.Equal(0.04, EMod.Solid_GetByName("Housing").Components.Values.Max(Function(b) b.X2), 9)
                    Dim blocks = EMod.Solid_GetByName("Housing").Components.Count
                    IO.File.WriteAllText(stl, "solid empty" & vbLf & "endsolid empty" & vbLf)
                    Dim mark = Program.ConsoleLines().Count
