@@ -96,6 +96,7 @@ Partial Module GlbFile
     End Sub
     Public Sub OpenCmodFile(ByVal fileName As String)
         Dim f As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+        f.Binder = New SnapshotBinder
         Dim s As New FileStream(fileName, FileMode.Open)
         Dim M As GlbModelE.EModel
         Try
@@ -111,6 +112,29 @@ Partial Module GlbFile
         Set_MDI_Caption()
         MDI3D.SetAsmPrtButtonText()
     End Sub
+    ''' <summary>
+    ''' Lets a snapshot name only the types SaveUndoFiles writes: the model's own classes and the
+    ''' primitives, strings, arrays, lists, dictionaries, hashtables and colours they hold. Any
+    ''' other type stops the read before it is built.
+    ''' </summary>
+    Private Class SnapshotBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            Dim t As Type = Type.GetType(typeName & ", " & assemblyName, True)
+            If Not IsModelType(t) Then Throw New System.Runtime.Serialization.SerializationException("Type " & typeName & " is not part of a model.")
+            Return t
+        End Function
+        Private Shared Function IsModelType(ByVal t As Type) As Boolean
+            If t.IsArray Then Return IsModelType(t.GetElementType())
+            If t.IsGenericType Then
+                If Not t.GetGenericArguments().All(AddressOf IsModelType) Then Return False
+                t = t.GetGenericTypeDefinition()
+            End If
+            If t.Assembly Is GetType(SnapshotBinder).Assembly OrElse t.IsPrimitive Then Return True
+            If t.Assembly Is GetType(Object).Assembly AndAlso t.FullName = "System.Collections.Generic.GenericEqualityComparer`1" Then Return True
+            Return {GetType(Object), GetType(String), GetType(Hashtable), GetType(List(Of )), GetType(Dictionary(Of ,)), GetType(KeyValuePair(Of ,)), GetType(System.Drawing.Color)}.Contains(t)
+        End Function
+    End Class
     Public Sub OpenSessionFile()
         Dim session As Integer
         Dim History As Integer

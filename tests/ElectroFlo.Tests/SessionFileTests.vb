@@ -127,8 +127,25 @@ Public Class SessionFileTests
                    Assert.Equal({"box1"}, EMod.Solids.Select(Function(s) s.Name))
                    main.RedoButton.PerformClick()
                    Assert.True(EMod.Solids_Dict.ContainsKey("box2"))
+                   ' A snapshot holding a class that no model holds is refused before that class is built.
+                   Using s = IO.File.Create(EMod.FilePathAndName & ".undo1")
+                       Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(s, New NotAModel)
+                   End Using
+                   main.UndoButton.PerformClick()
+                   Assert.Equal(0, NotAModel.Built)
                End Sub)
     End Sub
+
+    ''' <summary>A class that no model holds; counts the times a read builds it.</summary>
+    <Serializable>
+    Private Class NotAModel
+        Public Shared Built As Integer
+
+        <Runtime.Serialization.OnDeserialized>
+        Private Sub Counted(ByVal context As Runtime.Serialization.StreamingContext)
+            Built += 1
+        End Sub
+    End Class
 
     <Fact>
     Public Sub FileNewCreatesAnEmptyModelWithItsSessionFile()
