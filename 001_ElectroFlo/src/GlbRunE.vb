@@ -40,12 +40,13 @@ Module GlbRunE
                         RunAndCreateInputForCMOD(jobDir, False)
                     Else
                         ' This path matches the one RunAndCreateInputForCMOD builds
-                        ' (runPath\EMod.Name.inp), so a file created below is the one RunModel
-                        ' looks for.
+                        ' (runPath\EMod.Name.inp). A file created below is run by
+                        ' RunAndCreateInputForCMOD itself, so RunModel runs only a file already there.
                         Dim inputFile As String = jobDir & "\" & GlbModelE.EMod.Name & ".inp"
                         If Not System.IO.File.Exists(inputFile) Then
                             If GlbDefinition.User.PrintWarn("Input File does not exist in the selected job directory. Would you like to create the input file and run?", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                                 run.RunAndCreateInputForCMOD(jobDir, False)
+                                Exit Sub
                             Else
                                 Exit Sub
                             End If

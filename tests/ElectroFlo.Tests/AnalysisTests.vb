@@ -363,6 +363,25 @@ Public Class AnalysisTests
                    ' The 30 degree plane on the board's y = 0.05 side, the mesh's outer face, holds the cells along it.
                    Dim k = Enumerable.Range(1, res.numZelts).First(Function(n) res.x3fm(n) > 0.005)
                    Assert.Equal(30.0F, res.T(1, res.numYelts, k))
+                   ' Run2 has no deck yet: answering Yes to "create the input file and run?" starts the solver once.
+                   Dim shown = Ui.Messages.Count
+                   main.RunAnalysisToolStripMenuItem.PerformClick()
+                   frmAnalysis.NameTextBox.Text = "Run2"
+                   frmAnalysis.RecreateInputCheckBox.Checked = False
+                   Dialogs.Answer(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick(), Function(d) d.GetType().Name = "MessageBoxForm")
+                   frmAnalysis.RunButton.PerformClick()
+                   ' The solver processes of this run, while they run.
+                   Dim solvers = 0
+                   For Each p In Directory.GetDirectories("/proc")
+                       Try
+                           Dim c = IO.File.ReadAllText(Path.Combine(p, "cmdline"))
+                           If c.Contains("tes28slv01") AndAlso c.Contains(Path.GetFileName(Path.GetDirectoryName(file))) AndAlso c.Contains("Run2") Then solvers += 1
+                       Catch ex As IOException
+                       End Try
+                   Next
+                   Assert.Equal(1, solvers)
+                   Assert.True(WaitFor(Function() Ui.Messages.Skip(shown).Any(Function(s) s.Contains("Run Completed Successfully")), 60), String.Join(vbLf, Ui.Messages.Skip(shown)))
+                   frmAnalysis.RecreateInputCheckBox.Checked = True
                End Sub)
     End Sub
 
