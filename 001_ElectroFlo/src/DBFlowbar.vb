@@ -1,14 +1,17 @@
 Partial Public Module GlbXML
     Partial Public Class DBModel
         ''' <summary>
-        ''' The constructor reads GlbModelE.EMod. XmlSerializer also runs it when rebuilding this
-        ''' type, so the model must be set then too.
+        ''' New(mdl) takes the flow bars of a model. XmlSerializer rebuilds this type through the
+        ''' empty New(), so EFlowBars then holds only the stored flow bars.
         ''' </summary>
         <Serializable()> _
          Public Class EFlowBarInfo
             Public EFlowBars As New List(Of DBFlowbar)
             Public Sub New()
-                For Each eFB In GlbModelE.EMod.lstFlowBars
+
+            End Sub
+            Friend Sub New(ByVal mdl As GlbModelE.EModel)
+                For Each eFB In mdl.lstFlowBars
                     Dim dbEFB As New DBFlowbar(eFB)
                     EFlowBars.Add(dbEFB)
                 Next
