@@ -218,8 +218,8 @@ Module BCHeatedVolume
 
         '----------------------------------------------------------------------------------------------------------
         Public Sub delete_HeatedVolume(ByVal Name_ As String)
-            ' The undo record is a full create call built before deletion. blnBlocks and
-            ' blnDistribute are not in it, so a replayed create gets their "False" defaults.
+            ' The undo record is a full create call built before deletion, blnBlocks and
+            ' blnDistribute included, so a replayed create keeps both flags.
             Dim tmpBC = EMod.BCHeatedVolumes(Name_)
             Dim CurSet As String = "heatedvolume.create_HeatedVolume(" + tmpBC.Name + ", " +
                 CStr(tmpBC.X1user) + ", " +
@@ -234,7 +234,9 @@ Module BCHeatedVolume
                 tmpBC.getFunTabStr(tmpBC.HeatVar_) + ", " +
                 CStr(tmpBC.Include) + ", " +
                 CStr(tmpBC.Heat) + ", " +
-                CStr(tmpBC.TotVolSW) + ")"
+                CStr(tmpBC.TotVolSW) + ", " +
+                CStr(tmpBC.blnBlocks) + ", " +
+                CStr(tmpBC.blnDistribute) + ")"
             MyBase.Delete(Name_, EMod.BCHeatedVolumes)
             User.PrintUndoRedo(CurSet)
             User.PrintCmd("heatedvolume.delete_HeatedVolume(" + Name_ + ")", True)
