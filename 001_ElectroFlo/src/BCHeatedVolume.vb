@@ -135,8 +135,8 @@ Module BCHeatedVolume
                                         ByVal PlaneSW_ As String, ByVal BListstr As String, Optional ByVal blnBlocks_ As String = "")
 
             Dim tmpBC = EMod.BCHeatedVolumes(Name_)
-            ' The undo record uses the user-entered coordinates and the current block/solid list,
-            ' captured before any change.
+            ' The undo record uses the user-entered coordinates, the current block/solid list and
+            ' the blocks flag that list was read under, captured before any change.
             Dim CurSet As String = "heatedvolume.modify_HeatedVolume_plane(" + tmpBC.Name + ", " +
                 CStr(tmpBC.X1user) + ", " +
                 CStr(tmpBC.Y1user) + ", " +
@@ -144,7 +144,7 @@ Module BCHeatedVolume
                 CStr(tmpBC.X2user) + ", " +
                 CStr(tmpBC.Y2user) + ", " +
                 CStr(tmpBC.Z2user) + ", " +
-                CStr(tmpBC.PlaneSW) + ", " + tmpBC.getBlkSolList() + ")"
+                CStr(tmpBC.PlaneSW) + ", " + tmpBC.getBlkSolList() + ", " + CStr(tmpBC.blnBlocks) + ")"
             ' An empty blnBlocks_ keeps the current setting.
             If blnBlocks_ = "" Then blnBlocks_ = CStr(tmpBC.blnBlocks)
             ' DataSW and Include are passed as they stand, so only the new geometry is validated.
