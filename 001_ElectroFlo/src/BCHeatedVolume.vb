@@ -189,6 +189,10 @@ Module BCHeatedVolume
             If blnDistribute_ = "" Then blnDistribute_ = CStr(tmpBC.blnDistribute)
             ' The current geometry is passed back in, so only the data arguments are validated.
             tmpBC.check_BCwSolsBlks_parameters(name_, CStr(tmpBC.X1), CStr(tmpBC.Y1), CStr(tmpBC.Z1), CStr(tmpBC.X2), CStr(tmpBC.Y2), CStr(tmpBC.Z2), DataSW_, FunctsTablesstr, CStr(tmpBC.Include), CStr(tmpBC.PlaneSW), CStr(tmpBC.blnBlocks))
+            ' The switch is checked before any data is stored, so a bad one leaves the data as it was.
+            If totVolSW_ <> 0 And totVolSW_ <> 1 Then
+                Throw New Exception("Invalid Total/Volumetric Switch")
+            End If
             ' With DataSW 1 the functions and tables are replaced and Heat is untouched. Otherwise
             ' Heat is replaced and the existing functions and tables stay in place.
             If DataSW_ = 1 Then
@@ -200,9 +204,6 @@ Module BCHeatedVolume
             ' DataSW is stored after the heat check, so a bad heat value leaves the mode as it was.
             tmpBC.DataSW = DataSW_
 
-            If totVolSW_ <> 0 And totVolSW_ <> 1 Then
-                Throw New Exception("Invalid Total/Volumetric Switch")
-            End If
             tmpBC.TotVolSW = CByte(totVolSW_)
             Try
                 tmpBC.blnDistribute = blnDistribute_
