@@ -215,17 +215,17 @@ Module BCResist
             ' DataSW is being checked.
             Res.check_BCwSurfs_parameters(Name_, Res.X1.ToString, Res.Y1.ToString, Res.Z1.ToString, Res.X2.ToString, Res.Y2.ToString, Res.Z2.ToString, DataSW_, Res.Include.ToString, Res.PlaneSW.ToString, CInt(Res.Direction).ToString)
 
-            ' In table/function mode (1), Resist_ and ThermElecSw_ are neither checked nor stored.
-            ' Only the uniform branch updates them.
+            ' ThermElecSw_ is checked and stored in either mode. In table/function mode (1),
+            ' Resist_ is neither checked nor stored; only the uniform branch updates it.
+            If Not ThermElecSw_ = "0" And Not ThermElecSw_ = "1" Then Throw New Exception("Invalid Thermal/Electrical choice")
             If CByte(DataSW_) = 1 Then
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, Res.Functs, Res.Tables)
             Else
                 If Not IsNumeric(Resist_) Then Throw New Exception("Invalid Resistance Value")
-                If Not ThermElecSw_ = "0" And Not ThermElecSw_ = "1" Then Throw New Exception("Invalid Thermal/Electrical choice")
-                Res.ThermElecSW = CByte(ThermElecSw_)
                 Res.Resist = CSng(Resist_)
             End If
-            ' DataSW is stored after the branch, so a bad value leaves the mode as it was.
+            ' DataSW and ThermElecSW are stored after the branch, so a bad value leaves them as they were.
+            Res.ThermElecSW = CByte(ThermElecSw_)
             Res.DataSW = CByte(DataSW_)
 
             User.PrintUndoRedo(undoStr)
