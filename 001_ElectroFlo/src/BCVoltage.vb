@@ -121,7 +121,6 @@ Module BCVoltage
 
             ' The stored geometry is passed so that only the new data arguments are checked.
             V.check_BCwPtSrfBk_parameters(Name_, V.X1, V.Y1, V.Z1, V.X2, V.Y2, V.Z2, DataSW_, FunctsTablesstr, V.Include, V.PlaneSW)
-            V.DataSW = DataSW_
 
             If DataSW_ = 1 Then
                 User.setTablesAndFunctionsFromString(FunctsTablesstr, V.Functs, V.Tables)
@@ -129,14 +128,16 @@ Module BCVoltage
                 If IsNumeric(Voltage_) = False Then Throw New Exception("Invalid Voltage Value")
                 V.VoltageValue = Voltage_
             End If
+            ' Each switch is stored after its data, so a bad value leaves that switch as it was.
+            V.DataSW = DataSW_
 
             ' The resistance switch is applied after the voltage data and separately from it.
-            V.ResistVar.DataSW = ResDataSW_
-            If V.ResistVar.DataSW = 1 Then
+            If ResDataSW_ = 1 Then
                 User.setTablesAndFunctionsFromString(ResFunctsTablesstr, V.ResistVar.Functs, V.ResistVar.Tables)
             Else
                 V.ResistVar.Value = Resistance_
             End If
+            V.ResistVar.DataSW = ResDataSW_
             'updates console
             User.PrintCmd("voltage.modify_Voltage_data(" & Name_ & ", " & DataSW_ & ", " & FunctsTablesstr & ", " & Voltage_ & ", " & Resistance_ & ", " & ResDataSW_ & ", " & ResFunctsTablesstr & ")", True)
             User.PrintComment("Voltage < " & Name_ & " > modified successfully", False)
