@@ -148,6 +148,9 @@ Partial Module GlbGeom
             Dim MeshKeysX As List(Of Key)
             Dim MeshKeysY As List(Of Key)
 
+            ' An arbitrary direction has no plane to map the outline onto, so, as for a prism, it
+            ' makes no block.
+            If ExtDir = Solid_Complex.ExtDirEnum.Arbitrary Then Exit Sub
 
             If ExtDir = Solid_Complex.ExtDirEnum.Z_Axis Then
                 ' The outline is relative to the origin and is placed on the two axes other than

@@ -90,6 +90,13 @@ Public Class GeometryTests
                    Dim dir = CType(Sol("Solid_4"), Prism).ExtDir
                    Program.Cmd("convert(2)")
                    Assert.Equal({10.0, CDbl(dir)}, {CType(Sol("Solid_4"), Prism).ExtDist, CDbl(CType(Sol("Solid_4"), Prism).ExtDir)})
+                   ' The arbitrary extrusion axis, which the word takes as 3, makes a user-defined solid with no block, as it does a prism.
+                   Dim arbitrary = words.Single(Function(l) l.StartsWith("sol_userdef.Create_UserDef(Solid_5,")).Split({", "}, StringSplitOptions.None)
+                   arbitrary(0) = "sol_userdef.Create_UserDef(Arb" : arbitrary(14) = "3"
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd(String.Join(", ", arbitrary))
+                   Assert.True(Program.ErrorsAfter(mark) = "", Program.ErrorsAfter(mark))
+                   Assert.Equal({CObj(Solid_Complex.ExtDirEnum.Arbitrary), 0}, {CObj(CType(Sol("Arb"), Solid_UserDefined).ExtDir), Sol("Arb").Components.Count})
                End Sub)
     End Sub
 
