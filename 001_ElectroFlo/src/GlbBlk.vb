@@ -1655,6 +1655,9 @@ Module GlbBlk
             If blockIDArr.Length >= 1 Then
                 For i As Integer = 0 To blockIDArr.Length - 1
                     Dim blk As Block = GlbDefinition.User.getBlockFromName(BlockSolName_ & "." & blockIDArr(i))
+                    ' The 3D handle is the solid name and ID, so the old object is deleted
+                    ' before either changes and the block is drawn again under its new handle.
+                    If Not blk.Solid.Hidden AndAlso Not GlbDefinition.User.DontDraw3D Then blk.DeleteFrom3D()
                     srcSolid.Components.Remove(blk.ID)
                     blk.Solid = Nothing
                     ' The ID is checked again against the target solid, so it can change during
