@@ -1666,6 +1666,7 @@ Module GlbBlk
                     blk.ID = newBlkID
                     blk.Solid = newSolid
                     newSolid.Components.Add(blk.ID, blk)
+                    If Not newSolid.Hidden AndAlso Not GlbDefinition.User.DontDraw3D Then blk.MakeIn3D()
                 Next
             End If
 
@@ -2124,7 +2125,7 @@ Module GlbBlk
 
             For Each b_ As Object In EMod.Links.Values
                 Dim l As Link = DirectCast(b_, Link)
-                If Object.ReferenceEquals(l.CrdFrm, Me) Then
+                If Object.ReferenceEquals(l.CrdFrm, cFrame) Then
                     l.DeleteFrom3D()
                     l.MakeIn3D()
                 End If
