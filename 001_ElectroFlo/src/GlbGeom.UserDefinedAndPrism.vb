@@ -359,6 +359,10 @@ Nextj2:
             'This is solely for blocks
             Dim UXYblocks(,) As Double
 
+            ' No section makes a block on an arbitrary direction: there the circle and cylinder
+            ' outlines would have no plane to be mapped onto.
+            If ExtDir = ExtDirEnum.Arbitrary Then Exit Sub
+
             Select Case CrossType
                 Case 0, 2, 3 'Rectangle, Ellipse, Triangle
                     Dim b As New Block

@@ -97,6 +97,11 @@ Public Class GeometryTests
                    Program.Cmd(String.Join(", ", arbitrary))
                    Assert.True(Program.ErrorsAfter(mark) = "", Program.ErrorsAfter(mark))
                    Assert.Equal({CObj(Solid_Complex.ExtDirEnum.Arbitrary), 0}, {CObj(CType(Sol("Arb"), Solid_UserDefined).ExtDir), Sol("Arb").Components.Count})
+                   Dim arbPrism = words.Single(Function(l) l.StartsWith("prism.create_prism(Solid_4,")).Split({", "}, StringSplitOptions.None)
+                   arbPrism(0) = "prism.create_prism(ArbPrism" : arbPrism(6) = "Arbitrary"
+                   Program.Cmd(String.Join(", ", arbPrism))
+                   Assert.True(Program.ErrorsAfter(mark) = "", Program.ErrorsAfter(mark))
+                   Assert.Equal({CObj(Solid_Complex.ExtDirEnum.Arbitrary), 0}, {CObj(CType(Sol("ArbPrism"), Prism).ExtDir), Sol("ArbPrism").Components.Count})
                End Sub)
     End Sub
 
