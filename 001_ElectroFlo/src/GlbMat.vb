@@ -763,6 +763,7 @@ endmaterially:
                         If Materials(i).Name.ToLower = myMat.Name.ToLower Then
                             mat = Materials(i)
                             mat.Copy(myMat)
+                            Exit For
                         ElseIf i = Materials.Count - 1 Then
                             mat = New MaterialE
                             mat.Copy(myMat)

@@ -39,6 +39,16 @@ Public Class MaterialTests
                    frmEps.ApplyButton.PerformClick()
                    Assert.Equal(0.6F, copper.Emissivity)
                    Assert.Equal("", Program.ErrorsAfter(mark))
+
+                   ' A model material renamed for model and library (perm 2) to a library name that is not
+                   ' the last entry replaces that entry and adds no second one.
+                   Program.Cmd("material.create_material(Lacquer, 0, 0, 1100, 1, 0, 20, lacquer, 1, [20 1500 0.2 0.2 0.2], Gray, 0.9)" & vbCrLf &
+                               "material.create_material(Enamel, 0, 0, 1300, 1, 0, 20, enamel, 1, [20 1400 0.3 0.3 0.3], Gray, 0.9)" & vbCrLf &
+                               "material.create_material(Gloss, 0, 0, 1000, 1, 0, 20, gloss, 0, [20 1000 0.1 0.1 0.1], Gray, 0.9)" & vbCrLf &
+                               "material.modify_material(Gloss, Lacquer, 0, 0, 1000, 1, 0, 20, gloss, 2, [20 1000 0.1 0.1 0.1], Gray, 0.9)")
+                   Assert.Equal(1000.0, GlbMat.Materials.Single(Function(m) m.Name = "Lacquer").Rho)
+                   Program.Cmd("material.delete_perm_material(Lacquer)" & vbCrLf & "material.delete_perm_material(Enamel)")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
 
