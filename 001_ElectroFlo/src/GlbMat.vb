@@ -857,7 +857,7 @@ endmaterially:
                     Throw New Exception("Material does not exist")
                 End If
             Next
-            GlbFormDeclaration.frmMat.Cbomat.SelectedIndex = 0
+            If GlbFormDeclaration.frmMat IsNot Nothing Then GlbFormDeclaration.frmMat.Cbomat.SelectedIndex = 0
             GlbXML.SaveGlobalsXML()
             GlbDefinition.User.PrintCmd("material.delete_perm_material(" & name & ")", True)
             GlbDefinition.User.PrintComment("Material < " & name & " > deleted from library successfully", False)

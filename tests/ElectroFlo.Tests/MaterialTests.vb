@@ -47,7 +47,13 @@ Public Class MaterialTests
                                "material.create_material(Gloss, 0, 0, 1000, 1, 0, 20, gloss, 0, [20 1000 0.1 0.1 0.1], Gray, 0.9)" & vbCrLf &
                                "material.modify_material(Gloss, Lacquer, 0, 0, 1000, 1, 0, 20, gloss, 2, [20 1000 0.1 0.1 0.1], Gray, 0.9)")
                    Assert.Equal(1000.0, GlbMat.Materials.Single(Function(m) m.Name = "Lacquer").Rho)
+                   ' Library deletes by command, with the library panel never opened in the session, reach globals.xml.
+                   Dim libraryPanel = frmMat
+                   frmMat = Nothing
                    Program.Cmd("material.delete_perm_material(Lacquer)" & vbCrLf & "material.delete_perm_material(Enamel)")
+                   frmMat = libraryPanel
+                   Assert.DoesNotContain("<name>Lacquer</name>", File.ReadAllText(globalsFile))
+                   Assert.DoesNotContain("<name>Enamel</name>", File.ReadAllText(globalsFile))
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
