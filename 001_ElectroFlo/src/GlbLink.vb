@@ -1097,10 +1097,10 @@ Module GlbLink
                             newLnk.Z2 = (surf2.Block.Z2 + surf2.Block.Z1) / 2.0
                         End If
                     Next
+                    ' Deleted only after its copies exist, so Copy could still read its surfaces and
+                    ' settings. A link that was not split is kept.
+                    lnk.Delete()
                 End If
-                ' Deleted only after its copies exist, so Copy could still read its surfaces and
-                ' settings.
-                lnk.Delete()
             Next
             User.decMultiFuncLevel()
             User.PrintCmd("link.split_links(" & NameStr_ & ")", True)
