@@ -909,10 +909,11 @@ Module GlbLink
                     xInd = surf.Block.getX1KeyIndex()
                     yInd = Floor((surf.Block.getY1KeyIndex() + surf.Block.getY2KeyIndex()) / 2)
                     zInd = Floor((surf.Block.getZ1KeyIndex() + surf.Block.getZ2KeyIndex()) / 2)
-                    ' A zero CondGrid cell at the midpoint is returned at once. Otherwise the face
-                    ' is scanned from each lower key index to one below the upper key index, and
-                    ' the first non-zero cell is returned. If none is non-zero, the method throws.
-                    If frmCndPost.CondGrid(xInd, yInd, zInd) = 0 Then
+                    ' A conducting (non-zero) CondGrid cell at the midpoint is returned at once.
+                    ' Otherwise the face is scanned from each lower key index to one below the upper
+                    ' key index, and the first non-zero cell is returned. If none is non-zero, the
+                    ' method throws.
+                    If frmCndPost.CondGrid(xInd, yInd, zInd) <> 0 Then
                         outX = EMod.MeshProperties.KeyPntsX(xInd).XK
                         outY = EMod.MeshProperties.KeyPntsY(yInd).XK
                         outZ = EMod.MeshProperties.KeyPntsZ(zInd).XK
@@ -934,7 +935,7 @@ Module GlbLink
                     yInd = surf.Block.getY1KeyIndex()
                     xInd = Floor((surf.Block.getX1KeyIndex() + surf.Block.getX2KeyIndex()) / 2)
                     zInd = Floor((surf.Block.getZ1KeyIndex() + surf.Block.getZ2KeyIndex()) / 2)
-                    If frmCndPost.CondGrid(xInd, yInd, zInd) = 0 Then
+                    If frmCndPost.CondGrid(xInd, yInd, zInd) <> 0 Then
                         outX = EMod.MeshProperties.KeyPntsX(xInd).XK
                         outY = EMod.MeshProperties.KeyPntsY(yInd).XK
                         outZ = EMod.MeshProperties.KeyPntsZ(zInd).XK
@@ -956,7 +957,7 @@ Module GlbLink
                     zInd = surf.Block.getZ1KeyIndex()
                     xInd = Floor((surf.Block.getX1KeyIndex() + surf.Block.getX2KeyIndex()) / 2)
                     yInd = Floor((surf.Block.getY1KeyIndex() + surf.Block.getY2KeyIndex()) / 2)
-                    If frmCndPost.CondGrid(xInd, yInd, zInd) = 0 Then
+                    If frmCndPost.CondGrid(xInd, yInd, zInd) <> 0 Then
                         outX = EMod.MeshProperties.KeyPntsX(xInd).XK
                         outY = EMod.MeshProperties.KeyPntsY(yInd).XK
                         outZ = EMod.MeshProperties.KeyPntsZ(zInd).XK
