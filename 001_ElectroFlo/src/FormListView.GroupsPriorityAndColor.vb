@@ -181,37 +181,40 @@ Partial Public Class FormListView
     ''' <summary>
     ''' Group names checked under each model's "By Group" node are joined into one space-separated
     ''' string, such as "G1 G2 ", and deleted in one call per model. EMod is switched to each model while
-    ''' walking the tree and put back only after the tree and list are reloaded.
+    ''' walking the tree and put back after the tree and list are reloaded, or when a step throws.
     ''' </summary>
     Private Sub DeleteGroups(ByVal DeleteBCsGeom As Boolean)
         Dim nodeCollection As TreeNodeCollection = TreeView1.Nodes
         Dim tmpSavedModel As EModel = EMod
         Dim groupstr As String = ""
 
-        For Each node As TreeNode In nodeCollection
-            ' EMod is reassigned for every top-level node, so each model's checked groups are
-            ' deleted from that model before the next node is walked.
-            EMod = User.getObjectFromList(node.Text, GlbModels)
-            For Each child As TreeNode In node.Nodes
-                If child.Text = "By Group" Then
-                    For Each grandchild As TreeNode In child.Nodes
-                        If grandchild.Checked = True Then
-                            groupstr += grandchild.Text & " "
-                        End If
-                    Next
+        Try
+            For Each node As TreeNode In nodeCollection
+                ' EMod is reassigned for every top-level node, so each model's checked groups are
+                ' deleted from that model before the next node is walked.
+                EMod = User.getObjectFromList(node.Text, GlbModels)
+                For Each child As TreeNode In node.Nodes
+                    If child.Text = "By Group" Then
+                        For Each grandchild As TreeNode In child.Nodes
+                            If grandchild.Checked = True Then
+                                groupstr += grandchild.Text & " "
+                            End If
+                        Next
+                    End If
+                Next
+                If groupstr <> "" Then
+                    Dim grp As New Group
+                    grp.delete_groups(groupstr, DeleteBCsGeom)
+                    groupstr = ""
                 End If
             Next
-            If groupstr <> "" Then
-                Dim grp As New Group
-                grp.delete_groups(groupstr, DeleteBCsGeom)
-                groupstr = ""
-            End If
-        Next
 
-        Load_Tree()
-        LoadPreviouslyCheckedBoxes()
-        Load_ListViewCheckBoxes()
-        EMod = tmpSavedModel
+            Load_Tree()
+            LoadPreviouslyCheckedBoxes()
+            Load_ListViewCheckBoxes()
+        Finally
+            EMod = tmpSavedModel
+        End Try
     End Sub
 
     Private Sub MoveToIndexToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToIndexToolStripMenuItem.Click

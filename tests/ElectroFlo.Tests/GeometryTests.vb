@@ -451,6 +451,19 @@ Public Class GeometryTests
                    frmListview.DeleteGroupsOnlyToolStripMenuItem.PerformClick()
                    Assert.Empty(GlbModels(0).Groups)
                    Assert.Equal("", Program.ErrorsAfter(mark))
+                   ' A failed delete (a ticked group of the other model deleted since the tree was loaded) keeps the current model.
+                   Dim outerModel = EMod
+                   User.Set_CMod(GlbModels(1), True, False)
+                   Program.Cmd("cuboid.create_cuboid(E, Global, Aluminum, 0, 20, 21, 0, 1, 0, 1, False, False, , , , , True, False, 0, 0)" & vbCrLf & "grp.create_group(G5, [Cuboid E])")
+                   frmListview.Close()
+                   main.ListviewToolStripMenuItem.PerformClick()
+                   frmListview.TreeView1.Nodes(1).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "By Group").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "G5").Checked = True
+                   Program.Cmd("grp.delete_groups(G5, False)")
+                   User.Set_CMod(outerModel, True, False)
+                   mark = Program.ConsoleLines().Count
+                   frmListview.DeleteGroupsOnlyToolStripMenuItem.PerformClick()
+                   Assert.Contains("G5 not found", Program.ErrorsAfter(mark))
+                   Assert.Same(outerModel, EMod)
                End Sub)
     End Sub
 
