@@ -27,10 +27,17 @@ Partial Module GlbModelE
                     Dim idY2 As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt1Y2, EMod.MeshProperties.KeyPntsY)
                     Dim idZ2 As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt1Z2, EMod.MeshProperties.KeyPntsZ)
 
+                    ' A face is flat in the axis its direction Dir1 names (1 to 3 for X to Z,
+                    ' negative when it looks down that axis), and it checks the layer of cells on
+                    ' its solid side: below its key when it looks up the axis, above it when it
+                    ' looks down.
+                    If idX1 = idX2 AndAlso Math.Abs(ilnk.Dir1) = 1 Then idX1 = Math.Max(EMod.MeshProperties.KeyPntsX.IndexOf(User.getClosestKeyPtOfLocation(ilnk.pt1X1, EMod.MeshProperties.KeyPntsX)) - If(ilnk.Dir1 > 0, 1, 0), 0) : idX2 = idX1 + 1
+                    If idY1 = idY2 AndAlso Math.Abs(ilnk.Dir1) = 2 Then idY1 = Math.Max(EMod.MeshProperties.KeyPntsY.IndexOf(User.getClosestKeyPtOfLocation(ilnk.pt1Y1, EMod.MeshProperties.KeyPntsY)) - If(ilnk.Dir1 > 0, 1, 0), 0) : idY2 = idY1 + 1
+                    If idZ1 = idZ2 AndAlso Math.Abs(ilnk.Dir1) = 3 Then idZ1 = Math.Max(EMod.MeshProperties.KeyPntsZ.IndexOf(User.getClosestKeyPtOfLocation(ilnk.pt1Z1, EMod.MeshProperties.KeyPntsZ)) - If(ilnk.Dir1 > 0, 1, 0), 0) : idZ2 = idZ1 + 1
+
                     Dim hasFluidBeginning As Boolean = False
                     ' Cells run from the lower key point of the first corner to one before that of
-                    ' the second, so a region flat in any axis checks no cell and passes as
-                    ' non-fluid.
+                    ' the second.
                     For i As Int32 = idX1 To idX2 - 1
                         For j As Int32 = idY1 To idY2 - 1
                             For k As Int32 = idZ1 To idZ2 - 1
@@ -115,8 +122,10 @@ Partial Module GlbModelE
                         Dim idY2 As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt1Y2, EMod.MeshProperties.KeyPntsY)
                         Dim idZ2 As Int32 = User.getLowerKeyPtIndexOfLocation(ilnk.pt1Z2, EMod.MeshProperties.KeyPntsZ)
 
-                        ' As in the fluid check, a region flat in any axis checks no cell and
-                        ' passes.
+                        ' As in the fluid check, a face checks the cells on its solid side.
+                        If idX1 = idX2 AndAlso Math.Abs(ilnk.Dir1) = 1 Then idX1 = Math.Max(EMod.MeshProperties.KeyPntsX.IndexOf(User.getClosestKeyPtOfLocation(ilnk.pt1X1, EMod.MeshProperties.KeyPntsX)) - If(ilnk.Dir1 > 0, 1, 0), 0) : idX2 = idX1 + 1
+                        If idY1 = idY2 AndAlso Math.Abs(ilnk.Dir1) = 2 Then idY1 = Math.Max(EMod.MeshProperties.KeyPntsY.IndexOf(User.getClosestKeyPtOfLocation(ilnk.pt1Y1, EMod.MeshProperties.KeyPntsY)) - If(ilnk.Dir1 > 0, 1, 0), 0) : idY2 = idY1 + 1
+                        If idZ1 = idZ2 AndAlso Math.Abs(ilnk.Dir1) = 3 Then idZ1 = Math.Max(EMod.MeshProperties.KeyPntsZ.IndexOf(User.getClosestKeyPtOfLocation(ilnk.pt1Z1, EMod.MeshProperties.KeyPntsZ)) - If(ilnk.Dir1 > 0, 1, 0), 0) : idZ2 = idZ1 + 1
                         For i As Int32 = idX1 To idX2 - 1
                             For j As Int32 = idY1 To idY2 - 1
                                 For k As Int32 = idZ1 To idZ2 - 1
