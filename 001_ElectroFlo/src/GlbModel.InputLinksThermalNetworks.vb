@@ -413,6 +413,13 @@ Partial Module GlbModel
                             Else
                                 GlbDefinition.User.Convert_Value_To_SI(coef, GlbUnit.EnumUnit.Conductance)
                             End If
+                        ElseIf inpLink.Flg1 <> 0 Then
+                            ' A condition's own link (temperature or external wire) on a 2D
+                            ' region, the one kind given a direction, has a convection
+                            ' coefficient; on a point or a 3D region a conductance.
+                            GlbDefinition.User.Convert_Value_To_SI(coef, GlbUnit.EnumUnit.Convection)
+                        Else
+                            GlbDefinition.User.Convert_Value_To_SI(coef, GlbUnit.EnumUnit.Conductance)
                         End If
                     End With
 

@@ -165,8 +165,7 @@ Partial Module GlbModelE
 
                     coef = inpLnk.coef_NonSI
 
-                    ' Only link-backed coefficients go through SI conversion. Without a link,
-                    ' coef_NonSI is written exactly as it was read.
+                    ' coef_NonSI is in user units and is converted to SI here.
                     If (inpLnk.lnk IsNot Nothing) Then
                         ' Surface-type regions give a convection coefficient. Every other region
                         ' gives a conductance.
@@ -175,6 +174,13 @@ Partial Module GlbModelE
                         Else
                             User.Convert_Value_To_SI(coef, EnumUnitE.Conductance)
                         End If
+                    ElseIf (inpLnk.Dir1 <> 0) Then
+                        ' A condition's own link (temperature or external wire) on a 2D region,
+                        ' the one kind given a direction, has a convection coefficient; on a point
+                        ' or a 3D region a conductance.
+                        User.Convert_Value_To_SI(coef, EnumUnitE.Convection)
+                    Else
+                        User.Convert_Value_To_SI(coef, EnumUnitE.Conductance)
                     End If
 
                     ' Calculate the volume of the TNode if Region.
