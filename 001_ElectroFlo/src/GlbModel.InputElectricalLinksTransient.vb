@@ -62,12 +62,12 @@ Partial Module GlbModel
             'Find the total number of thermal grey links to output
             LinkInds = 0
             ' The header count is 1 per included electrical link, or 1 per included solid among
-            ' Surfaces1 when AppReg1 is Surface. SurfaceCenters links count as 1.
+            ' Surfaces1 when AppReg1 is Surface or SurfaceCenters, as the rows below are written.
             For Each lnk As GlbLink.Link In Links.Values
 
                 If lnk.Include AndAlso lnk.isElectrical Then
                     j2fact = 1
-                    If lnk.AppReg1 = GlbLink.LnkAR1Enum.Surface Then
+                    If lnk.AppReg1 = GlbLink.LnkAR1Enum.Surface OrElse lnk.AppReg1 = GlbLink.LnkAR1Enum.SurfaceCenters Then
                         j2fact = 0
                         With lnk
                             For Each srf As GlbSurface.Surface In .Surfaces1
@@ -166,6 +166,14 @@ Partial Module GlbModel
                                     x1 = .X
                                     y1 = .Y
                                     z1 = .Z
+                                End With
+                            ElseIf ThisLink.AppReg1 = GlbLink.LnkAR1Enum.Block OrElse ThisLink.AppReg1 = GlbLink.LnkAR1Enum.BlockSurfaces OrElse ThisLink.AppReg1 = GlbLink.LnkAR1Enum.BlockCenters Then
+                                ' A block first end, counted as one row, uses the box centre of
+                                ' its first block, as a block second end does.
+                                With ThisLink.Blocks1(0)
+                                    x1 = (.X1 + .X2) / 2
+                                    y1 = (.Y1 + .Y2) / 2
+                                    z1 = (.Z1 + .Z2) / 2
                                 End With
                             End If
                             lnk_Res_Val = ThisLink.ElecResist

@@ -374,6 +374,14 @@ Partial Module GlbModelE
                             tx1 = l.Node1.X
                             ty1 = l.Node1.Y
                             tz1 = l.Node1.Z
+                        ElseIf l.AppReg1 = GlbLink.LnkAR1Enum.Block OrElse l.AppReg1 = GlbLink.LnkAR1Enum.BlockSurfaces OrElse l.AppReg1 = GlbLink.LnkAR1Enum.BlockCenters Then
+                            ' A block first end, counted as one row, uses the box centre of its
+                            ' first block, as a block second end does.
+                            With l.Blocks1(0)
+                                tx1 = (.X1 + .X2) * 0.5
+                                ty1 = (.Y1 + .Y2) * 0.5
+                                tz1 = (.Z1 + .Z2) * 0.5
+                            End With
                         End If
                         ' The resistance is converted to SI for each row, starting from the link's
                         ' stored ElecResist.
