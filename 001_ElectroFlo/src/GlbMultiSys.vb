@@ -1158,11 +1158,11 @@ nextj:
         EMod.MeshProperties.CalcPID()
         EMod.MeshProperties.CalcDcMT123()
 
-        ' The header count is the total number of flow mesh pieces over all elements, taken before
-        ' any rows are written.
+        ' The header count is the number of rows written below: the flow mesh pieces with a
+        ' positive area over all elements, taken before any rows are written.
         Dim numElts As Long = 0
         For Each elt As GlbMultiSys.MultiSysData.Element In projE.MSData.lstElts
-            numElts += elt.lstEFLmeshElts.Count
+            numElts += elt.lstEFLmeshElts.Where(Function(p) p.Area > 0).Count
         Next
         Dim fs As New FileStream(fileName, FileMode.Create)
         Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.ASCII)

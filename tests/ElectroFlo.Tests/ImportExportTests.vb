@@ -268,6 +268,10 @@ Public Class ImportExportTests
                        Dim half = {mp.DXM1, mp.DXM2, mp.DXM3}(axis - 1)(c(axis - 1)) / 2
                        Assert.Equal({Format(cond, "#.00000000e+00"), Format(half, "#.00000000e+00")}, {row(7), row(8)})
                    Next
+                   ' The header counts only the rows written: a piece of no area is left out of both.
+                   GlbProjectE.projE.MSData.lstElts(0).lstEFLmeshElts.Add(New GlbMultiSys.MultiSysData.EFloMeshElt With {.i = 1, .j = 1, .k = 1})
+                   GlbMultiSys.Create_MuSES_Interface_File_withoutSubBry2(pieces)
+                   Assert.Equal(IO.File.ReadLines(pieces).Count() - 4, CInt(IO.File.ReadLines(pieces).ElementAt(3)))
                End Sub)
     End Sub
 
