@@ -2382,8 +2382,11 @@ EndLoopForZ:
         ' below ar. It splits the longer side's interval along the whole axis into ceil(ar /
         ' ratio) equal parts, then returns True. Example with ar = 0.5: dx = 4 and dy = 1 give a
         ' ratio of 0.25, so dx is split into 2 parts of 2; the ratio is then 0.5 and no longer
-        ' below ar. A square cell is never split. With ar of 1 or more, every cell that is not
-        ' square meets a split condition.
+        ' below ar. A square cell is never split. An ar above 1 is a maximum of long side over
+        ' short side and is taken as its inverse, so 5 works as 0.2. A split that would make the
+        ' longer side shorter than the other is not made, as the cell would then fail the other
+        ' way and be split back without end; such a cell is left as it is.
+        If ar > 1 Then ar = 1 / ar
         Dim lstRetX As New List(Of Double)
         Dim lstRetY As New List(Of Double)
         For indxX As Integer = 0 To lstX.Count - 2
@@ -2399,7 +2402,7 @@ EndLoopForZ:
                 Dim limY As Integer
                 Dim asp As Double = pnNxtY / pnNxtX
                 'Find aspect ratio of psace
-                If asp < 1 AndAlso asp < ar Then
+                If asp < 1 AndAlso asp < ar AndAlso System.Math.Ceiling(ar / asp) * asp <= 1 Then
                     limX = System.Math.Ceiling(ar / asp)
                     Dim ln As Double = pnNxtX / limX
                     For i As Integer = 1 To limX - 1
@@ -2409,7 +2412,7 @@ EndLoopForZ:
                     GoTo AddVals
                 ElseIf asp > 1 Then
                     Dim aspR As Double = 1 / asp
-                    If aspR < ar Then
+                    If aspR < ar AndAlso System.Math.Ceiling(ar / aspR) * aspR <= 1 Then
 
                         limY = System.Math.Ceiling(ar / aspR)
                         Dim ln As Double = pnNxtY / limY

@@ -272,6 +272,21 @@ Public Class ImportExportTests
                    GlbProjectE.projE.MSData.lstElts(0).lstEFLmeshElts.Add(New GlbMultiSys.MultiSysData.EFloMeshElt With {.i = 1, .j = 1, .k = 1})
                    GlbMultiSys.Create_MuSES_Interface_File_withoutSubBry2(pieces)
                    Assert.Equal(IO.File.ReadLines(pieces).Count() - 4, CInt(IO.File.ReadLines(pieces).ElementAt(3)))
+                   ' A maximum aspect ratio above 1 is long side over short side: 5 cuts a 10 by 1 cell once, in two. With
+                   ' 1.2 or 0.9, a cell that a cut of one side would only turn the other way is left; none splits forever.
+                   For Each c In {(5.0, 10.0, {0.0, 5, 10}), (1.2, 1.4, {0.0, 1.4}), (0.9, 1.6, {0.0, 1.6})}
+                       Dim xs As New List(Of Double) From {0, c.Item2}, ys As New List(Of Double) From {0, 1}, passes = 0
+                       Do While passes < 10 AndAlso GlbMultiSys.MuSESmesh(c.Item1, xs, ys)
+                           passes += 1
+                       Loop
+                       Assert.Equal(c.Item3, xs)
+                       Assert.Equal({0.0, 1}, ys)
+                   Next
+                   frmExportMuSES.AspectTextBox.Text = "5"
+                   Dialogs.AnswerFileDialog(Path.ChangeExtension(vtk, ".ar5.neu"))
+                   frmExportMuSES.ExportButton.PerformClick()
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   Assert.Matches("^// [1-9][0-9]* Nodes\. [1-9][0-9]* Elements\.$", Program.ConsoleLines().Last())
                End Sub)
     End Sub
 
