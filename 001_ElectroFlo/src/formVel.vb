@@ -298,9 +298,20 @@ Public Class formVel
                     Z2TextBox.Text = CStr(vel_.Y2user)
             End Select
 
-            ' The editor always shows the constant speed held in VelocityValue, whatever the item's DataSW
-            ' setting.
-            ConstantRadioButton.Checked = True
+            ' A tabulated item (DataSW 1) shows its tables, then its functions; the speed box always
+            ' holds the constant speed in VelocityValue.
+            If vel_.DataSW = 1 Then
+                VariableRadioButton.Checked = True
+                CtrlTabFuns1.TabFunListBox.Items.Clear()
+                For j As Integer = 0 To vel_.Tables.Count - 1
+                    CtrlTabFuns1.TabFunListBox.Items.Add(vel_.Tables(j))
+                Next
+                For j As Integer = 0 To vel_.Functs.Count - 1
+                    CtrlTabFuns1.TabFunListBox.Items.Add(vel_.Functs(j))
+                Next
+            Else
+                ConstantRadioButton.Checked = True
+            End If
             VelocityTextBox.Text = CStr(vel_.VelocityValue)
 
             ' Setting these boxes also raises their CheckedChanged handlers with the newly loaded
