@@ -280,15 +280,52 @@ Partial Module GlbDataBase
                         curveStr += "[" + CStr(dRowQDP.Q) + " " + CStr(dRowQDP.Dp) + "]"
                     Next
                     Dim fan As New BCFan.Fan
+                    Dim aName As String = dRowFan.Name
+                    Dim blkName As String = dRowFan.Block
+                    Dim x1 As Double = dRowFan.X1
+                    Dim y1 As Double = dRowFan.Y1
+                    Dim z1 As Double = dRowFan.Z1
+                    Dim x2 As Double = dRowFan.X2
+                    Dim y2 As Double = dRowFan.Y2
+                    Dim z2 As Double = dRowFan.Z2
+                    Dim radius As Double = dRowFan.Radius
+                    Dim coff1 As Double = dRowFan.Coff1
+                    Dim coff2 As Double = dRowFan.Coff2
+                    Dim width1 As Double = dRowFan.Width1
+                    Dim width2 As Double = dRowFan.Width2
+                    ' On import, a clashing name is renamed, the block follows its renamed solid,
+                    ' and the lengths are converted.
+                    If blnImport Then
+                        If CMod.BCFans.ContainsKey(aName) Then
+                            aName = aName & User.getNextNameIndexDict(aName, CMod.BCFans)
+                            dicNames.Add(GetType(BCFan.Fan).Name + " " + dRowFan.Name, aName)
+                        End If
+                        If blkName <> "" Then
+                            Dim str As String = GetType(GlbGeom.Solid).Name & " " & blkName.Split(".")(0)
+                            If dicNames.ContainsKey(str) Then blkName = dicNames(str) & blkName.Substring(blkName.IndexOf("."))
+                        End If
+
+                        ConvertImportedLength(x1)
+                        ConvertImportedLength(y1)
+                        ConvertImportedLength(z1)
+                        ConvertImportedLength(x2)
+                        ConvertImportedLength(y2)
+                        ConvertImportedLength(z2)
+                        ConvertImportedLength(radius)
+                        ConvertImportedLength(coff1)
+                        ConvertImportedLength(coff2)
+                        ConvertImportedLength(width1)
+                        ConvertImportedLength(width2)
+                    End If
                     With dRowFan
                         ' The stored Block text is wrapped in brackets to match the list format
                         ' the create methods take.
-                        fan.create_fan(.Name, _
-                                       CStr(.X1), CStr(.Y1), CStr(.Z1), _
-                                       CStr(.X2), CStr(.Y2), CStr(.Z2), _
-                                       CStr(.PlaneSW), "[" + .Block + "]", CStr(.Direction), _
-                                       CStr(.blnCircular), CStr(.Radius), CStr(.Coff1), CStr(.Coff2), _
-                                       curveStr, CStr(.Include), CStr(.Width1), CStr(.Width2))
+                        fan.create_fan(aName, _
+                                       CStr(x1), CStr(y1), CStr(z1), _
+                                       CStr(x2), CStr(y2), CStr(z2), _
+                                       CStr(.PlaneSW), "[" + blkName + "]", CStr(.Direction), _
+                                       CStr(.blnCircular), CStr(radius), CStr(coff1), CStr(coff2), _
+                                       curveStr, CStr(.Include), CStr(width1), CStr(width2))
                     End With
                 Next
             End If
@@ -305,12 +342,41 @@ Partial Module GlbDataBase
 
                 For Each vRow As dsEFlo.VentRow In dtVent
                     Dim vent As New BCVent.Vent
+                    Dim aName As String = vRow.Name
+                    Dim blkName As String = vRow.Block
+                    Dim matName As String = vRow.MatName
+                    Dim x1 As Double = vRow.X1
+                    Dim y1 As Double = vRow.Y1
+                    Dim z1 As Double = vRow.Z1
+                    Dim x2 As Double = vRow.X2
+                    Dim y2 As Double = vRow.Y2
+                    Dim z2 As Double = vRow.Z2
+                    ' On import, the same renaming and length conversion as for fans; the
+                    ' material follows its renamed copy.
+                    If blnImport Then
+                        If CMod.BCVents.ContainsKey(aName) Then
+                            aName = aName & User.getNextNameIndexDict(aName, CMod.BCVents)
+                            dicNames.Add(GetType(BCVent.Vent).Name + " " + vRow.Name, aName)
+                        End If
+                        If blkName <> "" Then
+                            Dim str As String = GetType(GlbGeom.Solid).Name & " " & blkName.Split(".")(0)
+                            If dicNames.ContainsKey(str) Then blkName = dicNames(str) & blkName.Substring(blkName.IndexOf("."))
+                        End If
+                        If dicNames.ContainsKey(GetType(GlbMat.Material).Name & " " & matName) Then matName = dicNames(GetType(GlbMat.Material).Name & " " & matName)
+
+                        ConvertImportedLength(x1)
+                        ConvertImportedLength(y1)
+                        ConvertImportedLength(z1)
+                        ConvertImportedLength(x2)
+                        ConvertImportedLength(y2)
+                        ConvertImportedLength(z2)
+                    End If
                     With vRow
-                        vent.create_vent(.Name, _
-                                         CStr(.X1), CStr(.Y1), CStr(.Z1), _
-                                         CStr(.X2), CStr(.Y2), CStr(.Z2), _
-                                         CStr(.PlaneSW), "[" + .Block + "]", CStr(.Direction), _
-                                         CStr(.Include), CStr(.OpenRatio), CStr(.LossCoef), .MatName)
+                        vent.create_vent(aName, _
+                                         CStr(x1), CStr(y1), CStr(z1), _
+                                         CStr(x2), CStr(y2), CStr(z2), _
+                                         CStr(.PlaneSW), "[" + blkName + "]", CStr(.Direction), _
+                                         CStr(.Include), CStr(.OpenRatio), CStr(.LossCoef), matName)
                     End With
                 Next
             End If

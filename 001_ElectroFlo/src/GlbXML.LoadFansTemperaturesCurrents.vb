@@ -205,13 +205,61 @@ Partial Public Module GlbXML
             Next
 
             Dim nFan As New BCFan.Fan
+            Dim name As String = dbFan.name
+            Dim blkName As String = dbFan.blkName
+            Dim x1 As Double = dbFan.x1
+            Dim y1 As Double = dbFan.y1
+            Dim z1 As Double = dbFan.z1
+            Dim x2 As Double = dbFan.x2
+            Dim y2 As Double = dbFan.y2
+            Dim z2 As Double = dbFan.z2
+            Dim radius As Double = dbFan.radius
+            Dim cOff1 As Double = dbFan.cOff1
+            Dim cOff2 As Double = dbFan.cOff2
+            Dim width1 As Double = dbFan.width1
+            Dim width2 As Double = dbFan.width2
+            Dim hubDiameter As Single = dbFan.hubDiameter
+            Dim power As Single = dbFan.power
+            Dim vfr As Single = dbFan.volumetricFlowRate
+            Dim mfr As Single = dbFan.massFlowRate
+
+            ' On import, a clashing name is renamed, the block follows its renamed solid, and the
+            ' lengths, hub power and flow rates are converted to this model's units, as the input
+            ' file converts them to SI. The fan curve, rpm, slip and swirl magnitude are kept.
+            If blnImport Then
+                If GlbModelE.EMod.BCFans.ContainsKey(name) Then
+                    name &= GlbDefinition.User.getNextNameIndexDict(name, GlbModelE.EMod.BCFans)
+                    dicNames.Add(GetType(BCFan.Fan).Name + " " + dbFan.name, name)
+                End If
+                If blkName <> "" Then
+                    Dim dicSolName As String = GetType(GlbGeom.Solid).Name + " " + blkName.Split(".")(0)
+                    If dicNames.ContainsKey(dicSolName) Then blkName = dicNames(dicSolName) + blkName.Substring(blkName.IndexOf("."))
+                End If
+
+                Call ConvertImportedLength(x1)
+                Call ConvertImportedLength(y1)
+                Call ConvertImportedLength(z1)
+                Call ConvertImportedLength(x2)
+                Call ConvertImportedLength(y2)
+                Call ConvertImportedLength(z2)
+                Call ConvertImportedLength(radius)
+                Call ConvertImportedLength(cOff1)
+                Call ConvertImportedLength(cOff2)
+                Call ConvertImportedLength(width1)
+                Call ConvertImportedLength(width2)
+                Call ConvertImportedLength(hubDiameter)
+                power = CSng((power + powCnvConst) * powCnvMult)
+                vfr = CSng((vfr + vfrCnvConst) * vfrCnvMult)
+                mfr = CSng((mfr + mfrCnvConst) * mfrCnvMult)
+            End If
+
             With dbFan
                 ' The block name is wrapped in brackets, matching the bracketed list form the
                 ' other loaders pass.
-                nFan.create_fan(.name, .x1, .y1, .z1, .x2, .y2, .z2, .planeSW, "[" + .blkName + "]", .direction,
-                                .isCircular, .radius, .cOff1, .cOff2, qDpStr, .include, .width1, .width2, .isHub,
-                                .hubDiameter, .hubSizePctg, .power, .isSwirl, .isRPM, .rpm, .slippingFactor, .magnitude, .flowType,
-                                .isVolumetricFlowRate, .volumetricFlowRate, .massFlowRate, .isClockWise, .extrudeNegative)
+                nFan.create_fan(name, x1, y1, z1, x2, y2, z2, .planeSW, "[" + blkName + "]", .direction,
+                                .isCircular, radius, cOff1, cOff2, qDpStr, .include, width1, width2, .isHub,
+                                hubDiameter, .hubSizePctg, power, .isSwirl, .isRPM, .rpm, .slippingFactor, .magnitude, .flowType,
+                                .isVolumetricFlowRate, vfr, mfr, .isClockWise, .extrudeNegative)
             End With
         Next
 
@@ -222,9 +270,40 @@ Partial Public Module GlbXML
 
         For Each dbVent As DBModel.DBVent In dbMod.vents
             Dim nVent As New BCVent.Vent
+            Dim name As String = dbVent.name
+            Dim blkName As String = dbVent.blkName
+            Dim x1 As Double = dbVent.x1
+            Dim y1 As Double = dbVent.y1
+            Dim z1 As Double = dbVent.z1
+            Dim x2 As Double = dbVent.x2
+            Dim y2 As Double = dbVent.y2
+            Dim z2 As Double = dbVent.z2
+            Dim matName As String = dbVent.matName
+
+            ' On import, the same renaming and length conversion as for fans; the material follows
+            ' its renamed copy.
+            If blnImport Then
+                If dicNames.ContainsKey(GetType(GlbMat.MaterialE).Name + " " + matName) Then matName = dicNames(GetType(GlbMat.MaterialE).Name + " " + matName)
+                If GlbModelE.EMod.BCVents.ContainsKey(name) Then
+                    name &= GlbDefinition.User.getNextNameIndexDict(name, GlbModelE.EMod.BCVents)
+                    dicNames.Add(GetType(BCVent.Vent).Name + " " + dbVent.name, name)
+                End If
+                If blkName <> "" Then
+                    Dim dicSolName As String = GetType(GlbGeom.Solid).Name + " " + blkName.Split(".")(0)
+                    If dicNames.ContainsKey(dicSolName) Then blkName = dicNames(dicSolName) + blkName.Substring(blkName.IndexOf("."))
+                End If
+
+                Call ConvertImportedLength(x1)
+                Call ConvertImportedLength(y1)
+                Call ConvertImportedLength(z1)
+                Call ConvertImportedLength(x2)
+                Call ConvertImportedLength(y2)
+                Call ConvertImportedLength(z2)
+            End If
+
             With dbVent
-                nVent.create_vent(.name, .x1, .y1, .z1, .x2, .y2, .z2, .planeSW, "[" + .blkName + "]", .direction, .include,
-                                  .openRatio, .lossCoef, .matName)
+                nVent.create_vent(name, x1, y1, z1, x2, y2, z2, .planeSW, "[" + blkName + "]", .direction, .include,
+                                  .openRatio, .lossCoef, matName)
             End With
         Next
 

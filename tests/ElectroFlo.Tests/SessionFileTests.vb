@@ -324,6 +324,23 @@ Public Class SessionFileTests
                    Program.Cmd("import(" & mOhmModel & ", 0, 0, 0, X+, Y+, 0, , , )")
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.Equal(0.005, EMod.BCResistances("Film").Resist, 6)
+                   ' Fans and vents from a model in mils are converted, take new names where theirs are taken, and a fan
+                   ' on a box that the import renames stays on that box.
+                   Const blower = "fan.create_fan(Blower, 0, 0, 6, 100, 100, 7, 1, , 5, False, 0, 0, 0, , True, 0, 0, False, 0, 0, 0, False, False, 0, 0, 0, 1, True, 0.01, 0, False, False)"
+                   Const grille = "vent.create_vent(Grille, 15, 0, 0, 16, 10, 5, 1, , 3, True, 0.5, 1, Fluid)"
+                   Dim fanModel = Program.NewModel("milfans")
+                   Program.Cmd("unit.create_unit(mil, Length, 0.0000254, 0, thou, False)" & vbCrLf & "unit.set_length_unit_default(mil)" & vbCrLf & Box1 & vbCrLf & blower & vbCrLf & grille & vbCrLf &
+                               "fan.create_fan(Spin, 0, 0, 0, 0, 0, 0, 0, [box1.0], 5, False, 0, 0, 0, , True, 0, 0, False, 0, 0, 0, False, False, 0, 0, 0, 1, True, 0.01, 0, False, False)")
+                   GlbFile.SaveDatabase(EMod.FileName)
+                   Program.NewModel("fanimport")
+                   Program.Cmd(Box1 & vbCrLf & blower & vbCrLf & grille)
+                   mark = Program.ConsoleLines().Count
+                   Program.Cmd("import(" & fanModel & ", 0, 0, 0, X+, Y+, 0, , , )")
+                   Assert.Equal("", Program.ErrorsAfter(mark))
+                   toDoc = 0.0000254 / EMod.LengthUnit.ConversionMult
+                   Assert.Equal(100 * toDoc, EMod.BCFans("Blower2").X2, 9)
+                   Assert.Equal(16 * toDoc, EMod.BCVents("Grille2").X2, 6)
+                   Assert.Equal(EMod.Solids.Single(Function(s) s.Name <> "box1").Name, EMod.BCFans("Spin").Blk.Solid.Name)
                End Sub)
     End Sub
 
