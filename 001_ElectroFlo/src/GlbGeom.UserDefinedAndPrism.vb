@@ -328,8 +328,8 @@ Nextj2:
             Dim p As Prism = EMod.Solid_GetByName(Name_)
             ' The undo command is built before Delete because it reads the prism's fields, its
             ' part and assembly, and its position in the solid list. That position is passed as
-            ' the priority argument, and overwrite is fixed to True.
-            Dim undoStr As String = "prism.create_prism(" & p.Name & ", " & p.Coord & ", " & p.mat.Name & ", " & CStr(p.X1) & ", " & CStr(p.Y1) & ", " & CStr(p.Z1) & ", " & CStr(p.ExtDir) & ", " & CStr(p.ExtDist) & ", " & CStr(p.CrossType) & ", " & CStr(p.L1) & ", " & CStr(p.L1Scale) & ", " & CStr(p.L2) & ", " & CStr(p.L2Scale) & ", " & CStr(p.Hidden()) & ", " & CStr(p.Include()) & ", True, " & CStr(p.BestApprox) & ", " & CStr(p.Tolerance) & ", " & p.PartPtr.AssemblyPtr.Name & ", " & p.PartPtr.Name & ", " & User.getColorName(p.Color) & ", " & CStr(EMod.Solid_IndexOf(p)) & ")"
+            ' the priority argument, overwrite is fixed to True, and the 2D flag comes last.
+            Dim undoStr As String = "prism.create_prism(" & p.Name & ", " & p.Coord & ", " & p.mat.Name & ", " & CStr(p.X1) & ", " & CStr(p.Y1) & ", " & CStr(p.Z1) & ", " & CStr(p.ExtDir) & ", " & CStr(p.ExtDist) & ", " & CStr(p.CrossType) & ", " & CStr(p.L1) & ", " & CStr(p.L1Scale) & ", " & CStr(p.L2) & ", " & CStr(p.L2Scale) & ", " & CStr(p.Hidden()) & ", " & CStr(p.Include()) & ", True, " & CStr(p.BestApprox) & ", " & CStr(p.Tolerance) & ", " & p.PartPtr.AssemblyPtr.Name & ", " & p.PartPtr.Name & ", " & User.getColorName(p.Color) & ", " & CStr(EMod.Solid_IndexOf(p)) & ", " & CStr(p.is2D) & ")"
             User.incMultiFuncLevel()
             p.Delete()
             User.PrintUndoRedo(undoStr)

@@ -122,9 +122,9 @@ Partial Module GlbGeom
             ' DirectCast throws if the named solid is not a user-defined solid.
             Dim UserDefObj As Solid_UserDefined = DirectCast(EMod.Solid_GetByName(Name_), Solid_UserDefined)
 
-            ' This is built before Delete so it records the solid's current state, its holes,
-            ' its overwrite flag and its place in the priority list.
-            Dim undoRedo_cmd_str As String = "sol_userdef.Create_UserDef(" & UserDefObj.Name & ", " & UserDefObj.Coord & ", " & UserDefObj.mat().Name & ", " & UserDefObj.X1 & ", " & UserDefObj.Y1 & ", " & UserDefObj.Z1 & ", " & UserDefObj.Hidden & ", " & UserDefObj.Overwrite & ", " & UserDefObj.PartPtr.AssemblyPtr.Name & ", " & UserDefObj.PartPtr.Name & ", " & UserDefObj.Include & ", " & User.getColorName(UserDefObj.Color) & ", " & UserDefObj.BestApprox & ", " & UserDefObj.Tolerance & ", " & UserDefObj.ExtDir & ", " & UserDefObj.ExtDist & ", " & UserDefObj.getUserXYstrFromList(UserDefObj.UserXY) & String.Concat(UserDefObj.SubUserXY.Select(Function(h) "!" & UserDefObj.getUserXYstrFromList(h))) & If(UserDefObj.SubUserXY.Count > 0, "!", "") & ", " & EMod.Solid_IndexOf(UserDefObj) & ", " & UserDefObj.is2D & ")"
+            ' This is built before Delete so it records the solid's current state, its holes and
+            ' its place in the priority list. The replayed call always passes True for Overwrite.
+            Dim undoRedo_cmd_str As String = "sol_userdef.Create_UserDef(" & UserDefObj.Name & ", " & UserDefObj.Coord & ", " & UserDefObj.mat().Name & ", " & UserDefObj.X1 & ", " & UserDefObj.Y1 & ", " & UserDefObj.Z1 & ", " & UserDefObj.Hidden & ", True, " & UserDefObj.PartPtr.AssemblyPtr.Name & ", " & UserDefObj.PartPtr.Name & ", " & UserDefObj.Include & ", " & User.getColorName(UserDefObj.Color) & ", " & UserDefObj.BestApprox & ", " & UserDefObj.Tolerance & ", " & UserDefObj.ExtDir & ", " & UserDefObj.ExtDist & ", " & UserDefObj.getUserXYstrFromList(UserDefObj.UserXY) & String.Concat(UserDefObj.SubUserXY.Select(Function(h) "!" & UserDefObj.getUserXYstrFromList(h))) & If(UserDefObj.SubUserXY.Count > 0, "!", "") & ", " & EMod.Solid_IndexOf(UserDefObj) & ", " & UserDefObj.is2D & ")"
 
             User.incMultiFuncLevel()
             UserDefObj.Delete()
