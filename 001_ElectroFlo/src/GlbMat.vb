@@ -504,7 +504,7 @@ endmaterially:
             If strCheck <> "" Then Throw New Exception(strCheck)
             SWorth = CType(SWorthStr, Byte)
             SWTmp = CType(SWTmpStr, Byte)
-            rho = CType(rhoStr, Double) ' density (kg/m^3)
+            If rhoStr <> "" Then rho = CType(rhoStr, Double) ' density (kg/m^3)
             elecRho = CType(elecRhoStr, Double) ' electrical resistivity (ohm*m)
             alpha = CType(alphaStr, Double) 'Temperature coefficient of electrical resistivity (ohm/Kelvin)
             tref = CType(trefStr, Double)   ' Reference temperature for electrical resistivity (Kelvin)

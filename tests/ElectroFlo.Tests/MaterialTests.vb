@@ -54,6 +54,10 @@ Public Class MaterialTests
                    frmMat = libraryPanel
                    Assert.DoesNotContain("<name>Lacquer</name>", File.ReadAllText(globalsFile))
                    Assert.DoesNotContain("<name>Enamel</name>", File.ReadAllText(globalsFile))
+                   ' A steady model material with no density is modified as it was created.
+                   Program.Cmd("material.create_material(Matte, 0, 0, , 1, 0, 20, matte, 0, [20 1000 0.1 0.1 0.1], Gray, 0.9)" & vbCrLf &
+                               "material.modify_material(Matte, Matte, 0, 0, , 1, 0, 20, matte, 0, [20 1000 0.4 0.4 0.4], Gray, 0.9)")
+                   Assert.Equal(0.4, EMod.Materials_Model.Cast(Of GlbMat.MaterialE).Single(Function(m) m.Name = "Matte").TempDepProps(0).Kx)
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
