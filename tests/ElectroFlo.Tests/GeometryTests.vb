@@ -102,6 +102,9 @@ Public Class GeometryTests
                    Program.Cmd(String.Join(", ", arbPrism))
                    Assert.True(Program.ErrorsAfter(mark) = "", Program.ErrorsAfter(mark))
                    Assert.Equal({CObj(Solid_Complex.ExtDirEnum.Arbitrary), 0}, {CObj(CType(Sol("ArbPrism"), Prism).ExtDir), Sol("ArbPrism").Components.Count})
+                   ' The delete word logs the prism it deleted.
+                   Program.Cmd("prism.delete_prism(ArbPrism)")
+                   Assert.Contains("prism.delete_prism(ArbPrism)", Program.ConsoleLines())
                End Sub)
     End Sub
 
