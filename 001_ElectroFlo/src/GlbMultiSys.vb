@@ -1580,6 +1580,7 @@ nextj:
         Dim ll1, ll2 As Double
         Dim kkk As Integer
         Dim tmpSolidName As String = ""
+        Dim tmpMdl As EModel = GlbModelE.EMod
         Try
             Dim ext As New GlbMultiSys.Extent
             'Determine
@@ -1615,7 +1616,6 @@ nextj:
             End If
 
             Dim SubBryFile As String = pMdl.FilePath & "\SubBry.dat"
-            Dim tmpMdl As EModel = GlbModelE.EMod
             GlbModelE.EMod = cMdl
             ' cMdl is made current and meshed before SubBry2, which reads its pid and DcMT arrays.
             If cMdl.MeshProperties.MeshCreated = False Then
@@ -1965,12 +1965,13 @@ finish_z_positive_kk:
                     lstOut.Add(kkk & "  " & Format(GetIntFaceCnd1(kkk), "#.00000000e+00") & "   " & Format(ll1, "#.00000000e+00") & "   " & GetIntFaceI1(kkk) & "   " & GetIntFaceJ1(kkk) & "   " & GetIntFaceK1(kkk) & "   " & GetIntFaceFlg1(kkk) & "     " & Format(GetIntFaceCnd2(kkk), "#.00000000e+00") & "   " & Format(ll2, "#.00000000e+00") & "   " & GetIntFaceI2(kkk) & "   " & GetIntFaceJ2(kkk) & "   " & GetIntFaceK2(kkk) & "   " & GetIntFaceFlg2(kkk) & "     " & Format(atmp, "#.00000000e+00"))
                 Next kkk
             End With
-            ' The model that was current on entry is restored on success.
+            ' The model that was current on entry is restored, here and on failure.
             GlbModelE.EMod = tmpMdl
             Return lstOut
         Catch ex As Exception
             FileClose(2)
             FileClose(1)
+            GlbModelE.EMod = tmpMdl
             Throw ex
         End Try
 

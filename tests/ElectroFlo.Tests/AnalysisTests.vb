@@ -505,6 +505,15 @@ Public Class AnalysisTests
                    frmMultiSys.RunMSwoInpButton.PerformClick()
                    Assert.Equal("", Program.ErrorsAfter(mark))
                    Assert.True(WaitFor(Function() vtrs.All(AddressOf IO.File.Exists), 60))
+                   ' With the child, the current model, moved off the parent's grid planes the interface fails, and the child stays current.
+                   Dim inner = GlbProjectE.projE.lstMSGroups(0).ChildModel
+                   EMod = inner
+                   Program.Cmd("solid.move_solids(" & String.Join(" ", inner.Solids.Select(Function(sol) sol.Name)) & ", 0.0013, 0, 0, Global)")
+                   mark = Program.ConsoleLines().Count
+                   Dialogs.AnswerFileDialog(Path.Combine(IO.Directory.CreateDirectory(Path.Combine(dir, "moved")).FullName, "Interface.dat"))
+                   frmMultiSys.CreateInterfaceButton.PerformClick()
+                   Assert.Contains("Sub-Boundary does not match", Program.ErrorsAfter(mark))
+                   Assert.Same(inner, EMod)
                End Sub)
     End Sub
 End Class
