@@ -630,6 +630,9 @@ Module GlbLink
                     lnk.Node1.Links.Add(lnk)
                 Case LnkAR1Enum.Surface, LnkAR1Enum.SurfaceCenters
                     User.getSurfsFromList(SListStr1_, lnk.Surfaces1)
+                    For Each surf As Surface In lnk.Surfaces1
+                        surf.Links.Add(lnk)
+                    Next
                 Case LnkAR1Enum.XYZ
                     lnk.X1 = X1_ : lnk.Y1 = Y1_ : lnk.Z1 = Z1_
                 Case LnkAR1Enum.Block, LnkAR1Enum.BlockSurfaces, LnkAR1Enum.BlockCenters
@@ -646,6 +649,9 @@ Module GlbLink
                     lnk.Node2.Links.Add(lnk)
                 Case LnkAR2Enum.Surface
                     User.getSurfsFromList(SListStr2_, lnk.Surfaces2)
+                    For Each surf As Surface In lnk.Surfaces2
+                        surf.Links.Add(lnk)
+                    Next
                 Case LnkAR2Enum.XYZ
                     lnk.X2 = X2_ : lnk.Y2 = Y2_ : lnk.Z2 = Z2_
                 Case LnkAR2Enum.Block
