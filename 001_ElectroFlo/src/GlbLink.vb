@@ -603,11 +603,11 @@ Module GlbLink
             'remove link from old links
             If lnk.AppReg1 = LnkAR1Enum.Node Then
                 lnk.Node1.Links.Remove(lnk)
-            ElseIf lnk.AppReg1 = LnkAR1Enum.Surface Then
+            ElseIf lnk.AppReg1 = LnkAR1Enum.Surface OrElse lnk.AppReg1 = LnkAR1Enum.SurfaceCenters Then
                 For Each surf As Surface In lnk.Surfaces1
                     surf.Links.Remove(lnk)
                 Next
-            ElseIf lnk.AppReg1 = LnkAR1Enum.Block Then
+            ElseIf lnk.AppReg1 = LnkAR1Enum.Block OrElse lnk.AppReg1 = LnkAR1Enum.BlockSurfaces OrElse lnk.AppReg1 = LnkAR1Enum.BlockCenters Then
                 For Each block As Block In lnk.Blocks1
                     block.Links.Remove(lnk)
                 Next
