@@ -557,6 +557,8 @@ Module GlbLink
                     For Each surf As Surface In lnk.Surfaces2
                         surf.Links.Remove(lnk)
                     Next
+                ElseIf lnk.AppReg2 = LnkAR2Enum.Block Then
+                    lnk.Block2.Links.Remove(lnk)
                 End If
                 'set new region 2 stuff
                 lnk.AppReg2 = AppReg2_
