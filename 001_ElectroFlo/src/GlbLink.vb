@@ -584,7 +584,7 @@ Module GlbLink
                 lnk.DeleteFrom3D()
                 lnk.MakeIn3D()
             Next
-            User.PrintCmd("link.modify_links_region2(" & NameStr_ & ", " & VariableTemp_ & ", " & Temperature_ & ", " & TempFunsTabs_ & ", " & VariableVolt_ & ", " & Voltage_ & ", " & VoltFunsTabs_ & ", " & AppReg2_ & ", " & Node2Name_ & ", " & SListStr2_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ")", True)
+            User.PrintCmd("link.modify_links_region2(" & NameStr_ & ", " & VariableTemp_ & ", " & Temperature_ & ", " & TempFunsTabs_ & ", " & VariableVolt_ & ", " & Voltage_ & ", " & VoltFunsTabs_ & ", " & AppReg2_ & ", " & Node2Name_ & ", " & SListStr2_ & ", " & X2_ & ", " & Y2_ & ", " & Z2_ & ", " & BlockStr2_ & ")", True)
             User.PrintComment("Links < " & NameStr_ & " > modified region 2 successfully", False)
         End Sub
         ''' <summary>
