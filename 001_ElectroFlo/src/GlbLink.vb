@@ -816,10 +816,19 @@ Module GlbLink
                 If NewName_ = "" Then Throw New Exception("Link name cannot be blank.")
                 If EMod.Links.ContainsKey(NewName_) Then Throw New Exception("Link name < " & NewName_ & " > already exists.")
                 If User.errorCheckName Then User.checkValidName(NewName_)
+                ' The 3D object and the part's and groups' entries are found by the old name, so
+                ' they are taken out under it and put back under the new one.
+                lnk.DeleteFrom3D()
+                lnk.PartPtr.Links.Remove(lnk.Name)
+                For Each grp As Group In lnk.GroupList
+                    grp.Links.Remove(lnk.Name) : grp.Links.Add(NewName_, lnk)
+                Next
                 lnk.Name = NewName_
-                ' Remove then add re-keys EMod.Links under the new name.
+                ' Remove then add re-keys EMod.Links and the part's Links under the new name.
                 EMod.Links.Remove(Name_)
                 EMod.Links.Add(lnk.Name, lnk)
+                lnk.PartPtr.Links.Add(lnk.Name, lnk)
+                lnk.MakeIn3D()
             End If
             User.PrintCmd("link.modify_link_name(" & Name_ & ", " & NewName_ & ")", True)
             User.PrintComment("Link < " & Name_ & " > name changed to < " & NewName_ & " > successfully", False)
