@@ -995,8 +995,8 @@ Module GlbLink
             End Select
         End Sub
         ''' <summary>
-        ''' Detaches the link from its groups, end nodes, surfaces, part, EMod.Links and the 3D
-        ''' window. PartPtr must be set. DeleteFrom3D runs last and still relies on Name, which is
+        ''' Detaches the link from its groups, end nodes, surfaces, blocks, part, EMod.Links and the
+        ''' 3D window. PartPtr must be set. DeleteFrom3D runs last and still relies on Name, which is
         ''' not cleared.
         ''' </summary>
         Private Sub Delete()
@@ -1015,6 +1015,10 @@ Module GlbLink
             Next
             Surfaces1.Clear()
             Surfaces2.Clear()
+            For Each block As Block In Blocks1
+                block.Links.Remove(Me)
+            Next
+            If Block2 IsNot Nothing Then Block2.Links.Remove(Me)
             PartPtr.Links.Remove(Name)
             PartPtr = Nothing
             EMod.Links.Remove(Name)
