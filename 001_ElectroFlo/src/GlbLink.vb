@@ -1106,6 +1106,11 @@ Module GlbLink
                         ' Copy takes x1, x2, y1, y2, z1, z2 in that order. It creates and
                         ' registers the copy under a new name in the same part.
                         Dim newLnk As Link = lnk.Copy(lnk.X1, lnk.X2, lnk.Y1, lnk.Y2, lnk.Z1, lnk.Z2, "", "")
+                        ' The copy was listed in every surface of both regions; only this
+                        ' region-1 surface keeps it.
+                        For Each s As Surface In newLnk.Surfaces1
+                            If s IsNot surf Then s.Links.Remove(newLnk)
+                        Next
                         newLnk.Surfaces1.Clear()
                         newLnk.Surfaces1.Add(surf)
                         ' A copied region-2 surface end becomes an XYZ point. X and Y come from
@@ -1113,6 +1118,9 @@ Module GlbLink
                         ' comes from the mid-height of the block of the first region-2 surface.
                         If newLnk.AppReg2 = LnkAR2Enum.Surface Then
                             Dim surf2 As Surface = newLnk.Surfaces2(0)
+                            For Each s As Surface In newLnk.Surfaces2
+                                s.Links.Remove(newLnk)
+                            Next
                             newLnk.AppReg2 = LnkAR2Enum.XYZ
                             newLnk.X2 = (surf.X1 + surf.X2) / 2.0
                             newLnk.Y2 = (surf.Y1 + surf.Y2) / 2.0
