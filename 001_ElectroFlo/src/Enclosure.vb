@@ -10,10 +10,14 @@ Partial Module GlbGeom
             Dim _ztra As Double = CDbl(zTrans)
 
             Dim crdFrm As GlbBlk.CoordFrame = GlbDefinition.User.getObjectFromList(Coord_, GlbModelE.EMod.CoordFrames)
-            ' This converts the offsets to Global values. They apply only to the blocks below,
-            ' which are created in "Global". The enclosure itself stays in its own frame and is
-            ' shifted by the raw offsets. With xTrans = 5, the third copy sits at X1 + 15.
+            ' This converts the offsets to Global values for the blocks below, which are created
+            ' in "Global". The enclosure itself stays in its own frame and is shifted by the same
+            ' offsets expressed in that frame. With xTrans = 5 in its own frame, the third copy
+            ' sits at X1 + 15.
             GlbBlk.Block.getMoveValuesFromCoordFrame(_xtra, _ytra, _ztra, crdFrm)
+            Dim ownFrame As GlbBlk.CoordFrame = GlbDefinition.User.getObjectFromList(Coord, GlbModelE.EMod.CoordFrames)
+            Dim oX, oY, oZ As Double
+            GlbBlk.Block.getSolidValuesFromBlockValuesAndCoordFrame(ownFrame.X + _xtra, ownFrame.Y + _ytra, ownFrame.Z + _ztra, ownFrame, oX, oY, oZ)
             Dim PName As String = ""
             Dim AssemblyName As String = ""
             If newPrtName <> "" Then
@@ -33,10 +37,10 @@ Partial Module GlbGeom
                     ' ArgumentException, the next free "Name_" index is taken and the call is
                     ' retried once. A second failure propagates. kk then keeps counting from the
                     ' new index.
-                    Abody.create_parameters(Name & "_" & kk, Coord, mat.Name, dimType, X1 + (CDbl(xTrans) * ic), X2 + (CDbl(xTrans) * ic), Y1 + (CDbl(yTrans) * ic), Y2 + (CDbl(yTrans) * ic), Z1 + (CDbl(zTrans) * ic), Z2 + (CDbl(zTrans) * ic), Hidden, Overwrite_, EncThick, AssemblyName, PName, GlbDefinition.User.getColorName(Color), Include, "", is2D)
+                    Abody.create_parameters(Name & "_" & kk, Coord, mat.Name, dimType, X1 + (oX * ic), X2 + (oX * ic), Y1 + (oY * ic), Y2 + (oY * ic), Z1 + (oZ * ic), Z2 + (oZ * ic), Hidden, Overwrite_, EncThick, AssemblyName, PName, GlbDefinition.User.getColorName(Color), Include, "", is2D)
                 Catch argEx1 As ArgumentException
                     kk = GlbDefinition.User.getNextNameIndexDict(Name & "_", GlbModelE.EMod.Solids_Dict)
-                    Abody.create_parameters(Name & "_" & kk, Coord, mat.Name, dimType, X1 + (CDbl(xTrans) * ic), X2 + (CDbl(xTrans) * ic), Y1 + (CDbl(yTrans) * ic), Y2 + (CDbl(yTrans) * ic), Z1 + (CDbl(zTrans) * ic), Z2 + (CDbl(zTrans) * ic), Hidden, Overwrite_, EncThick, AssemblyName, PName, GlbDefinition.User.getColorName(Color), Include, "", is2D)
+                    Abody.create_parameters(Name & "_" & kk, Coord, mat.Name, dimType, X1 + (oX * ic), X2 + (oX * ic), Y1 + (oY * ic), Y2 + (oY * ic), Z1 + (oZ * ic), Z2 + (oZ * ic), Hidden, Overwrite_, EncThick, AssemblyName, PName, GlbDefinition.User.getColorName(Color), Include, "", is2D)
                 End Try
                 ' copy the solids boundary conditions if requested, by default the boundary conditions are not copied.
                 If CopyBCs_ Then CopySolidBCs(Me, Abody)

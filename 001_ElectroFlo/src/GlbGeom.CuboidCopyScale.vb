@@ -105,9 +105,12 @@ Partial Module GlbGeom
 
             Dim moveFrame As CoordFrame = CType(User.getObjectFromList(Coord_, EMod.CoordFrames), CoordFrame)
             ' The translation is converted from Coord_ into move values for the blocks, which are
-            ' created in the Global frame below. The cuboid's own corners use the raw xTrans
-            ' values in its frame Coord.
+            ' created in the Global frame below. The cuboid's own corners take the same move
+            ' expressed in its frame Coord.
             Block.getMoveValuesFromCoordFrame(xTransDub, yTransDub, zTransDub, moveFrame)
+            Dim ownFrame As CoordFrame = CType(User.getObjectFromList(Coord, EMod.CoordFrames), CoordFrame)
+            Dim oX, oY, oZ As Double
+            Block.getSolidValuesFromBlockValuesAndCoordFrame(ownFrame.X + xTransDub, ownFrame.Y + yTransDub, ownFrame.Z + zTransDub, ownFrame, oX, oY, oZ)
 
             Dim prtName As String = ""
             Dim asmName As String = ""
@@ -129,10 +132,10 @@ Partial Module GlbGeom
                 Try
                     ' Copy i is offset by i times the translation. For example, X1 = 0, xTrans =
                     ' 10 and i = 3 give X1 = 30.
-                    newComponent.create_parameters(Name & "_" & NumCopies, Coord, mat.Name, dimType, CStr(X1 + CDbl(xTrans) * i), CStr(X2 + CDbl(xTrans) * i), CStr(Y1 + CDbl(yTrans) * i), CStr(Y2 + CDbl(yTrans) * i), CStr(Z1 + CDbl(zTrans) * i), CStr(Z2 + CDbl(zTrans) * i), CStr(Hidden), Overwrite_, "", asmName, prtName, User.getColorName(Color), CStr(Include), is2D, thickness2D, CInt(thicknessDir))
+                    newComponent.create_parameters(Name & "_" & NumCopies, Coord, mat.Name, dimType, CStr(X1 + oX * i), CStr(X2 + oX * i), CStr(Y1 + oY * i), CStr(Y2 + oY * i), CStr(Z1 + oZ * i), CStr(Z2 + oZ * i), CStr(Hidden), Overwrite_, "", asmName, prtName, User.getColorName(Color), CStr(Include), is2D, thickness2D, CInt(thicknessDir))
                 Catch exceptionError As ArgumentException
                     NumCopies = User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict)
-                    newComponent.create_parameters(Name & "_" & NumCopies, Coord, mat.Name, dimType, CStr(X1 + CDbl(xTrans) * i), CStr(X2 + CDbl(xTrans) * i), CStr(Y1 + CDbl(yTrans) * i), CStr(Y2 + CDbl(yTrans) * i), CStr(Z1 + CDbl(zTrans) * i), CStr(Z2 + CDbl(zTrans) * i), CStr(Hidden), Overwrite_, "", asmName, prtName, User.getColorName(Color), CStr(Include), is2D, thickness2D, CInt(thicknessDir))
+                    newComponent.create_parameters(Name & "_" & NumCopies, Coord, mat.Name, dimType, CStr(X1 + oX * i), CStr(X2 + oX * i), CStr(Y1 + oY * i), CStr(Y2 + oY * i), CStr(Z1 + oZ * i), CStr(Z2 + oZ * i), CStr(Hidden), Overwrite_, "", asmName, prtName, User.getColorName(Color), CStr(Include), is2D, thickness2D, CInt(thicknessDir))
                 End Try
 
                 ' Solid boundary conditions are copied before the blocks exist, and block boundary

@@ -24,9 +24,13 @@ Partial Module GlbGeom
             'now convert these to be in the coord frame
             Dim coordFrame As CoordFrame = User.getObjectFromList(Coord_, EMod.CoordFrames)
 
-            ' Converts the offsets in place into the frame named by Coord_. Only the block corners
-            ' below use these converted values.
+            ' Converts the offsets in place from the frame named by Coord_ to Global for the block
+            ' corners below. The origin is in this prism's own frame, so it takes the same offsets
+            ' expressed in that frame.
             getMoveValuesFromCoordFrame(xT, yT, zT, coordFrame)
+            Dim ownFrame As CoordFrame = User.getObjectFromList(Coord, EMod.CoordFrames)
+            Dim oX, oY, oZ As Double
+            getSolidValuesFromBlockValuesAndCoordFrame(ownFrame.X + xT, ownFrame.Y + yT, ownFrame.Z + zT, ownFrame, oX, oY, oZ)
 
 
             Dim PartName As String = ""
@@ -50,10 +54,10 @@ Partial Module GlbGeom
                     ' ArgumentException, Temp jumps to the next free index from Solids_Dict and
                     ' the call is retried once, with no further catch. Later copies keep counting
                     ' up from that index.
-                    solid.create_parameters(Name & "_" & CStr(Temp), Coord, mat.Name, CStr(X1 + CDbl(xTrans) * I), CStr(Y1 + CDbl(yTrans) * I), CStr(Z1 + CDbl(zTrans) * I), [Enum].GetName(GetType(ExtDirEnum), ExtDir), CStr(ExtDist), [Enum].GetName(GetType(CTEnum), CrossType), CStr(L1), CStr(L1Scale), CStr(L2), CStr(L2Scale), CStr(Hidden), CStr(Include), Overwrite_, CStr(BestApprox), CStr(Tolerance), AsmName, PartName, User.getColorName(Color), "", CStr(is2D))
+                    solid.create_parameters(Name & "_" & CStr(Temp), Coord, mat.Name, CStr(X1 + oX * I), CStr(Y1 + oY * I), CStr(Z1 + oZ * I), [Enum].GetName(GetType(ExtDirEnum), ExtDir), CStr(ExtDist), [Enum].GetName(GetType(CTEnum), CrossType), CStr(L1), CStr(L1Scale), CStr(L2), CStr(L2Scale), CStr(Hidden), CStr(Include), Overwrite_, CStr(BestApprox), CStr(Tolerance), AsmName, PartName, User.getColorName(Color), "", CStr(is2D))
                 Catch ex As ArgumentException
                     Temp = User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict)
-                    solid.create_parameters(Name & "_" & CStr(Temp), Coord, mat.Name, CStr(X1 + CDbl(xTrans) * I), CStr(Y1 + CDbl(yTrans) * I), CStr(Z1 + CDbl(zTrans) * I), [Enum].GetName(GetType(ExtDirEnum), ExtDir), CStr(ExtDist), [Enum].GetName(GetType(CTEnum), CrossType), CStr(L1), CStr(L1Scale), CStr(L2), CStr(L2Scale), CStr(Hidden), CStr(Include), Overwrite_, CStr(BestApprox), CStr(Tolerance), AsmName, PartName, User.getColorName(Color), "", CStr(is2D))
+                    solid.create_parameters(Name & "_" & CStr(Temp), Coord, mat.Name, CStr(X1 + oX * I), CStr(Y1 + oY * I), CStr(Z1 + oZ * I), [Enum].GetName(GetType(ExtDirEnum), ExtDir), CStr(ExtDist), [Enum].GetName(GetType(CTEnum), CrossType), CStr(L1), CStr(L1Scale), CStr(L2), CStr(L2Scale), CStr(Hidden), CStr(Include), Overwrite_, CStr(BestApprox), CStr(Tolerance), AsmName, PartName, User.getColorName(Color), "", CStr(is2D))
                 End Try
 
                 If CopyBCs_ = True Then

@@ -22,9 +22,12 @@ Partial Module GlbGeom
             Dim crdFrm As CoordFrame = User.getObjectFromList(Coord_, EMod.CoordFrames)
 
             ' Blocks are created in the Global frame, so their offsets use Tx, Ty and Tz after
-            ' conversion from Coord_. The solid's own origin below uses the raw translation
-            ' values.
+            ' conversion from Coord_. The solid's own origin below takes the same offsets
+            ' expressed in its own frame.
             Block.getMoveValuesFromCoordFrame(Tx, Ty, Tz, crdFrm)
+            Dim ownFrame As CoordFrame = User.getObjectFromList(Coord, EMod.CoordFrames)
+            Dim oX, oY, oZ As Double
+            Block.getSolidValuesFromBlockValuesAndCoordFrame(ownFrame.X + Tx, ownFrame.Y + Ty, ownFrame.Z + Tz, ownFrame, oX, oY, oZ)
 
             Dim prtnme As String = ""
             Dim asmnme As String = ""
@@ -44,10 +47,10 @@ Partial Module GlbGeom
                 ' taken from getNextNameIndexDict and the call is retried once. A second failure
                 ' propagates. Later copies then count up from that index.
                 Try
-                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + xTrans * i, Me.Y1 + yTrans * i, Me.Z1 + zTrans * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), "", is2D)
+                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + oX * i, Me.Y1 + oY * i, Me.Z1 + oZ * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), "", is2D)
                 Catch ex As ArgumentException
                     newNum = User.getNextNameIndexDict(Name & "_", EMod.Solids_Dict)
-                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + xTrans * i, Me.Y1 + yTrans * i, Me.Z1 + zTrans * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), "", is2D)
+                    sld.create_parameters(Name & "_" & newNum, Coord, mat.Name, Me.X1 + oX * i, Me.Y1 + oY * i, Me.Z1 + oZ * i, Hidden, Overwrite_, asmnme, prtnme, Include, User.getColorName(Color), BestApprox, Tolerance, System.Enum.GetName(GetType(ExtDirEnum), ExtDir), ExtDist, getUserXYstrFromList(UserXY), "", is2D)
                 End Try
                 If CopyBCs_ Then CopySolidBCs(Me, sld)
 

@@ -336,6 +336,13 @@ Public Class GeometryTests
                    Program.Cmd("coordframe.delete_coord_frames(Coord_1_2)")
                    Assert.Equal("Global Coord_1 Coord_1_1", String.Join(" ", EMod.CoordFrames.Select(Function(x) x.Name)))
                    Assert.Equal(21.0, EMod.CoordFrames(2).X)
+                   ' Copied by 1 along global X, a prism and a cuboid in Coord_1 keep their own origin or corners with their blocks:
+                   ' local y runs along global -X.
+                   Program.Cmd("prism.create_prism(P, Coord_1, Aluminum, 0, 0, 0, Z_Axis, 1, Rectangular, 1, 1, 1, 1, False, True, False, True, 0.001, , , , , False)" & vbCrLf &
+                               "solid.copy_solids(P A, 1, 0, 0, 1, Global, False, False)")
+                   Dim p1 = CType(Sol("P_1"), Prism)
+                   Assert.Equal("0 -1 0 " & (Sol("P").Xmin + 1), p1.X1 & " " & p1.Y1 & " " & p1.Z1 & " " & p1.Xmin)
+                   Assert.Equal("0 1 -1 1 0 1 " & (a.Xmin + 1), Box(Sol("A_1")) & " " & Sol("A_1").Xmin)
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
