@@ -516,7 +516,7 @@ Module GlbAssembly
                             sldList.Add(aSolid)
                         Next
                         For Each aSolid In sldList
-                            aSolid.Copy_Solid(CStr(dX_ * j), CStr(dY_ * j), CStr(dZ_ * j), 1, aSolid.Coord, aSolid.Overwrite, CopyBCs_, prtStr, asmStr)
+                            aSolid.Copy_Solid(CStr(dX_ * j), CStr(dY_ * j), CStr(dZ_ * j), 1, Coord_, aSolid.Overwrite, CopyBCs_, prtStr, asmStr)
                         Next
                         'move links (this is not part of the copy function)
                         Dim linkList As New List(Of Link)

@@ -343,6 +343,9 @@ Public Class GeometryTests
                    Dim p1 = CType(Sol("P_1"), Prism)
                    Assert.Equal("0 -1 0 " & (Sol("P").Xmin + 1), p1.X1 & " " & p1.Y1 & " " & p1.Z1 & " " & p1.Xmin)
                    Assert.Equal("0 1 -1 1 0 1 " & (a.Xmin + 1), Box(Sol("A_1")) & " " & Sol("A_1").Xmin)
+                   ' A copy of A's part by 1 along global X puts A's copy (A_2) 1 along global X, as it does the part's nodes and links.
+                   Program.Cmd("part.move_parts(" & a.PartPtr.ToString() & ", 1, 0, 0, Global, 1, False, )")
+                   Assert.Equal((a.Xmin + 1) & " " & a.Ymin, Sol("A_2").Xmin & " " & Sol("A_2").Ymin)
                    Assert.Equal("", Program.ErrorsAfter(mark))
                End Sub)
     End Sub
