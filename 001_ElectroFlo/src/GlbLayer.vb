@@ -359,13 +359,22 @@ Module GlbLayer
         Public Sub modify_board_layers(ByVal SolidName_ As String, ByVal SpecifyDim_ As String, ByVal IncludeLayers_ As String, ByVal TopBoardIsLayer_ As String, ByVal LayerStr_ As String, ByVal RecreateMatAtRun_ As String)
             ' Works on the registered object for this solid, not on Me.
             Dim boardLayers As GlbLayer.BoardLayers = EMod.lstBoardsLayers(SolidName_)
+            ' The cuboids made and deleted here are logged only as part of this command, as in
+            ' create_board_layers, so a replay does not make them twice.
+            GlbDefinition.User.incMultiFuncLevel()
             'The Parameters for the Board:
             boardLayers.SpecifyDimension = CBool(SpecifyDim_)
             boardLayers.IncludeAllLayers = CBool(IncludeLayers_)
             boardLayers.TopOfBoardIsLayer = CBool(TopBoardIsLayer_)
             boardLayers.RecreateMatAtRun = CBool(RecreateMatAtRun_)
 
+            ' The layer cuboids of the previous layers are deleted once the new layers are read,
+            ' so they are replaced rather than added to.
+            Dim oldLayers As New List(Of Layer)(boardLayers.lstLayers)
             Dim TotLayerThickness As Double = boardLayers.SetLayersAndReturnLayerThickness(LayerStr_)
+            For Each L As Layer In oldLayers
+                If L.realSolid IsNot Nothing AndAlso EMod.Solid_IndexOf(L.realSolid) >= 0 Then CType(L.realSolid, GlbGeom.Cuboid).delete_cuboid(L.realSolid.Name)
+            Next
 
             If boardLayers.IncludeAllLayers Then 'Otherwise, board is represented entirely by 1 material stack
                 If TypeOf boardLayers.Board Is GlbGeom.Cuboid Then
@@ -399,6 +408,7 @@ Module GlbLayer
                 boardLayers.GeneratedBoardMat = MatSubstitute
             End If
 
+            GlbDefinition.User.decMultiFuncLevel()
             GlbDefinition.User.PrintCmd("blyr.modify_board_layers(" & SolidName_ & ", " & SpecifyDim_ & ", " & IncludeLayers_ & ", " & TopBoardIsLayer_ & ", " & LayerStr_ & ", " & RecreateMatAtRun_ & ")", True)
             GlbDefinition.User.PrintComment("Board Layers for board < " & SolidName_ & " > modified successfully. Material < " & If(boardLayers.GeneratedBoardMat IsNot Nothing, boardLayers.GeneratedBoardMat.Name, "") & " > created", False)
         End Sub

@@ -373,6 +373,8 @@ Public Class GeometryTests
                    Assert.Equal(0.765, EMod.lstBoardsLayers("Brd").lstLayers(1).Amin, 6)
                    frmLayer.chkTopIsLayer.Checked = False
                    frmLayer.ApplyButton.PerformClick()
+                   ' Each apply replaces the board's layer cuboids rather than adding to them.
+                   Assert.Equal(2, EMod.Solids.Where(Function(s) s.Name.StartsWith("Brd_Lyr_")).Count())
 
                    main.ViasToolStripMenuItem.PerformClick()
                    Dim v = frmVia
@@ -409,6 +411,11 @@ Public Class GeometryTests
                    v.DeleteButton.PerformClick()
                    Assert.Equal(2, EMod.Vias.Count)
                    Assert.Equal("", Program.ErrorsAfter(mark))
+                   ' The logged words rebuild the same two layer cuboids.
+                   Dim words = Program.ConsoleLines().Skip(mark).Where(Function(l) Not l.StartsWith("//")).ToList()
+                   Program.NewModel("layersreplay")
+                   Program.Cmd("cuboid.create_cuboid(Brd, Global, FR4, 0, 0, 10, 0, 10, 0, 1.6, False, False, , , , , True, False, 0, 0)" & vbCrLf & String.Join(vbCrLf, words))
+                   Assert.Equal(2, EMod.Solids.Where(Function(s) s.Name.StartsWith("Brd_Lyr_")).Count())
                End Sub)
     End Sub
 
