@@ -147,17 +147,16 @@ Module GlbLayer
                             ' two directions.
                             Select Case sDir
                                 Case GlbGeom.PlnDirEnum.Xneg, GlbGeom.PlnDirEnum.Xpos
-                                    ' Layer coordinates are the Amin values themselves, not
-                                    ' offsets from the board. They line up with the board only if
-                                    ' its lower face in this direction is at 0.
-                                    X1 = L.Amin
-                                    X2 = L.Amin + L.Thickness
+                                    ' Amin is measured from the board's lower face in this
+                                    ' direction.
+                                    X1 = bCub.X1 + L.Amin
+                                    X2 = bCub.X1 + L.Amin + L.Thickness
                                 Case GlbGeom.PlnDirEnum.Yneg, GlbGeom.PlnDirEnum.Ypos
-                                    Y1 = L.Amin
-                                    Y2 = L.Amin + L.Thickness
+                                    Y1 = bCub.Y1 + L.Amin
+                                    Y2 = bCub.Y1 + L.Amin + L.Thickness
                                 Case GlbGeom.PlnDirEnum.Zneg, GlbGeom.PlnDirEnum.Zpos
-                                    Z1 = L.Amin
-                                    Z2 = L.Amin + L.Thickness
+                                    Z1 = bCub.Z1 + L.Amin
+                                    Z2 = bCub.Z1 + L.Amin + L.Thickness
                             End Select
                             ' The index from Solids_Dict gives each layer a unique name. Every
                             ' call adds new cuboids.
@@ -385,14 +384,14 @@ Module GlbLayer
                         Dim CreatedLayer As New GlbGeom.Cuboid
                         Select Case sDir
                             Case GlbGeom.PlnDirEnum.Xneg, GlbGeom.PlnDirEnum.Xpos
-                                X1 = L.Amin
-                                X2 = L.Amin + L.Thickness
+                                X1 = bCub.X1 + L.Amin
+                                X2 = bCub.X1 + L.Amin + L.Thickness
                             Case GlbGeom.PlnDirEnum.Yneg, GlbGeom.PlnDirEnum.Ypos
-                                Y1 = L.Amin
-                                Y2 = L.Amin + L.Thickness
+                                Y1 = bCub.Y1 + L.Amin
+                                Y2 = bCub.Y1 + L.Amin + L.Thickness
                             Case GlbGeom.PlnDirEnum.Zneg, GlbGeom.PlnDirEnum.Zpos
-                                Z1 = L.Amin
-                                Z2 = L.Amin + L.Thickness
+                                Z1 = bCub.Z1 + L.Amin
+                                Z2 = bCub.Z1 + L.Amin + L.Thickness
                         End Select
                         CreatedLayer.create_cuboid(boardLayers.Board.Name & "_Lyr_" & GlbDefinition.User.getNextNameIndexDict(boardLayers.Board.Name & "_Lyr_", EMod.Solids_Dict), boardLayers.Board.Coord, L.mat.Name, "0", X1, X2, Y1, Y2, Z1, Z2, "False", boardLayers.Board.Overwrite, boardLayers.Board.getPriority, boardLayers.Board.PartPtr.AssemblyPtr.Name, boardLayers.Board.PartPtr.Name, GlbDefinition.User.getColorName(boardLayers.Board.Color), "True", "False", "0", "0")
                         L.realSolid = CreatedLayer

@@ -375,6 +375,10 @@ Public Class GeometryTests
                    frmLayer.ApplyButton.PerformClick()
                    ' Each apply replaces the board's layer cuboids rather than adding to them.
                    Assert.Equal(2, EMod.Solids.Where(Function(s) s.Name.StartsWith("Brd_Lyr_")).Count())
+                   ' A board whose bottom is at Z = 5 holds its layer: one gap of (1.6 - 0.035) / 2 above Z = 5.
+                   Program.Cmd("cuboid.create_cuboid(Brd2, Global, FR4, 0, 0, 10, 0, 10, 5, 6.6, False, False, , , , , True, False, 0, 0)" & vbCrLf &
+                               "blyr.create_board_layers(Brd2, False, True, False, [0.035 1 False 0 Copper], False)")
+                   Assert.Equal(5.7825, EMod.Solids.Single(Function(s) s.Name.StartsWith("Brd2_Lyr_")).Zmin, 6)
 
                    main.ViasToolStripMenuItem.PerformClick()
                    Dim v = frmVia
